@@ -1,0 +1,56 @@
+Partial Class F_AyumiSeikatsu
+    Inherits ComControl.ComHimaFormC
+
+    Friend WithEvents txtYobi16 As ComControl.ComEdit
+    Friend WithEvents lblCounterYob16 As System.Windows.Forms.Label
+    Friend WithEvents rdbYobi16 As ComControl.ComRadioButton
+    Friend WithEvents txtYobi15 As ComControl.ComEdit
+    Friend WithEvents lblCounterYob15 As System.Windows.Forms.Label
+    Friend WithEvents rdbYobi15 As ComControl.ComRadioButton
+    Friend WithEvents txtYobi14 As ComControl.ComEdit
+    Friend WithEvents lblCounterYob14 As System.Windows.Forms.Label
+    Friend WithEvents rdbYobi14 As ComControl.ComRadioButton
+    Friend WithEvents txtYobi13 As ComControl.ComEdit
+    Friend WithEvents lblCounterYob13 As System.Windows.Forms.Label
+    Friend WithEvents rdbYobi13 As ComControl.ComRadioButton
+    Friend WithEvents txtYobi12 As ComControl.ComEdit
+    Friend WithEvents lblCounterYob12 As System.Windows.Forms.Label
+    Friend WithEvents rdbYobi12 As ComControl.ComRadioButton
+    Friend WithEvents txtYobi11 As ComControl.ComEdit
+    Friend WithEvents lblCounterYob11 As System.Windows.Forms.Label
+    Friend WithEvents txtGSyoken As ComControl.ComEdit
+    Friend WithEvents lblCounterGsk As System.Windows.Forms.Label
+    Friend WithEvents Label34 As System.Windows.Forms.Label
+    Friend WithEvents lblTitleGks As System.Windows.Forms.Label
+    Friend WithEvents Label56 As System.Windows.Forms.Label
+    Friend WithEvents Label55 As System.Windows.Forms.Label
+    Friend WithEvents Label54 As System.Windows.Forms.Label
+    Friend WithEvents txtZako As ComControl.ComNumber
+    Friend WithEvents txtWeight As ComControl.ComNumber
+    Friend WithEvents txtHight As ComControl.ComNumber
+    Friend WithEvents Label98 As System.Windows.Forms.Label
+    Friend WithEvents Label100 As System.Windows.Forms.Label
+    Friend WithEvents Label102 As System.Windows.Forms.Label
+    Friend WithEvents txtSinhi As ComControl.ComNumber
+    Friend WithEvents txtSintuki As ComControl.ComNumber
+    Friend WithEvents txtSinnen As ComControl.ComNumber
+    Friend WithEvents Label51 As System.Windows.Forms.Label
+    Friend WithEvents Label52 As System.Windows.Forms.Label
+    Friend WithEvents Label53 As System.Windows.Forms.Label
+    Friend WithEvents Label50 As System.Windows.Forms.Label
+    Friend WithEvents Label49 As System.Windows.Forms.Label
+    Friend WithEvents Label47 As System.Windows.Forms.Label
+    Friend WithEvents lblTitleSin2 As System.Windows.Forms.Label
+    Friend WithEvents txtDokusho As ComControl.ComNumber
+    Friend WithEvents Label46 As System.Windows.Forms.Label
+    Friend WithEvents txtSeihi As ComControl.ComNumber
+    Friend WithEvents txtSeituki As ComControl.ComNumber
+    Friend WithEvents txtSeinen As ComControl.ComNumber
+    Friend WithEvents Label43 As System.Windows.Forms.Label
+    Friend WithEvents Label44 As System.Windows.Forms.Label
+    Friend WithEvents Label45 As System.Windows.Forms.Label
+    Friend WithEvents Label41 As System.Windows.Forms.Label
+    Friend WithEvents lblTitleDks As System.Windows.Forms.Label
+    Friend WithEvents Label39 As System.Windows.Forms.Label
+    Friend WithEvents lblTitleSin1 As System.Windows.Forms.Label
+End Class

@@ -1,0 +1,4 @@
+Partial Class F_AyumiSeikatsu
+    Inherits ComControl.ComHimaFormC
+
+End Class

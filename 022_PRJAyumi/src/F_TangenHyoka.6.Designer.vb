@@ -1,0 +1,57 @@
+Partial Class F_TangenHyoka
+    Inherits ComControl.ComHimaFormC
+
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents lblSyukei1 As System.Windows.Forms.Label
+    Friend WithEvents edtName5 As ComControl.ComEdit
+    Friend WithEvents edtName4 As ComControl.ComEdit
+    Friend WithEvents edtName3 As ComControl.ComEdit
+    Friend WithEvents edtName2 As ComControl.ComEdit
+    Friend WithEvents edtName1 As ComControl.ComEdit
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents btnClear As ComControl.ComHimaButton
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents edtName10 As ComControl.ComEdit
+    Friend WithEvents edtName9 As ComControl.ComEdit
+    Friend WithEvents edtName8 As ComControl.ComEdit
+    Friend WithEvents edtName7 As ComControl.ComEdit
+    Friend WithEvents edtName6 As ComControl.ComEdit
+    Friend WithEvents FpSpread10 As ComSpread.ComSpread
+    Friend WithEvents FpSpread10_Sheet1 As FarPoint.Win.Spread.SheetView
+    Friend WithEvents FpSpread9 As ComSpread.ComSpread
+    Friend WithEvents FpSpread9_Sheet1 As FarPoint.Win.Spread.SheetView
+    Friend WithEvents FpSpread8 As ComSpread.ComSpread
+    Friend WithEvents FpSpread8_Sheet1 As FarPoint.Win.Spread.SheetView
+    Friend WithEvents FpSpread7 As ComSpread.ComSpread
+    Friend WithEvents FpSpread7_Sheet1 As FarPoint.Win.Spread.SheetView
+    Friend WithEvents FpSpread6 As ComSpread.ComSpread
+    Friend WithEvents FpSpread6_Sheet1 As FarPoint.Win.Spread.SheetView
+    Friend WithEvents FpSpread5 As ComSpread.ComSpread
+    Friend WithEvents FpSpread5_Sheet1 As FarPoint.Win.Spread.SheetView
+    Friend WithEvents FpSpread4 As ComSpread.ComSpread
+    Friend WithEvents FpSpread4_Sheet1 As FarPoint.Win.Spread.SheetView
+    Friend WithEvents FpSpread3 As ComSpread.ComSpread
+    Friend WithEvents FpSpread3_Sheet1 As FarPoint.Win.Spread.SheetView
+    Friend WithEvents FpSpread2 As ComSpread.ComSpread
+    Friend WithEvents FpSpread2_Sheet1 As FarPoint.Win.Spread.SheetView
+    Friend WithEvents FpSpread1 As ComSpread.ComSpread
+    Friend WithEvents FpSpread1_Sheet1 As FarPoint.Win.Spread.SheetView
+    Friend WithEvents FpSpread0 As ComSpread.ComSpread
+    Friend WithEvents FpSpread0_Sheet1 As FarPoint.Win.Spread.SheetView
+    Friend WithEvents ComHimaSubPanel1 As ComControl.ComHimaSubPanel
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents Label13 As System.Windows.Forms.Label
+    Friend WithEvents Label69 As System.Windows.Forms.Label
+    Friend WithEvents Label70 As System.Windows.Forms.Label
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Friend WithEvents edtName16 As ComControl.ComEdit
+    Friend WithEvents edtName11 As ComControl.ComEdit
+End Class
