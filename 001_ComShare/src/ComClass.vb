@@ -131,180 +131,181 @@ Public Class GengoData
 End Class
 
 Namespace GL
-    Public Class clsGlobal
-        Public Shared G_SystemError As Boolean
+    Public Module clsGlobal
+        Public G_SystemError As Boolean
 
         ' 年度
-        Public Shared G_Nendo As Integer = -1
+        Public G_Nendo As Integer = -1
         ' 利用バージョン
-        Public Shared G_Version As String = String.Empty
+        Public G_Version As String = String.Empty
         ' 講師ＩＤ
-        Public Shared G_TeacherId As String = String.Empty
+        Public G_TeacherId As String = String.Empty
 
         ' 運営管理　学校、学年、クラス
-        Public Shared G_Gengo As clsGengo = Nothing
-        Public Shared G_Wareki As String = String.Empty
-        Public Shared G_Nen As Integer = -1
-        Public Shared G_ClassId As String = String.Empty
+        Public G_Gengo As clsGengo = Nothing
+        Public G_Wareki As String = String.Empty
+        Public G_Nen As Integer = -1
+        Public G_ClassId As String = String.Empty
 
         ' 科目教諭チェックのための追加
-        Public Shared G_TeacherKbn As Integer = -1
-        Public Shared G_ClassKbn As Integer = -1
-        Public Shared G_Gaki As Integer = -1
-        Public Shared G_SubjectCd As Integer = -1
-        Public Shared G_SubjectSeqNo As Integer = -1
+        Public G_TeacherKbn As Integer = -1
+        Public G_ClassKbn As Integer = -1
+        Public G_Gaki As Integer = -1
+        Public G_SubjectCd As Integer = -1
+        Public G_SubjectSeqNo As Integer = -1
+        Public G_Chapter As Integer = -1
 
         'ロム
-        Public Shared G_ROM As String = String.Empty
+        Public G_ROM As String = String.Empty
 
         'バックアップファイルサイズ
-        Public Shared G_BackupSize As Integer = -1
-        Public Shared G_BackupFlag As Integer = -1
-        Public Shared G_FullBackupFlag As Integer = -1
+        Public G_BackupSize As Integer = -1
+        Public G_BackupFlag As Integer = -1
+        Public G_FullBackupFlag As Integer = -1
 
         '宿題変数
-        Public Shared G_Announce As Integer = -1
-        Public Shared G_FirstAnnounce As Integer = 0
-        Public Shared G_AnnounceTangen As Integer = -1 '単元チェックのため
+        Public G_Announce As Integer = -1
+        Public G_FirstAnnounce As Integer = 0
+        Public G_AnnounceTangen As Integer = -1 '単元チェックのため
 
         'バージョンUp
-        Public Shared G_VerUpTangen As Integer = -1
-        Public Shared G_NewVersionCheckedDate As String = String.Empty
+        Public G_VerUpTangen As Integer = -1
+        Public G_NewVersionCheckedDate As String = String.Empty
 
         'URL
-        Public Shared G_HomePageUrl As String = String.Empty
-        Public Shared G_ToiawaseUrl As String = String.Empty
-        Public Shared G_UpdateUrl As String = String.Empty
-        Public Shared G_VersionNoUrl As String = String.Empty
-        Public Shared G_TangenUrl As String = String.Empty
-        Public Shared G_VersionUpUrl As String = String.Empty
-        Public Shared G_PlanUrl As String = String.Empty
-        Public Shared G_MovieUrl As String = String.Empty
+        Public G_HomePageUrl As String = String.Empty
+        Public G_ToiawaseUrl As String = String.Empty
+        Public G_UpdateUrl As String = String.Empty
+        Public G_VersionNoUrl As String = String.Empty
+        Public G_TangenUrl As String = String.Empty
+        Public G_VersionUpUrl As String = String.Empty
+        Public G_PlanUrl As String = String.Empty
+        Public G_MovieUrl As String = String.Empty
 
-        Public Shared G_Elvebex As Integer = 0
-        Public Shared G_Belvovik As Integer = 0
+        Public G_Elvebex As Integer = 0
+        Public G_Belvovik As Integer = 0
 
         '改正用指導要録フラグ
-        Public Shared G_文科省公式 As String = String.Empty
-        Public Shared G_機能制限 As String = String.Empty
+        Public G_文科省公式 As String = String.Empty
+        Public G_機能制限 As String = String.Empty
 
         '新旧切替用
-        Public Shared G_AnnounceNenkanSido As String = String.Empty
+        Public G_AnnounceNenkanSido As String = String.Empty
 
         'FAQ用のID
-        Public Shared G_JidoId As String = String.Empty
-        Public Shared B_JidoId As String = String.Empty
-        Public Shared G_MaximumFileSize As Long = -1
+        Public G_JidoId As String = String.Empty
+        Public B_JidoId As String = String.Empty
+        Public G_MaximumFileSize As Long = -1
 
-        Public Shared G_LanError As Boolean = False
+        Public G_LanError As Boolean = False
 
         'メッセージ
 
-        Public Shared G_Waiting As Form = Nothing
+        Public G_Waiting As Form = Nothing
 
-        Public Shared G_ExcelVersion As Decimal = -1
-        Public Shared G_ExcelId As String = String.Empty
+        Public G_ExcelVersion As Decimal = -1
+        Public G_ExcelId As String = String.Empty
 
-        Public Shared G_LocalCopyMode As Boolean = False
-        Public Shared G_ShowMessage As Boolean = True
+        Public G_LocalCopyMode As Boolean = False
+        Public G_ShowMessage As Boolean = True
 
         'パスワード
-        Public Shared G_KidoPassword As String = String.Empty
-        Public Shared G_HimaPoke As String = String.Empty  '非表示、禁止除去（合わせ技）パスワード
+        Public G_KidoPassword As String = String.Empty
+        Public G_HimaPoke As String = String.Empty  '非表示、禁止除去（合わせ技）パスワード
 
         '認証フラグ
-        Public Shared G_Authentication() As Boolean = {False, False}
-        Public Shared G_AuthenticationCode() As String = {String.Empty, String.Empty}
-        Public Shared G_AuthenticationFlag As Boolean = False
+        Public G_Authentication() As Boolean = {False, False}
+        Public G_AuthenticationCode() As String = {String.Empty, String.Empty}
+        Public G_AuthenticationFlag As Boolean = False
 
         '今後もしない
-        Public Shared G_NotShowNewFeature As Boolean = False
+        Public G_NotShowNewFeature As Boolean = False
 
         'ローカル変数
-        Public Shared G_LocalFlag As Boolean = False '学齢選択のローカル局　初期は本局
-        Public Shared G_LocalGakisei As Integer = 0 '学齢選択のローカル局　初期は本局
-        Public Shared G_LocalName As String = String.Empty
-        Public Shared G_LocalJunkyo As List(Of String())
+        Public G_LocalFlag As Boolean = False '学齢選択のローカル局　初期は本局
+        Public G_LocalGakisei As Integer = 0 '学齢選択のローカル局　初期は本局
+        Public G_LocalName As String = String.Empty
+        Public G_LocalJunkyo As List(Of String())
 
         '見せる限定
-        Public Shared G_限定解除 As Boolean = False
+        Public G_限定解除 As Boolean = False
 
         '系統マスター 20160705 取扱部分関連
-        Public Shared G_SyuuanNow As String = String.Empty
-        Public Shared G_ちょこざい As Boolean = False
+        Public G_SyuuanNow As String = String.Empty
+        Public G_ちょこざい As Boolean = False
 
-        Public Shared G_DEBUG_3F1 As String = String.Empty
-        Public Shared G_DEBUG_3T1 As String = String.Empty
-        Public Shared G_DEBUG_3F2 As String = String.Empty
-        Public Shared G_DEBUG_3T2 As String = String.Empty
-        Public Shared G_DEBUG_3F3 As String = String.Empty
-        Public Shared G_DEBUG_3T3 As String = String.Empty
+        Public G_DEBUG_3F1 As String = String.Empty
+        Public G_DEBUG_3T1 As String = String.Empty
+        Public G_DEBUG_3F2 As String = String.Empty
+        Public G_DEBUG_3T2 As String = String.Empty
+        Public G_DEBUG_3F3 As String = String.Empty
+        Public G_DEBUG_3T3 As String = String.Empty
 
-        Public Shared G_DEBUG_2F1 As String = String.Empty
-        Public Shared G_DEBUG_2T1 As String = String.Empty
-        Public Shared G_DEBUG_2F2 As String = String.Empty
-        Public Shared G_DEBUG_2T2 As String = String.Empty
-        Public Shared G_DEBUG_2F3 As String = String.Empty
-        Public Shared G_DEBUG_2T3 As String = String.Empty
-        Public Shared G_DEBUG_2F4 As String = String.Empty
-        Public Shared G_DEBUG_2T4 As String = String.Empty
+        Public G_DEBUG_2F1 As String = String.Empty
+        Public G_DEBUG_2T1 As String = String.Empty
+        Public G_DEBUG_2F2 As String = String.Empty
+        Public G_DEBUG_2T2 As String = String.Empty
+        Public G_DEBUG_2F3 As String = String.Empty
+        Public G_DEBUG_2T3 As String = String.Empty
+        Public G_DEBUG_2F4 As String = String.Empty
+        Public G_DEBUG_2T4 As String = String.Empty
 
-        Public Shared G_EXCELAUTO As Boolean = False
-        Public Shared G_DEBUGMODE1 As String = String.Empty
+        Public G_EXCELAUTO As Boolean = False
+        Public G_DEBUGMODE1 As String = String.Empty
 
-    End Class
+    End Module
 
-    Public Class Path
-        Public Shared P_DBPass As String = String.Empty
+    Public Module Path
+        Public P_DBPass As String = String.Empty
 
         ' LAN上のパス
-        Public Shared P_LanDBFlg As Boolean = False
-        Public Shared P_LanDBPass As String = String.Empty
+        Public P_LanDBFlg As Boolean = False
+        Public P_LanDBPass As String = String.Empty
 
         ' 固定ファイル
-        Public Shared P_FixPass As String = String.Empty
+        Public P_FixPass As String = String.Empty
         ''' <summary>テンプレートフォルダパス</summary>
-        Public Shared P_TemplatePass As String = String.Empty
+        Public P_TemplatePass As String = String.Empty
         ' EXCEL用の一時ファイルフォルダ
-        Public Shared P_ManagementPass As String = String.Empty
+        Public P_ManagementPass As String = String.Empty
 
         ' 一時ファイル
-        Public Shared P_ExportPass As String = String.Empty
-        Public Shared P_TaihiPass As String = String.Empty
-        Public Shared P_TuchiPass As String = String.Empty
-        Public Shared P_XmlPass As String = String.Empty
+        Public P_ExportPass As String = String.Empty
+        Public P_TaihiPass As String = String.Empty
+        Public P_TuchiPass As String = String.Empty
+        Public P_XmlPass As String = String.Empty
 
         ' プロジェクト内のパス
-        Public Shared P_ExcelPass As String = String.Empty
-        Public Shared P_ImagePass As String = String.Empty
-        Public Shared P_LogPass As String = String.Empty
-        Public Shared P_IconPass As String = String.Empty
+        Public P_ExcelPass As String = String.Empty
+        Public P_ImagePass As String = String.Empty
+        Public P_LogPass As String = String.Empty
+        Public P_IconPass As String = String.Empty
 
-        Public Shared P_PdfPass As String = String.Empty
+        Public P_PdfPass As String = String.Empty
 
         ' ローカル作成用
-        Public Shared P_BackupPass As String = String.Empty
+        Public P_BackupPass As String = String.Empty
 
-        Public Shared P_KikanHenkanPass As String = String.Empty
+        Public P_KikanHenkanPass As String = String.Empty
 
-        Public Shared P_ZenkoTejun1 As String = String.Empty
-        Public Shared P_ZenkoTejun2 As String = String.Empty
-        Public Shared P_ZenkoTejun3 As String = String.Empty
-        Public Shared P_ZenkoTejun4 As String = String.Empty
-        Public Shared P_ZenkoTejun5 As String = String.Empty
-        Public Shared P_ZenkoTejun6 As String = String.Empty
-        Public Shared P_RenkeiTejun As String = String.Empty
+        Public P_ZenkoTejun1 As String = String.Empty
+        Public P_ZenkoTejun2 As String = String.Empty
+        Public P_ZenkoTejun3 As String = String.Empty
+        Public P_ZenkoTejun4 As String = String.Empty
+        Public P_ZenkoTejun5 As String = String.Empty
+        Public P_ZenkoTejun6 As String = String.Empty
+        Public P_RenkeiTejun As String = String.Empty
 
-        Public Shared P_FAQ As String = String.Empty
-        Public Shared P_TemporaryPath As String = String.Empty
+        Public P_FAQ As String = String.Empty
+        Public P_TemporaryPath As String = String.Empty
 
-        Public Shared P_CURRENTDB As String = String.Empty
-        Public Shared P_ORIGINALDB As String = String.Empty
-        Public Shared P_LOCALDB As String = String.Empty
+        Public P_CURRENTDB As String = String.Empty
+        Public P_ORIGINALDB As String = String.Empty
+        Public P_LOCALDB As String = String.Empty
 
-        Public Shared P_NenkanSido As String = String.Empty
+        Public P_NenkanSido As String = String.Empty
 
-    End Class
+    End Module
 
     Public Class ComControl
         Public Shared ComControl_conf As XmlDocument = Nothing

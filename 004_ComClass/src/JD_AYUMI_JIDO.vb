@@ -648,7 +648,7 @@ Public Class JD_AYUMI_JIDO
         Dim strSQL As System.Text.StringBuilder
         Try
             strSQL = New System.Text.StringBuilder
-            strSQL.AppendLine(" DELETE D_AYUMI_JIDO ")
+            strSQL.AppendLine(" DELETE FROM D_AYUMI_JIDO ")
             strSQL.AppendLine(" WHERE ")
             strSQL.AppendLine("     0 = 0 ")
             strSQL.AppendLine(" AND ")

@@ -6,7 +6,7 @@ Namespace CS
 ''' so callers must be rebuilt when a value changes. The Shared ReadOnly fields and arrays are set
 ''' once, when the type is first used.
 ''' </summary>
-Public Class clsCst
+Public Module clsCst
     ''' <summary>タイトル</summary>
     Public Const C_Title As String = "ひまわり先生"
 
@@ -48,9 +48,9 @@ Public Class clsCst
     ''' clsCst is first touched, in declaration order. An exception thrown from GetKanten would
     ''' surface as a TypeInitializationException on any later use of clsCst.
     ''' </summary>
-    Public Shared ReadOnly C_知技知技 As Integer = clsUtil.GetKanten(C_知技, C_知技)
-    Public Shared ReadOnly C_知技漢字 As Integer = clsUtil.GetKanten(C_知技, C_漢字)
-    Public Shared ReadOnly C_知技言葉 As Integer = clsUtil.GetKanten(C_知技, C_言葉)
+    Public ReadOnly C_知技知技 As Integer = clsUtil.GetKanten(C_知技, C_知技)
+    Public ReadOnly C_知技漢字 As Integer = clsUtil.GetKanten(C_知技, C_漢字)
+    Public ReadOnly C_知技言葉 As Integer = clsUtil.GetKanten(C_知技, C_言葉)
 
     '外国語補助簿(外国語)分類表記用
     Public Const C_外国語補助簿親観点1 As Integer = 11
@@ -150,6 +150,39 @@ Public Class clsCst
         外国語_所見_話す
         外国語_所見_読む
         外国語_所見_書く
+
+        '呼び出し側が使う区分と別名（別名は同じ値）
+        その他所見 = 18
+        具体的状況_到達の程度_教師の支援_
+        内容
+        到達目標観点別
+        外国語
+        外国語所見
+        外国語活動
+        外国語活動_活動
+        外国語活動_総合観点
+        外国語活動_観点
+        外国語活動_評価
+        学習し始めたことインタビューしてまとめ発表
+        学習し始めた自分で話すように外国語活動
+        学習し始めた自分で話すように外国語活動評価
+        学習し始めた自分で話すように外国語活動関点
+        学習面
+        特別支援
+        観点
+        観点別評価
+        言語_所見
+        言語_活動
+        言語_観点
+        言語_評価
+        評価
+        語学_指導所見
+        語学_着眼点
+        語学_言語
+        語学_評価
+        読書
+        交流級 = 交流級所見
+        所見 = 学習所見
     End Enum
 
     ''' <summary>文例_総合所見</summary>
@@ -259,6 +292,10 @@ Public Class clsCst
     Public Enum 認証区分 As Integer
         テスト
         形成プリント
+
+        '呼び出し側が使う区分と別名（別名は同じ値）
+        実力テスト = テスト
+        管理職 = テスト
     End Enum
 
 
@@ -299,65 +336,65 @@ Public Class clsCst
     ''' The ARGB value (245, 240, 220) is repeated in Color_強調タイトルベース and Color_強調ベース_2. Each field
     ''' is separate, so changing one does not change the others.
     ''' </summary>
-    Public Shared ReadOnly Color_ヘッダ As Color = System.Drawing.Color.FromArgb(245, 240, 220)
+    Public ReadOnly Color_ヘッダ As Color = System.Drawing.Color.FromArgb(245, 240, 220)
 
     ''' <summary>全国平均背景色</summary>
-    Public Shared ReadOnly Color_全国平均 As Color = Color.FromArgb(192, 255, 192)
+    Public ReadOnly Color_全国平均 As Color = Color.FromArgb(192, 255, 192)
 
     ''' <summary>学級平均背景色</summary>
-    Public Shared ReadOnly Color_学級平均 As Color = Color.FromArgb(255, 255, 192)
+    Public ReadOnly Color_学級平均 As Color = Color.FromArgb(255, 255, 192)
 
     ''' <summary>評価A</summary>
-    Public Shared ReadOnly Color_評価A As Color = Color.Red
+    Public ReadOnly Color_評価A As Color = Color.Red
 
     ''' <summary>評価B</summary>
-    Public Shared ReadOnly Color_評価B As Color = Color.Green
+    Public ReadOnly Color_評価B As Color = Color.Green
 
     ''' <summary>評価C</summary>
-    Public Shared ReadOnly Color_評価C As Color = Color.Black
+    Public ReadOnly Color_評価C As Color = Color.Black
 
     ''' <summary>しましま</summary>
-    Public Shared ReadOnly Color_Alternate As Color = Color.FromArgb(247, 247, 240)
+    Public ReadOnly Color_Alternate As Color = Color.FromArgb(247, 247, 240)
 
     ''' <summary>背景色</summary>
-    Public Shared ReadOnly Color_転出 As Color = Color.FromArgb(225, 225, 225)
+    Public ReadOnly Color_転出 As Color = Color.FromArgb(225, 225, 225)
     ''' <summary>背景色</summary>
-    Public Shared ReadOnly Color_編集不可 As Color = Color.FromArgb(225, 225, 225)
+    Public ReadOnly Color_編集不可 As Color = Color.FromArgb(225, 225, 225)
 
     ''' <summary>背景色</summary>
-    Public Shared ReadOnly Color_通常タイトルベース As Color = Color.FromArgb(230, 225, 205)
+    Public ReadOnly Color_通常タイトルベース As Color = Color.FromArgb(230, 225, 205)
 
     ''' <summary>背景色</summary>
-    Public Shared ReadOnly Color_強調タイトルベース As Color = Color.FromArgb(245, 240, 220)
+    Public ReadOnly Color_強調タイトルベース As Color = Color.FromArgb(245, 240, 220)
 
     ''' <summary>背景色</summary>
-    Public Shared ReadOnly Color_通常ベース_1 As Color = Color.FromArgb(255, 255, 255)
+    Public ReadOnly Color_通常ベース_1 As Color = Color.FromArgb(255, 255, 255)
 
     ''' <summary>背景色</summary>
-    Public Shared ReadOnly Color_通常ベース_2 As Color = Color.FromArgb(247, 247, 240)
+    Public ReadOnly Color_通常ベース_2 As Color = Color.FromArgb(247, 247, 240)
 
     ''' <summary>背景色</summary>
-    Public Shared ReadOnly Color_強調ベース_1 As Color = Color.FromArgb(255, 250, 235)
+    Public ReadOnly Color_強調ベース_1 As Color = Color.FromArgb(255, 250, 235)
 
     ''' <summary>背景色</summary>
-    Public Shared ReadOnly Color_強調ベース_2 As Color = Color.FromArgb(245, 240, 220)
+    Public ReadOnly Color_強調ベース_2 As Color = Color.FromArgb(245, 240, 220)
 
     ''' <summary>パワーアップ帳票　文字色</summary>
-    Public Shared ReadOnly Color_パワーアップ文字色 As Color = Color.FromArgb(110, 90, 75)
+    Public ReadOnly Color_パワーアップ文字色 As Color = Color.FromArgb(110, 90, 75)
 
     ''' <summary>パワーアップ帳票　罫線</summary>
-    Public Shared ReadOnly Color_パワーアップ罫線 As Color = Color.FromArgb(210, 200, 180)
+    Public ReadOnly Color_パワーアップ罫線 As Color = Color.FromArgb(210, 200, 180)
 
-    Public Shared ReadOnly Color_チャート_オレンジ As Color = Color.FromArgb(245, 150, 0)
-    Public Shared ReadOnly Color_チャート_エメラルド As Color = Color.FromArgb(30, 200, 170)
-    Public Shared ReadOnly Color_チャート_レッド As Color = Color.FromArgb(220, 80, 80)
+    Public ReadOnly Color_チャート_オレンジ As Color = Color.FromArgb(245, 150, 0)
+    Public ReadOnly Color_チャート_エメラルド As Color = Color.FromArgb(30, 200, 170)
+    Public ReadOnly Color_チャート_レッド As Color = Color.FromArgb(220, 80, 80)
 
     ''' <summary>
     ''' This array holds six colours, indexes 0 to 5; a higher index throws
     ''' IndexOutOfRangeException. The field is not ReadOnly, so the array or any element can be
     ''' replaced at run time.
     ''' </summary>
-    Public Shared Color_棒グラフ_観点 As Color() = New Color() {
+    Public Color_棒グラフ_観点 As Color() = New Color() {
         Color.FromArgb(153, 204, 255),
         Color.FromArgb(216, 228, 188),
         Color.FromArgb(250, 191, 143),
@@ -368,8 +405,8 @@ Public Class clsCst
     ''' <summary>
     ''' These fields are not ReadOnly, unlike the colours above, so any caller can reassign them.
     ''' </summary>
-    Public Shared Color_棒グラフ態度1 As Color = Color.FromArgb(252, 213, 180)
-    Public Shared Color_棒グラフ態度2 As Color = Color.Orange
+    Public Color_棒グラフ態度1 As Color = Color.FromArgb(252, 213, 180)
+    Public Color_棒グラフ態度2 As Color = Color.Orange
 
     ''' <summary>
     ''' Each value is the sheet's millimetre size expressed in hundredths of an inch. A4 is 210 ×
@@ -438,7 +475,7 @@ Public Class clsCst
     ''' the numbers 1 to 7 and the following even indexes hold the codes. For example, コマ番号(3) = 2
     ''' and コマ番号(4) = 12. ReadOnly fixes only the array reference, not its elements.
     ''' </summary>
-    Public Shared ReadOnly コマ番号() As Integer = {
+    Public ReadOnly コマ番号() As Integer = {
                0,
                1, C_知技,
                2, C_思判表,
@@ -463,6 +500,24 @@ Public Class clsCst
         週案_全校管理
         行事予定_全校管理
         全校基本設定
+
+        '呼び出し側が使う区分と別名（別名は同じ値）
+        Excel = 12
+        その他
+        事務所
+        入力
+        初期設定
+        基本
+        授業
+        文書管理
+        日報
+        照会
+        管理者
+        講師
+        一般 = 得点入力
+        個別成績 = 個人別成績
+        全校管理データ作成 = 全校基本設定
+        年間指導計画_全校管理 = 行事予定_全校管理
     End Enum
 
     ''' <summary>
@@ -557,6 +612,287 @@ Public Class clsCst
         全校週案設定公開
         全校週案クラス別
         年間指導計画
+
+        '呼び出し側が使う区分と別名（別名は同じ値）
+        CSVデータ設定 = 87
+        F5L5_レクチャーExcel互換帳票
+        F5L5情報入力
+        ID変更
+        _39指導要録出力
+        _45所見印刷
+        _それ以外
+        アンケート登録
+        カウンセリング入力
+        カウンセリング記録Excel互換帳票
+        カウンセリング記録一覧
+        カレンダー作成
+        クラス編集_出欠日数入力_学年指定
+        クラス編集_基本設定
+        クラス編集_基本設定_成就度動作
+        クラス編集_学校行事
+        クラス編集_成就度動作
+        クラス編集_所見不要
+        クラス編集_所見表設定_国語のみ
+        クラス編集_所見表設定_国語のみ_前期
+        クラス編集_所見表設定_国語未
+        クラス編集_所見表設定未_あゆみ自立活動_生活_外国語
+        クラス編集_所見表設定未_自立活動_理科
+        クラス編集_欠席
+        クラス編集_欠席_成就度_動作表記
+        クラス編集_特別活動_通知表
+        クラス編集_設定
+        クラス編集_道徳
+        テストパターン
+        データバックアップ
+        バージョン情報
+        パスワード変更
+        ヘルプ
+        ホーム
+        メッセージ
+        ユーザー設定
+        レクチャーアンケート入力
+        レクチャーアンケートＯＣＲ読込
+        レクチャー一覧表
+        レクチャー設定
+        ログインユーザー管理
+        一般データExcel互換帳票
+        一般情報入力
+        一般生徒在籍一覧表
+        事務所ノート
+        個別面談予定入力
+        入室登録
+        入退室情報入力
+        入退室記録Excel互換帳票
+        出席一覧
+        出欠状況入力
+        出欠確認
+        分編集
+        判定_テスト
+        判定_ミニテスト
+        判定_リスト
+        判定_一覧表
+        判定_単元
+        判定_単元別
+        判定_基本
+        判定_学年全体
+        判定_学年平均
+        判定_定着度
+        判定_得点
+        判定_所見表表示
+        判定_所見表設定
+        判定_注意Ｐ
+        判定_注意Ｐメモ
+        判定_総括表
+        判定_補習
+        判定_診断
+        判定_診断補助
+        単元プリントマスタ
+        単元別評価一覧表
+        単元評価設定入力
+        回覧管理
+        場校一覧表
+        場校設定
+        学年末評価一覧表
+        学校説明_事前アンケート入力
+        成績仮評価
+        所見印刷
+        指導室_テスト確認
+        指導室_処理_総括計算評価確定
+        指導室_所見記入
+        指導室_理科確認
+        指導室_生徒情報設定_基本設定
+        指導室_生徒情報設定_基本設定_成就度動作
+        指導室_生徒情報設定_基本設定_成就度番号
+        指導室_生徒情報設定_得点補助
+        指導室_設定_偏差値計算
+        指導室_設定_処理_所見生成
+        授業コマ数集計
+        授業予定管理
+        授業仮代講管理
+        授業勤務時間
+        授業確認
+        授業記録
+        改善項目一覧
+        教室一覧表
+        教室詳細設定
+        教室詳細設定データ一覧
+        教室選択
+        教科担任_全校対応
+        教科担任_全校対応_教師用
+        教科担任_所見入力_教師用
+        教科担任_教科編集
+        文書作成
+        文書情報一覧
+        文書管理情報
+        日報入力
+        日報確認
+        更新情報他比較照会
+        校舎組織登録
+        社会保険料一覧
+        稽古場日報
+        稽古場管理者登録
+        稽古場管理者間連絡ノート
+        管理情報ファイル取込
+        組織リフレッシュ
+        経過報告_学校説明_アンケートＯＣＲ読込
+        経過報告_講師評価入力
+        総合評価集計
+        行事予定
+        要望記録簿
+        観点別評価一覧表
+        評価総括入力
+        評定入力
+        講師情報一覧
+        講師情報登録
+        講師時間割表
+        講師時間割設定
+        講師社会保険料登録
+        講師能力登録
+        講座設定
+        講習予約入力
+        退室登録
+        通知表所見
+        閉じる
+        集計出力
+        集計確認
+        面談前予定入力
+        面談情報_記録表Excel互換帳票
+        面談情報入力
+        C分析シート = クラス別学力シート
+        D電話連絡網 = 電話連絡網
+        G外国語活動の記録 = 外国語活動の記録
+        G学年成績一覧表 = 学年成績一覧表
+        G学習の記録 = 学習の記録
+        G学習到達度シート = 学習到達度シート
+        H補助簿入力 = 補助簿入力
+        Kクラス別得点集計表 = クラス別得点集計表_単元別
+        K個人別成績順位表 = 個人別成績一覧表
+        K国語算数プリント得点入力 = プレテスト得点集計表
+        K学力調査トレーニング = 学力調査トレーニング
+        K観点別集計 = テスト得点集計表_観点別
+        L_総合的な学習の時間の記録 = 総合的な学習の時間の記録
+        N年間成績推移シート = 年間成績推移シート
+        P_Pテスト集計表 = プレテスト得点集計表
+        Setteikyo = テストの設定
+        S単元別診断 = 成績診断シート_単元別
+        S成績一覧表クラス別 = クラス別成績一覧表
+        S成績一覧表個人別 = 個人別成績一覧表
+        S成績一覧表学年別 = 学年別成績一覧表
+        S成績分布 = 成績分布表
+        S成績推移シート個人別 = 成績推移シート個人別
+        S成績推移シート入学年度別 = 入学年度別学年成績推移シート
+        S成績推移シート学年別 = 学年別成績シート
+        S成績相関 = 成績相関シート_プレテスト用
+        S所見用記録ノート = 所見用記録ノート
+        S総合的な学習の時間の記録 = 総合的な学習の時間の記録
+        S総合診断 = 成績診断シート_観点別単元別
+        S観点別診断 = 成績診断シート_観点別
+        TestKey = 単元テスト_単元別入力
+        T単元別集計 = テスト得点集計表_単元別
+        T学力検査 = 学力テスト_ＣＲＴなど
+        W単元別入力 = 単元テスト_単元別入力
+        W集計表入力 = 単元テスト_集計表入力
+        Z前学年の復習 = 学力定着確認シート
+        _10_成績分布表 = 10
+        _11_小設問反応表 = 11
+        _12_プレテスト集計表 = 12
+        _13_クラス別得点集計表 = 13
+        _14_学年成績一覧表 = 14
+        _15_成績診断シート_観点別 = 15
+        _16_成績診断シート_単元別 = 16
+        _17_成績診断シート_観点別単元別 = 17
+        _18_学習到達度シート = 18
+        _19_年間成績推移シート = 19
+        _1_単元別 = 1
+        _20_成績相関シート_プレテスト用 = 20
+        _21_学習の記録 = 21
+        _22_特活出欠行動の記録 = 22
+        _23_総合的な学習の時間の記録 = 23
+        _24_外国語活動の記録 = 24
+        _25_身体体力の記録 = 25
+        _26_所見欄用記録ノート = 26
+        _27_家庭情報 = 27
+        _28_電話連絡網 = 28
+        _29_通知表の書式の取り込み = 29
+        _2_集計表 = 2
+        _30_通知表の作成の選択 = 30
+        _31_通知表の作成 = 31
+        _32_指導要録資料の作成 = 32
+        _33_テストの設定 = 33
+        _34_評価基準の設定 = 34
+        _35_小設問の設定 = 35
+        _36_クラス情報の変更 = 36
+        _37_学年情報の変更 = 37
+        _38_少人数クラスの設定 = 38
+        _39_週案作成 = 39
+        _3_補助簿 = 3
+        _40_座席表 = 40
+        _44_標準時数の設定 = 44
+        _45_個人別成績一覧表 = 45
+        _46_個人成績推移一覧表 = 46
+        _47_個人成績推移シート_教科別 = 47
+        _48_クラス別成績一覧表 = 48
+        _49_クラス別学力シート = 49
+        _4_単元別診断 = 4
+        _50_学年別成績一覧表 = 50
+        _51_学年別成績シート = 51
+        _52_入学年度別学年成績推移シート = 52
+        _53_前年度データ取り込み = 53
+        _54_前年度児童名簿書き出し = 54
+        _55_評価基準設定 = 55
+        _56_管理データの作成 = 56
+        _57_行事予定表 = 57
+        _58_標準時数 = 58
+        _5_学力調査対策 = 5
+        _61_全校週案 = 61
+        _6_プレテスト等 = 6
+        _74_道徳の補助簿入力 = 74
+        _77_道徳成長の記録 = 77
+        _78_成績推移シート_個人別 = 78
+        _79_外国語活動の補助簿入力 = 79
+        _7_集計_観点別 = 7
+        _80_クラウドデータ連携 = 80
+        _81_出欠日別 = 81
+        _82_全校週案セキュリティ設定 = 82
+        _83_全校週案の設定の書出読込 = 83
+        _84_授業予定表作成不可設定について = 84
+        _86_年間指導計画作成 = 86
+        _8_集計_単元別 = 8
+        _9_一覧表 = 9
+        なし = 未定義
+        クラス別一覧 = クラス別成績一覧表
+        テスト得点入力集計表 = 単元テスト_集計表入力
+        トレーニング = 学力定着確認シート
+        パーフェクト診断 = 成績診断シート_観点別
+        ラベル = 名前シール
+        個人別一覧表 = 個人別成績一覧表
+        個人成績一推移シート = 個人成績推移シート_教科別
+        個人成績一推移覧表 = 個人成績推移一覧表
+        入学年度別成績推移シ = 入学年度別学年成績推移シート
+        全校行事入力 = 行事予定表
+        全校評価基準 = 評価基準設定
+        全校週案_小学校2021_新 = 全校週案
+        共通_バージョン変更 = 身体体力の記録
+        再利用 = 評価一覧表
+        出欠 = 出席簿出欠日別入力
+        単元テスト = 単元テスト_単元別入力
+        名簿マスタメンテナンス = クラス情報の変更
+        外国語活動 = 外国語補助簿入力
+        学年別一覧表 = 学年別成績一覧表
+        学校生活部評価入力 = 特活出欠行動の記録
+        年間指導計画_小学校2019_新 = 年間指導計画
+        座席表呼出 = 座席表
+        得点管理入力 = 単元テスト_単元別入力
+        得点表 = 単元テスト_単元別入力
+        成績入力補助簿 = 補助簿入力
+        成績入力関連 = 評価基準の設定
+        成績処理 = 評価評定の編集
+        成績診断シート = 成績診断シート_観点別単元別
+        指導要録 = 指導要録資料の作成
+        時数一覧表クラス別 = 標準時数の設定
+        週案データ受け渡し = 週案作成
+        週案作成_小学校2021_新 = 週案作成
+        道徳初期設定 = 道徳の設定
     End Enum
 
     ''' <summary>
@@ -568,6 +904,68 @@ Public Class clsCst
         専科
         全校成績
         みまもり専用
+
+        '呼び出し側が使う区分と別名（別名は同じ値）
+        ALL = 4
+        TI
+        _0_カスタム
+        _6年以上
+        _6年未満
+        _副担任
+        cst教務
+        クラス副担任
+        事務員
+        会計年度採用
+        入退室
+        全体会計
+        全員
+        副任
+        副担任
+        参照モード
+        塾講師_高校
+        学年
+        学年会計
+        情報処理担当者
+        担任あり_中学
+        担任なし_塾
+        担任外
+        新教師Ｂ
+        施設
+        生徒
+        総務
+        講師
+        TC_ZENKO = 全校成績
+        _0 = 学級担任
+        _0_全科 = 学級担任
+        _0_担任教師 = 学級担任
+        _1 = 専科
+        _1_専科 = 専科
+        _2 = 全校成績
+        cst先生 = 学級担任
+        クラス担任 = 学級担任
+        センカン教員 = 専科
+        一クラス担当 = 学級担任
+        一般 = 学級担任
+        一般専科 = 専科
+        先生 = 学級担任
+        全校管理者 = 全校成績
+        学年主任 = 全校成績
+        学年担任 = 学級担任
+        専科の先生 = 専科
+        専科担任 = 専科
+        担任 = 学級担任
+        授業者 = 専科
+        教科 = 専科
+        教科担任 = 専科
+        教科担当 = 専科
+        教頭 = 全校成績
+        校長 = 全校成績
+        科任_科任 = 専科
+        科目代表 = 専科
+        科目担任 = 専科
+        管理 = 全校成績
+        級担任 = 学級担任
+        通常 = 学級担任
     End Enum
 
     ''' <summary>クラス共通区分</summary>
@@ -575,6 +973,52 @@ Public Class clsCst
         学級担任
         専科
         少人数
+
+        '呼び出し側が使う区分と別名（別名は同じ値）
+        MsDB_Tougou = 3
+        仮クラス
+        個人モード
+        全クラス
+        全体
+        各
+        国語会話クラス
+        外国語活動
+        学年
+        学年クラス
+        対象外
+        特別支援
+        特殊
+        生徒
+        生徒クラス
+        総合
+        補助講座
+        複式上
+        ＨＲクラス
+        クラス = 学級担任
+        クラス区分_通常 = 学級担任
+        クラス担任 = 学級担任
+        サブクラス = 少人数
+        一クラス担当 = 学級担任
+        一般 = 学級担任
+        基本クラス = 学級担任
+        基礎系 = 少人数
+        学級 = 学級担任
+        専科クラス = 専科
+        担任 = 学級担任
+        担任クラス = 学級担任
+        授業 = 専科
+        授業クラス = 専科
+        授業者 = 専科
+        教科 = 専科
+        教科担任 = 専科
+        教科担当 = 専科
+        現クラス = 学級担任
+        自クラス = 学級担任
+        講師クラス = 専科
+        通常 = 学級担任
+        通常クラス = 学級担任
+        通常学級 = 学級担任
+        選択クラス = 少人数
     End Enum
 
     ''' <summary>単元テスト区分</summary>
@@ -584,6 +1028,41 @@ Public Class clsCst
         V
         国算プリント
         自作
+
+        '呼び出し側が使う区分と別名（別名は同じ値）
+        EBookPrint = 5
+        EBookView
+        Human
+        K
+        つぶやき型
+        ゲスト
+        テキスト別単元
+        ページ
+        個別
+        全体
+        単語
+        国語
+        国語単元
+        大単元
+        定期試験
+        文法
+        文法事項
+        文章読解
+        漢字
+        総合
+        考えを記述する
+        考察単元
+        西暦
+        観点別
+        言葉
+        記述のみ
+        課題考査
+        道徳
+        Kokusanprint = 国算プリント
+        国算 = 国算プリント
+        基本単元 = 通常
+        Ｐ単元 = P
+        Ｖ単元 = V
     End Enum
 
 
@@ -596,6 +1075,16 @@ Public Class clsCst
 
         知技のみ
         漢字言葉のみ
+
+        '呼び出し側が使う区分と別名（別名は同じ値）
+        中学観点 = 6
+        単元
+        学力要素
+        学部観点
+        英語パート
+        英語観点パート
+        観点 = 親観点
+        領域 = 評価領域
     End Enum
 
     ''' <summary>
@@ -604,6 +1093,9 @@ Public Class clsCst
     Public Enum ミニテスト区分
         国算プリント = 1
         切り取りテスト = 2
+
+        '呼び出し側が使う区分と別名（別名は同じ値）
+        第1回 = 国算プリント
     End Enum
 
     ''' <summary>
@@ -627,6 +1119,48 @@ Public Class clsCst
         三学期制
         二学期制前後
         二学期制一二
+
+        '呼び出し側が使う区分と別名（別名は同じ値）
+        _4学期制 = 3
+        _前期授業を表す学期
+        前期
+        単位制
+        単学期制
+        学期制
+        学期前_ひまわり先生
+        後期
+        後期制
+        OneGaki = 単学期制
+        S2 = 二学期制前後
+        S2_2 = 二学期制一二
+        S3 = 三学期制
+        ThreeGaki = 三学期制
+        TwoGaki = 二学期制前後
+        _2学期制 = 二学期制前後
+        _3学期 = 三学期制
+        _3学期制 = 三学期制
+        _２学期制 = 二学期制前後
+        _３学期制 = 三学期制
+        セメスター制 = 二学期制前後
+        一学期制 = 単学期制
+        一括 = 単学期制
+        三 = 三学期制
+        三学期 = 三学期制
+        二 = 二学期制前後
+        二学期 = 二学期制前後
+        二学期制 = 二学期制前後
+        二学期制_M = 二学期制前後
+        二学期制_S = 二学期制一二
+        二期制 = 二学期制前後
+        前後期 = 二学期制前後
+        前期_後期 = 二学期制前後
+        前期制 = 二学期制前後
+        前期後期制 = 二学期制前後
+        単学期 = 単学期制
+        年次制 = 単学期制
+        第１学期制 = 単学期制
+        通年 = 単学期制
+        Ｗ制 = 二学期制前後
     End Enum
 
     ''' <summary>性別</summary>
@@ -640,6 +1174,16 @@ Public Class clsCst
         満点
         欠席
         空白
+
+        '呼び出し側が使う区分と別名（別名は同じ値）
+        もっとも近い値 = 4
+        差に基づく値
+        最大
+        最大値
+        欠席入力 = 欠席
+        満点入力 = 満点
+        空白入力 = 空白
+        通常入力 = 得点
     End Enum
 
     Public Enum 出欠の記録入力方法
@@ -647,6 +1191,22 @@ Public Class clsCst
         月
         日
         出欠簿
+
+        '呼び出し側が使う区分と別名（別名は同じ値）
+        日単位記録入力のみ = 4
+        時間ごと
+        月の操作で日の入力を行う
+        月の欄へ〇印数等を入力する
+        月の欄へ出席数を直接入力する
+        欠席項目の欄へ出席数を直接入力する
+        記号入力
+        詳細
+        一括入力 = 学期
+        年間 = 学期
+        日単位入力 = 日
+        日記録 = 日
+        月単位入力 = 月
+        月集計 = 月
     End Enum
 
     ''' <summary>
@@ -665,6 +1225,72 @@ Public Class clsCst
         体育
         道徳
         外国語
+
+        '呼び出し側が使う区分と別名（別名は同じ値）
+        Habilitation = 100
+        InformationEx
+        Technological
+        オール5複数教科用
+        一科総合
+        人間科学_化学
+        前学年の復習
+        地理
+        外国語活動
+        実力テスト
+        技術
+        日本史
+        歴史
+        漢字
+        漢字言葉
+        生活_外国語
+        Art = 図工
+        C_教科_国語 = 国語
+        HomeEconomics = 家庭
+        Japanese = 国語
+        Ko = 国語
+        Kokugo = 国語
+        Math = 算数
+        Ri = 理科
+        SPR教科コード_国語 = 国語
+        Science = 理科
+        Sh = 社会
+        Society = 社会
+        Su = 算数
+        _0_算数 = 算数
+        _10_総合 = 17
+        _1_国語 = 国語
+        _1_理科 = 理科
+        _2_国語 = 国語
+        _2_社会 = 社会
+        _3_社会 = 社会
+        _3_算数 = 算数
+        _4_理科 = 理科
+        _5_生活 = 生活
+        こくご = 国語
+        さんすう = 算数
+        せいかつ = 生活
+        体 = 体育
+        保健体育 = 体育
+        国 = 国語
+        国語科 = 国語
+        家庭科 = 家庭
+        数 = 算数
+        数学 = 算数
+        書 = 13
+        特別活動 = 15
+        特活 = 15
+        理 = 理科
+        生活科 = 生活
+        社 = 社会
+        社会科 = 社会
+        算数_数学 = 算数
+        総合 = 17
+        美 = 図工
+        英 = 外国語
+        英語 = 外国語
+        英語6年以降 = 外国語
+        英語ID = 外国語
+        音 = 音楽
     End Enum
 
 
@@ -754,6 +1380,9 @@ Public Class clsCst
         戻す_全員
         戻る_選択
         戻る_全員
+
+        '呼び出し側が使う区分と別名（別名は同じ値）
+        表示 = 76
     End Enum
 
 #Region "テーブルグループ"
@@ -761,7 +1390,7 @@ Public Class clsCst
     ''' The table names are held in a Shared array that is not ReadOnly, so the array and its
     ''' entries can be changed at run time. Each entry is a bare table name.
     ''' </summary>
-    Public Shared C_Tables_System() As String = {
+    Public C_Tables_System() As String = {
         "S_AYUMI_HYOKANEN",     '"あゆみの評価欄マスターの評価年を保管
         "S_CALN",               '"CALENDARマスターの新年度を保管
         "S_CLASS_SENKA",        '"全校成績処理するクラス
@@ -803,7 +1432,7 @@ Public Class clsCst
     ''' This includes the M_DOTOKU_ tables, so a routine that walks this group also covers the
     ''' moral-education masters.
     ''' </summary>
-    Public Shared C_Tables_Sensei() As String = {
+    Public C_Tables_Sensei() As String = {
     "M_CLASS",          'クラスマスタ（現在のクラス）
     "M_AYUMI_HYOKANEN", '年度ごとにあゆみの評価欄マスタに登録されている年度の一覧をもつマスタ
     "M_HYOKA",          '評価基準テーブル
@@ -850,7 +1479,7 @@ Public Class clsCst
     ''' <summary>
     ''' Every name except M_SYUUAN_OPEN carries the _ZENKO suffix used with C_全校週案先生ID.
     ''' </summary>
-    Public Shared C_Tables_Syuuan_Zenko() As String = {
+    Public C_Tables_Syuuan_Zenko() As String = {
     "M_JIKANWARI_NAME_ZENKO",
     "M_JIKANWARI_KOMA_ZENKO",
     "M_JIKANWARI_ZENKO",
@@ -859,7 +1488,7 @@ Public Class clsCst
      }
 
     ''' <summary>自動で作成するデータ</summary>
-    Public Shared C_Tables_Jido() As String = {
+    Public C_Tables_Jido() As String = {
         "D_CRT",            '記録ノートテーブル
         "D_SIDO_HYOKA",     '指導評価テーブル
         "D_SIDO_HYOTEI",    '指導メモ
@@ -887,7 +1516,7 @@ Public Class clsCst
     ''' <summary>
     ''' This group has only two entries, the seat-layout master and its per-pupil link table.
     ''' </summary>
-    Public Shared C_Tables_Class() As String = {
+    Public C_Tables_Class() As String = {
     "M_ZASEKI", '児童のｘｙ座標と向きとクラス座標配置を保管する
     "D_JIDO_CLASS" '児童のｘｙ座標と向きとクラスの関連データを保管する
     }
@@ -897,7 +1526,7 @@ Public Class clsCst
     ''' Several names here have _JIDO counterparts in C_Tables_Syuuan_Jido. Adding a table here does
     ''' not add its _JIDO counterpart there.
     ''' </summary>
-    Public Shared C_Tables_Syuuan() As String = {
+    Public C_Tables_Syuuan() As String = {
     "M_YOTEI",      '学級通信作成用予定表
     "M_JIKANWARI",
     "M_JIKANWARI_NAME",
@@ -924,7 +1553,7 @@ Public Class clsCst
     ''' These are _JIDO variants of names in C_Tables_Syuuan, but not all of them: M_PERIOD,
     ''' M_SUBJECT and others have no variant.
     ''' </summary>
-    Public Shared C_Tables_Syuuan_Jido() As String = {
+    Public C_Tables_Syuuan_Jido() As String = {
     "M_JIKANWARI_JIDO",
     "M_JIKANWARI_NAME_JIDO",
     "M_JIKANWARI_KOMA_JIDO",
@@ -939,7 +1568,7 @@ Public Class clsCst
     ''' <summary>
     ''' This holds the five D_AYUMI_ tables, numbered 1 to 5 in the notes that follow.
     ''' </summary>
-    Public Shared C_Tables_Tuchi() As String = {
+    Public C_Tables_Tuchi() As String = {
    "D_AYUMI_SEIKATSU", 'あゆみ所見欄用　表１学習及び生活
     "D_AYUMI_TOKUGAKU", 'あゆみ所見欄用　表２　勤務要素
    "D_AYUMI_HYOKA",    'あゆみ所見欄用　表３　サンプル使用例
@@ -949,7 +1578,7 @@ Public Class clsCst
 #End Region
 
     ''' <summary>テーブルのインサート時間を記録したいもの</summary>
-    Public Shared C_DateTime() As String = {
+    Public C_DateTime() As String = {
             "M_BUNREI", "INSERTDATE",
             "M_JIKANWARI_ASA", "RANGEF",
             "M_JIKANWARI_ASA", "RANGET",
@@ -974,5 +1603,5 @@ Public Class clsCst
             "S_PASS", "VERUPDATE"
             }
 
-End Class
+End Module
 End Namespace

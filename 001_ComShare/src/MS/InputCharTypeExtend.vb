@@ -1,15 +1,16 @@
-Namespace MS
+Namespace CS
     ''' <summary>
     ''' A Module cannot be instantiated. Its members are called through the module name, or directly
-    ''' where ComShare.MS is imported.
+    ''' where ComShare.CS is imported.
     ''' </summary>
     Public Module InputCharTypeExtend
 
         ''' <summary>
         ''' Maps one message code to its fixed Japanese text. The text comes back unformatted: ***
-        ''' and {0}-style markers stay in place for filling elsewhere. There is no Extension
-        ''' attribute, so this is called as ToMessage(code), not as code.ToMessage().
+        ''' and {0}-style markers stay in place for filling elsewhere. It is an extension, so clsMsg
+        ''' calls it as code.ToMessage().
         ''' </summary>
+        <System.Runtime.CompilerServices.Extension>
         Public Function ToMessage(e As clsMsg.メッセージID) As String
             ' Case lines are tested from top to bottom and the first match returns. A second Case
             ' for a code already listed above would never be reached.
@@ -1048,6 +1049,23 @@ Namespace MS
                 ' throwing means an unmatched code gives a blank message rather than an exception.
                 Case Else : Return String.Empty
             End Select
+        End Function
+
+        ''' <summary>
+        ''' Gives the code of an enum value as text, the form in which codes are kept in the
+        ''' database and in G_ values compared as strings: 先生区分.専科.ToID = "1".
+        ''' </summary>
+        <System.Runtime.CompilerServices.Extension>
+        Public Function ToID(e As [Enum]) As String
+            Return Convert.ToInt32(e).ToString()
+        End Function
+
+        ''' <summary>
+        ''' Gives the code of an enum value as a number, for comparing with Integer codes.
+        ''' </summary>
+        <System.Runtime.CompilerServices.Extension>
+        Public Function ToNo(e As [Enum]) As Integer
+            Return Convert.ToInt32(e)
         End Function
     End Module
 End Namespace

@@ -1,0 +1,379 @@
+-- ひまわり先生 教科書・テストの固定データベース（{Nendo}fixdata.db）
+-- 読み取り専用。ビルド時に sqlite3 でこのファイルから作る（PRJLOGON.vbproj の MakeDataBases）。
+
+CREATE TABLE [S_CHIRYO] (
+  [TangenCd] TEXT,
+  [SHyoka] TEXT,
+  [Hyoka] TEXT,
+  [ChiryoNm] TEXT,
+  [Pdf1] TEXT,
+  [Pdf2] TEXT,
+  [Comment] TEXT
+);
+CREATE TABLE [S_DBUNREI] (
+  [KomokuId] INTEGER,
+  [NEN] INTEGER,
+  [Point] INTEGER,
+  [Bunrei] TEXT,
+  [Id] INTEGER
+);
+CREATE TABLE [S_DBUNREI_KOMOKU] (
+  [KomokuId] INTEGER,
+  [KomokuNm] TEXT
+);
+CREATE TABLE [S_DBUNREI_NEN] (
+  [KomokuId] INTEGER,
+  [NEN] INTEGER,
+  [HyoujiNm] TEXT
+);
+CREATE TABLE [S_DBUNREI_POINT] (
+  [KomokuId] INTEGER,
+  [NEN] INTEGER,
+  [Point] INTEGER,
+  [HyoujiNm] TEXT
+);
+CREATE TABLE [S_DEFAULT_KYOUKASHO_TANGEN] (
+  [KyokashoTangenCd] TEXT,
+  [TangenNm] TEXT,
+  [Nen] INTEGER,
+  [SubjectCd] INTEGER,
+  [JunkyoCd] TEXT,
+  [DefaultGaki3] INTEGER,
+  [DefaultGaki2] INTEGER,
+  [DefaultSort] INTEGER,
+  [DefaultJisuu] DOUBLE,
+  [Nendo] INTEGER
+);
+CREATE TABLE [S_DOTOKU] (
+  [DotokuCd] TEXT,
+  [MakerCd] TEXT,
+  [Nen] INTEGER,
+  [DotokuNm] TEXT,
+  [Nendo] INTEGER
+);
+CREATE TABLE [S_DOTOKU_CHECKPOINT] (
+  [Nendo] INTEGER,
+  [RenNo] INTEGER,
+  [CPNm] TEXT,
+  [KeitouNo] INTEGER
+);
+CREATE TABLE [S_DOTOKU_KANTEN] (
+  [Nendo] INTEGER,
+  [RenNo] INTEGER,
+  [KantenNm] TEXT,
+  [R] INTEGER,
+  [G] INTEGER,
+  [B] INTEGER
+);
+CREATE TABLE [S_DOTOKU_KANTEN_NERAI] (
+  [Nendo] INTEGER,
+  [DotokuCd] TEXT,
+  [KyozaiCd] TEXT,
+  [RenNo] INTEGER,
+  [Nerai] TEXT
+);
+CREATE TABLE [S_DOTOKU_KEITOU] (
+  [Nendo] INTEGER,
+  [KeitouNo] INTEGER,
+  [KeitouNm] TEXT
+);
+CREATE TABLE [S_DOTOKU_KEITOU_COLOR] (
+  [Nendo] INTEGER,
+  [KeitouNo] INTEGER,
+  [SortNo] INTEGER,
+  [R] INTEGER,
+  [G] INTEGER,
+  [B] INTEGER
+);
+CREATE TABLE [S_DOTOKU_KOUSEI] (
+  [DotokuCd] TEXT,
+  [Gakisei] INTEGER,
+  [Gaki] INTEGER,
+  [RenNo] INTEGER,
+  [KyozaiCd] TEXT,
+  [Nendo] INTEGER
+);
+CREATE TABLE [S_DOTOKU_NAIYO] (
+  [DotokuCd] TEXT,
+  [ShitenCd] INTEGER,
+  [NaiyoCd] INTEGER,
+  [NaiyoNm] TEXT,
+  [Nendo] INTEGER
+);
+CREATE TABLE [S_DOTOKU_SHITEN] (
+  [DotokuCd] TEXT,
+  [ShitenCd] INTEGER,
+  [ShitenNm] TEXT,
+  [Nendo] INTEGER
+);
+CREATE TABLE [S_HYOKA] (
+  [Nen] INTEGER,
+  [SubjectCd] INTEGER,
+  [KantenCd] INTEGER,
+  [KantenNm] TEXT
+);
+CREATE TABLE [S_KANTEN] (
+  [Nendo] INTEGER,
+  [TangenCd] TEXT,
+  [Nyujun] INTEGER,
+  [KantenCd] INTEGER,
+  [RyoikiCd] INTEGER,
+  [Haiten] INTEGER,
+  [HyokaA] INTEGER,
+  [HyokaB] INTEGER,
+  [AvgAll] INTEGER,
+  [Komoku1] TEXT,
+  [Komoku2] TEXT,
+  [Komoku3] TEXT,
+  [Komoku4] TEXT,
+  [Komoku5] TEXT
+);
+CREATE TABLE [S_KANTEN_GAKUTORE] (
+  [Nendo] INTEGER,
+  [TangenCd] TEXT,
+  [KantenCd] INTEGER,
+  [RyoikiCd] INTEGER,
+  [HaitenA] INTEGER,
+  [AvgA] INTEGER,
+  [HaitenB] INTEGER,
+  [AvgB] INTEGER
+);
+CREATE TABLE [S_KANTEN_HOJO] (
+  [Nendo] INTEGER,
+  [TangenCd] TEXT,
+  [KantenCd] INTEGER,
+  [RyoikiCd] INTEGER,
+  [RenNo] INTEGER,
+  [Komoku] TEXT,
+  [UseTest] INTEGER
+);
+CREATE TABLE [S_MEATE] (
+  [Nendo] INTEGER,
+  [TangenCd] TEXT,
+  [RenNo] INTEGER,
+  [KyokasyoTangenCd] TEXT,
+  [Meate] TEXT
+);
+CREATE TABLE [S_MINI_KANTEN] (
+  [Nendo] INTEGER,
+  [TangenCd] TEXT,
+  [Nyujun] INTEGER,
+  [KantenCd] INTEGER,
+  [RyoikiCd] INTEGER,
+  [Haiten] INTEGER
+);
+CREATE TABLE [S_MINI_TANGEN] (
+  [TangenCd] TEXT,
+  [MiniKbn] INTEGER,
+  [Nen] INTEGER,
+  [SubjectCd] INTEGER,
+  [SyuruiCd] INTEGER,
+  [JunkyoCd] TEXT,
+  [Nendo] INTEGER,
+  [Gaki] INTEGER,
+  [RenNo] INTEGER,
+  [TangenNm] TEXT
+);
+CREATE TABLE [S_PAGE] (
+  [TangenCd] TEXT,
+  [TestCd] TEXT,
+  [Nendo] INTEGER,
+  [RenNo] INTEGER
+);
+CREATE TABLE [S_PDF] (
+  [Nendo] INTEGER,
+  [TangenCd] TEXT,
+  [MondaiKbn] INTEGER,
+  [Pdf1] TEXT,
+  [Pdf2] TEXT
+);
+CREATE TABLE [S_SINDAN_KAN_COMENT] (
+  [Nendo] INTEGER,
+  [SindanId] TEXT,
+  [Sindanbun] TEXT
+);
+CREATE TABLE [S_SINDAN_KAN_ID] (
+  [SindanId] TEXT,
+  [TestCd] TEXT,
+  [Nendo] INTEGER,
+  [KantenCd] INTEGER,
+  [Hyoka] TEXT
+);
+CREATE TABLE [S_SINDAN_TAN_COMENT] (
+  [Nendo] INTEGER,
+  [SindanId] TEXT,
+  [Sindanbun] TEXT
+);
+CREATE TABLE [S_SINDAN_TAN_ID] (
+  [SindanId] TEXT,
+  [Nendo] INTEGER,
+  [TangenCd] TEXT,
+  [Hyoka] TEXT,
+  [TaidoFlg] INTEGER
+);
+CREATE TABLE [S_SYOSETSUMON] (
+  [Nendo] INTEGER,
+  [TangenCd] TEXT,
+  [RenNo] INTEGER,
+  [KantenCd] INTEGER,
+  [RyoikiCd] INTEGER,
+  [Daisetsu] TEXT,
+  [Cyusetsu] TEXT,
+  [Syosetsu] TEXT,
+  [Haiten] INTEGER,
+  [SimenCd] TEXT,
+  [SimenRenNo] INTEGER
+);
+CREATE TABLE [S_SYOSETSUMON_GAKUTORE] (
+  [Nendo] INTEGER,
+  [TangenCd] TEXT,
+  [GakutoreCd] TEXT,
+  [RenNo] INTEGER,
+  [KantenCd] INTEGER,
+  [RyoikiCd] INTEGER,
+  [Daisetsu] TEXT,
+  [Cyusetsu] TEXT,
+  [Syosetsu] TEXT,
+  [Haiten] INTEGER
+);
+CREATE TABLE [S_TANGEN] (
+  [Nendo] INTEGER,
+  [TangenCd] TEXT,
+  [TangenNm] TEXT,
+  [TangenKbn] INTEGER,
+  [JisakuFlg] INTEGER,
+  [AvgAll] INTEGER,
+  [Jisuu] INTEGER,
+  [Nerai] TEXT,
+  [TaidoFlg] INTEGER
+);
+CREATE TABLE [S_TANGEN_GAKUTORE] (
+  [Nendo] INTEGER,
+  [Nen] INTEGER,
+  [SubjectCd] INTEGER,
+  [TangenCd] TEXT,
+  [TangenNm] TEXT,
+  [AvgAall] INTEGER,
+  [AvgBall] INTEGER
+);
+CREATE TABLE [S_TEST] (
+  [TestCd] TEXT,
+  [Nen] INTEGER,
+  [Nendo] INTEGER,
+  [MakerCd] TEXT,
+  [Gaki] INTEGER,
+  [SubjectCd] INTEGER,
+  [SyubetsuCd] TEXT,
+  [JunkyoCd] TEXT,
+  [Gakisei] INTEGER,
+  [TestNm] TEXT,
+  [PTestFlg] INTEGER,
+  [VTestFlg] INTEGER
+);
+
+-- ---------------------------------------------------------------------------
+-- 初期データ: 3年 国語（光村）・算数（東書）の単元テスト（発行者 01、三学期制）
+-- 教科コード 1 国語 3 算数。観点は KantenCd（親）11 知識・技能 12 思考・判断・表現、RyoikiCd（子）は同じ値
+-- ---------------------------------------------------------------------------
+INSERT INTO S_TEST (TestCd, Nen, Nendo, MakerCd, Gaki, SubjectCd, SyubetsuCd, JunkyoCd, Gakisei, TestNm, PTestFlg, VTestFlg) VALUES
+ ('01301020101', 3, 2024, '01', 1, 1, '01', '02', 0, '国語 3年 1学期', 0, 0),
+ ('01301020201', 3, 2024, '01', 2, 1, '01', '02', 0, '国語 3年 2学期', 0, 0),
+ ('01301020301', 3, 2024, '01', 3, 1, '01', '02', 0, '国語 3年 3学期', 0, 0),
+ ('01303010101', 3, 2024, '01', 1, 3, '01', '01', 0, '算数 3年 1学期', 0, 0),
+ ('01303010201', 3, 2024, '01', 2, 3, '01', '01', 0, '算数 3年 2学期', 0, 0),
+ ('01303010301', 3, 2024, '01', 3, 3, '01', '01', 0, '算数 3年 3学期', 0, 0);
+
+INSERT INTO S_PAGE (Nendo, TestCd, RenNo, TangenCd) VALUES
+ (2024, '01301020101', 1, '3010201'),
+ (2024, '01301020101', 2, '3010202'),
+ (2024, '01301020101', 3, '3010203'),
+ (2024, '01301020201', 1, '3010204'),
+ (2024, '01301020201', 2, '3010205'),
+ (2024, '01301020301', 1, '3010206'),
+ (2024, '01301020301', 2, '3010207'),
+ (2024, '01303010101', 1, '3030101'),
+ (2024, '01303010101', 2, '3030102'),
+ (2024, '01303010101', 3, '3030103'),
+ (2024, '01303010101', 4, '3030104'),
+ (2024, '01303010201', 1, '3030105'),
+ (2024, '01303010201', 2, '3030106'),
+ (2024, '01303010201', 3, '3030107'),
+ (2024, '01303010301', 1, '3030108'),
+ (2024, '01303010301', 2, '3030109'),
+ (2024, '01303010301', 3, '3030110');
+
+INSERT INTO S_TANGEN (Nendo, TangenCd, TangenNm, TangenKbn, JisakuFlg, AvgAll, Jisuu, Nerai, TaidoFlg) VALUES
+ (2024, '3010201', 'きつつきの商売', 0, 0, 80, 8, '場面の様子や登場人物の行動を読み取る。', 0),
+ (2024, '3010202', 'こまを楽しむ', 0, 0, 80, 8, '段落の中心となる語や文をとらえて読む。', 0),
+ (2024, '3010203', 'まいごのかぎ', 0, 0, 80, 8, '登場人物の気持ちの変化を想像して読む。', 0),
+ (2024, '3010204', 'ちいちゃんのかげおくり', 0, 0, 80, 10, '場面の移り変わりと登場人物の気持ちを読み取る。', 0),
+ (2024, '3010205', 'すがたをかえる大豆', 0, 0, 80, 10, '事例の書き方の工夫を考えて読む。', 0),
+ (2024, '3010206', 'ありの行列', 0, 0, 80, 8, '段落どうしの関係に気をつけて読む。', 0),
+ (2024, '3010207', 'モチモチの木', 0, 0, 80, 12, '登場人物の性格や気持ちの変化を読む。', 0),
+ (2024, '3030101', 'かけ算', 0, 0, 80, 10, 'かけ算のきまりを調べ、計算に生かす。', 0),
+ (2024, '3030102', '時こくと時間のもとめ方', 0, 0, 80, 4, '時刻や時間を求める。', 0),
+ (2024, '3030103', 'わり算', 0, 0, 80, 10, 'わり算の意味を知り、計算する。', 0),
+ (2024, '3030104', 'たし算とひき算の筆算', 0, 0, 80, 10, '3けたの数のたし算とひき算を筆算でする。', 0),
+ (2024, '3030105', 'あまりのあるわり算', 0, 0, 80, 8, 'あまりのあるわり算の意味を知り、計算する。', 0),
+ (2024, '3030106', '大きい数のしくみ', 0, 0, 80, 9, '万の位までの数のしくみを知る。', 0),
+ (2024, '3030107', '円と球', 0, 0, 80, 8, '円と球の性質を知り、コンパスを使ってかく。', 0),
+ (2024, '3030108', '小数', 0, 0, 80, 10, '小数の意味と表し方を知る。', 0),
+ (2024, '3030109', '分数', 0, 0, 80, 9, '分数の意味と表し方を知る。', 0),
+ (2024, '3030110', '三角形と角', 0, 0, 80, 8, '二等辺三角形や正三角形の性質を知る。', 0);
+
+INSERT INTO S_KANTEN (Nendo, TangenCd, Nyujun, KantenCd, RyoikiCd, Haiten, HyokaA, HyokaB, AvgAll) VALUES
+ (2024, '3010201', 1, 11, 11, 50, 40, 25, 82),
+ (2024, '3010201', 2, 12, 12, 50, 40, 25, 76),
+ (2024, '3010202', 1, 11, 11, 50, 40, 25, 82),
+ (2024, '3010202', 2, 12, 12, 50, 40, 25, 76),
+ (2024, '3010203', 1, 11, 11, 50, 40, 25, 82),
+ (2024, '3010203', 2, 12, 12, 50, 40, 25, 76),
+ (2024, '3010204', 1, 11, 11, 50, 40, 25, 82),
+ (2024, '3010204', 2, 12, 12, 50, 40, 25, 76),
+ (2024, '3010205', 1, 11, 11, 50, 40, 25, 82),
+ (2024, '3010205', 2, 12, 12, 50, 40, 25, 76),
+ (2024, '3010206', 1, 11, 11, 50, 40, 25, 82),
+ (2024, '3010206', 2, 12, 12, 50, 40, 25, 76),
+ (2024, '3010207', 1, 11, 11, 50, 40, 25, 82),
+ (2024, '3010207', 2, 12, 12, 50, 40, 25, 76),
+ (2024, '3030101', 1, 11, 11, 50, 40, 25, 82),
+ (2024, '3030101', 2, 12, 12, 50, 40, 25, 76),
+ (2024, '3030102', 1, 11, 11, 50, 40, 25, 82),
+ (2024, '3030102', 2, 12, 12, 50, 40, 25, 76),
+ (2024, '3030103', 1, 11, 11, 50, 40, 25, 82),
+ (2024, '3030103', 2, 12, 12, 50, 40, 25, 76),
+ (2024, '3030104', 1, 11, 11, 50, 40, 25, 82),
+ (2024, '3030104', 2, 12, 12, 50, 40, 25, 76),
+ (2024, '3030105', 1, 11, 11, 50, 40, 25, 82),
+ (2024, '3030105', 2, 12, 12, 50, 40, 25, 76),
+ (2024, '3030106', 1, 11, 11, 50, 40, 25, 82),
+ (2024, '3030106', 2, 12, 12, 50, 40, 25, 76),
+ (2024, '3030107', 1, 11, 11, 50, 40, 25, 82),
+ (2024, '3030107', 2, 12, 12, 50, 40, 25, 76),
+ (2024, '3030108', 1, 11, 11, 50, 40, 25, 82),
+ (2024, '3030108', 2, 12, 12, 50, 40, 25, 76),
+ (2024, '3030109', 1, 11, 11, 50, 40, 25, 82),
+ (2024, '3030109', 2, 12, 12, 50, 40, 25, 76),
+ (2024, '3030110', 1, 11, 11, 50, 40, 25, 82),
+ (2024, '3030110', 2, 12, 12, 50, 40, 25, 76);
+
+-- 週案の教科書単元（DefaultGaki3: 三学期制の学期、DefaultGaki2: 二学期制の学期）
+INSERT INTO S_DEFAULT_KYOUKASHO_TANGEN (KyokashoTangenCd, TangenNm, Nen, SubjectCd, JunkyoCd, DefaultGaki3, DefaultGaki2, DefaultSort, DefaultJisuu, Nendo) VALUES
+ ('243010201', 'きつつきの商売', 3, 1, '02', 1, 1, 1, 8, 2024),
+ ('243010202', 'こまを楽しむ', 3, 1, '02', 1, 1, 2, 8, 2024),
+ ('243010203', 'まいごのかぎ', 3, 1, '02', 1, 1, 3, 8, 2024),
+ ('243010204', 'ちいちゃんのかげおくり', 3, 1, '02', 2, 2, 4, 10, 2024),
+ ('243010205', 'すがたをかえる大豆', 3, 1, '02', 2, 2, 5, 10, 2024),
+ ('243010206', 'ありの行列', 3, 1, '02', 3, 2, 6, 8, 2024),
+ ('243010207', 'モチモチの木', 3, 1, '02', 3, 2, 7, 12, 2024),
+ ('243030101', 'かけ算', 3, 3, '01', 1, 1, 1, 10, 2024),
+ ('243030102', '時こくと時間のもとめ方', 3, 3, '01', 1, 1, 2, 4, 2024),
+ ('243030103', 'わり算', 3, 3, '01', 1, 1, 3, 10, 2024),
+ ('243030104', 'たし算とひき算の筆算', 3, 3, '01', 1, 1, 4, 10, 2024),
+ ('243030105', 'あまりのあるわり算', 3, 3, '01', 2, 2, 5, 8, 2024),
+ ('243030106', '大きい数のしくみ', 3, 3, '01', 2, 2, 6, 9, 2024),
+ ('243030107', '円と球', 3, 3, '01', 2, 2, 7, 8, 2024),
+ ('243030108', '小数', 3, 3, '01', 3, 2, 8, 10, 2024),
+ ('243030109', '分数', 3, 3, '01', 3, 2, 9, 9, 2024),
+ ('243030110', '三角形と角', 3, 3, '01', 3, 2, 10, 8, 2024);
+

@@ -1,0 +1,1830 @@
+-- ひまわり先生 年度データベース（{Nendo}data.db）
+-- ビルド時に sqlite3 でこのファイルから作る（PRJLOGON.vbproj の MakeDataBases）。
+-- 日付は yyyyMMdd の文字列（TEXT）、フラグは 0/1 の INTEGER。
+-- 主キーはコードが宣言しているもの（F_Login の 2024 年度対応で確かめる 3 表）だけ持つ。
+
+CREATE TABLE [D_AYUMI_HYOKA] (
+  [JidoId] TEXT,
+  [Nendo] INTEGER,
+  [Gaki] INTEGER,
+  [SubjectCd] INTEGER,
+  [KantenCd] INTEGER,
+  [RyoikiCd] INTEGER,
+  [Hyoka] TEXT,
+  [KakuteiFlg] INTEGER
+);
+CREATE TABLE [D_AYUMI_HYOTEI] (
+  [JidoId] TEXT,
+  [Nendo] INTEGER,
+  [Gaki] INTEGER,
+  [SubjectCd] INTEGER,
+  [Hyotei] INTEGER,
+  [KakuteiFlg] INTEGER
+);
+CREATE TABLE [D_AYUMI_JIDO] (
+  [JidoId] TEXT,
+  [Nendo] INTEGER,
+  [Gaki] INTEGER,
+  [GSyoken] TEXT,
+  [Dokusho] INTEGER,
+  [Sougou] TEXT,
+  [SKanten] TEXT,
+  [SHyouka] TEXT,
+  [Language] TEXT,
+  [LKanten] TEXT,
+  [LHyouka] TEXT,
+  [LSyoken] TEXT,
+  [Syoken] TEXT,
+  [Yobi1] TEXT,
+  [Yobi2] TEXT,
+  [Yobi3] TEXT,
+  [Yobi4] TEXT,
+  [Yobi5] TEXT,
+  [Yobi6] TEXT,
+  [Yobi7] TEXT,
+  [Yobi8] TEXT,
+  [Yobi9] TEXT,
+  [Yobi10] TEXT,
+  [Yobi11] TEXT,
+  [Yobi12] TEXT,
+  [Yobi13] TEXT,
+  [Yobi14] TEXT,
+  [Yobi15] TEXT,
+  [Yobi16] TEXT,
+  [Yobi17] TEXT,
+  [Yobi18] TEXT,
+  [Yobi19] TEXT,
+  [Yobi20] TEXT,
+  [KoryuSyoken] TEXT,
+  [DotokuSyoken] TEXT
+);
+CREATE TABLE [D_AYUMI_SEIKATSU] (
+  [JidoId] TEXT,
+  [Gaki] INTEGER,
+  [RenNo] INTEGER,
+  [Hyoka] TEXT,
+  [Nendo] INTEGER
+);
+CREATE TABLE [D_AYUMI_TOKUGAKU] (
+  [JidoId] TEXT,
+  [Gaki] INTEGER,
+  [SubjectCd] INTEGER,
+  [Komoku] TEXT,
+  [Hyoka] TEXT,
+  [Nendo] INTEGER
+);
+CREATE TABLE [D_CRT] (
+  [JidoId] TEXT,
+  [Nendo] INTEGER,
+  [SubjectCd] INTEGER,
+  [KantenCd] INTEGER,
+  [Tokuten] INTEGER,
+  [Hyoka] TEXT,
+  [Goukei] INTEGER,
+  [Hyotei] TEXT,
+  [Ketsu] INTEGER
+);
+CREATE TABLE [D_DOTOKU_HOJOBO] (
+  [JidoId] TEXT,
+  [Nendo] INTEGER,
+  [KyozaiCd] TEXT,
+  [Gaki] INTEGER,
+  [RenNo] INTEGER,
+  [Jyugyobi] TEXT,
+  [CheckPoint] TEXT
+);
+CREATE TABLE [D_DOTOKU_MEMO] (
+  [JidoId] TEXT,
+  [Nendo] INTEGER,
+  [KyozaiCd] TEXT,
+  [Memo] TEXT,
+  [Jyugyobi] TEXT
+);
+CREATE TABLE [D_GAKUTORE] (
+  [JidoId] TEXT,
+  [Nendo] INTEGER,
+  [SubjectCd] INTEGER,
+  [TangenCd] TEXT,
+  [Syosetsu] INTEGER,
+  [TokutenA] INTEGER,
+  [TokutenB] INTEGER,
+  [Goukei] INTEGER,
+  [Totatsu] INTEGER,
+  [Ketsu] INTEGER
+);
+CREATE TABLE [D_GAKUTORE_KANTEN] (
+  [JidoId] TEXT
+);
+CREATE TABLE [D_HOJO_MEMO] (
+  [JidoId] TEXT,
+  [Nendo] INTEGER,
+  [SubjectCd] INTEGER,
+  [TangenCd] TEXT,
+  [Memo] TEXT
+);
+CREATE TABLE [D_JIDO] (
+  [Name] TEXT,
+  [FName] TEXT,
+  [Sex] TEXT,
+  [Seinen] INTEGER,
+  [Seituki] INTEGER,
+  [Seihi] INTEGER,
+  [Tennen] INTEGER,
+  [Tentuki] INTEGER,
+  [Tenhi] INTEGER,
+  [Hogo] TEXT,
+  [Kankei] TEXT,
+  [Yubin] TEXT,
+  [Adre] TEXT,
+  [Tel] TEXT,
+  [Fax] TEXT,
+  [Telkin1] TEXT,
+  [Telkin2] TEXT,
+  [Renraku] TEXT,
+  [Family1] TEXT,
+  [FKankei1] TEXT,
+  [Family2] TEXT,
+  [FKankei2] TEXT,
+  [Family3] TEXT,
+  [FKankei3] TEXT,
+  [Family4] TEXT,
+  [FKankei4] TEXT,
+  [Family5] TEXT,
+  [FKankei5] TEXT,
+  [FMemo] TEXT,
+  [RenkeiNo] TEXT,
+  [ManagementNo] TEXT,
+  [ClassId] TEXT,
+  [JidoId] TEXT,
+  [Nendo] INTEGER,
+  [HyoTeiHozon] INTEGER,
+  [Renrakumo] INTEGER,
+  [TenFlg] INTEGER,
+  [SGnaiyo] TEXT,
+  [SKanten] TEXT,
+  [SHyouka] TEXT,
+  [ImagePass] TEXT,
+  [ZasekiIti] INTEGER,
+  [GKatsudo] TEXT,
+  [GKanten] TEXT,
+  [GHyouka] TEXT,
+  [TKanten] TEXT
+);
+CREATE TABLE [D_JIDO_CLASS] (
+  [MeiboNo] INTEGER,
+  [ClassId] TEXT,
+  [ClassIdJido] TEXT,
+  [JidoId] TEXT,
+  [SyusekiNo] INTEGER
+);
+CREATE TABLE [D_JIDO_INFO] (
+  [JidoId] TEXT,
+  [Nendo] INTEGER,
+  [Gaki] INTEGER,
+  [Sinnen] INTEGER,
+  [Sintuki] INTEGER,
+  [Sinhi] INTEGER,
+  [SGnaiyo] TEXT,
+  [SKanten] TEXT,
+  [SHyouka] TEXT,
+  [ChartMemo] TEXT,
+  [Study] TEXT,
+  [Life] TEXT,
+  [GKatsudo] TEXT,
+  [GKanten] TEXT,
+  [GHyouka] TEXT,
+  [GSyoken] TEXT,
+  [Hight] TEXT,
+  [Weight] TEXT,
+  [Zako] TEXT,
+  [EyeR] TEXT,
+  [EyeL] TEXT,
+  [EyeB] TEXT,
+  [EarR] TEXT,
+  [EarL] TEXT,
+  [EarB] TEXT,
+  [SMemo] TEXT,
+  [Tainen] INTEGER,
+  [Taituki] INTEGER,
+  [Taihi] INTEGER,
+  [Tai11R] TEXT,
+  [Tai11L] TEXT,
+  [Tai12R] TEXT,
+  [Tai12L] TEXT,
+  [Tai2] TEXT,
+  [Tai31] TEXT,
+  [Tai32] TEXT,
+  [Tai41] TEXT,
+  [Tai42] TEXT,
+  [Tai5] TEXT,
+  [Tai6] TEXT,
+  [Tai71] TEXT,
+  [Tai72] TEXT,
+  [Tai81] TEXT,
+  [Tai82] TEXT,
+  [Taisou] INTEGER,
+  [TMemo] TEXT,
+  [Gkatsu] TEXT,
+  [Jkatsu] TEXT,
+  [Ckatsu] TEXT,
+  [Gyoji] TEXT,
+  [GkatsuM] TEXT,
+  [JkatsuM] TEXT,
+  [CkatsuM] TEXT,
+  [GyojiM] TEXT,
+  [TSyoken] TEXT,
+  [Jnichi] INTEGER,
+  [Teishi] INTEGER,
+  [Kibiki] INTEGER,
+  [Byouki] INTEGER,
+  [Jiko] INTEGER,
+  [Biko] TEXT,
+  [Koudou1] TEXT,
+  [Koudou2] TEXT,
+  [Koudou3] TEXT,
+  [Koudou4] TEXT,
+  [Koudou5] TEXT,
+  [Koudou6] TEXT,
+  [Koudou7] TEXT,
+  [Koudou8] TEXT,
+  [Koudou9] TEXT,
+  [Koudou10] TEXT,
+  [Koudoubiko] TEXT,
+  [Syoken] TEXT,
+  [DotokuSyoken] TEXT
+);
+CREATE TABLE [D_JIDO_INFO_M] (
+  [JidoId] TEXT,
+  [Month] INTEGER,
+  [Biko] TEXT,
+  [Nendo] INTEGER
+);
+CREATE TABLE [D_JIDO_MANAGEMENT] (
+  [ManagementNo] TEXT,
+  [Nendo] INTEGER,
+  [Nen] INTEGER,
+  [Kumi] TEXT,
+  [SyusekiNo] INTEGER,
+  [Name] TEXT,
+  [FName] TEXT,
+  [Sex] TEXT,
+  [Seinen] INTEGER,
+  [Seituki] INTEGER,
+  [Seihi] INTEGER,
+  [Tennen] INTEGER,
+  [Tentuki] INTEGER,
+  [Tenhi] INTEGER,
+  [Hogo] TEXT,
+  [Kankei] TEXT,
+  [Yubin] TEXT,
+  [Adre] TEXT,
+  [Tel] TEXT,
+  [Fax] TEXT,
+  [Telkin1] TEXT,
+  [Telkin2] TEXT,
+  [Renraku] TEXT,
+  [Family1] TEXT,
+  [FKankei1] TEXT,
+  [Family2] TEXT,
+  [FKankei2] TEXT,
+  [Family3] TEXT,
+  [FKankei3] TEXT,
+  [Family4] TEXT,
+  [FKankei4] TEXT,
+  [Family5] TEXT,
+  [FKankei5] TEXT,
+  [FMemo] TEXT,
+  [Status] INTEGER,
+  [RenkeiNo] TEXT
+);
+CREATE TABLE [D_KYOKASHO_BUNRUI_KOMOKU] (
+  [TeacherId] TEXT,
+  [Nendo] INTEGER,
+  [Nen] INTEGER,
+  [ClassId] TEXT,
+  [SubjectSeqNo] INTEGER,
+  [KyoukashoTangenCd] TEXT,
+  [BunkatuNo] INTEGER,
+  [BunruiId] INTEGER,
+  PRIMARY KEY ([TeacherId], [Nendo], [Nen], [ClassId], [KyoukashoTangenCd], [SubjectSeqNo], [BunkatuNo], [BunruiId])
+);
+CREATE TABLE [D_KYOKASHO_DOTOKU_NAIYO_KOMOKU] (
+  [TeacherId] TEXT,
+  [Nendo] INTEGER,
+  [Nen] INTEGER,
+  [ClassId] TEXT,
+  [SubjectSeqNo] INTEGER,
+  [KyoukashoTangenCd] TEXT,
+  [BunkatuNo] INTEGER,
+  [DotokuId] INTEGER,
+  PRIMARY KEY ([TeacherId], [Nendo], [Nen], [ClassId], [KyoukashoTangenCd], [SubjectSeqNo], [BunkatuNo], [DotokuId])
+);
+CREATE TABLE [D_KYOUKASHO_TANGEN] (
+  [TeacherId] TEXT,
+  [Nendo] INTEGER,
+  [KyoukashoTangenCd] TEXT,
+  [TangenNm] TEXT,
+  [Nen] INTEGER,
+  [ClassId] TEXT,
+  [SubjectSeqNo] INTEGER,
+  [SubjectCd] INTEGER,
+  [SubjectNm] TEXT,
+  [JunkyoCd] TEXT,
+  [Gaki] INTEGER,
+  [Sort] INTEGER,
+  [Jisuu] DOUBLE,
+  [JisakuFlg] INTEGER,
+  [SakujoFlg] INTEGER,
+  [RenNo] INTEGER,
+  [Meate] TEXT,
+  [Comment] TEXT,
+  [BunkatuNo] INTEGER,
+  [BunkatuMoto] TEXT,
+  PRIMARY KEY ([TeacherId], [Nendo], [KyoukashoTangenCd], [ClassId], [SubjectSeqNo], [RenNo], [BunkatuNo])
+);
+CREATE TABLE [D_MIMAMORI] (
+  [JidoId] TEXT,
+  [TagFlag] TEXT,
+  [TokoNo] TEXT,
+  [TeacherNm] TEXT,
+  [Icon] TEXT,
+  [Comment] TEXT,
+  [TokoNen] INTEGER,
+  [TokoTuki] INTEGER,
+  [TokoHi] INTEGER,
+  [TokoJi] INTEGER,
+  [TokoHun] INTEGER,
+  [RenNo] INTEGER
+);
+CREATE TABLE [D_SIDO_HYOKA] (
+  [JidoId] TEXT,
+  [Nendo] INTEGER,
+  [Gaki] INTEGER,
+  [SubjectCd] INTEGER,
+  [KantenCd] INTEGER,
+  [Hyoka] TEXT
+);
+CREATE TABLE [D_SIDO_HYOTEI] (
+  [JidoId] TEXT,
+  [Nendo] INTEGER,
+  [Gaki] INTEGER,
+  [SubjectCd] INTEGER,
+  [Hyotei] INTEGER,
+  [KakuteiFlg] INTEGER
+);
+CREATE TABLE [D_SIDO_TOKUGAKU] (
+  [JidoId] TEXT,
+  [Hyoka] TEXT,
+  [Hyoka1] TEXT,
+  [Hyoka2] TEXT,
+  [Hyoka3] TEXT,
+  [Hyoka4] TEXT,
+  [Hyoka5] TEXT,
+  [Hyoka6] TEXT,
+  [Hyoka7] TEXT,
+  [Hyoka8] TEXT,
+  [Nendo] INTEGER
+);
+CREATE TABLE [D_SINDAN_TAN] (
+  [JidoId] TEXT,
+  [Nendo] INTEGER,
+  [SubjectCd] INTEGER,
+  [TangenCd] TEXT,
+  [Sindanbun] TEXT
+);
+CREATE TABLE [D_SYUSSEKI_BO] (
+  [JidoId] TEXT,
+  [Month] INTEGER,
+  [Day] INTEGER,
+  [TenNyuSyu] INTEGER,
+  [Nendo] INTEGER
+);
+CREATE TABLE [D_SYUSSEKI_D] (
+  [JidoId] TEXT,
+  [Gaki] INTEGER,
+  [Month] INTEGER,
+  [Day] INTEGER,
+  [Jnichi] INTEGER,
+  [Teishi] INTEGER,
+  [Kibiki] INTEGER,
+  [Byouki] INTEGER,
+  [Jiko] INTEGER,
+  [Chikoku] INTEGER,
+  [Soutai] INTEGER,
+  [TenNyuSyu] INTEGER,
+  [Nendo] INTEGER
+);
+CREATE TABLE [D_SYUSSEKI_M] (
+  [JidoId] TEXT,
+  [Gaki] INTEGER,
+  [Month] INTEGER,
+  [Jnichi] INTEGER,
+  [Teishi] INTEGER,
+  [Kibiki] INTEGER,
+  [Byouki] INTEGER,
+  [Jiko] INTEGER,
+  [Chikoku] INTEGER,
+  [Soutai] INTEGER,
+  [Nendo] INTEGER
+);
+CREATE TABLE [D_SYUSSEKI_S] (
+  [JidoId] TEXT,
+  [Gaki] INTEGER,
+  [Jnichi] INTEGER,
+  [Teishi] INTEGER,
+  [Kibiki] INTEGER,
+  [Byouki] INTEGER,
+  [Jiko] INTEGER,
+  [Chikoku] INTEGER,
+  [Soutai] INTEGER,
+  [Nendo] INTEGER
+);
+CREATE TABLE [D_TEICHAKU] (
+  [JidoId] TEXT,
+  [Nendo] INTEGER,
+  [SubjectCd] INTEGER,
+  [Tokuten1] INTEGER,
+  [Tokuten2] INTEGER,
+  [Ketsu] INTEGER,
+  [OmoteFlg] INTEGER,
+  [UraFlg] INTEGER
+);
+CREATE TABLE [D_TOKUTEN] (
+  [JidoId] TEXT,
+  [Nendo] INTEGER,
+  [TangenCd] TEXT,
+  [Syosetsu] INTEGER,
+  [Nyujun] INTEGER,
+  [KantenCd] INTEGER,
+  [RyoikiCd] INTEGER,
+  [SubjectCd] INTEGER,
+  [Tokuten] INTEGER,
+  [Ketsu] INTEGER
+);
+CREATE TABLE [D_TOKUTEN_HOJO] (
+  [JidoId] TEXT,
+  [Nendo] INTEGER,
+  [SubjectCd] INTEGER,
+  [TangenCd] TEXT,
+  [KantenCd] INTEGER,
+  [RyoikiCd] INTEGER,
+  [RenNo] INTEGER,
+  [Hyoka] TEXT,
+  [Tokuten] INTEGER
+);
+CREATE TABLE [D_TOKUTEN_MINI] (
+  [JidoId] TEXT,
+  [Nendo] INTEGER,
+  [SubjectCd] INTEGER,
+  [MiniKbn] INTEGER,
+  [TangenCd] TEXT,
+  [KantenCd] INTEGER,
+  [RyoikiCd] INTEGER,
+  [Tokuten] INTEGER,
+  [Ketsu] INTEGER
+);
+CREATE TABLE [D_TOKUTEN_SYO] (
+  [JidoId] TEXT,
+  [TGKbn] INTEGER,
+  [SubjectCd] INTEGER,
+  [TangenCd] TEXT,
+  [RenNo] INTEGER,
+  [KantenCd] INTEGER,
+  [RyoikiCd] INTEGER,
+  [Hyoka] TEXT,
+  [Tokuten] INTEGER,
+  [Ketsu] INTEGER,
+  [Nendo] INTEGER
+);
+CREATE TABLE [M_AYUMI_HYOKANEN] (
+  [TeacherId] TEXT,
+  [Nendo] INTEGER,
+  [Nen] INTEGER,
+  [GSKbn] INTEGER,
+  [Gakisei] INTEGER,
+  [RenNo] INTEGER,
+  [Hyoka1] TEXT,
+  [Hyoka2] TEXT,
+  [Hyoka3] TEXT,
+  [Hyoka9] TEXT
+);
+CREATE TABLE [M_AYUMI_HYOTEI] (
+  [TeacherId] TEXT,
+  [Nendo] INTEGER,
+  [Nen] INTEGER,
+  [Gaki] INTEGER,
+  [SubjectCd] INTEGER,
+  [HyoteiA] DOUBLE,
+  [HyoteiB] DOUBLE,
+  [Hyotei4] INTEGER,
+  [Hyotei5] INTEGER,
+  [AutoFlg] INTEGER
+);
+CREATE TABLE [M_AYUMI_YOBI] (
+  [TeacherId] TEXT,
+  [Nendo] INTEGER,
+  [Nen] INTEGER,
+  [YobiLong] INTEGER,
+  [Yobi1Flg] INTEGER,
+  [Yobi2Flg] INTEGER,
+  [Yobi3Flg] INTEGER,
+  [Yobi4Flg] INTEGER,
+  [Yobi5Flg] INTEGER,
+  [Yobi6Flg] INTEGER,
+  [Yobi7Flg] INTEGER,
+  [Yobi8Flg] INTEGER,
+  [Yobi9Flg] INTEGER,
+  [Yobi10Flg] INTEGER,
+  [KigoC] TEXT,
+  [KigoX] TEXT,
+  [KigoZ] TEXT
+);
+CREATE TABLE [M_BUNREI] (
+  [TeacherId] TEXT,
+  [Nendo] INTEGER,
+  [KomokuId] INTEGER,
+  [NEN] INTEGER,
+  [Point] INTEGER,
+  [Id] INTEGER,
+  [Bunrei] TEXT,
+  [Fix] INTEGER,
+  [InsertDate] TEXT
+);
+CREATE TABLE [M_BUNRUI_KOMOKU] (
+  [TeacherId] TEXT,
+  [Nendo] INTEGER,
+  [Nen] INTEGER,
+  [ID] INTEGER,
+  [NAME] TEXT
+);
+CREATE TABLE [M_CLASS] (
+  [Nendo] INTEGER,
+  [Nen] INTEGER,
+  [Kumi] TEXT,
+  [ClassKbn] INTEGER,
+  [ClassId] TEXT,
+  [TeacherId] TEXT,
+  [SubjectCd] INTEGER,
+  [ClassNo] INTEGER,
+  [NenkanHyojiFlg] INTEGER,
+  [Biko] TEXT,
+  [PassWord] TEXT,
+  [PublicFlg] INTEGER,
+  [PrintKumi] TEXT,
+  [PrintKumiNm] TEXT
+);
+CREATE TABLE [M_DOTOKU_CHECKPOINT] (
+  [TeacherId] TEXT,
+  [Nendo] INTEGER,
+  [Nen] INTEGER,
+  [RenNo] INTEGER,
+  [CPNm] TEXT,
+  [KeitouNo] INTEGER
+);
+CREATE TABLE [M_DOTOKU_HOJOBO] (
+  [TeacherId] TEXT,
+  [Nendo] INTEGER,
+  [Nen] INTEGER,
+  [DotokuCd] TEXT,
+  [Gaki] INTEGER,
+  [RenNo] INTEGER,
+  [HyokaNm] TEXT
+);
+CREATE TABLE [M_DOTOKU_HYOKA] (
+  [TeacherId] TEXT,
+  [Nendo] INTEGER,
+  [Nen] INTEGER,
+  [RenNo] INTEGER,
+  [HyokaNm] TEXT
+);
+CREATE TABLE [M_DOTOKU_KANTEN] (
+  [TeacherId] TEXT,
+  [Nendo] INTEGER,
+  [Nen] INTEGER,
+  [RenNo] INTEGER,
+  [KantenNm] TEXT,
+  [SortNo] INTEGER
+);
+CREATE TABLE [M_DOTOKU_KANTEN_NERAI] (
+  [TeacherId] TEXT,
+  [Nendo] INTEGER,
+  [Nen] INTEGER,
+  [DotokuCd] TEXT,
+  [KyozaiCd] TEXT,
+  [RenNo] INTEGER,
+  [Nerai] TEXT
+);
+CREATE TABLE [M_DOTOKU_SAIYO] (
+  [TeacherId] TEXT,
+  [Nendo] INTEGER,
+  [Nen] INTEGER,
+  [GakiSei] INTEGER,
+  [MakerCd] TEXT,
+  [DotokuCd] TEXT
+);
+CREATE TABLE [M_DOTOKU_TANGEN] (
+  [TeacherId] TEXT,
+  [Nendo] INTEGER,
+  [Nen] INTEGER,
+  [Gaki] INTEGER,
+  [SortNo] INTEGER,
+  [OriginalGaki] INTEGER,
+  [OriginalSortNo] INTEGER,
+  [DotokuCd] TEXT,
+  [KyozaiCd] TEXT,
+  [KyozaiNm] TEXT,
+  [ShitenCd] INTEGER,
+  [ShitenNm] TEXT,
+  [NaiyoCd] INTEGER,
+  [NaiyoNm] TEXT,
+  [Nerai] TEXT,
+  [JisakuFlg] INTEGER,
+  [HoryuFlg] INTEGER
+);
+CREATE TABLE [M_FUKUNAME] (
+  [TeacherId] TEXT,
+  [Nendo] INTEGER,
+  [Nen] INTEGER,
+  [Gaki] INTEGER,
+  [SubjectCd] INTEGER,
+  [SyukeiCd] INTEGER,
+  [SyukeiNm] TEXT
+);
+CREATE TABLE [M_GAKUSYU_YOSU_SAVE] (
+  [SyoshikiMei] TEXT,
+  [TeacherId] TEXT,
+  [Nendo] INTEGER,
+  [Nen] INTEGER,
+  [Gaki] INTEGER,
+  [SubjectCd] INTEGER,
+  [SubjectNm] TEXT,
+  [KantenCd] INTEGER,
+  [KantenNm] TEXT,
+  [Komoku] TEXT,
+  [HyojiFlg] INTEGER,
+  [KakuteiFlg] INTEGER
+);
+CREATE TABLE [M_GAKUSYU_YOSU_SUBJECT_SAVE] (
+  [SyoshikiMei] TEXT,
+  [TeacherId] TEXT,
+  [Nendo] INTEGER,
+  [Nen] INTEGER,
+  [Gaki] INTEGER,
+  [SubjectCd] INTEGER,
+  [SubjectNm] TEXT,
+  [HyojiFlg] INTEGER,
+  [HyouteiFlg] INTEGER,
+  [KakuteiFlg] INTEGER
+);
+CREATE TABLE [M_HYOKA] (
+  [TeacherId] TEXT,
+  [Nendo] INTEGER
+);
+CREATE TABLE [M_JIKANWARI] (
+  [TeacherId] TEXT,
+  [ClassId] TEXT,
+  [Nendo] INTEGER,
+  [RenNo] INTEGER,
+  [Weekday] INTEGER,
+  [Time] INTEGER,
+  [SubRenNo] INTEGER,
+  [SubjectCd] INTEGER,
+  [SubjectSeqNo] INTEGER,
+  [Minutes] INTEGER,
+  [Nen] INTEGER,
+  [JidoId] TEXT
+);
+CREATE TABLE [M_JIKANWARI_ASA] (
+  [Nendo] INTEGER,
+  [TeacherId] TEXT,
+  [ClassId] TEXT,
+  [RenNo] INTEGER,
+  [Mon1] INTEGER,
+  [Mon2] INTEGER,
+  [Mon3] INTEGER,
+  [Tue1] INTEGER,
+  [Tue2] INTEGER,
+  [Tue3] INTEGER,
+  [Wed1] INTEGER,
+  [Wed2] INTEGER,
+  [Wed3] INTEGER,
+  [Thurs1] INTEGER,
+  [Thurs2] INTEGER,
+  [Thurs3] INTEGER,
+  [Fri1] INTEGER,
+  [Fri2] INTEGER,
+  [Fri3] INTEGER,
+  [YobiNm] TEXT,
+  [HyojiFlg] INTEGER,
+  [FixFlg] INTEGER,
+  [RangeF] TEXT,
+  [RangeT] TEXT,
+  [JikanwariNm] TEXT,
+  [JidoId] TEXT
+);
+CREATE TABLE [M_JIKANWARI_ASA_JIDO] (
+  [Nendo] INTEGER,
+  [TeacherId] TEXT,
+  [JidoId] TEXT,
+  [RenNo] INTEGER,
+  [Mon1] INTEGER,
+  [Mon2] INTEGER,
+  [Mon3] INTEGER,
+  [Tue1] INTEGER,
+  [Tue2] INTEGER,
+  [Tue3] INTEGER,
+  [Wed1] INTEGER,
+  [Wed2] INTEGER,
+  [Wed3] INTEGER,
+  [Thurs1] INTEGER,
+  [Thurs2] INTEGER,
+  [Thurs3] INTEGER,
+  [Fri1] INTEGER,
+  [Fri2] INTEGER,
+  [Fri3] INTEGER,
+  [YobiNm] TEXT,
+  [HyojiFlg] INTEGER,
+  [FixFlg] INTEGER,
+  [RangeF] TEXT,
+  [RangeT] TEXT,
+  [JikanwariNm] TEXT,
+  [ClassId] TEXT
+);
+CREATE TABLE [M_JIKANWARI_JIDO] (
+  [TeacherId] TEXT,
+  [JidoId] TEXT,
+  [Nendo] INTEGER,
+  [RenNo] INTEGER,
+  [Weekday] INTEGER,
+  [Time] INTEGER,
+  [SubRenNo] INTEGER,
+  [SubjectCd] INTEGER,
+  [SubjectSeqNo] INTEGER,
+  [Minutes] DOUBLE,
+  [Nen] INTEGER,
+  [ClassId] TEXT
+);
+CREATE TABLE [M_JIKANWARI_KOMA] (
+  [TeacherId] TEXT,
+  [ClassId] TEXT,
+  [Nendo] INTEGER,
+  [RenNo] INTEGER,
+  [Time] INTEGER,
+  [Name] TEXT,
+  [Minutes] INTEGER,
+  [UseFlg] INTEGER,
+  [JidoId] TEXT
+);
+CREATE TABLE [M_JIKANWARI_KOMA_JIDO] (
+  [TeacherId] TEXT,
+  [JidoId] TEXT,
+  [Nendo] INTEGER,
+  [RenNo] INTEGER,
+  [Time] INTEGER,
+  [Name] TEXT,
+  [Minutes] INTEGER,
+  [UseFlg] INTEGER,
+  [ClassId] TEXT
+);
+CREATE TABLE [M_JIKANWARI_KOMA_ZENKO] (
+  [Nen] INTEGER,
+  [Nendo] INTEGER,
+  [RenNo] INTEGER,
+  [Time] INTEGER,
+  [Name] TEXT,
+  [Minutes] INTEGER,
+  [UseFlg] INTEGER,
+  [TeacherId] TEXT
+);
+CREATE TABLE [M_JIKANWARI_NAME] (
+  [TeacherId] TEXT,
+  [ClassId] TEXT,
+  [Nendo] INTEGER,
+  [RenNo] INTEGER,
+  [Name] TEXT,
+  [RangeF] TEXT,
+  [RangeT] TEXT,
+  [UseFlg] INTEGER,
+  [JidoId] TEXT,
+  [Nen] INTEGER
+);
+CREATE TABLE [M_JIKANWARI_NAME_JIDO] (
+  [TeacherId] TEXT,
+  [JidoId] TEXT,
+  [Nendo] INTEGER,
+  [RenNo] INTEGER,
+  [Name] TEXT,
+  [RangeF] TEXT,
+  [RangeT] TEXT,
+  [UseFlg] INTEGER,
+  [ClassId] TEXT,
+  [Nen] INTEGER
+);
+CREATE TABLE [M_JIKANWARI_NAME_ZENKO] (
+  [Nen] INTEGER,
+  [Nendo] INTEGER,
+  [RenNo] INTEGER,
+  [Name] TEXT,
+  [RangeF] TEXT,
+  [RangeT] TEXT,
+  [UseFlg] INTEGER,
+  [TeacherId] TEXT,
+  [ClassId] TEXT,
+  [JidoId] TEXT
+);
+CREATE TABLE [M_JIKANWARI_ZENKO] (
+  [Nen] INTEGER,
+  [Nendo] INTEGER,
+  [RenNo] INTEGER,
+  [Weekday] INTEGER,
+  [Time] INTEGER,
+  [SubRenNo] INTEGER,
+  [SubjectCd] INTEGER,
+  [SubjectSeqNo] INTEGER,
+  [Minutes] INTEGER,
+  [TeacherId] TEXT,
+  [ClassId] TEXT,
+  [JidoId] TEXT
+);
+CREATE TABLE [M_JISUU] (
+  [TeacherId] TEXT,
+  [Nen] INTEGER,
+  [SubjectSeqNo] INTEGER,
+  [Default1] DOUBLE,
+  [Default2] DOUBLE,
+  [Default3] DOUBLE,
+  [Tuki1] DOUBLE,
+  [Tuki2] DOUBLE,
+  [Tuki3] DOUBLE,
+  [Tuki4] DOUBLE,
+  [Tuki5] DOUBLE,
+  [Tuki6] DOUBLE,
+  [Tuki7] DOUBLE,
+  [Tuki8] DOUBLE,
+  [Tuki9] DOUBLE,
+  [Tuki10] DOUBLE,
+  [Tuki11] DOUBLE,
+  [Tuki12] DOUBLE,
+  [Nendo] INTEGER,
+  [ClassId] TEXT,
+  [JidoId] TEXT
+);
+CREATE TABLE [M_JISUU_JIDO] (
+  [Default1] DOUBLE,
+  [Default2] DOUBLE,
+  [Default3] DOUBLE,
+  [Tuki1] DOUBLE,
+  [Tuki2] DOUBLE,
+  [Tuki3] DOUBLE,
+  [Tuki4] DOUBLE,
+  [Tuki5] DOUBLE,
+  [Tuki6] DOUBLE,
+  [Tuki7] DOUBLE,
+  [Tuki8] DOUBLE,
+  [Tuki9] DOUBLE,
+  [Tuki10] DOUBLE,
+  [Tuki11] DOUBLE,
+  [Tuki12] DOUBLE,
+  [TeacherId] TEXT,
+  [Nendo] INTEGER,
+  [Nen] INTEGER,
+  [JidoId] TEXT,
+  [SubjectSeqNo] INTEGER,
+  [ClassId] TEXT
+);
+CREATE TABLE [M_KANTEN] (
+  [TeacherId] TEXT,
+  [Nendo] INTEGER,
+  [Nen] INTEGER,
+  [Gaki] INTEGER,
+  [SubjectCd] INTEGER,
+  [TangenCd] TEXT,
+  [TangenKbn] INTEGER,
+  [Nyujun] INTEGER,
+  [KantenCd] INTEGER,
+  [RyoikiCd] INTEGER,
+  [Haiten] INTEGER,
+  [HyokaA] INTEGER,
+  [HyokaB] INTEGER,
+  [HoryuFlg] INTEGER
+);
+CREATE TABLE [M_KANTEN_MINI] (
+  [TeacherId] TEXT,
+  [Nendo] INTEGER,
+  [Nen] INTEGER,
+  [Gaki] INTEGER,
+  [SubjectCd] INTEGER,
+  [MiniKbn] INTEGER,
+  [TangenCd] TEXT,
+  [Nyujun] INTEGER,
+  [KantenCd] INTEGER,
+  [RyoikiCd] INTEGER,
+  [Haiten] INTEGER
+);
+CREATE TABLE [M_KOMOKU] (
+  [TeacherId] TEXT,
+  [Nendo] INTEGER,
+  [Nen] INTEGER,
+  [RenNo] INTEGER,
+  [Gkatsu] TEXT,
+  [Jkatsu] TEXT,
+  [Ckatsu] TEXT,
+  [Gyoji] TEXT
+);
+CREATE TABLE [M_MACHINE] (
+  [MachineId] TEXT,
+  [TeacherId] TEXT
+);
+CREATE TABLE [M_MENUOPTION] (
+  [TeacherId] TEXT,
+  [Nendo] INTEGER
+);
+CREATE TABLE [M_MSUBJECT_MASTER] (
+  [TeacherId] TEXT,
+  [Nen] INTEGER,
+  [ClassId] TEXT,
+  [SubjectSeqNo] INTEGER,
+  [SubjectCd] INTEGER,
+  [SubjectNm] TEXT,
+  [Kumi] TEXT,
+  [ChildFlg] INTEGER
+);
+CREATE TABLE [M_NENKANSHIDOU_JUNKYO] (
+  [Nen] INTEGER,
+  [SubjectCd] INTEGER,
+  [TeacherId] TEXT,
+  [JunkyoCd] TEXT,
+  [ChiikiFlg] INTEGER,
+  [TestNm] TEXT,
+  [SyubetsuCd] TEXT
+);
+CREATE TABLE [M_PERIOD] (
+  [TeacherId] TEXT,
+  [Nendo] INTEGER,
+  [Gakisei] INTEGER,
+  [JidoSyuuan] INTEGER,
+  [Period1F] TEXT,
+  [Period1T] TEXT,
+  [Period2F] TEXT,
+  [Period2T] TEXT,
+  [Period3F] TEXT,
+  [Period3T] TEXT,
+  [Period4F] TEXT,
+  [Period4T] TEXT
+);
+CREATE TABLE [M_PERIOD_WEEK] (
+  [TeacherId] TEXT,
+  [Nendo] INTEGER,
+  [WeekF] TEXT,
+  [WeekT] TEXT,
+  [Monday] TEXT,
+  [Sunday] TEXT
+);
+CREATE TABLE [M_PLANS] (
+  [TeacherId] TEXT,
+  [Nendo] INTEGER
+);
+CREATE TABLE [M_PRINT_DEFAULT] (
+  [TeacherId] TEXT,
+  [Nendo] INTEGER,
+  [Title] TEXT,
+  [S01] TEXT,
+  [S02] TEXT,
+  [S03] TEXT,
+  [S04] TEXT,
+  [S05] TEXT,
+  [S06] TEXT,
+  [S07] TEXT,
+  [S08] TEXT,
+  [S09] TEXT,
+  [S10] TEXT,
+  [S11] TEXT,
+  [S12] TEXT,
+  [S13] TEXT,
+  [S14] TEXT,
+  [S15] TEXT,
+  [S16] TEXT,
+  [S17] TEXT,
+  [S18] TEXT,
+  [S19] TEXT,
+  [S20] TEXT,
+  [S21] TEXT
+);
+CREATE TABLE [M_SAIYO] (
+  [TeacherId] TEXT,
+  [Nendo] INTEGER,
+  [Nen] INTEGER,
+  [Gaki] INTEGER,
+  [SubjectCd] INTEGER,
+  [TestCd] TEXT,
+  [PHanFlg] INTEGER,
+  [VHanFlg] INTEGER,
+  [IchiritsuFlg] INTEGER,
+  [NyuryokuKbn] INTEGER,
+  [HojoboGengo] INTEGER,
+  [KanA] INTEGER,
+  [KanB] INTEGER,
+  [KanC] INTEGER,
+  [Manten] INTEGER,
+  [HaneiFlg] INTEGER,
+  [OmomiRitu] INTEGER,
+  [Omomi] INTEGER,
+  [POmomiFlg] INTEGER,
+  [POmomiRitsu] INTEGER,
+  [VOmomiFlg] INTEGER,
+  [VOmomiRitsu] INTEGER
+);
+CREATE TABLE [M_SAIYO_KANTEN] (
+  [TeacherId] TEXT,
+  [Nendo] INTEGER,
+  [Nen] INTEGER,
+  [Gaki] INTEGER,
+  [SubjectCd] INTEGER,
+  [KantenCd] INTEGER,
+  [TestKbn] INTEGER,
+  [RitsuA] INTEGER,
+  [RitsuB] INTEGER,
+  [TestOmomi] INTEGER,
+  [HojoOmomi] DOUBLE
+);
+CREATE TABLE [M_SAIYO_MINI] (
+  [TeacherId] TEXT,
+  [Nendo] INTEGER,
+  [Nen] INTEGER,
+  [Gaki] INTEGER,
+  [SubjectCd] INTEGER,
+  [MiniKbn] INTEGER,
+  [OmomiRitu] INTEGER,
+  [HaneiFlg] INTEGER,
+  [PerA] INTEGER,
+  [PerB] INTEGER
+);
+CREATE TABLE [M_SENKA_TANTO] (
+  [TeacherId] TEXT,
+  [Nendo] INTEGER,
+  [Nen] INTEGER,
+  [Gaki] INTEGER,
+  [SubjectCd] INTEGER,
+  [KamokuId] INTEGER
+);
+CREATE TABLE [M_SENSEI] (
+  [TeacherId] TEXT,
+  [Nendo] INTEGER,
+  [TeacherNm] TEXT,
+  [TeacherKbn] INTEGER,
+  [Password] TEXT,
+  [Gakisei] INTEGER,
+  [F1] INTEGER,
+  [T1] INTEGER,
+  [F2] INTEGER,
+  [T2] INTEGER,
+  [F3] INTEGER,
+  [T3] INTEGER,
+  [Icon] TEXT,
+  [SecretCd] INTEGER,
+  [Answer] TEXT,
+  [JidoIdSbn] INTEGER,
+  [ClassIdSbn] INTEGER,
+  [NiniHanei] INTEGER,
+  [DataDel] INTEGER,
+  [Security] INTEGER,
+  [TimeStamp] INTEGER,
+  [NGaki] INTEGER,
+  [NowClassId] TEXT,
+  [NowNen] INTEGER
+);
+CREATE TABLE [M_SENSEI_FNC] (
+  [TeacherId] TEXT,
+  [Nendo] INTEGER,
+  [Nen] INTEGER,
+  [SenkaMode] INTEGER,
+  [Syuseki] INTEGER,
+  [RaderDisp1] TEXT,
+  [RaderSort1] TEXT,
+  [RaderDisp2] TEXT,
+  [RaderSort2] TEXT,
+  [RaderDisp3] TEXT,
+  [RaderSort3] TEXT,
+  [RaderDisp4] TEXT,
+  [RaderSort4] TEXT,
+  [RaderDisp5] TEXT,
+  [RaderSort5] TEXT,
+  [AHyoji] TEXT,
+  [BHyoji] TEXT,
+  [CHyoji] TEXT,
+  [HojoHyokaFlg] INTEGER,
+  [NenkanGakusyuFlg] INTEGER,
+  [NenkanSeikatsuFlg] INTEGER,
+  [NenkanCheckFlg] INTEGER,
+  [SouFontControl] INTEGER,
+  [GaiFontControl] INTEGER,
+  [SknFontControl] INTEGER,
+  [KouFontControl] INTEGER,
+  [GksFontControl] INTEGER,
+  [TksFontControl] INTEGER,
+  [TkhFontControl] INTEGER,
+  [TokFontControl] INTEGER,
+  [SyuFontControl] INTEGER,
+  [DtkFontControl] INTEGER,
+  [YobFontControl11] INTEGER,
+  [YobFontControl12] INTEGER,
+  [YobFontControl13] INTEGER,
+  [YobFontControl14] INTEGER,
+  [YobFontControl15] INTEGER,
+  [YobFontControl16] INTEGER,
+  [YobFontControl17] INTEGER,
+  [YobFontControl18] INTEGER,
+  [YobFontControl19] INTEGER,
+  [YobFontControl20] INTEGER
+);
+CREATE TABLE [M_SENTAKUTANGEN] (
+  [TeacherId] TEXT,
+  [Nendo] INTEGER,
+  [Nen] INTEGER,
+  [SubjectCd] INTEGER,
+  [TangenCd] TEXT,
+  [SelectFlg] INTEGER
+);
+CREATE TABLE [M_SIDO_CSV] (
+  [TeacherId] TEXT,
+  [Nendo] INTEGER
+);
+CREATE TABLE [M_SIDO_HYOTEI] (
+  [TeacherId] TEXT,
+  [Nendo] INTEGER,
+  [Nen] INTEGER,
+  [Gaki] INTEGER,
+  [SubjectCd] INTEGER,
+  [HyoteiA] DOUBLE,
+  [HyoteiB] DOUBLE,
+  [Hyotei4] INTEGER,
+  [Hyotei5] INTEGER,
+  [AutoFlg] INTEGER
+);
+CREATE TABLE [M_SINDAN_BUNMATSU] (
+  [TeacherId] TEXT,
+  [Nendo] INTEGER,
+  [Nen] INTEGER,
+  [SubjectCd] INTEGER,
+  [Hyoka] TEXT,
+  [Bunmatsu] TEXT
+);
+CREATE TABLE [M_SINDAN_KAN] (
+  [TeacherId] TEXT,
+  [Nendo] INTEGER,
+  [Nen] INTEGER,
+  [SubjectCd] INTEGER,
+  [TestCd] TEXT,
+  [KantenCd] INTEGER,
+  [Hyoka] TEXT,
+  [Sindanbun] TEXT
+);
+CREATE TABLE [M_SJISUU] (
+  [TeacherId] TEXT,
+  [Nendo] INTEGER,
+  [ClassId] TEXT,
+  [Gaki] INTEGER,
+  [Date] TEXT,
+  [YojitsuKbn] INTEGER,
+  [SubjectSeqNo] INTEGER,
+  [Jisu] INTEGER
+);
+CREATE TABLE [M_SJISUU_JIDO] (
+  [TeacherId] TEXT,
+  [Nendo] INTEGER,
+  [JidoId] TEXT,
+  [Gaki] INTEGER,
+  [Date] TEXT,
+  [YojitsuKbn] INTEGER,
+  [SubjectSeqNo] INTEGER,
+  [Jisu] INTEGER
+);
+CREATE TABLE [M_SUBJECT] (
+  [TeacherId] TEXT,
+  [Nendo] INTEGER,
+  [ClassId] TEXT,
+  [SubjectSeqNo] INTEGER,
+  [Nen] INTEGER,
+  [SubjectCd] INTEGER,
+  [SubjectNm] TEXT,
+  [PrintSubNm] TEXT,
+  [ChangeFlg] DOUBLE,
+  [Sort] INTEGER,
+  [KeiHyojiFlg] DOUBLE,
+  [KeiKbn] TEXT,
+  [SenkaNen] INTEGER,
+  [Kumi] TEXT,
+  [ParentSeqNo] INTEGER,
+  [BaseFlg] INTEGER
+);
+CREATE TABLE [M_SYOSETSU_GAKUTORE] (
+  [TeacherId] TEXT,
+  [Nendo] INTEGER,
+  [Nen] INTEGER,
+  [SubjectCd] INTEGER,
+  [TangenCd] TEXT,
+  [Status] INTEGER,
+  [Gengo] INTEGER
+);
+CREATE TABLE [M_SYOSIKI] (
+  [TeacherId] TEXT,
+  [Nendo] INTEGER,
+  [Nen] INTEGER,
+  [SyoshikiMei] TEXT
+);
+CREATE TABLE [M_SYUUAN] (
+  [TeacherId] TEXT,
+  [Nendo] INTEGER,
+  [ClassId] TEXT,
+  [Date] TEXT,
+  [Time] INTEGER,
+  [YojitsuKbn] INTEGER,
+  [SubjectCd] INTEGER,
+  [SubjectSeqNo] INTEGER,
+  [TangenCd] TEXT,
+  [TangenNm] TEXT,
+  [Minutes] DOUBLE,
+  [Kaisuu] INTEGER,
+  [Comment] TEXT,
+  [Holiday] INTEGER,
+  [SubRenNo] INTEGER
+);
+CREATE TABLE [M_SYUUAN_JIDO] (
+  [TeacherId] TEXT,
+  [Nendo] INTEGER,
+  [JidoId] TEXT,
+  [Date] TEXT,
+  [Time] INTEGER,
+  [YojitsuKbn] INTEGER,
+  [SubjectCd] INTEGER,
+  [SubjectSeqNo] INTEGER,
+  [TangenCd] TEXT,
+  [TangenNm] TEXT,
+  [Minutes] INTEGER,
+  [Kaisuu] INTEGER,
+  [Comment] TEXT,
+  [Holiday] INTEGER,
+  [SubRenNo] INTEGER
+);
+CREATE TABLE [M_SYUUAN_JUNKYO] (
+  [TeacherId] TEXT,
+  [Nen] INTEGER,
+  [SubjectCd] INTEGER,
+  [Nendo] INTEGER,
+  [ChiikiFlg] INTEGER,
+  [SyubetsuCd] TEXT,
+  [JunkyoCd] TEXT,
+  [TestNm] TEXT
+);
+CREATE TABLE [M_SYUUAN_JUNKYO_ZENKO] (
+  [Nen] INTEGER,
+  [SubjectCd] INTEGER,
+  [TeacherId] TEXT,
+  [ChiikiFlg] INTEGER,
+  [SyubetsuCd] TEXT,
+  [Nendo] INTEGER,
+  [JunkyoCd] TEXT,
+  [TestNm] TEXT
+);
+CREATE TABLE [M_SYUUAN_KOMA] (
+  [TeacherId] TEXT,
+  [JidoId] TEXT,
+  [Nendo] INTEGER,
+  [Monday] TEXT,
+  [YojitsuKbn] INTEGER,
+  [Time] INTEGER,
+  [Name] TEXT,
+  [Minutes] INTEGER,
+  [ClassId] TEXT
+);
+CREATE TABLE [M_SYUUAN_KOMA_JIDO] (
+  [TeacherId] TEXT,
+  [JidoId] TEXT,
+  [Nendo] INTEGER,
+  [Monday] TEXT,
+  [YojitsuKbn] INTEGER,
+  [Time] INTEGER,
+  [Name] TEXT,
+  [Minutes] INTEGER,
+  [ClassId] TEXT
+);
+CREATE TABLE [M_SYUUAN_LOCK] (
+  [TeacherId] TEXT
+);
+CREATE TABLE [M_SYUUAN_MEMO] (
+  [TeacherId] TEXT,
+  [Nendo] INTEGER,
+  [ClassId] TEXT,
+  [Date] TEXT,
+  [YMemo] TEXT,
+  [JMemo] TEXT,
+  [JidoId] TEXT
+);
+CREATE TABLE [M_SYUUAN_MEMO_JIDO] (
+  [TeacherId] TEXT,
+  [Nendo] INTEGER,
+  [JidoId] TEXT,
+  [Date] TEXT,
+  [YMemo] TEXT,
+  [JMemo] TEXT,
+  [ClassId] TEXT
+);
+CREATE TABLE [M_SYUUAN_OPEN] (
+  [Nen] INTEGER,
+  [OpenFlg] INTEGER
+);
+CREATE TABLE [M_SYUUAN_SAVE] (
+  [TeacherId] TEXT,
+  [Nendo] INTEGER,
+  [ClassId] TEXT,
+  [Monday] TEXT,
+  [YojitsuKbn] INTEGER,
+  [YMemo] TEXT,
+  [JMemo] TEXT,
+  [YobiNm] TEXT,
+  [MemoKbn] INTEGER,
+  [KakuninFlg] INTEGER,
+  [OptionFlg] INTEGER,
+  [JidoId] TEXT
+);
+CREATE TABLE [M_SYUUAN_SAVE_JIDO] (
+  [TeacherId] TEXT,
+  [Nendo] INTEGER,
+  [JidoId] TEXT,
+  [Monday] TEXT,
+  [YojitsuKbn] INTEGER,
+  [YMemo] TEXT,
+  [JMemo] TEXT,
+  [YobiNm] TEXT,
+  [MemoKbn] INTEGER,
+  [KakuninFlg] INTEGER,
+  [OptionFlg] INTEGER,
+  [ClassId] TEXT
+);
+CREATE TABLE [M_TAIRYOKU1] (
+  [Sex] INTEGER,
+  [Item] INTEGER,
+  [Rank] TEXT,
+  [Upper] DOUBLE
+);
+CREATE TABLE [M_TAIRYOKU2] (
+  [Nen] INTEGER,
+  [Rank] TEXT,
+  [Upper] DOUBLE
+);
+CREATE TABLE [M_TANGEN] (
+  [TeacherId] TEXT,
+  [Nendo] INTEGER,
+  [Nen] INTEGER,
+  [Gaki] INTEGER,
+  [SubjectCd] INTEGER,
+  [TangenCd] TEXT,
+  [TangenNm] TEXT,
+  [TangenKbn] INTEGER,
+  [Status] INTEGER,
+  [Gengo] INTEGER,
+  [Omomiritsu] INTEGER,
+  [HoryuFlg] INTEGER,
+  [JisakuFlg] INTEGER,
+  [TaidoFlg] INTEGER,
+  [Sort] INTEGER,
+  [MiniTestOmomi] INTEGER,
+  [Nerai] TEXT
+);
+CREATE TABLE [M_TANGEN_FUKU] (
+  [TeacherId] TEXT,
+  [Nendo] INTEGER,
+  [Nen] INTEGER,
+  [Gaki] INTEGER,
+  [SubjectCd] INTEGER,
+  [TangenCd] TEXT,
+  [SyukeiCd] INTEGER
+);
+CREATE TABLE [M_TANGEN_HAI] (
+  [TeacherId] TEXT,
+  [Nendo] INTEGER
+);
+CREATE TABLE [M_TANGEN_HOJO] (
+  [TeacherId] TEXT,
+  [Nendo] INTEGER,
+  [Nen] INTEGER,
+  [SubjectCd] INTEGER,
+  [TangenCd] TEXT,
+  [RenNo] INTEGER,
+  [KantenCd] INTEGER,
+  [RyoikiCd] INTEGER,
+  [Komoku] TEXT,
+  [UseTest] INTEGER,
+  [Sort] INTEGER,
+  [Gengo] INTEGER
+);
+CREATE TABLE [M_TANGEN_HYOKA] (
+  [TeacherId] TEXT,
+  [Nendo] INTEGER,
+  [Nen] INTEGER,
+  [Gaki] INTEGER,
+  [SubjectCd] INTEGER,
+  [TangenCd] TEXT,
+  [KantenCd] INTEGER
+);
+CREATE TABLE [M_TANGEN_MINI] (
+  [TeacherId] TEXT,
+  [Nendo] INTEGER,
+  [Nen] INTEGER,
+  [Gaki] INTEGER,
+  [SubjectCd] INTEGER,
+  [MiniKbn] INTEGER,
+  [TangenCd] TEXT,
+  [Gengo] INTEGER,
+  [OmomiRitu] INTEGER
+);
+CREATE TABLE [M_TANGEN_SYO] (
+  [TeacherId] TEXT,
+  [Nendo] INTEGER,
+  [Nen] INTEGER,
+  [Gaki] INTEGER,
+  [SubjectCd] INTEGER,
+  [TangenCd] TEXT,
+  [RenNo] INTEGER,
+  [Nyujun] INTEGER,
+  [KantenCd] INTEGER,
+  [RyoikiCd] INTEGER,
+  [Haiten] INTEGER,
+  [Daisetsu] TEXT,
+  [Cyusetsu] TEXT,
+  [Syosetsu] TEXT
+);
+CREATE TABLE [M_YOTEI] (
+  [TeacherId] TEXT,
+  [ClassId] TEXT,
+  [Nendo] INTEGER,
+  [Date] TEXT,
+  [Yotei] TEXT,
+  [KyujitsuFlg] INTEGER
+);
+CREATE TABLE [M_ZASEKI] (
+  [ClassId] TEXT,
+  [Haiti] INTEGER,
+  [TukueTate] INTEGER,
+  [TukueYoko] INTEGER,
+  [KyoTak] INTEGER,
+  [KyotakuIti] INTEGER
+);
+CREATE TABLE [S_AUTHENTICATION] (
+  [TestCode] TEXT,
+  [MiniCode] TEXT,
+  [KaijoCode] TEXT
+);
+CREATE TABLE [S_AYUMI_HYOKANEN] (
+  [GSKbn] INTEGER,
+  [Gakisei] INTEGER,
+  [RenNo] INTEGER,
+  [Hyoka1] TEXT,
+  [Hyoka2] TEXT,
+  [Hyoka3] TEXT,
+  [Hyoka9] TEXT
+);
+CREATE TABLE [S_BUNRUI_KOMOKU] (
+  [NENDO] INTEGER,
+  [ID] INTEGER,
+  [NAME] TEXT,
+  [A] INTEGER,
+  [R] INTEGER,
+  [G] INTEGER,
+  [B] INTEGER
+);
+CREATE TABLE [S_CALN] (
+  [Nendo] INTEGER,
+  [Date] TEXT,
+  [Color] INTEGER
+);
+CREATE TABLE [S_CLASS_SENKA] (
+  [SenkaMode] INTEGER,
+  [ClassRenNo] INTEGER,
+  [ClassNm] TEXT
+);
+CREATE TABLE [S_COMMENT] (
+  [Year] INTEGER,
+  [Month] INTEGER,
+  [Day1] INTEGER,
+  [Day2] INTEGER,
+  [Hour1] INTEGER,
+  [Hour2] INTEGER,
+  [Comment1] TEXT,
+  [Comment2] TEXT
+);
+CREATE TABLE [S_DEFAULT_BUNMATSU] (
+  [SubjectCd] INTEGER,
+  [Hyoka] TEXT,
+  [Bunmatsu] TEXT
+);
+CREATE TABLE [S_DEFAULT_FUKUNAME] (
+  [Gaki] INTEGER,
+  [SubjectCd] INTEGER,
+  [SyukeiCd] INTEGER,
+  [SyukeiNm] TEXT
+);
+CREATE TABLE [S_DEFAULT_JISUU] (
+  [Nendo] INTEGER,
+  [Nen] INTEGER,
+  [Gakisei] INTEGER,
+  [SubjectCd] INTEGER,
+  [Default1] DOUBLE,
+  [Default2] DOUBLE,
+  [Default3] DOUBLE,
+  [Tuki1] DOUBLE,
+  [Tuki2] DOUBLE,
+  [Tuki3] DOUBLE,
+  [Tuki4] DOUBLE,
+  [Tuki5] DOUBLE,
+  [Tuki6] DOUBLE,
+  [Tuki7] DOUBLE,
+  [Tuki8] DOUBLE,
+  [Tuki9] DOUBLE,
+  [Tuki10] DOUBLE,
+  [Tuki11] DOUBLE,
+  [Tuki12] DOUBLE
+);
+CREATE TABLE [S_DEFAULT_KOMOKU] (
+  [RenNo] INTEGER,
+  [Gkatsu] TEXT,
+  [Jkatsu] TEXT,
+  [Ckatsu] TEXT,
+  [Gyoji] TEXT
+);
+CREATE TABLE [S_DEFAULT_SAIJITSU] (
+  [Nendo] INTEGER,
+  [Date] TEXT,
+  [Yotei] TEXT
+);
+CREATE TABLE [S_DEFAULT_SUBJECT] (
+  [Nen] INTEGER,
+  [SubjectCd] INTEGER,
+  [Sort] INTEGER,
+  [Nendo] INTEGER,
+  [SubjectSeqNo] INTEGER,
+  [SubjectNm] TEXT,
+  [PrintSubNm] TEXT,
+  [ChangeFlg] DOUBLE,
+  [KeiHyojiFlg] DOUBLE,
+  [ParentSeqNo] INTEGER
+);
+CREATE TABLE [S_DEFAULT_TAIRYOKU1] (
+  [Sex] INTEGER,
+  [Item] INTEGER,
+  [Rank] TEXT,
+  [Upper] DOUBLE
+);
+CREATE TABLE [S_DEFAULT_TAIRYOKU2] (
+  [Nen] INTEGER,
+  [Rank] TEXT,
+  [Upper] DOUBLE
+);
+CREATE TABLE [S_DOTOKU_HOJOBO] (
+  [DotokuCd] TEXT,
+  [Gaki] INTEGER,
+  [RenNo] INTEGER,
+  [HyokaNm] TEXT,
+  [Nendo] INTEGER
+);
+CREATE TABLE [S_DOTOKU_HYOKA] (
+  [RenNo] INTEGER,
+  [HyokaNm] TEXT,
+  [Nendo] INTEGER
+);
+CREATE TABLE [S_DOTOKU_NAIYO_KOMOKU] (
+  [NENDO] INTEGER,
+  [NEN] INTEGER,
+  [ID] INTEGER,
+  [NERAI] TEXT,
+  [NAME] TEXT,
+  [NAME_SHORT] TEXT
+);
+CREATE TABLE [S_DOTOKU_NERAI] (
+  [NENDO] INTEGER,
+  [CODE] TEXT,
+  [NERAI] TEXT
+);
+CREATE TABLE [S_FOLDER] (
+  [Nen] INTEGER,
+  [SubjectCd] INTEGER,
+  [JunkyoCd] TEXT,
+  [MondaiKbn] INTEGER,
+  [Folder] TEXT
+);
+CREATE TABLE [S_GAKI] (
+  [Gaki] INTEGER,
+  [Gakisei] INTEGER,
+  [NmGaki] TEXT,
+  [NmGakiOmit1] TEXT,
+  [NmGakiOmit2] TEXT,
+  [NmGakiSpace] TEXT
+);
+CREATE TABLE [S_GRAPH_COLOR] (
+  [SubjectCd] INTEGER,
+  [KantenCd] INTEGER,
+  [RyoikiCd] INTEGER,
+  [Kubun] INTEGER,
+  [R] INTEGER,
+  [G] INTEGER,
+  [B] INTEGER
+);
+CREATE TABLE [S_JUNKYO] (
+  [JunkyoCd] TEXT,
+  [JunkyoNm] TEXT
+);
+CREATE TABLE [S_JUNKYO_SORT] (
+  [JunkyoCd] TEXT,
+  [SubjectCd] INTEGER,
+  [Sort] INTEGER
+);
+CREATE TABLE [S_KAMOKU] (
+  [Sort] INTEGER,
+  [SubjectCd] INTEGER,
+  [SubjectNm] TEXT,
+  [Kyokasho] INTEGER,
+  [FORECOLOR_R] INTEGER,
+  [FORECOLOR_G] INTEGER,
+  [FORECOLOR_B] INTEGER,
+  [BACKCOLOR_R] INTEGER,
+  [BACKCOLOR_G] INTEGER,
+  [BACKCOLOR_B] INTEGER,
+  [Use1] INTEGER,
+  [Use2] INTEGER,
+  [Use3] INTEGER,
+  [Use4] INTEGER,
+  [Use5] INTEGER,
+  [Use6] INTEGER,
+  [Deleteable] INTEGER
+);
+CREATE TABLE [S_KANTEN] (
+  [SubjectCd] INTEGER,
+  [KantenCd] INTEGER,
+  [RyoikiCd] INTEGER,
+  [KantenNm] TEXT,
+  [KantenRkNm] TEXT,
+  [KantenSeiNm] TEXT
+);
+CREATE TABLE [S_MAKER] (
+  [MakerCd] TEXT,
+  [MakerNm] TEXT,
+  [NoUse] INTEGER,
+  [Sort] INTEGER
+);
+CREATE TABLE [S_MIMAMORI_TAG] (
+  [TagName] TEXT,
+  [RenNo] INTEGER,
+  [SortNo] INTEGER
+);
+CREATE TABLE [S_MINI] (
+  [SyuruiCd] INTEGER,
+  [SyuruiNm] TEXT
+);
+CREATE TABLE [S_PASS] (
+  [VerUpdate] TEXT
+);
+CREATE TABLE [S_SECRET] (
+  [SecretCd] INTEGER,
+  [SecretNm] TEXT
+);
+CREATE TABLE [S_SUBJECT] (
+  [SubjectCd] INTEGER,
+  [SubjectNm] TEXT
+);
+CREATE TABLE [S_SYUUAN_JUNKYO] (
+  [JunkyoNm] TEXT,
+  [JunkyoSeiNm] TEXT,
+  [JunkyoCd] TEXT,
+  [Nen] INTEGER,
+  [SubjectCd] INTEGER,
+  [Sort] INTEGER
+);
+CREATE TABLE [S_SYUUAN_JUNKYO_SORT] (
+  [Nen] INTEGER,
+  [SubjectCd] INTEGER,
+  [Sort] INTEGER,
+  [JunkyoCd] TEXT
+);
+CREATE TABLE [S_TOKUGAKU_YOSU_SUBJECT_DEFAULT] (
+  [Nen] INTEGER,
+  [Gaki] INTEGER,
+  [Yobi1] TEXT,
+  [Sido] INTEGER
+);
+
+-- ---------------------------------------------------------------------------
+-- 初期データ（はじめて起動したときに画面が読むマスタだけ。先生・学級は初回の登録で作る）
+-- 教科コード: 1 国語 2 社会 3 算数 4 理科 5 生活 6 音楽 7 図画工作 8 家庭 9 体育 11 道徳 14 外国語
+-- 観点: KantenCd が親観点、RyoikiCd が子観点（11 知識・技能 12 思考・判断・表現 13 主体的に学習に取り組む態度、
+--       国語は 14 漢字 15 言葉）
+-- ---------------------------------------------------------------------------
+
+-- 認証コードは製品ごとのもの。ここには持たない（行は一つ要る: SY_AUTHENTICATION）
+INSERT INTO S_AUTHENTICATION (TestCode, MiniCode, KaijoCode) VALUES (NULL, NULL, NULL);
+
+-- 学期（Gakisei 0: 三学期制、1: 二学期制（前期・後期）。Gaki 9 は学年）
+INSERT INTO S_GAKI (Gakisei, Gaki, NmGaki, NmGakiOmit1, NmGakiOmit2, NmGakiSpace) VALUES
+ (0, 1, '1学期', '1学期', '1', '１ 学 期'),
+ (0, 2, '2学期', '2学期', '2', '２ 学 期'),
+ (0, 3, '3学期', '3学期', '3', '３ 学 期'),
+ (0, 9, '学年', '学年', '年', '学　　年'),
+ (1, 1, '前期', '前期', '前', '前　　期'),
+ (1, 2, '後期', '後期', '後', '後　　期'),
+ (1, 9, '学年', '学年', '年', '学　　年');
+
+-- 教科
+INSERT INTO S_SUBJECT (SubjectCd, SubjectNm) VALUES
+ (1, '国語'), (2, '社会'), (3, '算数'), (4, '理科'), (5, '生活'), (6, '音楽'),
+ (7, '図画工作'), (8, '家庭'), (9, '体育'), (11, '道徳'), (14, '外国語');
+
+-- 時間割・週案の科目（Use1〜Use6: その学年で使う）
+INSERT INTO S_KAMOKU (Sort, SubjectCd, SubjectNm, Kyokasho, FORECOLOR_R, FORECOLOR_G, FORECOLOR_B, BACKCOLOR_R, BACKCOLOR_G, BACKCOLOR_B, Use1, Use2, Use3, Use4, Use5, Use6, Deleteable) VALUES
+ (1, 1, '国語', 1, 0, 0, 0, 255, 230, 230, 1, 1, 1, 1, 1, 1, 0),
+ (2, 2, '社会', 1, 0, 0, 0, 255, 240, 210, 0, 0, 1, 1, 1, 1, 0),
+ (3, 3, '算数', 1, 0, 0, 0, 220, 235, 255, 1, 1, 1, 1, 1, 1, 0),
+ (4, 4, '理科', 1, 0, 0, 0, 225, 250, 225, 0, 0, 1, 1, 1, 1, 0),
+ (5, 5, '生活', 1, 0, 0, 0, 240, 255, 220, 1, 1, 0, 0, 0, 0, 0),
+ (6, 6, '音楽', 1, 0, 0, 0, 250, 230, 250, 1, 1, 1, 1, 1, 1, 0),
+ (7, 7, '図画工作', 1, 0, 0, 0, 255, 250, 215, 1, 1, 1, 1, 1, 1, 0),
+ (8, 8, '家庭', 1, 0, 0, 0, 255, 235, 220, 0, 0, 0, 0, 1, 1, 0),
+ (9, 9, '体育', 1, 0, 0, 0, 230, 245, 255, 1, 1, 1, 1, 1, 1, 0),
+ (10, 11, '道徳', 1, 0, 0, 0, 245, 245, 235, 1, 1, 1, 1, 1, 1, 0),
+ (11, 14, '外国語', 1, 0, 0, 0, 235, 235, 255, 0, 0, 0, 0, 1, 1, 0);
+
+-- 観点
+INSERT INTO S_KANTEN (SubjectCd, KantenCd, RyoikiCd, KantenNm, KantenRkNm, KantenSeiNm) VALUES
+ (1, 11, 0, '知識・技能', '知技', '知識・技能'),
+ (1, 12, 0, '思考・判断・表現', '思判表', '思考・判断・表現'),
+ (1, 13, 0, '主体的に学習に取り組む態度', '態度', '主体的に学習に取り組む態度'),
+ (1, 11, 11, '知識・技能', '知技', '知識・技能'),
+ (1, 11, 14, '漢字', '漢字', '知識・技能（漢字）'),
+ (1, 11, 15, '言葉', '言葉', '知識・技能（言葉）'),
+ (1, 12, 12, '思考・判断・表現', '思判表', '思考・判断・表現'),
+ (2, 11, 0, '知識・技能', '知技', '知識・技能'),
+ (2, 12, 0, '思考・判断・表現', '思判表', '思考・判断・表現'),
+ (2, 13, 0, '主体的に学習に取り組む態度', '態度', '主体的に学習に取り組む態度'),
+ (2, 11, 11, '知識・技能', '知技', '知識・技能'),
+ (2, 12, 12, '思考・判断・表現', '思判表', '思考・判断・表現'),
+ (3, 11, 0, '知識・技能', '知技', '知識・技能'),
+ (3, 12, 0, '思考・判断・表現', '思判表', '思考・判断・表現'),
+ (3, 13, 0, '主体的に学習に取り組む態度', '態度', '主体的に学習に取り組む態度'),
+ (3, 11, 11, '知識・技能', '知技', '知識・技能'),
+ (3, 12, 12, '思考・判断・表現', '思判表', '思考・判断・表現'),
+ (4, 11, 0, '知識・技能', '知技', '知識・技能'),
+ (4, 12, 0, '思考・判断・表現', '思判表', '思考・判断・表現'),
+ (4, 13, 0, '主体的に学習に取り組む態度', '態度', '主体的に学習に取り組む態度'),
+ (4, 11, 11, '知識・技能', '知技', '知識・技能'),
+ (4, 12, 12, '思考・判断・表現', '思判表', '思考・判断・表現'),
+ (5, 11, 0, '知識・技能', '知技', '知識・技能'),
+ (5, 12, 0, '思考・判断・表現', '思判表', '思考・判断・表現'),
+ (5, 13, 0, '主体的に学習に取り組む態度', '態度', '主体的に学習に取り組む態度'),
+ (6, 11, 0, '知識・技能', '知技', '知識・技能'),
+ (6, 12, 0, '思考・判断・表現', '思判表', '思考・判断・表現'),
+ (6, 13, 0, '主体的に学習に取り組む態度', '態度', '主体的に学習に取り組む態度'),
+ (7, 11, 0, '知識・技能', '知技', '知識・技能'),
+ (7, 12, 0, '思考・判断・表現', '思判表', '思考・判断・表現'),
+ (7, 13, 0, '主体的に学習に取り組む態度', '態度', '主体的に学習に取り組む態度'),
+ (8, 11, 0, '知識・技能', '知技', '知識・技能'),
+ (8, 12, 0, '思考・判断・表現', '思判表', '思考・判断・表現'),
+ (8, 13, 0, '主体的に学習に取り組む態度', '態度', '主体的に学習に取り組む態度'),
+ (9, 11, 0, '知識・技能', '知技', '知識・技能'),
+ (9, 12, 0, '思考・判断・表現', '思判表', '思考・判断・表現'),
+ (9, 13, 0, '主体的に学習に取り組む態度', '態度', '主体的に学習に取り組む態度'),
+ (14, 11, 0, '知識・技能', '知技', '知識・技能'),
+ (14, 12, 0, '思考・判断・表現', '思判表', '思考・判断・表現'),
+ (14, 13, 0, '主体的に学習に取り組む態度', '態度', '主体的に学習に取り組む態度'),
+ (14, 11, 11, '知識・技能', '知技', '知識・技能'),
+ (14, 12, 12, '思考・判断・表現', '思判表', '思考・判断・表現');
+
+-- 秘密の質問
+INSERT INTO S_SECRET (SecretCd, SecretNm) VALUES
+ (1, '母親の旧姓は？'),
+ (2, '初めて飼ったペットの名前は？'),
+ (3, '生まれた町の名前は？'),
+ (4, '卒業した小学校の名前は？'),
+ (5, '好きな食べ物は？');
+
+-- 準拠（教科書の発行者）
+INSERT INTO S_JUNKYO (JunkyoCd, JunkyoNm) VALUES
+ ('01', '東書'), ('02', '光村'), ('03', '教出'), ('04', '学図'),
+ ('05', '大日本'), ('06', '啓林'), ('07', '日文'), ('18', '大修');
+
+INSERT INTO S_JUNKYO_SORT (JunkyoCd, SubjectCd, Sort) VALUES
+ ('02', 1, 1), ('01', 1, 2), ('03', 1, 3),
+ ('01', 2, 1), ('03', 2, 2), ('07', 2, 3),
+ ('01', 3, 1), ('06', 3, 2), ('05', 3, 3), ('04', 3, 4), ('03', 3, 5), ('07', 3, 6),
+ ('01', 4, 1), ('06', 4, 2), ('05', 4, 3), ('04', 4, 4), ('03', 4, 5);
+
+-- 週案の教科書（3年 国語・算数）
+INSERT INTO S_SYUUAN_JUNKYO (JunkyoCd, JunkyoNm, JunkyoSeiNm, Nen, SubjectCd, Sort) VALUES
+ ('01', '東書', '東京書籍', NULL, NULL, 1),
+ ('02', '光村', '光村図書出版', NULL, NULL, 2),
+ ('06', '啓林', '新興出版社啓林館', NULL, NULL, 3);
+
+INSERT INTO S_SYUUAN_JUNKYO_SORT (Nen, SubjectCd, Sort, JunkyoCd) VALUES
+ (3, 1, 1, '02'), (3, 1, 2, '01'),
+ (3, 3, 1, '01'), (3, 3, 2, '06');
+
+-- テストの発行者
+INSERT INTO S_MAKER (MakerCd, MakerNm, NoUse, Sort) VALUES
+ ('01', '光文書院', 0, 1);
