@@ -1341,7 +1341,11 @@ Namespace FarPoint.Win.Spread
 
         ''' <summary>Called by an editor after its own KeyDown handlers: runs the input-map action for the key.</summary>
         Friend Sub ProcessEditorKeyDown(ByVal editor As Control, ByVal e As KeyEventArgs)
-            If e.Handled OrElse e.SuppressKeyPress Then Exit Sub
+            If e.Handled OrElse e.SuppressKeyPress Then
+                ' A handler may have moved the active cell; the new cell is then opened again.
+                If Not _Editing Then EnsurePermanentEdit()
+                Exit Sub
+            End If
             If Not _Editing OrElse editor IsNot _Editor Then Exit Sub
             If EditorKeepsKey(editor, e.KeyData) Then Exit Sub
             Dim ks As New Keystroke(e.KeyCode, e.Modifiers)
@@ -1383,22 +1387,30 @@ Namespace FarPoint.Win.Spread
                 Case Keys.Up, Keys.Down, Keys.Left, Keys.Right, Keys.Home, Keys.End, Keys.Prior, Keys.Next
                     Return True
             End Select
+            Dim ks As New Keystroke(code, keyData And Keys.Modifiers)
+            If GetInputMap(InputMapMode.WhenFocused).Has(ks) OrElse GetInputMap(InputMapMode.WhenAncestorOfFocused).Has(ks) Then Return True
             Return MyBase.IsInputKey(keyData)
         End Function
 
-        Protected Overrides Function ProcessCmdKey(ByRef msg As Message, ByVal keyData As Keys) As Boolean
-            If Me.Focused AndAlso HandleGridKey(keyData) Then Return True
-            Return MyBase.ProcessCmdKey(msg, keyData)
-        End Function
+        Protected Overrides Sub OnKeyDown(ByVal e As KeyEventArgs)
+            MyBase.OnKeyDown(e)
+            If e.Handled OrElse Not Me.Focused Then Exit Sub
+            Dim suppress As Boolean
+            If HandleGridKey(e.KeyData, suppress) Then
+                e.Handled = True
+                e.SuppressKeyPress = suppress
+            End If
+        End Sub
 
         ''' <summary>A key pressed while the grid itself (not an editor) has the focus.</summary>
-        Private Function HandleGridKey(ByVal keyData As Keys) As Boolean
+        Private Function HandleGridKey(ByVal keyData As Keys, ByRef suppress As Boolean) As Boolean
             Dim code As Keys = keyData And Keys.KeyCode
             Dim mods As Keys = keyData And Keys.Modifiers
             If code = Keys.ShiftKey OrElse code = Keys.ControlKey OrElse code = Keys.Menu Then Return False
             Dim ks As New Keystroke(code, mods)
             Dim focusedMap As InputMap = GetInputMap(InputMapMode.WhenFocused)
             Dim ancestorMap As InputMap = GetInputMap(InputMapMode.WhenAncestorOfFocused)
+            suppress = True
             If focusedMap.Has(ks) Then
                 RunAction(focusedMap.Get(ks))
                 AfterUserAction()
@@ -1432,7 +1444,9 @@ Namespace FarPoint.Win.Spread
                     Dim e As New KeyEventArgs(keyData)
                     _TextEditor.RaiseKeyDown(e)
                     ' Without a handler taking the key, its character comes next through OnKeyPress.
-                    Return e.Handled OrElse e.SuppressKeyPress
+                    suppress = e.Handled OrElse e.SuppressKeyPress
+                    If suppress Then EnsurePermanentEdit()
+                    Return True
                 Case EditorKind.Combo
                     StartEditing(False, False)
                     Return True

@@ -1210,21 +1210,21 @@ Public Module clsCst
     End Enum
 
     ''' <summary>
-    ''' Here 道徳 = 9 and 外国語 = 10, while C_道徳教科 is 11. These are different code sets and are not
-    ''' interchangeable.
+    ''' The values are the SubjectCd of S_SUBJECT (国語 = 1 … 体育 = 9, 道徳 = C_道徳教科 = 11, 外国語 = 14);
+    ''' ToID gives them as text.
     ''' </summary>
     Public Enum 教科コード
-        国語
-        社会
-        算数
-        理科
-        生活
-        音楽
-        図工
-        家庭
-        体育
-        道徳
-        外国語
+        国語 = 1
+        社会 = 2
+        算数 = 3
+        理科 = 4
+        生活 = 5
+        音楽 = 6
+        図工 = 7
+        家庭 = 8
+        体育 = 9
+        道徳 = 11
+        外国語 = 14
 
         '呼び出し側が使う区分と別名（別名は同じ値）
         Habilitation = 100
@@ -1384,6 +1384,56 @@ Public Module clsCst
         '呼び出し側が使う区分と別名（別名は同じ値）
         表示 = 76
     End Enum
+
+    ''' <summary>表示・使用フラグ（HyojiFlg など）</summary>
+    Public Enum SHIYO_FLG
+        使用 = 1
+    End Enum
+
+    ''' <summary>追加フラグ（AddFlg）</summary>
+    Public Enum MODE_ADD
+        通常 = 0
+        追加 = 1
+    End Enum
+
+    ''' <summary>変更フラグ（ModFlg）</summary>
+    Public Enum MODE_MOD
+        通常 = 0
+    End Enum
+
+    ''' <summary>削除フラグ（DelFlg）</summary>
+    Public Enum MODE_DEL
+        削除 = 1
+    End Enum
+
+    ''' <summary>確定フラグ（KakuteiFlg）</summary>
+    Public Enum KAKUTEI_FLG
+        未確定 = 0
+    End Enum
+
+    ''' <summary>採用観点のテスト区分（TestKbn）</summary>
+    Public Enum テスト区分
+        _2_定期テスト = 2
+    End Enum
+
+    ''' <summary>単元のステータス（Status）で無効を表す値</summary>
+    Public Enum 単元有効区分
+        無効 = -1
+    End Enum
+
+    ''' <summary>知識・技能を漢字・言葉に分けるか（単元の Gengo）。後 = 分ける</summary>
+    Public Enum ペア区分
+        後 = 1
+    End Enum
+
+    ''' <summary>はい・いいえ（UseTest など）</summary>
+    Public Enum 使用区分
+        _1_はい_ = 1
+    End Enum
+
+    ''' <summary>知識・技能の単元のステータス（0 表示前、9 表示済）</summary>
+    Public Const Status_OFF As Integer = 0
+    Public Const Status_ON As Integer = 9
 
 #Region "テーブルグループ"
     ''' <summary>

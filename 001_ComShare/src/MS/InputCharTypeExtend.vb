@@ -1067,5 +1067,32 @@ Namespace CS
         Public Function ToNo(e As [Enum]) As Integer
             Return Convert.ToInt32(e)
         End Function
+
+        ''' <summary>
+        ''' 区分の名前（メニューなどの表示名）
+        ''' </summary>
+        <System.Runtime.CompilerServices.Extension>
+        Public Function ToNm(e As [Enum]) As String
+            Return e.ToString()
+        End Function
+
+        ''' <summary>
+        ''' メニューを開く前に要る学級の確認。0 なし、1 学級の登録、2 児童の登録された学級。
+        ''' </summary>
+        Public Function ClassCheck(e As clsCst.メニューNO) As Integer
+            Select Case e
+                Case clsCst.メニューNO.単元テスト_単元別入力 To clsCst.メニューNO.指導要録資料の作成,
+                     clsCst.メニューNO.座席表, clsCst.メニューNO.学級通信, clsCst.メニューNO.名前シール,
+                     clsCst.メニューNO.個別パワーアッププリント To clsCst.メニューNO.校務支援システム,
+                     clsCst.メニューNO.道徳補助簿入力, clsCst.メニューNO.児童週案,
+                     clsCst.メニューNO.道徳のあゆみ To clsCst.メニューNO.外国語補助簿入力,
+                     clsCst.メニューNO.出席簿出欠日別入力
+                    Return 2
+                Case clsCst.メニューNO.テストの設定 To clsCst.メニューNO.小設問の設定, clsCst.メニューNO.週案作成
+                    Return 1
+                Case Else
+                    Return 0
+            End Select
+        End Function
     End Module
 End Namespace

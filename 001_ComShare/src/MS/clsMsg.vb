@@ -2,10 +2,10 @@ Imports System.Windows.Forms
 
 Namespace MS
     ''' <summary>
-    ''' Every member is Shared, and the class keeps no state of its own. G_ShowMessage and G_Nendo
+    ''' A Module (so MS.ShowMessage also reaches it), keeping no state of its own. G_ShowMessage and G_Nendo
     ''' are read from ComShare.GL.clsGlobal on each call, so changing them affects the next dialog.
     ''' </summary>
-    Public Class clsMsg
+    Public Module clsMsg
         ' *************************************************
         ' 機能―　メッセージID定数の定義
         ' *************************************************
@@ -1643,7 +1643,7 @@ Namespace MS
         ' 引数　－　メッセージID定数
         ' 戻値　－　ダイアログ結果
         ' *************************************************
-        Public Shared Function ShowMessageEx(ByVal f As Form, ByVal e As メッセージID, ByVal ParamArray m As String()) As DialogResult
+        Public Function ShowMessageEx(ByVal f As Form, ByVal e As メッセージID, ByVal ParamArray m As String()) As DialogResult
             ' This overload always shows a single OK button with the Exclamation icon, whatever
             ' the ID. It does not consult the per-ID button table in ShowMessage.
             ShowMessageEx(f, e, MessageBoxButtons.OK, MessageBoxIcon.Exclamation, m)
@@ -1653,7 +1653,7 @@ Namespace MS
         ''' used. The same ID can therefore show different buttons depending on which entry point
         ''' shows it. Placeholders here are "{0}", "{1}" and so on, filled from m in order.
         ''' </summary>
-        Public Shared Function ShowMessageEx(ByVal f As Form, ByVal e As メッセージID, ByVal b As MessageBoxButtons, ByVal i As MessageBoxIcon, ByVal ParamArray m As String()) As DialogResult
+        Public Function ShowMessageEx(ByVal f As Form, ByVal e As メッセージID, ByVal b As MessageBoxButtons, ByVal i As MessageBoxIcon, ByVal ParamArray m As String()) As DialogResult
             ' When G_ShowMessage is False, no text is looked up, nothing is shown, and Abort is
             ' returned. Abort is none of Yes, No, OK or Cancel. A caller that tests for Yes treats
             ' a suppressed question as declined, while one that tests for not No goes ahead.
@@ -1705,7 +1705,7 @@ Namespace MS
         ''' table, fills up to three "***" markers and shows the dialog over the owner found through
         ''' GetWindow. It returns the button pressed, or Abort when messages are switched off.
         ''' </summary>
-        Public Shared Function ShowMessage(ByVal frmObj As Form, ByVal e As メッセージID, ByVal arg1 As String, ByVal arg2 As String, ByVal arg3 As String) As DialogResult
+        Public Function ShowMessage(ByVal frmObj As Form, ByVal e As メッセージID, ByVal arg1 As String, ByVal arg2 As String, ByVal arg3 As String) As DialogResult
 
             Try
                 'メッセージを表示するかどうか。
@@ -2593,7 +2593,7 @@ Namespace MS
 
         End Function
 
-        Public Shared Function ShowMessage(ByVal frmObj As Form, ByVal e As メッセージID) As DialogResult
+        Public Function ShowMessage(ByVal frmObj As Form, ByVal e As メッセージID) As DialogResult
             Try
                 ' Missing arguments are passed as String.Empty, so any "***" in the text (up to
                 ' three) is removed rather than shown.
@@ -2605,7 +2605,7 @@ Namespace MS
             End Try
         End Function
 
-        Public Shared Function ShowMessage(ByVal frmObj As Form, ByVal e As メッセージID, ByVal arg1 As String) As DialogResult
+        Public Function ShowMessage(ByVal frmObj As Form, ByVal e As メッセージID, ByVal arg1 As String) As DialogResult
 
             Try
                 ' arg1 fills the first marker; a second or third marker, if present, is removed
@@ -2618,7 +2618,7 @@ Namespace MS
             End Try
         End Function
 
-        Public Shared Function ShowMessage(ByVal frmObj As Form, ByVal e As メッセージID, ByVal arg1 As String, ByVal arg2 As String) As DialogResult
+        Public Function ShowMessage(ByVal frmObj As Form, ByVal e As メッセージID, ByVal arg1 As String, ByVal arg2 As String) As DialogResult
 
             Try
                 ' arg1 and arg2 fill the first two markers; a third marker, if present, is
@@ -2630,5 +2630,5 @@ Namespace MS
                 Throw
             End Try
         End Function
-    End Class
+    End Module
 End Namespace
