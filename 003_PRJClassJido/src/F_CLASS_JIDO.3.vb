@@ -16,7 +16,7 @@ Imports FarPoint.Win
 
 
 Partial Public Class F_CLASS_JIDO
-    Inherits ComControl.ComMelvoraFormC
+    Inherits ComControl.ComHimaFormC
 
 #Region "パブリック変数"
     Private _Result As Boolean          '更新結果
@@ -38,7 +38,7 @@ Partial Public Class F_CLASS_JIDO
 
     Private XlsCreator1 As ComControl.ComExcel
 
-    Friend WithEvents btnFName As ComControl.ComMelvoraButton
+    Friend WithEvents btnFName As ComControl.ComHimaButton
     Friend WithEvents ContextMenuStrip1 As System.Windows.Forms.ContextMenuStrip
 
     Private Sub ProcExcel()

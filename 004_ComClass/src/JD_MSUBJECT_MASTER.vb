@@ -4,6 +4,13 @@
 ''' </summary>
 Public Class JD_MSUBJECT_MASTER
 
+    ''' <summary>ChildFlg の値</summary>
+    Public Enum 科目区分
+        親科目 = 0
+        子科目 = 1
+        系見出し科目 = 2
+    End Enum
+
 #Region "Constructor"
 
     ''' <summary>

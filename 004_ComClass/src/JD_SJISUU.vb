@@ -21,4 +21,14 @@ Public Class JD_SJISUU
 	Public Property Tuki10() As Decimal = 0
 	Public Property Tuki11() As Decimal = 0
 	Public Property Tuki12() As Decimal = 0
+
+	'M_SJISUU の行（LIST_JD_SJISUU_NG）
+	Public Property TeacherId() As String = String.Empty
+	Public Property Nendo() As Integer = -1
+	Public Property ClassId() As String = String.Empty
+	Public Property Gaki() As Integer = -1
+	Public Property datDate() As String = String.Empty
+	Public Property YojitsuKbn() As Integer = -1
+	Public Property SubjectSeqNo() As Integer = -1
+	Public Property Jisu() As Integer = 0
 End Class

@@ -748,6 +748,9 @@ Public Class LIST_JD_JIKANWARI
         書き出しデータ読込 = 3
         児童書き出しデータ読込 = 4
         全校 = 5
+
+        '呼び出し側が使う名前（同じ値）
+        自動 = 児童単位
     End Enum
 
     Public Enum FindKbn As Integer

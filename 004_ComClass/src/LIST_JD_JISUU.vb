@@ -12,6 +12,14 @@ Public Class LIST_JD_JISUU
         年間指導計画
         年間指導計画専科
         全校
+
+        '呼び出し側が使う名前（同じ値）
+        クラス = クラス単位
+        全学級で１つ = クラス単位
+        児童 = 児童単位
+        児童毎 = 児童単位
+        専科 = 先生単位
+        職員 = 先生単位
     End Enum
     Private Structure FindStructure
         Public SubjectSeqNo As Integer

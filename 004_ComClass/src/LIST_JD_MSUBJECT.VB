@@ -22,6 +22,19 @@ Public Class LIST_JD_MSUBJECT
         書き出しデータ読込
         年間指導計画
         全校
+
+        '呼び出し側が使う名前（同じ値）
+        クラス = クラス単位
+        クラス指定 = クラス単位
+        個人週案 = クラス単位
+        担任 = クラス単位
+        標準 = クラス単位
+        個人 = 先生単位
+        学年指定 = 先生単位
+        専科 = 先生単位
+        職員 = 先生単位
+        自動 = 先生単位
+        全校週案 = 全校
     End Enum
     Public _SyuuanType As Enum週案種別 = Enum週案種別.クラス単位
     Private _TeacherId As String

@@ -150,7 +150,7 @@ Public Class LIST_JD_SYUSSEKI_S
                 sql.AppendLine(" AND ")
                 ' Grade mode keeps only classes of the normal class type, in the year level
                 ' held in G_Nen.
-                sql.AppendLine("     C.ClassKbn = " & ComShare.clsUtil.gfncNullCnvInt(ComShare.CS.clsCst.クラス区分.通常クラス.ToID))
+                sql.AppendLine("     C.ClassKbn = " & ComShare.clsUtil.gfncNullCnvInt(ComShare.CS.InputCharTypeExtend.ToID(ComShare.CS.clsCst.クラス区分.通常クラス)))
                 sql.AppendLine(" AND ")
                 sql.AppendLine("     C.Nen = " & ComShare.clsUtil.gfncNullCnvInt(ComShare.GL.clsGlobal.G_Nen.ToString))
             End If

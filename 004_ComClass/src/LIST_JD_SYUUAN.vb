@@ -24,6 +24,23 @@ Public Class LIST_JD_SYUUAN
         クラス単位 = 0
         児童単位 = 1
         先生単位 = 2
+
+        '呼び出し側が使う名前（同じ値）
+        クラス = クラス単位
+        クラス指定 = クラス単位
+        クラス週案 = クラス単位
+        _0_授業週案 = クラス単位
+        全学級で１つ = クラス単位
+        児童 = 児童単位
+        児童毎 = 児童単位
+        個人週案 = 児童単位
+        自動 = 児童単位
+        自動化指定 = 児童単位
+        個人 = 先生単位
+        学年指定 = 先生単位
+        全校週案 = 先生単位
+        専科 = 先生単位
+        職員 = 先生単位
     End Enum
 
     Private Structure FindStructure
@@ -382,7 +399,7 @@ Public Class LIST_JD_SYUUAN
         '   機能
         '   備考    PasteSyuanの代わり
         '----------------------------------------------------------------------------
-        Dim DTT1 As DateTime = strMonday.StringToDate("yyyyMMdd")
+        Dim DTT1 As DateTime = clsUtil.StringToDate(strMonday, "yyyyMMdd")
         Dim DTT2 As DateTime = DTT1.AddDays(6.0)
         'クリア後、 先生予定にクリックで（日付、コマ）、その週の授業をセットする
 
@@ -483,7 +500,7 @@ Public Class LIST_JD_SYUUAN
 
     Public Sub Clear(ByVal strMonday As String, ByVal prmYojitsuKbn As Integer, ByVal ParamArray prmFlag() As Boolean)
 
-        Dim D As DateTime = strMonday.StringToDate("yyyyMMdd")
+        Dim D As DateTime = clsUtil.StringToDate(strMonday, "yyyyMMdd")
         ' With no flags every day is cleared. Otherwise prmFlag(0) is Monday, and seven flags
         ' must be passed or the index goes out of range.
         For W = 1 To 7
@@ -884,7 +901,7 @@ Public Class LIST_JD_SYUUAN
                         For Each C_JD_MSUBJECT2 As JD_MSUBJECT In C_JD_MSUBJECT1.SubKamoku          'JD_MSUBJECT : C_JD_MSUBJECT2
                             If C_JD_MSUBJECT1.SubjectCd = C_JD_MSUBJECT2.SubjectCd AndAlso C_JD_MSUBJECT1.SubjectNm = C_JD_MSUBJECT2.SubjectNm Then
 
-                                Dim C_JD_MSUBJECT_MASTER As JD_MSUBJECT_MASTER = prmCL.L_JD_MSUBJECT_MASTER.FindData(prmNen, Enum科目区分.ユーザー追加, C_JD_MSUBJECT2.SubjectCd, C_JD_MSUBJECT2.SubjectNm)
+                                Dim C_JD_MSUBJECT_MASTER As JD_MSUBJECT_MASTER = prmCL.L_JD_MSUBJECT_MASTER.FindData(prmNen, JD_MSUBJECT_MASTER.科目区分.子科目, C_JD_MSUBJECT2.SubjectCd, C_JD_MSUBJECT2.SubjectNm)
                                 MODULE1.SubjectSeqNo = C_JD_MSUBJECT_MASTER.SubjectSeqNo
                                 Exit For
 
@@ -899,7 +916,7 @@ Public Class LIST_JD_SYUUAN
                     Dim C_JD_MSUBJECT_MASTER As JD_MSUBJECT_MASTER = prmCL.L_JD_MSUBJECT_MASTER.FindData(prmNen, MODULE1.SubjectSeqNo)
                     ' Subjects not in the list are remapped to the 科目フラグ１ master entry with
                     ' the same code and name, when one exists.
-                    Dim M As JD_MSUBJECT_MASTER = prmCL.L_JD_MSUBJECT_MASTER.FindData(prmNen, Enum科目区分.科目フラグ１, C_JD_MSUBJECT_MASTER.SubjectCd, C_JD_MSUBJECT_MASTER.SubjectNm)
+                    Dim M As JD_MSUBJECT_MASTER = prmCL.L_JD_MSUBJECT_MASTER.FindData(prmNen, JD_MSUBJECT_MASTER.科目区分.子科目, C_JD_MSUBJECT_MASTER.SubjectCd, C_JD_MSUBJECT_MASTER.SubjectNm)
 
                     If Not M Is Nothing Then
                         MODULE1.SubjectSeqNo = M.SubjectSeqNo

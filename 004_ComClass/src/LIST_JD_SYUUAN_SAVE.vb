@@ -18,6 +18,9 @@ Public Class LIST_JD_SYUUAN_SAVE
         クラス単位 = 0
         児童単位 = 1
         先生単位 = 2
+
+        '呼び出し側が使う名前（同じ値）
+        自動 = 児童単位
     End Enum
 
     Public Property LIST() As System.Collections.Generic.List(Of JD_SYUUAN_SAVE) = Nothing

@@ -96,6 +96,14 @@ Partial Public Class ComSpread
                     Exit Sub
                 End If
 
+                '貼付条件チェック（行数・最大列数）
+                Dim PasteCheckPara As PasteCheckEventArgs = New PasteCheckEventArgs(dtblDataSource.Select(Function(drCols) String.Join(vbTab, drCols)).ToArray(), dtblDataSource.Max(Function(drCols) drCols.Length))
+                OnPasteCheck(Me, PasteCheckPara)
+                If PasteCheckPara.Cancel Then
+                    e.Handled = True
+                    Exit Sub
+                End If
+
                 ' The first line is kept for the single-field "欠" test further down.
                 Dim dr As String() = dtblDataSource(0)
 
@@ -593,12 +601,12 @@ REPASTEEND:
         ' Each call replaces the whole menu. An unknown menu type leaves it empty.
         CustomMenu = New ContextMenuStrip()
         Select Case prmType
-            Case Enmメニュー種類.標準
+            Case Enmメニュー種類.通常
                 CustomMenu.Items.Add("切り取り", Nothing, AddressOf ContextMenuCut)
                 CustomMenu.Items.Add("コピー", Nothing, AddressOf ContextMenuCopy)
                 CustomMenu.Items.Add("貼り付け", Nothing, AddressOf ContextMenuPaste)
                 CustomMenu.Items.Add("クリア", Nothing, AddressOf ContextMenuClear)
-            Case Enmメニュー種類.Excel貼付対応
+            Case Enmメニュー種類.EXCELからの貼り付けあり
                 CustomMenu.Items.Add("切り取り", Nothing, AddressOf ContextMenuCut)
                 CustomMenu.Items.Add("コピー", Nothing, AddressOf ContextMenuCopy)
                 CustomMenu.Items.Add("貼り付け", Nothing, AddressOf ContextMenuPaste)
@@ -607,7 +615,7 @@ REPASTEEND:
                 'クリップボードコピー対応　Add
                 CustomMenu.Items.Add("Excelから貼り付け", Nothing, AddressOf ContextMenuExcel)
                 '2013/01/15　Excelコピーを追加　Add end
-            Case Enmメニュー種類.コピー
+            Case Enmメニュー種類.コピーのみ
                 CustomMenu.Items.Add("コピー", Nothing, AddressOf ContextMenuCopy)
         End Select
 

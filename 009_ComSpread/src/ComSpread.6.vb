@@ -564,7 +564,7 @@ Partial Public Class ComSpread
     ''' Any action already stored under ActionName is removed first, so calling this again
     ''' replaces it. With 移動方向.なし only the removal happens, and the input maps are not touched.
     ''' </summary>
-    Public Sub CustomSetKeyAction(ByVal ActionName As String, ByVal KeyData As Keys, ByVal Modifiers As Keys, ByVal Direction As 移動方向, ByVal Always As Boolean)
+    Public Sub CustomSetKeyAction(ByVal ActionName As String, ByVal KeyData As Keys, ByVal Modifiers As Keys, ByVal Direction As 移動方向, Optional ByVal Always As Boolean = False)
         Dim objActionMap As ActionMap
         Dim objInputMap As InputMap
 

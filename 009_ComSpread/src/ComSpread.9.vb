@@ -124,15 +124,15 @@ Public Class CustomActionNext : Inherits FarPoint.Win.Spread.Action
                 ' current column (downward), so the last enterable cell of that row or column
                 ' counts as the last cell.
                 Select Case LastExecActionH
-                    Case ComSpread.最終セルアクション.次行先頭セル実行,
-                         ComSpread.最終セルアクション.次行先頭セル同一行列実行
+                    Case ComSpread.最終セルアクション.最終行列イベント実行,
+                         ComSpread.最終セルアクション.同一行列実行
                         rowcnt = Row
                         rowsta = Row
                 End Select
             Case ComSpread.カーソル方向.下
                 Select Case LastExecActionV
-                    Case ComSpread.最終セルアクション.次行先頭セル実行,
-                         ComSpread.最終セルアクション.次行先頭セル同一行列実行
+                    Case ComSpread.最終セルアクション.最終行列イベント実行,
+                         ComSpread.最終セルアクション.同一行列実行
                         colcnt = Col
                         colsta = Col
                 End Select
@@ -183,13 +183,13 @@ Public Class CustomActionNext : Inherits FarPoint.Win.Spread.Action
         Select Case MoveCellAction
             Case ComSpread.カーソル方向.右
                 Select Case LastExecActionH
-                    Case ComSpread.最終セルアクション.次行先頭セル同一行列実行
+                    Case ComSpread.最終セルアクション.同一行列実行
                         rowsta = Row
                         rowcnt = Row
                 End Select
             Case ComSpread.カーソル方向.下
                 Select Case LastExecActionV
-                    Case ComSpread.最終セルアクション.次行先頭セル同一行列実行
+                    Case ComSpread.最終セルアクション.同一行列実行
                         colsta = Col
                         colcnt = Col
                 End Select
@@ -549,15 +549,15 @@ Public Class CustomActionBack : Inherits FarPoint.Win.Spread.Action
         Select Case MoveCellAction
             Case ComSpread.カーソル方向.右
                 Select Case FirstExecActionH
-                    Case ComSpread.先頭セルアクション.先頭行最終セル実行,
-                         ComSpread.先頭セルアクション.先頭行最終セル同一行列実行
+                    Case ComSpread.先頭セルアクション.先頭行列イベント実行,
+                         ComSpread.先頭セルアクション.同一行列実行
                         rowsta = Row
                         rowcnt = Row
                 End Select
             Case ComSpread.カーソル方向.下
                 Select Case FirstExecActionV
-                    Case ComSpread.先頭セルアクション.先頭行最終セル実行,
-                         ComSpread.先頭セルアクション.先頭行最終セル同一行列実行
+                    Case ComSpread.先頭セルアクション.先頭行列イベント実行,
+                         ComSpread.先頭セルアクション.同一行列実行
                         colsta = Col
                         colcnt = Col
                 End Select
@@ -602,13 +602,13 @@ Public Class CustomActionBack : Inherits FarPoint.Win.Spread.Action
         Select Case Me.MoveCellAction
             Case ComSpread.カーソル方向.右
                 Select Case Me.FirstExecActionH
-                    Case ComSpread.先頭セルアクション.先頭行最終セル同一行列実行
+                    Case ComSpread.先頭セルアクション.同一行列実行
                         rowcnt = Row
                         rowsta = Row
                 End Select
             Case ComSpread.カーソル方向.下
                 Select Case Me.FirstExecActionV
-                    Case ComSpread.先頭セルアクション.先頭行最終セル同一行列実行
+                    Case ComSpread.先頭セルアクション.同一行列実行
                         colcnt = Col
                         colsta = Col
                 End Select

@@ -567,3 +567,50 @@ Public Class CustomKeyActionEventArgs
 
 #End Region
 End Class
+
+''' <summary>
+''' セルイベント引数
+''' </summary>
+Public Class CustomCellEventArgs
+    Inherits System.EventArgs
+
+    '位置（行）
+    Private _Row As Integer = 0
+    '位置（列）
+    Private _Column As Integer = 0
+
+#Region "プロパティ"
+    ''' <summary>
+    ''' 位置（行）-読取専用
+    ''' </summary>
+    Public ReadOnly Property Row() As Integer
+        Get
+            Return _Row
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' 位置（列）-読取専用
+    ''' </summary>
+    Public ReadOnly Property Column() As Integer
+        Get
+            Return _Column
+        End Get
+    End Property
+#End Region
+
+#Region "コンストラクタ"
+    ''' <summary>
+    ''' コンストラクタ
+    ''' </summary>
+    ''' <param name="intRow"></param>
+    ''' <param name="intCol"></param>
+    Public Sub New(ByVal intRow As Integer, ByVal intCol As Integer)
+
+        _Row = intRow
+        _Column = intCol
+
+    End Sub
+
+#End Region
+End Class

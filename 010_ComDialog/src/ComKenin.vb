@@ -9,11 +9,23 @@ Public Class ComKenin
     Enum 起動モード
         印刷
         Excel
+        ' The callers name the modes as below; each is one of the modes above under another name.
+        Print = 印刷
+        印刷する = 印刷
+        エクセル = Excel
+        出力 = Excel
     End Enum
 
     Enum 印刷モード
         通知表
         指導要録
+        ' The callers name the modes as below; 通知表 keeps its settings under "Kenin", 指導要録
+        ' under "KeninSido".
+        歩み = 通知表
+        AYUMI = 通知表
+        所見一覧 = 通知表
+        所見 = 指導要録
+        SIDO = 指導要録
     End Enum
 
     Private _ExecMode As 起動モード = 起動モード.印刷

@@ -29,6 +29,13 @@ Public Class ComSetteiritsu
         補助簿
         全校管理
         その他
+        ' The callers name the modes as below; each is one of the modes above under another name.
+        ぜんこう = 全校管理
+        評価項目設定 = 補助簿
+        児童評価観点 = その他
+        ダイアログモード = その他
+        評価設定値 = その他
+        評価一覧 = その他
     End Enum
 
     ''' <summary>起動モード</summary>

@@ -164,7 +164,7 @@ Partial Public Class ComTenkey
         End If
 
         Select Case テンキー種別
-            Case Enumテンキー種別.通常, Enumテンキー種別.形成プリント, Enumテンキー種別.学力調査トレーニング, Enumテンキー種別.課題なし, Enumテンキー種別.前学年の復習
+            Case Enumテンキー種別.通常, Enumテンキー種別.形成プリント, Enumテンキー種別.学力調査トレーニング, Enumテンキー種別.課題なし, Enumテンキー種別.前学年の復習, Enumテンキー種別.単元, Enumテンキー種別.観点, Enumテンキー種別.単元学習
                 Dim kantenCount As Integer = 0
                 For i As Integer = 0 To _KantenList.Count - 1
                     If _KantenList(i) IsNot Nothing Then kantenCount += 1

@@ -22,6 +22,16 @@ Partial Public Class ComTenkey
         学力調査トレーニング
         前学年の復習
         外国語補助簿
+        ' The keypad's layout code and its callers name the kinds as below; the first three are the
+        ' kinds above under their other names.
+        通常 = 得点入力単元別
+        単元 = 得点入力集計表_単元別
+        観点 = 得点入力集計表_観点別
+        単元学習
+        平面図入り問題
+        漢字書き
+        日本語の習熟度診断
+        課題なし
     End Enum
 
     Private Enum OperationMode

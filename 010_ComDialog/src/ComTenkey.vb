@@ -49,22 +49,6 @@ Partial Public Class ComTenkey
     ''' <remarks></remarks>
     Public Event OnSetAllMax As OnSetAllMaxEventHandler
 
-    Public Property P_CL As ComClass.CL
-
-    Public Property P_TC_TANGEN As ComTeacher.TC_TANGEN
-
-    Public Property P_Status As Integer
-
-    ''' <summary>
-    ''' 欠席設定のエンターアクション判定
-    ''' </summary>
-    ''' <remarks></remarks>
-    Public Property 欠席設定エンターアクション() As Boolean
-    ''' <summary>
-    ''' 保持しておく種別
-    ''' </summary>
-    ''' <remarks></remarks>
-    Private Property テンキー種別() As Enumテンキー種別
 #End Region
 
 #Region "Propety2"
@@ -85,7 +69,6 @@ Partial Public Class ComTenkey
 #End Region
 
 #Region "TC_TANGEN_HOJO"
-    Public Property P_HOJOBO As ComTeacher.TC_TANGEN_HOJO
 #End Region
 
 #Region "和暦フラグ"
@@ -100,9 +83,6 @@ Partial Public Class ComTenkey
 #End Region
 
 #Region "本番鍵かどうか"
-    ''' <summary></summary>
-    ''' <remarks>本番鍵かどうか</remarks>
-    Public Property CRT As Boolean
 #End Region
 
 #Region "補完簿鍵かどうかの判定"

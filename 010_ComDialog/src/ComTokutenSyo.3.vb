@@ -15,11 +15,6 @@ Partial Public Class ComTokutenSyo
     Private _TangenCd As String = String.Empty
     Private _ExecFlg As Boolean = False
 
-    '担任評価Ｌ（入力対象担任）
-    Public L_FX_SYOSETSUMON As LIST_FX_SYOSETSUMON = Nothing
-    '担任小設問評価Ｌ（入力対象担任）
-    Public L_FX_SYOSETSUMON_GAKUTORE As LIST_FX_SYOSETSUMON_GAKUTORE = Nothing
-
     ''' <summary>
     ''' Five entries, the same count as chkInput1 to chkInput5.
     ''' </summary>

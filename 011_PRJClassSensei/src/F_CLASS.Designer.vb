@@ -1,5 +1,5 @@
 Partial Class F_CLASS
-    Inherits ComControl.ComMelvoraSubFormA
+    Inherits ComControl.ComHimaSubFormA
 
     'メモ: 以下のプロシージャは Windows フォーム デザイナーで必要です。
     'Windows フォーム デザイナーを使用して変更できます。  

@@ -4,7 +4,7 @@ Imports Microsoft.Office
 Imports Microsoft.Office.Interop
 
 Public Class XlsxUtility
-    Inherits ExcelUtility
+    Inherits ComControl.ExcelUtility
 
     Public Sub AddTextBox(ByVal strCell1 As String, ByVal strCell2 As String, ByVal strText As String, ByVal f As Drawing.Font)
 

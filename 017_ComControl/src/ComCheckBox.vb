@@ -12,6 +12,21 @@ Public Class ComCheckBox : Inherits CheckBox
         なし
         次のコントロール
         指定コントロール
+        ' Names the designer files use for the same kinds.
+        通常 = なし
+        Normal = なし
+        Normalと共通 = なし
+        TabStop = なし
+        Tabのみ = なし
+        Enter = 次のコントロール
+        エンター = 次のコントロール
+        Enter移動 = 次のコントロール
+        Enterキー有り = 次のコントロール
+        改行 = 次のコントロール
+        Tabｷｰ = 次のコントロール
+        自動遷移 = 次のコントロール
+        コントロール移動 = 次のコントロール
+        Ｘ = 次のコントロール
     End Enum
     Private _MoveType As 遷移タイプ = 遷移タイプ.なし
     Private _NextControl As Control = Nothing

@@ -20,6 +20,19 @@ Public Class ComClassicComboBox : Inherits ComboBox
         なし
         次のコントロール
         指定コントロール
+        ' Names the designer files use for the same kinds.
+        移動_しない = なし
+        Tabのみ = なし
+        Enter = 次のコントロール
+        エンター = 次のコントロール
+        ENTERキーで遷移 = 次のコントロール
+        Tabｷｰ = 次のコントロール
+        Tabオーダー = 次のコントロール
+        タブキーとリターンキー = 次のコントロール
+        スプレッドへ = 次のコントロール
+        LR = 次のコントロール
+        Dot = 次のコントロール
+        CapsLock_ON = 次のコントロール
     End Enum
     Private _MoveType As 遷移タイプ = 遷移タイプ.なし
     Private _NextControl As Control = Nothing

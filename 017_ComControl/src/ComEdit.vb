@@ -246,6 +246,13 @@ Public Class ComEdit
         次のコントロール
         指定コントロール
         前のコントロール
+        ' Names the designer files use for the same kinds.
+        通常 = なし
+        数値 = 次のコントロール
+        整数 = 次のコントロール
+        Enter = 次のコントロール
+        Focus = 次のコントロール
+        Tabオーダー = 次のコントロール
     End Enum
     <DefaultValue(GetType(遷移タイプ), "なし")>
     Public Property MoveType As 遷移タイプ = 遷移タイプ.なし

@@ -13,6 +13,23 @@ Public Class ComExcel
     Inherits AdvanceSoftware.ExcelCreator.Xls.XlsCreator
 
 #Region "追加コード"
+    ''' <summary>
+    ''' Values for the FontStyle, HorizontalAlignment and VerticalAlignment properties.
+    ''' </summary>
+    Public Enum xlFontStyles
+        Regular = 0
+        Bold = 1
+    End Enum
+
+    Public Enum xlHorizontalAlignment
+        HAlgnLeft = 1
+        HAlgnRight = 3
+    End Enum
+
+    Public Enum xlVerticalAlignment
+        VAlgnCenter = 1
+    End Enum
+
     Private _SaveFileName As String
     Private _WorkFileName As String
 
@@ -64,7 +81,7 @@ Public Class ComExcel
     ''' empty, by Excel id. strFileName is only remembered here and is written on CloseBook. Two
     ''' books opened at once with the same id share one work file.
     ''' </summary>
-    Public Sub OpenBook(ByVal strFileName As String, ByVal strOverlay As String)
+    Public Overloads Sub OpenBook(ByVal strFileName As String, ByVal strOverlay As String)
         If Not String.IsNullOrEmpty(ComShare.GL.clsGlobal.G_TeacherId) Then
             _WorkFileName = System.IO.Path.Combine(ComShare.GL.Path.P_TemporaryPath, ComShare.GL.clsGlobal.G_TeacherId & ".xls")
         Else
@@ -72,6 +89,14 @@ Public Class ComExcel
         End If
         _SaveFileName = strFileName
         MyBase.OpenBook(_WorkFileName, strOverlay)
+    End Sub
+
+    ''' <summary>
+    ''' Opens strFileName (a copy of the template already made by the caller) as its own overlay,
+    ''' so that CloseBook writes the book back over it.
+    ''' </summary>
+    Public Overloads Sub OpenBook(ByVal strFileName As String)
+        OpenBook(strFileName, strFileName)
     End Sub
 
     ''' <summary>
@@ -116,7 +141,7 @@ Public Class ComExcel
             Dim xlBooks As Microsoft.Office.Interop.Excel.Workbooks = Nothing       '操作対象Excelブック群
             Dim xlBook As Microsoft.Office.Interop.Excel.Workbook = Nothing         '操作対象Excelブック
 
-            xlApp = DirectCast(CreateObject("Excel.Application"), Microsoft.Office.Interop.Excel.Application)
+            xlApp = New Microsoft.Office.Interop.Excel.Application
             ' Alerts are off and the window is hidden so that Open and SaveAs run without
             ' prompts that would stall an unattended save.
             xlApp.DisplayAlerts = False
@@ -143,9 +168,9 @@ Public Class ComExcel
             xlApp.Quit()
 
             '終了処理
-            Runtime.InteropServices.Marshal.ReleaseComObject(xlBook)    'Excel COM オブジェクトの
-            Runtime.InteropServices.Marshal.ReleaseComObject(xlBooks)    'リリース
-            Runtime.InteropServices.Marshal.ReleaseComObject(xlApp)
+            If Runtime.InteropServices.Marshal.IsComObject(xlBook) Then Runtime.InteropServices.Marshal.ReleaseComObject(xlBook)    'Excel COM オブジェクトの
+            If Runtime.InteropServices.Marshal.IsComObject(xlBooks) Then Runtime.InteropServices.Marshal.ReleaseComObject(xlBooks)    'リリース
+            If Runtime.InteropServices.Marshal.IsComObject(xlApp) Then Runtime.InteropServices.Marshal.ReleaseComObject(xlApp)
 
             ' The work file can be deleted only after the book is closed and Excel has quit,
             ' because an open book keeps the file locked.
@@ -202,7 +227,7 @@ Public Class ComExcel
     ''' </summary>
     ''' <value></value>
     ''' <remarks></remarks>
-    Default Public WriteOnly Property IntValue(ByVal Address As String) As Object
+    Public WriteOnly Property IntValue(ByVal Address As String) As Object
         Set(ByVal Value As Object)
             Dim work As String
             Dim intValue2 As Integer

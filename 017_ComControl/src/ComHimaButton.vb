@@ -47,10 +47,20 @@ Public Class ComHimaButton
     ''' <summary>
     ''' タブ遷移タイプ
     ''' </summary>
+    ''' <summary>
+    ''' CaptionPosition の値：Right はアイコン幅（画像の高さ）のすぐ右から書く
+    ''' </summary>
+    Public Enum CaptionPositions As Integer
+        Right = 1
+    End Enum
+
     Public Enum 遷移タイプ As Integer
         なし = 0
         次のコントロール = 1
         指定コントロール = 2
+        ' Names the designer files use for the same kinds.
+        遷移なし = なし
+        下 = 次のコントロール
     End Enum
 
     ''' <summary>

@@ -191,6 +191,35 @@ Public Class ComHimaForm
         ''' <summary>学級編成サポート</summary>
         学級編成サポート
 
+        ' Kinds of their own that the screens name.
+        Basic
+        Edit
+        Form
+        PassThrough
+        SYOKEN_ENG
+        W_新規採用
+        あゆみ
+        アプリアイコン
+        オレンジ鉛筆
+        ティーチャー
+        ファイル３
+        フォーム
+        ユーザー登録
+        レーダーチャート
+        伸
+        児童理解
+        基本アイコン
+        定期テスト
+        実体配分
+        帳票
+        星
+        時間割設定
+        未設定
+        標準
+        画面Default
+        設定
+        読込
+        青ペン
     End Enum
 #End Region
 

@@ -48,6 +48,12 @@ Public Class ComHimaFormB
         キャンセル = 0
         メニューに戻る
         上書保存
+        ' Kinds of their own that the screens name.
+        閉じる
+        ' Names the screens use for the same kinds.
+        上書 = 上書保存
+        破棄して戻る = キャンセル
+        Close = 閉じる
     End Enum
 
     Public Enum クローズ種類
@@ -56,12 +62,34 @@ Public Class ComHimaFormB
         初期設定の完了
         メニューに戻る
         閉じる
+        ' Kinds of their own that the screens name.
+        なし
+        キャンセル
+        ' Names the screens use for the same kinds.
+        通常 = 戻る
+        他の帳票に戻る = 戻る
+        前のフォーム終了_前のフォーム表示 = 戻る
+        メニュー = メニューに戻る
+        クローズのみ = 閉じる
     End Enum
 
     Public Enum 印刷種類
         印刷 = 0
         通知表の印刷
         なし
+        ' Kinds of their own that the screens name.
+        Excel
+        Excelボタン
+        PDF
+        タブ
+        プレビュー
+        学習シート
+        観点別所見欄
+        ' Names the screens use for the same kinds.
+        使用しない = なし
+        使用不可 = なし
+        帳票なし = なし
+        表示なし = なし
     End Enum
 
     Public Enum 学期種類
@@ -74,6 +102,27 @@ Public Class ComHimaFormB
         週案
         現学期
         週案年間あり
+        ' Kinds of their own that the screens name.
+        前期後期
+        前後期ある
+        学年
+        学年制
+        学年集計
+        教科別
+        指導要録
+        通知表_後期まで
+        ' Names the screens use for the same kinds.
+        無し = なし
+        使用しない = なし
+        選択なし = なし
+        学期 = 学期のみ
+        各学期 = 学期のみ
+        学期刊 = 学期のみ
+        _1学期_2学期_3学期 = 学期のみ
+        年間 = 年間あり
+        通年 = 年間あり
+        すべて = 年間あり
+        全て = 年間あり
     End Enum
 
     Public Enum 学級種類
@@ -88,6 +137,17 @@ Public Class ComHimaFormB
         共通
         道徳
         英語
+        ' Kinds of their own that the screens name.
+        なし
+        パネル
+        上
+        付属教科用
+        使用
+        使用しない
+        定型
+        小学校
+        ' Names the screens use for the same kinds.
+        教科コンボ = 教科コンボに依存
     End Enum
 
     Public Enum 画面表示理由
@@ -100,6 +160,40 @@ Public Class ComHimaFormB
         学年選択
         組選択
         児童切り替え
+        ' Kinds of their own that the screens name.
+        CheckChange
+        ClassChange
+        F5処理
+        all_refresh
+        その他
+        クラス情報変更
+        コピー
+        データセット取得
+        データリセット
+        データ読込
+        フィルタ
+        ボタン関連
+        並び順変更
+        再検索
+        再表示
+        前回からの操作内容にて原票モードへ変更
+        単元コンボ選択
+        印刷前
+        印刷用再表示
+        指定無し
+        更新
+        更新後
+        条件変更
+        条件設定変更
+        画面再表示
+        通常
+        通常検索
+        ' Names the screens use for the same kinds.
+        初期表示 = 初期処理
+        初期化 = 初期処理
+        初期画面表示 = 初期処理
+        データ表示の場合 = 初期処理
+        児童選択 = 児童切り替え
     End Enum
 
     ' プロパティ/メソッド定義 --------------------------------------------------------------------------
@@ -2049,9 +2143,9 @@ Public Class ComHimaFormB
         '-----------------------------------------------------------------------
         '教科が選択された時、教科IDと名称を教科コンボボックスより取得
         '-----------------------------------------------------------------------
-        If (G_Authentication(権限定数.全校管理者) = False AndAlso Not _ZenkoKanri) Then
+        If (G_TeacherKbn.ToString() <> InputCharTypeExtend.ToID(先生区分.全校管理者) AndAlso Not _ZenkoKanri) Then
             If (cmbSubject.Visible = False) Then Return
-            If (cmbSubject.ExistSubject(G_SubjectCd) = False) Then
+            If (cmbSubject.ExistSubjectCd(G_SubjectCd) = False) Then
                 Dim cssy As SY_SUBJECT
                 cssy = cmbSubject.Items(0)
                 G_SubjectCd = cssy.SubjectCd

@@ -370,6 +370,8 @@ Public Class ComHimaNendoCombo
     Public Enum 年度並び順
         昇順
         降順
+        ' Names the screens use for the same kinds.
+        Normal = 降順
     End Enum
 
     ''' <summary>

@@ -117,6 +117,36 @@ Public Class ComHimaSubForm
         ''' <remarks></remarks>
         ブラウン
 
+        ' Kinds of their own that the screens name.
+        赤
+        紫
+        マゼンダ
+        ベージュ
+        藁色
+        メイン系100
+        タイトル画像なし
+        ' Names the screens use for the same kinds.
+        Blue = ブルー
+        青 = ブルー
+        水 = ブルー
+        水色 = ブルー
+        Sora = ブルー
+        シアン = ブルー
+        MistBlue = ブルー
+        スカイブルー = ブルー
+        緑 = グリーン
+        緑色 = グリーン
+        黄緑 = グリーン
+        Gray = グレー
+        Pink = ピンク
+        桃色 = ピンク
+        Yellow = イエロー
+        黄 = イエロー
+        黄色 = イエロー
+        Red = 赤
+        パープル = 紫
+        アメジスト = 紫
+        プラム = 紫
     End Enum
 
 #End Region

@@ -9,6 +9,17 @@ Public Class ComHimaSubFormA
         EXCEL_閉じる
         ＯＫ＿削除＿キャンセル
         EXCEL＿キャンセル＿受渡
+        ' Kinds of their own that the screens name.
+        OKのみ
+        保存ボタン
+        なし
+        繰り返照会有り
+        ' Names the screens use for the same kinds.
+        閉じるのみ = 閉じる
+        Close釦ONLY = 閉じる
+        戻る = 閉じる
+        キャンセルOK = ＯＫ＿キャンセル
+        OK_Only = OKのみ
     End Enum
     Private _ButtonType As ボタン種類 = ボタン種類.ＯＫ＿キャンセル
     ''' <summary>ボタン間隔の初期値を取得また設定します。</summary>

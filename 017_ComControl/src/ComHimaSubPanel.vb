@@ -203,11 +203,41 @@ Public Class ComHimaSubPanel
         ブルー
         イエロー
         ブラウン
+        ' Kinds of their own that the screens name.
+        赤
+        紫
+        紺
+        ベージュ
+        メイン系100
+        ' Names the screens use for the same kinds.
+        Blue = ブルー
+        青 = ブルー
+        水 = ブルー
+        水色 = ブルー
+        Sora = ブルー
+        Green = グリーン
+        緑 = グリーン
+        灰 = グレー
+        Pink = ピンク
+        Yellow = イエロー
+        黄 = イエロー
+        茶 = ブラウン
     End Enum
 
     Public Enum 整列
         縦
         横
+        ' Names the screens use for the same kinds.
+        None = 縦
+        Vertical = 縦
+        積み重ね = 縦
+        項目 = 縦
+        各項目名 = 縦
+        シート名 = 縦
+        左上 = 縦
+        CtrBA = 縦
+        横並び = 横
+        タイトル横に幅指定で整列 = 横
     End Enum
 #End Region
 

@@ -40,6 +40,15 @@ Public Class ComNumber
         なし
         次のコントロール
         指定コントロール
+        ' Names the designer files use for the same kinds.
+        無し = なし
+        enjo = 次のコントロール
+        数値 = 次のコントロール
+        数値型 = 次のコントロール
+        Tabキー = 次のコントロール
+        自動遷移 = 次のコントロール
+        Enter_Tab = 次のコントロール
+        スプレッドへ = 次のコントロール
     End Enum
     Private _MoveType As 遷移タイプ = 遷移タイプ.なし
     <DefaultValue(GetType(遷移タイプ), "なし")>

@@ -41,7 +41,7 @@ Public Class ExcelUtility
     If _xlSheet IsNot Nothing Then
       ' The previous sheet wrapper is released before the field is replaced, since nothing else
       ' holds it.
-      Marshal.ReleaseComObject(_xlSheet)
+      If Marshal.IsComObject(_xlSheet) Then Marshal.ReleaseComObject(_xlSheet)
     End If
 
     _xlSheet = DirectCast(CObj(_xlBook.Worksheets(intIndex)), Microsoft.Office.Interop.Excel.Worksheet)
@@ -53,7 +53,7 @@ Public Class ExcelUtility
   ''' <remarks></remarks>
   Public Sub SelectSheet(ByVal strName As String)
     If _xlSheet IsNot Nothing Then
-      Marshal.ReleaseComObject(_xlSheet)
+      If Marshal.IsComObject(_xlSheet) Then Marshal.ReleaseComObject(_xlSheet)
     End If
 
     _xlSheet = DirectCast(CObj(_xlBook.Worksheets(strName)), Microsoft.Office.Interop.Excel.Worksheet)
@@ -91,7 +91,7 @@ Public Class ExcelUtility
   Public Sub SetValue(ByVal strCell As String, ByVal v As Object)
     Dim xlCell As Microsoft.Office.Interop.Excel.Range = DirectCast(_xlSheet, Microsoft.Office.Interop.Excel._Worksheet)(strCell)
     xlCell.Value = v
-    Marshal.ReleaseComObject(xlCell)
+    If Marshal.IsComObject(xlCell) Then Marshal.ReleaseComObject(xlCell)
   End Sub
 
   ''' <summary>
@@ -129,8 +129,8 @@ Public Class ExcelUtility
         xlCell.Font.Size = fnt.Size
       End Using
     End Using
-    Marshal.ReleaseComObject(xlRange)
-    Marshal.ReleaseComObject(xlCell)
+    If Marshal.IsComObject(xlRange) Then Marshal.ReleaseComObject(xlRange)
+    If Marshal.IsComObject(xlCell) Then Marshal.ReleaseComObject(xlCell)
   End Sub
 
   ''' <summary>
@@ -144,7 +144,7 @@ Public Class ExcelUtility
     ' Only name and size are copied; style is ignored.
     xlCell.Font.Name = f.Name
     xlCell.Font.Size = f.Size
-    Marshal.ReleaseComObject(xlCell)
+    If Marshal.IsComObject(xlCell) Then Marshal.ReleaseComObject(xlCell)
   End Sub
 
   ''' <summary>
@@ -173,7 +173,7 @@ Public Class ExcelUtility
     Dim xlCell As Microsoft.Office.Interop.Excel.Range = DirectCast(_xlSheet, Microsoft.Office.Interop.Excel._Worksheet)(strCell)
     ' Characters uses a 1-based start position.
     xlCell.Characters(intStart, intLength).Font.Color = c
-    Marshal.ReleaseComObject(xlCell)
+    If Marshal.IsComObject(xlCell) Then Marshal.ReleaseComObject(xlCell)
   End Sub
 
   ''' <summary>
@@ -218,10 +218,10 @@ Public Class ExcelUtility
   Public Sub Close()
     ' Quit comes before release. References are released from sheet up to application.
     _xlApp.Quit()
-    Marshal.ReleaseComObject(_xlSheet)
-    Marshal.ReleaseComObject(_xlBook)
-    Marshal.ReleaseComObject(_xlBooks)
-    Marshal.ReleaseComObject(_xlApp)
+    If Marshal.IsComObject(_xlSheet) Then Marshal.ReleaseComObject(_xlSheet)
+    If Marshal.IsComObject(_xlBook) Then Marshal.ReleaseComObject(_xlBook)
+    If Marshal.IsComObject(_xlBooks) Then Marshal.ReleaseComObject(_xlBooks)
+    If Marshal.IsComObject(_xlApp) Then Marshal.ReleaseComObject(_xlApp)
   End Sub
   ''' <summary>
   ''' ブックを表示する
@@ -250,7 +250,7 @@ Public Class ExcelUtility
     Dim xlCell As Microsoft.Office.Interop.Excel.Range = DirectCast(_xlSheet, Microsoft.Office.Interop.Excel._Worksheet)(strCell)
     ' RGB packs the colour in the BGR order Excel expects; alpha is dropped.
     xlCell.Interior.Color = RGB(c.R, c.G, c.B)
-    Marshal.ReleaseComObject(xlCell)
+    If Marshal.IsComObject(xlCell) Then Marshal.ReleaseComObject(xlCell)
   End Sub
 
   ''' <summary>
@@ -264,7 +264,7 @@ Public Class ExcelUtility
     For i As Integer = 1 To intCount
       Dim xlSheet As Microsoft.Office.Interop.Excel.Worksheet = DirectCast(CObj(_xlBook.Worksheets(i)), Microsoft.Office.Interop.Excel.Worksheet)
       DirectCast(xlSheet, Microsoft.Office.Interop.Excel._Worksheet).Protect(strPassword)
-      Marshal.ReleaseComObject(xlSheet)
+      If Marshal.IsComObject(xlSheet) Then Marshal.ReleaseComObject(xlSheet)
     Next
   End Sub
   ''' <summary>
@@ -401,7 +401,7 @@ Public Class ExcelUtility
     Dim xlCell As Microsoft.Office.Interop.Excel.Range = DirectCast(_xlSheet, Microsoft.Office.Interop.Excel._Worksheet)(strCell)
     ' The cell's Left and Top are in points and are passed straight through as x and y.
     AddHTextBox(CType(xlCell.Left, Single), CType(xlCell.Top, Single), w, h, strText, UserData)
-    Marshal.ReleaseComObject(xlCell)
+    If Marshal.IsComObject(xlCell) Then Marshal.ReleaseComObject(xlCell)
   End Sub
   
   ''' <summary>
@@ -421,7 +421,7 @@ Public Class ExcelUtility
     xlShp.TextFrame.Characters().Text = strText  '文字列の設定
     ' Subclasses style the shape here, after the text is set and before the shape is released.
     SetShapeStyle(xlShp, UserData)
-    Marshal.ReleaseComObject(xlShp)
+    If Marshal.IsComObject(xlShp) Then Marshal.ReleaseComObject(xlShp)
   End Sub
 
   ''' <summary>
@@ -507,6 +507,6 @@ Public Class ExcelUtility
   ''' <remarks></remarks>
   Public Sub Release(ByVal o As Object)
     ' For COM objects handed out to callers, such as shapes passed to SetShapeStyle overrides.
-    Marshal.ReleaseComObject(o)
+    If Marshal.IsComObject(o) Then Marshal.ReleaseComObject(o)
   End Sub
 End Class

@@ -44,13 +44,13 @@ Public Class F_Help
             Next
             If FindFlg = False Then
                 '「ヒマワリROM」が存在しない場合はここでメッセージを表示
-                MS.ShowMessage(Me, MS.clsMsg.メッセージID.MSG297)
+                ComShare.MS.ShowMessage(Me, ComShare.MS.clsMsg.メッセージID.MSG297)
                 Exit Sub
             Else
 
                 If DriveId.IsReady = False Then
                     ' ドライブが準備できない場合の処理
-                    If MS.ShowMessage(Me, MS.clsMsg.メッセージID.MSG354) = Windows.Forms.DialogResult.Cancel Then
+                    If ComShare.MS.ShowMessage(Me, ComShare.MS.clsMsg.メッセージID.MSG354) = Windows.Forms.DialogResult.Cancel Then
                         Exit Sub
                     End If
 
@@ -59,7 +59,7 @@ Public Class F_Help
                 Else
                     If (DriveId.VolumeLabel = G_ROM) = False Then
 
-                        If MS.ShowMessage(Me, MS.clsMsg.メッセージID.MSG299) = Windows.Forms.DialogResult.Cancel Then
+                        If ComShare.MS.ShowMessage(Me, ComShare.MS.clsMsg.メッセージID.MSG299) = Windows.Forms.DialogResult.Cancel Then
                             Exit Sub
                         End If
 
@@ -75,7 +75,7 @@ Public Class F_Help
         Dim path As String = IO.Path.Combine(DriveId.Name, "himawarisensei\himawari_MV")
         If IO.Directory.Exists(path) = False Then
             'メッセージを表示
-            MS.ShowMessage(Me, MS.clsMsg.メッセージID.MSG394)
+            ComShare.MS.ShowMessage(Me, ComShare.MS.clsMsg.メッセージID.MSG394)
             Exit Sub
         End If
 

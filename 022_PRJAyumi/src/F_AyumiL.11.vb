@@ -23,7 +23,7 @@ Imports FarPoint.Win.Spread.CellType
 Imports PRJ_Sougou.IF_Param.P_41
 
 Partial Public Class F_AyumiL
-    Inherits ComControl.ComMelvoraFormC
+    Inherits ComControl.ComHimaFormC
 
     '''<summary>
     '''指導要録でのヘッダー部の情報を表示する。

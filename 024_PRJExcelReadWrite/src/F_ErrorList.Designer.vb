@@ -1,6 +1,6 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class F_ErrorList
-    Inherits ComControl.ComMelvoraSubFormA
+    Inherits ComControl.ComHimaSubFormA
 
     'フォームがコンポーネントの一覧をクリーンアップするために dispose をオーバーライドします。
     <System.Diagnostics.DebuggerNonUserCode()> _
@@ -176,9 +176,9 @@ Partial Class F_ErrorList
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
         Me.Name = "F_ErrorList"
         Me.Text = "読込エラー"
-        Me.TitleBackColor = ComControl.ComMelvoraSubForm.タイトルカラー.スカイブルー
+        Me.TitleBackColor = ComControl.ComHimaSubForm.タイトルカラー.スカイブルー
         Me.TitleString = "読込エラー"
-        Me.ボタン = ComControl.ComMelvoraSubFormA.ボタン種類.繰り返照会有り
+        Me.ボタン = ComControl.ComHimaSubFormA.ボタン種類.繰り返照会有り
         Me.Controls.SetChildIndex(Me.pnlBottom, 0)
         Me.Controls.SetChildIndex(Me.Label1, 0)
         Me.Controls.SetChildIndex(Me.sprError, 0)

@@ -30,7 +30,7 @@ Partial Public Class F_JidouBody
 #Region "クラス変数"
 
     '支援プリンタ設定クラス(サンプル)
-    Private _TC_PRINT_DEFAULT As ComClass.ComTempClass.TC_PRINT_DEFAULT = Nothing
+    Private _TC_PRINT_DEFAULT As ComTeacher.TC_PRINT_DEFAULT = Nothing
 
 #End Region
 

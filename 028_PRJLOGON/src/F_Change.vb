@@ -154,7 +154,7 @@ Public Class F_Change
     ''' <summary>
     ''' テキストボックスに入力した値をチェックする
     ''' </summary>
-    Private Sub txtPass1_Validating(sender As Object, e As System.ComponentModel.CancelEventArgs)
+    Private Sub txtPass1_Validating(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles txtPass1.Validating
         Dim txt As ComEdit = CType(sender, ComEdit)
         If String.IsNullOrEmpty(txt.Text) Then
             Return
@@ -168,7 +168,7 @@ Public Class F_Change
         End If
     End Sub
 
-    Private Sub txtAnswer_Validating(sender As Object, e As System.ComponentModel.CancelEventArgs)
+    Private Sub txtAnswer_Validating(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles txtAnswer.Validating
         Dim byteNum As Integer = clsUtil.LenB(txtAnswer.Text)
         ' The limit is 20 bytes: ten full-width characters or twenty half-width ones. MaxLength
         ' already limits the entry to ten characters.

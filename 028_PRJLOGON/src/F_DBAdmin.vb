@@ -131,9 +131,9 @@ Public Class F_DBAdmin
                 End If
 
                 'イメージをコピー
-                My.Computer.FileSystem.CopyDirectory(GL.Path.P_ImagePass, Path.Combine(txtPath.Text, "IMAGE"), True)
+                My.Computer.FileSystem.CopyDirectory(GL.Path.P_ImagePass, Path.Combine(txtPath.Text, "Image"), True)
                 'XMLをコピー
-                My.Computer.FileSystem.CopyDirectory(GL.Path.P_XmlPass, Path.Combine(txtPath.Text, "XML"), True)
+                My.Computer.FileSystem.CopyDirectory(GL.Path.P_XmlPass, Path.Combine(txtPath.Text, "Xml"), True)
                 'AUTHをコピー
                 My.Computer.FileSystem.CopyDirectory(Path.Combine(Path.GetDirectoryName(GL.Path.P_ORIGINALDB), "AUTH"), Path.Combine(txtPath.Text, "AUTH"), True)
 

@@ -55,12 +55,10 @@ Public Class F_Login
             Dim ExcelApp As MSO.Excel.Application
             Dim ExcelVer As New System.Guid("00024500-0000-0000-C000-000000000046")
 
-            If (Type.GetTypeFromProgID("Excel.Application") IsNot Nothing) Then
-
                 Try
 
                     'Excelバージョン取得
-                    ExcelApp = Activator.CreateInstance(System.Runtime.InteropServices.Marshal.GetTypeFromCLSID(ExcelVer))
+                    ExcelApp = New MSO.Excel.Application
                     Try
 
                         clsGlobal.G_ExcelVersion = CDec(ExcelApp.Version.ToString)
@@ -75,7 +73,6 @@ Public Class F_Login
                 Catch ex As Exception
                 End Try
 
-            End If
 
             ' DBクラスのインスタンスを作成する
             DBGlobal.G_DB = New clsDB
@@ -962,7 +959,7 @@ Public Class F_Login
         End Try
     End Function
 
-    Private Function fncPassDecode(ByVal prmPassString As String) As String
+    Friend Shared Function fncPassDecode(ByVal prmPassString As String) As String
         Dim byt() As Byte
         Dim base64 As String = ""
         Dim enc As String = ""

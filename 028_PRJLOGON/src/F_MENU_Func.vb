@@ -10,7 +10,7 @@ Imports ComDB.DBGlobal
 Imports 電文 = ComShare.MS.clsMsg.メッセージID
 
 Partial Public Class F_Menu
-    Inherits ComControl.ComHimaFormA
+    Inherits ComControl.ComHimaForm
 
 #Region "<< 週案処理 >>"
 

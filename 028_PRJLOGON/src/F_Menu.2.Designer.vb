@@ -1,5 +1,5 @@
 Partial Class F_Menu
-    Inherits ComControl.ComHimaFormA
+    Inherits ComControl.ComHimaForm
 
     Friend WithEvents btnToiawase As ComControl.ComHimaButton
     Friend WithEvents btnClose As ComControl.ComHimaButton

@@ -1,6 +1,6 @@
 Partial Public Class F_Menu
 
-    Inherits ComControl.ComHimaFormA
+    Inherits ComControl.ComHimaForm
 
     ' 先生挿入機能
     ''' <summary>

@@ -14,7 +14,7 @@ Imports ComControl
 Imports ComDB.DBGlobal
 
 Partial Public Class F_Menu
-    Inherits ComHimaFormA
+    Inherits ComHimaForm
 
 
     '*****************************************************************************

@@ -18,7 +18,7 @@ Imports ComTeacher
 Imports ComClass
 
 Partial Public Class F_Menu
-    Inherits ComControl.ComHimaFormA
+    Inherits ComControl.ComHimaForm
 
     '*********************************************************
     '第2学期開始処理

@@ -12,7 +12,7 @@ Imports ComDB.DBGlobal
 Imports ComShare.CS.clsCst
 
 Partial Public Class F_Menu
-    Inherits ComHimaFormA
+    Inherits ComHimaForm
 
     ''' <summary>
     ''' Runs the tool for one menu choice, then reloads the homeroom's weekly plan and event
@@ -269,7 +269,7 @@ Partial Public Class F_Menu
                 Dim strLock As String = M_SYUUAN_LOCK.Lock(G_TeacherId)
 
                 If Not String.IsNullOrEmpty(strLock) Then
-                    ShowMessage(Me, 560, strLock)
+                    ShowMessage(Me, メッセージID.MSG560, strLock)
                     Exit Sub
                 Else
                     Using f As PRJ_Syuuan.F_SetteiOpen = New PRJ_Syuuan.F_SetteiOpen
@@ -343,7 +343,7 @@ Partial Public Class F_Menu
     ''' </summary>
     Private Sub 単元テスト_単元別入力()
         If G_TC.L_TC_SENKA.CheckGaikokugoOnly(G_TC.D_TC_INFO, G_TC.L_TC_CLASS) Then
-            ShowMessage(Me, 537)
+            ShowMessage(Me, メッセージID.MSG537)
             Exit Sub
         End If
 
@@ -357,7 +357,7 @@ Partial Public Class F_Menu
 
     Private Sub 単元テスト_集計表入力()
         If G_TC.L_TC_SENKA.CheckGaikokugoOnly(G_TC.D_TC_INFO, G_TC.L_TC_CLASS) Then
-            ShowMessage(Me, 537)
+            ShowMessage(Me, メッセージID.MSG537)
             Exit Sub
         End If
 
@@ -371,7 +371,7 @@ Partial Public Class F_Menu
 
     Private Sub 補助簿入力()
         If G_TC.L_TC_SENKA.CheckGaikokugoOnly(G_TC.D_TC_INFO, G_TC.L_TC_CLASS) Then
-            ShowMessage(Me, 537)
+            ShowMessage(Me, メッセージID.MSG537)
             Exit Sub
         End If
 
@@ -413,7 +413,7 @@ Partial Public Class F_Menu
 
     Private Function 学力調査トレーニング() As Boolean
         If G_TC.L_TC_SENKA.CheckGaikokugoOnly(G_TC.D_TC_INFO, G_TC.L_TC_CLASS) Then
-            ShowMessage(Me, 537)
+            ShowMessage(Me, メッセージID.MSG537)
             ' Exit Function returns the default Boolean, False, so MenuExecute skips the reload
             ' here too.
             Exit Function
@@ -453,7 +453,7 @@ Partial Public Class F_Menu
 
     Private Sub テスト得点集計表_観点別()
         If G_TC.L_TC_SENKA.CheckGaikokugoOnly(G_TC.D_TC_INFO, G_TC.L_TC_CLASS) Then
-            ShowMessage(Me, 537)
+            ShowMessage(Me, メッセージID.MSG537)
             Exit Sub
         End If
 
@@ -468,7 +468,7 @@ Partial Public Class F_Menu
 
     Private Sub テスト得点集計表_単元別()
         If G_TC.L_TC_SENKA.CheckGaikokugoOnly(G_TC.D_TC_INFO, G_TC.L_TC_CLASS) Then
-            ShowMessage(Me, 537)
+            ShowMessage(Me, メッセージID.MSG537)
             Exit Sub
         End If
 
@@ -483,7 +483,7 @@ Partial Public Class F_Menu
 
     Private Sub 評価一覧表()
         If G_TC.L_TC_SENKA.CheckGaikokugoOnly(G_TC.D_TC_INFO, G_TC.L_TC_CLASS) Then
-            ShowMessage(Me, 537)
+            ShowMessage(Me, メッセージID.MSG537)
             Exit Sub
         End If
 
@@ -499,7 +499,7 @@ Partial Public Class F_Menu
 
         ' Uses the Ex variant of the foreign-language-only check, unlike the other score tools.
         If G_TC.L_TC_SENKA.CheckGaikokugoOnlyEx(G_TC.D_TC_INFO, G_TC.L_TC_CLASS) Then
-            ShowMessage(Me, 537)
+            ShowMessage(Me, メッセージID.MSG537)
             ' Exit Function returns False, so the reload is skipped.
             Exit Function
         End If

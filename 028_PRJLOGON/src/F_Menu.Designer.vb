@@ -1,5 +1,5 @@
 Partial Class F_Menu
-    Inherits ComControl.ComHimaFormA
+    Inherits ComControl.ComHimaForm
 
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
@@ -163,7 +163,7 @@ Partial Class F_Menu
         Me.btnMenu1.Name = "btnMenu1"
         Me.btnMenu1.Size = New System.Drawing.Size(120, 171)
         Me.btnMenu1.TabIndex = 11
-        Me.btnMenu1.Tag = "1"
+        Me.btnMenu1.Tag = "0"
         '
         'btnMenu2
         '
@@ -174,7 +174,7 @@ Partial Class F_Menu
         Me.btnMenu2.Name = "btnMenu2"
         Me.btnMenu2.Size = New System.Drawing.Size(120, 171)
         Me.btnMenu2.TabIndex = 11
-        Me.btnMenu2.Tag = "2"
+        Me.btnMenu2.Tag = "1"
         '
         'btnMenu3
         '
@@ -185,7 +185,7 @@ Partial Class F_Menu
         Me.btnMenu3.Name = "btnMenu3"
         Me.btnMenu3.Size = New System.Drawing.Size(120, 171)
         Me.btnMenu3.TabIndex = 11
-        Me.btnMenu3.Tag = "3"
+        Me.btnMenu3.Tag = "2"
         '
         'btnMenu4
         '
@@ -196,7 +196,7 @@ Partial Class F_Menu
         Me.btnMenu4.Name = "btnMenu4"
         Me.btnMenu4.Size = New System.Drawing.Size(121, 171)
         Me.btnMenu4.TabIndex = 11
-        Me.btnMenu4.Tag = "5"
+        Me.btnMenu4.Tag = "4"
         '
         'btnMenu5
         '
@@ -207,7 +207,7 @@ Partial Class F_Menu
         Me.btnMenu5.Name = "btnMenu5"
         Me.btnMenu5.Size = New System.Drawing.Size(120, 171)
         Me.btnMenu5.TabIndex = 11
-        Me.btnMenu5.Tag = "4"
+        Me.btnMenu5.Tag = "3"
         '
         'btnMenu6
         '
@@ -218,7 +218,7 @@ Partial Class F_Menu
         Me.btnMenu6.Name = "btnMenu6"
         Me.btnMenu6.Size = New System.Drawing.Size(120, 171)
         Me.btnMenu6.TabIndex = 11
-        Me.btnMenu6.Tag = "6"
+        Me.btnMenu6.Tag = "5"
         '
         'picHimawari
         '

@@ -22,7 +22,7 @@ Imports PRJ_DataKanri
 
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Public Class F_Menu
-    Inherits ComControl.ComHimaFormA
+    Inherits ComControl.ComHimaForm
 
     'Windows フォーム デザイナーで必要です。
     Private components As System.ComponentModel.IContainer
@@ -85,11 +85,6 @@ Partial Public Class F_Menu
 
     Private _SenseiInsFlg As Boolean = False
 
-    ''' <summary>
-    ''' The constructor never sets this property, so it is still Nothing inside New and until a
-    ''' caller assigns it.
-    ''' </summary>
-    Public Property P_TC_INFO As ComTeacher.TC_INFO = Nothing
     Private _LoadFlg As Boolean = False
     ''' <summary>
     ''' These lists start as Nothing, so code that reads them before they are filled must check for

@@ -399,6 +399,7 @@ Public Class F_OuputLog
         Dim mnuWinVer As Integer
         Dim osvi As OSVERSIONINFOEX
         Dim vStr As String = "Unknown Windows"
+        If Environment.OSVersion.Platform <> PlatformID.Win32NT Then Return Environment.OSVersion.ToString
 
         'OSVERSIONINFOEX構造体のサイズを設定（OSによって異なります）
         osvi.dwOSVersionInfoSize = OSVERSIONINFOEX_SIZE
@@ -609,9 +610,7 @@ BrowserEndLabel:
             ' Creating the instance from the Excel.Application class ID starts a separate Excel
             ' process, which is shut down below.
             Dim clsid As Guid = New Guid("00024500-0000-0000-C000-000000000046")
-            oExcelApp = CType(Activator.CreateInstance( _
-                    System.Runtime.InteropServices.Marshal. _
-                    GetTypeFromCLSID(clsid)), Microsoft.Office.Interop.Excel.Application)
+            oExcelApp = New Microsoft.Office.Interop.Excel.Application
 
 
             versionNumber = CType(oExcelApp.Version, String)
@@ -643,7 +642,7 @@ BrowserEndLabel:
             End Select
             'Excelを終了
             oExcelApp.Quit()
-            System.Runtime.InteropServices.Marshal.ReleaseComObject(oExcelApp)
+            If System.Runtime.InteropServices.Marshal.IsComObject(oExcelApp) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(oExcelApp)
             ' Clearing the reference keeps Finally from quitting and releasing the same object a
             ' second time.
             oExcelApp = Nothing
@@ -657,7 +656,7 @@ BrowserEndLabel:
                 Try
                     oExcelApp.Quit()
                 Finally
-                    System.Runtime.InteropServices.Marshal.ReleaseComObject(oExcelApp)
+                    If System.Runtime.InteropServices.Marshal.IsComObject(oExcelApp) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(oExcelApp)
                 End Try
             End If
         End Try

@@ -2,7 +2,7 @@ Imports MSG = ComShare.MS.clsMsg
 Imports ComShare.GL.clsGlobal
 
 Partial Public Class F_SYUKEIKAN
-    Inherits ComControl.ComMelvoraFormC
+    Inherits ComControl.ComHimaFormC
 
     'Excel定数
 

@@ -12,7 +12,7 @@ Imports Microsoft.Office.Interop
 Imports XC = AdvanceSoftware.ExcelCreator
 
 Partial Public Class F_SYUKEITAN
-    Inherits ComControl.ComMelvoraFormC
+    Inherits ComControl.ComHimaFormC
 #Region "変数定義"
 
     '行・列設定

@@ -37,6 +37,28 @@ Namespace Global.ComTeacher
         End Function
 
         ''' <summary>
+        ''' 通知表の書式の表を書式名・学年で読む（学年が 0 以下なら全学年）。
+        ''' </summary>
+        Friend Function SelectSyoshiki(ByVal prmDB As clsDB, ByVal prmTable As String, ByVal prmSyoshikiMei As String, _
+                                       ByVal prmNen As Integer, ByVal prmOrder As String) As DataTable
+            Dim SQL As New System.Text.StringBuilder
+            Dim Values As New List(Of Object)
+
+            SQL.AppendLine(" SELECT ")
+            SQL.AppendLine("     * ")
+            SQL.AppendLine(" FROM ")
+            SQL.AppendLine("     " & prmTable)
+            SQL.AppendLine(" WHERE ")
+            SQL.AppendLine("     SyoshikiMei = ? ")
+            Values.Add(prmSyoshikiMei)
+            AppendScope(SQL, Values, String.Empty, prmNen, False)
+            SQL.AppendLine(" ORDER BY ")
+            SQL.AppendLine("     " & prmOrder)
+
+            Return prmDB.FillParams(SQL.ToString, Values.ToArray)
+        End Function
+
+        ''' <summary>
         ''' SelectTable の結果を行クラスのリストにする（列は同じ名前のプロパティに入る）。
         ''' </summary>
         Friend Function SelectList(Of T As New)(ByVal prmDB As clsDB, _

@@ -272,7 +272,7 @@ Namespace FarPoint.Win.Spread
         Public Property ActiveSheet As SheetView
             Get
                 If _Sheets.Count = 0 Then _Sheets.AddImplicit(New SheetView())
-                If _ActiveSheetIndex >= _Sheets.Count OrElse _ActiveSheetIndex < 0 Then _ActiveSheetIndex = 0
+                If _ActiveSheetIndex >= _Sheets.Count OrElse _ActiveSheetIndex < 0 Then Return _Sheets(0)
                 Return _Sheets(_ActiveSheetIndex)
             End Get
             Set(ByVal value As SheetView)
@@ -283,7 +283,7 @@ Namespace FarPoint.Win.Spread
 
         Public Property ActiveSheetIndex As Integer
             Get
-                Return _ActiveSheetIndex
+                Return If(_ActiveSheetIndex < _Sheets.Count, _ActiveSheetIndex, 0)
             End Get
             Set(ByVal value As Integer)
                 If value = _ActiveSheetIndex Then Exit Property
@@ -304,12 +304,11 @@ Namespace FarPoint.Win.Spread
         End Property
 
         Friend Sub SheetsChanged()
-            If _ActiveSheetIndex >= _Sheets.Count Then _ActiveSheetIndex = Math.Max(0, _Sheets.Count - 1)
             MarkDirty()
         End Sub
 
         Friend Sub SheetChanged(ByVal sheet As SheetView)
-            If _Sheets.Count > 0 AndAlso _ActiveSheetIndex < _Sheets.Count AndAlso sheet Is _Sheets(_ActiveSheetIndex) Then MarkDirty()
+            If _Sheets.Count > 0 AndAlso sheet Is ActiveSheet Then MarkDirty()
         End Sub
 
         Private Sub MarkDirty()
@@ -1208,14 +1207,14 @@ Namespace FarPoint.Win.Spread
         End Function
 
         ''' <summary>Closes the editor. The value was written while typing; Change is raised when it differs from the start.</summary>
-        Friend Sub StopEditing()
+        Friend Sub StopEditing(Optional ByVal refocus As Boolean = True)
             If Not _Editing OrElse _Stopping Then Exit Sub
             _Stopping = True
             Try
                 Dim ed As Control = _Editor
                 Dim sheet As SheetView = _EditSheet
                 Dim r As Integer = _EditRow, c As Integer = _EditCol
-                If ed.ContainsFocus AndAlso CanFocus Then Me.Focus()
+                If refocus AndAlso ed.ContainsFocus AndAlso CanFocus Then Me.Focus()
                 OnEditModeOff(EventArgs.Empty)
                 _Editing = False
                 ed.Visible = False
@@ -1896,7 +1895,8 @@ Namespace FarPoint.Win.Spread
         Protected Overrides Sub OnGotFocus(ByVal e As EventArgs)
             MyBase.OnGotFocus(e)
             Invalidate()
-            If Not _Stopping Then EnsurePermanentEdit()
+            ' The editor is opened after the focus change has finished.
+            If Not _Stopping AndAlso _EditModePermanent AndAlso IsHandleCreated Then BeginInvoke(New MethodInvoker(AddressOf EnsurePermanentEdit))
         End Sub
 
         Protected Overrides Sub OnLostFocus(ByVal e As EventArgs)
@@ -1905,7 +1905,7 @@ Namespace FarPoint.Win.Spread
         End Sub
 
         Protected Overrides Sub OnLeave(ByVal e As EventArgs)
-            StopEditing()
+            StopEditing(False)
             MyBase.OnLeave(e)
         End Sub
 
@@ -1937,7 +1937,7 @@ Namespace FarPoint.Win.Spread
             PrintSheet(_Sheets(sheetIndex))
         End Sub
 
-        ''' <summary>Prints the sheet on one page, scaled by PrintInfo.ZoomFactor; with Preview the preview dialog is shown.</summary>
+        ''' <summary>Prints the sheet on one page, scaled by PrintInfo.ZoomFactor; with Preview the preview dialog is shown. Without a printer nothing happens.</summary>
         Public Sub PrintSheet(ByVal sheet As SheetView)
             If sheet Is Nothing Then Exit Sub
             StopEditing()
@@ -1949,6 +1949,8 @@ Namespace FarPoint.Win.Spread
                     If info.Orientation <> PrintOrientation.Auto Then doc.DefaultPageSettings.Landscape = (info.Orientation = PrintOrientation.Landscape)
                 Catch ex As Exception
                 End Try
+                ' Without a printer there is nothing to print to (and no page to preview).
+                If Not doc.PrinterSettings.IsValid Then Exit Sub
                 AddHandler doc.PrintPage, Sub(s As Object, pe As PrintPageEventArgs)
                                               PrintPage(sheet, info, pe)
                                           End Sub

@@ -148,14 +148,13 @@ Namespace FarPoint.Win.Spread
     End Class
 
     ''' <summary>One sheet of a grid.</summary>
-    <Serializable>
     Public Class SheetView
         Implements ISupportInitialize
 
         Friend Const DefaultRowCount As Integer = 500
         Friend Const DefaultColumnCount As Integer = 26
 
-        <NonSerialized> Private _Parent As FpSpread
+        Private _Parent As FpSpread
         Friend _Cells As New Dictionary(Of Long, CellData)
         Friend _Rows As AxisStore
         Friend _Cols As AxisStore
@@ -453,7 +452,7 @@ Namespace FarPoint.Win.Spread
                 Changed()
             End Set
         End Property
-        <NonSerialized> Private _DataSource As Object
+        Private _DataSource As Object
 
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
         End Sub
@@ -994,9 +993,8 @@ Namespace FarPoint.Win.Spread
 #End Region
 
         ''' <summary>The models of the sheet; here they read and write the sheet itself.</summary>
-        <Serializable>
         Public Class DocumentModels
-            <NonSerialized> Private ReadOnly _Sheet As SheetView
+            Private ReadOnly _Sheet As SheetView
 
             Friend Sub New(ByVal sheet As SheetView)
                 _Sheet = sheet

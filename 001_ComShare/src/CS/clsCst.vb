@@ -966,6 +966,7 @@ Public Module clsCst
         管理 = 全校成績
         級担任 = 学級担任
         通常 = 学級担任
+        共通 = 全校成績
     End Enum
 
     ''' <summary>クラス共通区分</summary>
@@ -1019,6 +1020,8 @@ Public Module clsCst
         通常クラス = 学級担任
         通常学級 = 学級担任
         選択クラス = 少人数
+        選択授業 = 少人数
+        ホームルーム = 学級担任
     End Enum
 
     ''' <summary>単元テスト区分</summary>
@@ -1290,6 +1293,7 @@ Public Module clsCst
         英語 = 外国語
         英語6年以降 = 外国語
         英語ID = 外国語
+        英語会話 = 外国語
         音 = 音楽
     End Enum
 
@@ -1434,6 +1438,10 @@ Public Module clsCst
     ''' <summary>知識・技能の単元のステータス（0 表示前、9 表示済）</summary>
     Public Const Status_OFF As Integer = 0
     Public Const Status_ON As Integer = 9
+
+    ''' <summary>フラグのオン・オフ（AddFlg / ModFlg）</summary>
+    Public Const INT_ON As Integer = 1
+    Public Const INT_OFF As Integer = 0
 
 #Region "テーブルグループ"
     ''' <summary>

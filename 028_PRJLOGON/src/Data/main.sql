@@ -937,7 +937,8 @@ CREATE TABLE [M_MACHINE] (
 );
 CREATE TABLE [M_MENUOPTION] (
   [TeacherId] TEXT,
-  [Nendo] INTEGER
+  [Nendo] INTEGER,
+  [MenuNo] INTEGER
 );
 CREATE TABLE [M_MSUBJECT_MASTER] (
   [TeacherId] TEXT,
@@ -1798,6 +1799,12 @@ INSERT INTO S_KANTEN (SubjectCd, KantenCd, RyoikiCd, KantenNm, KantenRkNm, Kante
  (14, 13, 0, '主体的に学習に取り組む態度', '態度', '主体的に学習に取り組む態度'),
  (14, 11, 11, '知識・技能', '知技', '知識・技能'),
  (14, 12, 12, '思考・判断・表現', '思判表', '思考・判断・表現');
+
+-- ひまわり君の吹き出し（Year 9999・Month 99・Day 99・Hour 99 はいつでも）
+INSERT INTO S_COMMENT (Year, Month, Day1, Day2, Hour1, Hour2, Comment1, Comment2) VALUES
+ (9999, 99, 99, 99, 0, 11, 'おはようございます！', '今日も一日よろしくお願いします。'),
+ (9999, 99, 99, 99, 12, 23, 'おつかれさまです！', '今日の予定は確認しましたか？'),
+ (9999, 99, 99, 99, 99, 99, '機能メニューから、', '使いたい機能を選んでください。');
 
 -- 秘密の質問
 INSERT INTO S_SECRET (SecretCd, SecretNm) VALUES

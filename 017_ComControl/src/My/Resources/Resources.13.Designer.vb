@@ -4,9 +4,7 @@ Option Explicit On
 
 Namespace My.Resources
 
-    Friend Module Resources
-
-        Private resourceCulture As Global.System.Globalization.CultureInfo
+    Partial Friend Module Resources
 
         Friend ReadOnly Property 通知表の書式の選択_1() As System.Drawing.Bitmap
             Get

@@ -1,0 +1,16 @@
+' Placeholder: stands for PRJ_GakunenIchiran (学年別成績一覧表), a part of the larger program that is not in this code.
+' Only the members the main menu uses are here; the form says which part it stands for.
+Namespace PRJ_GakunenIchiran
+
+    Public Class F_GAKUNENICHIRAN
+        Inherits Global.Placeholders.F_Placeholder
+
+        Public Property MenuNo As ComShare.CS.clsCst.メニューNO
+
+        Public Sub New()
+            MyBase.New("学年別成績一覧表", "PRJ_GakunenIchiran")
+        End Sub
+
+    End Class
+
+End Namespace

@@ -1,0 +1,16 @@
+' Placeholder: stands for PRJ_SetteiSyo (小設問の設定), a part of the larger program that is not in this code.
+' Only the members the main menu uses are here; the form says which part it stands for.
+Namespace PRJ_SetteiSyo
+
+    Public Class F_SETTEISYO
+        Inherits Global.Placeholders.F_Placeholder
+
+        Public Property P_FX_SYOSETSUMON As ComTangen.LIST_FX_SYOSETSUMON
+
+        Public Sub New()
+            MyBase.New("小設問の設定", "PRJ_SetteiSyo")
+        End Sub
+
+    End Class
+
+End Namespace

@@ -1,0 +1,103 @@
+Imports System.IO
+Imports ComLib.DB
+Imports Xunit
+
+''' <summary>
+''' 学級・児童データ（ComClass）と全校管理データ（ComZenkou）を、出荷する SQL から作った SQLite ファイルで確かめる
+''' </summary>
+Public Class DataLayer2Tests
+    Implements IDisposable
+
+    Private ReadOnly _Dir As String = Path.Combine(Path.GetTempPath(), "DataLayer2Tests_" & Guid.NewGuid().ToString("N"))
+
+    Public Sub New()
+        Directory.CreateDirectory(_Dir)
+        ComShare.GL.clsGlobal.G_Nendo = 2024
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Directory.Delete(_Dir, True)
+    End Sub
+
+    ''' <summary>出荷する SQL（028_PRJLOGON/src/Data/＜名前＞）</summary>
+    Private Shared Function DataSql(ByVal prmName As String) As String
+        Dim dir As New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
+        While dir IsNot Nothing
+            Dim file As String = Path.Combine(dir.FullName, "028_PRJLOGON", "src", "Data", prmName)
+            If IO.File.Exists(file) Then Return IO.File.ReadAllText(file)
+            dir = dir.Parent
+        End While
+        Throw New FileNotFoundException(prmName)
+    End Function
+
+    ''' <summary>SQL から作った新しいデータベース（接続したまま返す）</summary>
+    Private Function NewDB(ByVal prmFile As String, ByVal prmSql As String) As clsDB
+        Dim file As String = Path.Combine(_Dir, prmFile)
+        Assert.True(clsDB.CreateDataBase(file))
+        Dim db As New clsDB
+        db.Connect(file, False)
+        db.Execute(DataSql(prmSql), False)
+        Return db
+    End Function
+
+    Private Shared Sub AddPupil(ByVal db As clsDB, ByVal prmJidoId As String, ByVal prmMeiboNo As Integer, ByVal prmName As String)
+        db.ExecuteParams("INSERT INTO D_JIDO (JidoId, Nendo, ClassId, Name, FName, Sex) VALUES (?, ?, ?, ?, ?, ?)", prmJidoId, 2024, "T01C01", prmName, "", "1")
+        db.ExecuteParams("INSERT INTO D_JIDO_CLASS (ClassId, ClassIdJido, JidoId, MeiboNo, SyusekiNo) VALUES (?, ?, ?, ?, ?)", "T01C01", "T01C01", prmJidoId, prmMeiboNo, prmMeiboNo)
+    End Sub
+
+    ''' <summary>名簿：読み込み、名前の変更と児童の追加を保存し、読み直すと残っている（新しい児童は先生ID＋連番）</summary>
+    <Fact>
+    Public Sub PupilListLoadsAndSaves()
+        Dim db As clsDB = NewDB("data.db", "main.sql")
+        Try
+            db.ExecuteParams("INSERT INTO M_CLASS (Nendo, Nen, Kumi, ClassKbn, ClassId, TeacherId, ClassNo) VALUES (?, ?, ?, ?, ?, ?, ?)", 2024, 3, "1", 0, "T01C01", "T01", 1)
+            AddPupil(db, "T010002", 2, "佐藤 はると")
+            AddPupil(db, "T010001", 1, "小野 さくら")
+
+            Dim list As New ComClass.LIST_JD_BASE(db, Nothing, "T01C01")
+            Assert.Equal({"小野 さくら", "佐藤 はると"}, list.LIST.Select(Function(x) x.Name).ToArray())
+
+            list.FindData("T010002").Name = "佐藤 ゆうと"
+            Dim newPupil As New ComClass.JD_BASE
+            newPupil.ClassId = "T01C01"
+            newPupil.ClassIdJido = "T01C01"
+            newPupil.MeiboNo = 3
+            newPupil.SyusekiNoSave = 3
+            newPupil.Name = "田中 あおい"
+            list.SetData(newPupil)
+
+            Dim info As New ComTeacher.TC_INFO
+            info.TeacherId = "T01"
+            db.BeginTransaction()
+            list.updateD_JIDO(info)
+            list.updateD_JIDO_CLASS()
+            db.Commit()
+
+            Dim again As New ComClass.LIST_JD_BASE(db, Nothing, "T01C01")
+            Assert.Equal({"小野 さくら", "佐藤 ゆうと", "田中 あおい"}, again.LIST.Select(Function(x) x.Name).ToArray())
+            Assert.Equal("T010003", again.LIST(2).JidoId)
+        Finally
+            db.DisConnect(True)
+        End Try
+    End Sub
+
+    ''' <summary>全校管理：前年度のファイルの学級成績を、そのファイルの採用割合（A・B の境）で評価する</summary>
+    <Fact>
+    Public Sub ClassResultsOfThePreviousYearFileAreGradedByItsThresholds()
+        Dim db As clsDB = NewDB("2023Management.db", "mgmt.sql")
+        Try
+            Dim kanten As Integer = ComShare.clsUtil.GetKanten(11, 0)
+            db.ExecuteParams("INSERT INTO M_SAIYO_KANTEN (Nendo, Nen, Gaki, SubjectCd, KantenCd, RitsuA, RitsuB) VALUES (?, ?, ?, ?, ?, ?, ?)", 2023, 3, 1, 3, 11, 90, 70)
+            db.ExecuteParams("INSERT INTO D_CLASS_SEISEKI (Nendo, Nen, Kumi, Gaki, SubjectCd, KantenCd, RyoikiCd, Totatsu) VALUES (?, ?, ?, ?, ?, ?, ?, ?)", 2023, 3, "1", 1, 3, 11, 0, 85.7)
+
+            Dim zn As New ComZenkou.ZN(db, ComShare.CS.clsCst.メニューNO.観点別評価一覧表)
+            Dim result As ComClass.JD_RESULT = zn.L_ZN_CLASS_SEISEKI.GetHyoka(2023, 3, "1", 1, 3, kanten)
+            Assert.Equal(85, result.TotatuRitu)
+            Assert.Equal("B", result.Hyoka)
+            Assert.Equal(String.Empty, zn.L_ZN_CLASS_SEISEKI.GetHyoka(2023, 3, "2", 1, 3, kanten).Hyoka)
+        Finally
+            db.DisConnect(True)
+        End Try
+    End Sub
+
+End Class
