@@ -240,7 +240,7 @@ Partial Public Class F_Tokuten
                     'メッセージID
                     Dim MsgID As メッセージID
 
-                    If _TC_TANGEN.Status = CL.単元ステータス.直接入力 Then
+                    If _TC_TANGEN.Status = 単元ステータス.直接入力 Then
 
                         '言葉中抜き
                         MsgID = メッセージID.言葉中抜きセット済
@@ -278,7 +278,7 @@ Partial Public Class F_Tokuten
                     'メッセージID
                     Dim MsgID As メッセージID
 
-                    If _TC_TANGEN.Status = CL.単元ステータス.直接入力 Then
+                    If _TC_TANGEN.Status = 単元ステータス.直接入力 Then
 
                         '言葉中抜き
                         MsgID = メッセージID.言葉中抜き解除
@@ -322,7 +322,7 @@ Partial Public Class F_Tokuten
                 SetTC_TANGEN()
 
                 '言葉中抜きなしかつExcel連携の場合、漢字・言葉のデータを削除する
-                If _TC_TANGEN.Gengo = 0 AndAlso _TC_TANGEN.Status = CL.単元ステータス.Excel連携 Then
+                If _TC_TANGEN.Gengo = 0 AndAlso _TC_TANGEN.Status = 単元ステータス.Excel連携 Then
                     ' Kanji and word data are deleted only for units linked to Excel with Gengo
                     ' now 0.
                     C_CL.L_JD_TEST.DeleteKanjiKotoba(G_Gaki, G_SubjectCd, _TangenCd, _TC_TANGEN.Status)
@@ -431,11 +431,11 @@ Partial Public Class F_Tokuten
             If Not _ComTenkey Is Nothing Then
                 Select Case _Order
                     Case 1
-                        _ComTenkey.RefreshEx(CL.児童並び順.出席番号順)
+                        _ComTenkey.RefreshEx(CL.児童並び順.昇順)
                     Case 2
-                        _ComTenkey.RefreshEx(CL.児童並び順.かな読み順)
+                        _ComTenkey.RefreshEx(CL.児童並び順.降順)
                     Case Else
-                        _ComTenkey.RefreshEx(CL.児童並び順.出席番号順)
+                        _ComTenkey.RefreshEx(CL.児童並び順.昇順)
                 End Select
             End If
 
@@ -491,9 +491,9 @@ Partial Public Class F_Tokuten
 
             '並び順設定
             If rdbOrder1.Checked = True Then
-                _ComTenkey.JidoOrder = CL.児童並び順.出席番号順
+                _ComTenkey.JidoOrder = CL.児童並び順.昇順
             Else
-                _ComTenkey.JidoOrder = CL.児童並び順.かな読み順
+                _ComTenkey.JidoOrder = CL.児童並び順.降順
             End If
 
             '観点情報設定
@@ -519,7 +519,7 @@ Partial Public Class F_Tokuten
         If String.IsNullOrEmpty(_TangenCd) = False Then
 
             '表示中の単元の得点を全て消去
-            If _TC_TANGEN.Status = CL.単元ステータス.直接入力 Then
+            If _TC_TANGEN.Status = 単元ステータス.直接入力 Then
 
                 ' The confirmation text differs for directly entered units and for others.
                 If ShowMessage(Me, メッセージID.点消去確認, "【" & _TC_TANGEN.TangenNm & "】") = Windows.Forms.DialogResult.No Then
@@ -662,7 +662,7 @@ Partial Public Class F_Tokuten
                     _TC_TANGEN = C_TCN.L_TC_TANGEN.FindData(G_Gaki, G_SubjectCd, _TangenCd)
 
                     'データの再表示
-                    If _TC_TANGEN.Status = CL.単元ステータス.直接入力 Then
+                    If _TC_TANGEN.Status = 単元ステータス.直接入力 Then
                         ClearUndoRedo()
                     End If
 

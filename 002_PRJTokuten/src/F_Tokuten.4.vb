@@ -73,7 +73,7 @@ Partial Public Class F_Tokuten
         Next
 
         If bytSimen = False Then
-            ShowMessage(Me, メッセージID.M546)
+            ShowMessage(Me, メッセージID.Msg0550)
             Exit Sub
         End If
 
@@ -105,7 +105,7 @@ Partial Public Class F_Tokuten
             ' to field 121 as well (122 with the leading field), and a shorter row fails when it
             ' is read.
             If line.Length < 122 Then
-                ShowMessage(Me, メッセージID.M548, "CLIP採点システム出力データではありません。")
+                ShowMessage(Me, メッセージID.Msg0552, "CLIP採点システム出力データではありません。")
                 tfParser.Close()
                 Exit Sub
             End If
@@ -222,7 +222,7 @@ Partial Public Class F_Tokuten
             Next
 
             If bytSimen = False Then
-                ShowMessage(Me, メッセージID.M550)
+                ShowMessage(Me, メッセージID.Msg0554)
                 Exit Sub
             End If
 
@@ -237,7 +237,7 @@ Partial Public Class F_Tokuten
 
             '現在のクラスの児童が含まれない場合
             If lstEDRecordData.Count = 0 Then
-                ShowMessage(Me, メッセージID.M548, "現在のクラスの児童が含まれていません。")
+                ShowMessage(Me, メッセージID.Msg0552, "現在のクラスの児童が含まれていません。")
                 Exit Sub
             End If
 
@@ -417,9 +417,9 @@ Partial Public Class F_Tokuten
 
         '態度が混在していた場合、その旨表示
         If bytTaido = True Then
-            ShowMessage(Me, メッセージID.M549)
+            ShowMessage(Me, メッセージID.Msg0553)
         Else
-            ShowMessage(Me, メッセージID.M093, "読込み")
+            ShowMessage(Me, メッセージID.Msg0095, "読込み")
         End If
 
         'テンキーを閉じる
@@ -498,7 +498,7 @@ Partial Public Class F_Tokuten
         End If
 
         'メッセージを発する
-        If ShowMessage(Me, メッセージID.M057, "【" & _TC_TANGEN.TangenNm & "】") = DialogResult.No Then
+        If ShowMessage(Me, メッセージID.Msg0059, "【" & _TC_TANGEN.TangenNm & "】") = DialogResult.No Then
             FpSpread1.ActiveSpread.Focus()
             Exit Sub
         End If
@@ -728,7 +728,7 @@ Partial Public Class F_Tokuten
 
         '貼り付け範囲がオーバーしていないか
         If fp.ActiveSheet.ActiveColumnIndex + e.PasteCols - 1 > COL_JidoNm + 5 Then
-            ShowMessage(Me, メッセージID.M018)
+            ShowMessage(Me, メッセージID.Msg0020)
             e.Cancel = True
             Exit Sub
         End If

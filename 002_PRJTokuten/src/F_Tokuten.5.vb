@@ -392,7 +392,7 @@ Partial Public Class F_Tokuten
 
             .SheetName = clsUtil.ExlSheetNameChg((C_CL.D_CL_INFO.Nen.ToString & " 年 " & C_CL.D_CL_INFO.Kumi & " 組"))
             XlsCreator1.CloseBook(True)
-            ShowMessage(Me, info16)
+            ShowMessage(Me, Excel出力完了)
         End With
 
     End Sub

@@ -132,7 +132,7 @@ Partial Public Class F_Tokuten
         Dim col = COL_JidoNm + 1
         Dim i = 0
 
-        For Each data In kantenList
+        For Each data As ComTeacher.TC_KANTEN In kantenList
 
             ' For the kanji subject, only one form of the knowledge viewpoint is shown. When
             ' checked, the combined code is dropped; when unchecked, the separate kanji and word

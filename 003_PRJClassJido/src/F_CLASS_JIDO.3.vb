@@ -223,7 +223,7 @@ Partial Public Class F_CLASS_JIDO
 
             XlsCreator1.CloseBook(True)
 
-            MS.clsMsg.ShowMessage(Me, 16)
+            ComShare.MS.clsMsg.ShowMessage(Me, 16)
 
         End If
 
@@ -322,7 +322,7 @@ Partial Public Class F_CLASS_JIDO
         If _UpdMode = True Then
             ' Confirmation is asked only in update mode and only when blnMsg is True. Answering No
             ' saves nothing.
-            If blnMsg AndAlso MS.clsMsg.ShowMessage(Me, 13) = System.Windows.Forms.DialogResult.No Then
+            If blnMsg AndAlso ComShare.MS.clsMsg.ShowMessage(Me, 13) = System.Windows.Forms.DialogResult.No Then
                 Return False
             End If
         End If

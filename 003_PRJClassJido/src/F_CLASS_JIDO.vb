@@ -39,7 +39,7 @@ Partial Public Class F_CLASS_JIDO
     '           e       : イベント 
     '   備考：
     '--------------------------------------------------------------------------------
-    Private Sub btnClassHen_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub btnClassHen_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnClassHen.Click
 
         Dim clstmp As ComClass.CL = Nothing
         Dim blnMod As Boolean = False
@@ -245,7 +245,7 @@ Partial Public Class F_CLASS_JIDO
     '   入力：　
     '   備考：
     '--------------------------------------------------------------------------------
-    Private Sub btnFName_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub btnFName_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnFName.Click
         ' Any value other than the two known modes is treated as on, so the toggle switches it to
         ' なし.
         Select Case _FNameMode
@@ -266,7 +266,7 @@ Partial Public Class F_CLASS_JIDO
     '   入力：　
     '   備考：
     '--------------------------------------------------------------------------------
-    Private Sub btnUpDown_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnUpDown_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnUp.Click, btnDown.Click
         Try
             '処理が入る前にUNDO・REDOを消去する
             Me.ClearUndoRedo()
@@ -360,7 +360,7 @@ Partial Public Class F_CLASS_JIDO
     '   入力：　
     '   備考：
     '--------------------------------------------------------------------------------
-    Private Sub btnClear_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnClear_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClear.Click
         ' The value of intMaxLen20 is passed here as a ShowMessage message number; the grid is
         ' touched only if the user does not answer No.
         If ShowMessage(Me, intMaxLen20, "入力した児童") = Windows.Forms.DialogResult.No Then Exit Sub
@@ -395,7 +395,7 @@ Partial Public Class F_CLASS_JIDO
     '   入力：　
     '   備考：
     '--------------------------------------------------------------------------------
-    Private Sub btnSansyo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnSansyo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSansyo.Click
         Dim clt As MeiboCreatror.ClassListType
         Dim dt As MeiboCreatror.LoadDataType
 
@@ -432,7 +432,7 @@ Partial Public Class F_CLASS_JIDO
     '   入力：　
     '   備考：
     '--------------------------------------------------------------------------------
-    Private Sub btnRead_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnRead_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRead.Click
 
         Dim lngRow As Integer
         Dim m As MeiboItem = DirectCast(Me.cmbMeibo.SelectedItem, MeiboItem)
@@ -530,7 +530,7 @@ Partial Public Class F_CLASS_JIDO
 
     End Sub
 
-    Private Sub btnReadSido_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnReadSido_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnReadSido.Click
 
         Dim isCsv As Boolean
 
@@ -757,7 +757,7 @@ Partial Public Class F_CLASS_JIDO
 
 #End Region
 
-    Private Sub lnlYoroku_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
+    Private Sub lnlYoroku_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnlYoroku.LinkClicked
 
         Using f As New F_SIDO_LINK
 

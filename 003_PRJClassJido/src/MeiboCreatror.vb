@@ -152,7 +152,7 @@ Public Class MeiboCreatror
                     ' The filter does not stop a typed name with another extension, so the
                     ' extension is checked here, case-insensitively.
                     If IO.Path.GetExtension(appPath).ToLower <> ".db" Then
-                        MS.clsMsg.ShowMessage(objFrm, MS.clsMsg.メッセージID.前後児童変換エラー, "ひまわり先生")
+                        ComShare.MS.clsMsg.ShowMessage(objFrm, ComShare.MS.clsMsg.メッセージID.前後児童変換エラー, "ひまわり先生")
                         Return False
                     End If
 
@@ -162,14 +162,14 @@ Public Class MeiboCreatror
                         Case LoadDataType.全校管理
                             ' This check opens and closes _DB before CheckDB runs.
                             If CheckZennenJidoMeibo(appPath) = False Then
-                                MS.clsMsg.ShowMessage(objFrm, MS.clsMsg.メッセージID.前後児童データチェックエラー, "ひまわり先生" + clsGlobal.G_Nendo.ToString)
+                                ComShare.MS.clsMsg.ShowMessage(objFrm, ComShare.MS.clsMsg.メッセージID.前後児童データチェックエラー, "ひまわり先生" + clsGlobal.G_Nendo.ToString)
                                 Return False
                             End If
                         Case LoadDataType.今年度
                             ' Compared in lowercase: for G_Nendo = N the only accepted name is
                             ' "Ndata.db", in any folder.
                             If fileName.ToLower <> clsGlobal.G_Nendo.ToString + "data.db" Then
-                                MS.clsMsg.ShowMessage(objFrm, MS.clsMsg.メッセージID.指定ファイルエラー, clsGlobal.G_Nendo.ToString + "data.db")
+                                ComShare.MS.clsMsg.ShowMessage(objFrm, ComShare.MS.clsMsg.メッセージID.指定ファイルエラー, clsGlobal.G_Nendo.ToString + "data.db")
                                 Return False
                             End If
                         Case Else
@@ -183,7 +183,7 @@ Public Class MeiboCreatror
 
             ' Only these two results reject the file, and any other CheckDB result is accepted.
             If (ret = ComLib.DB.clsDB.チェック結果.バージョン不一致 OrElse ret = ComLib.DB.clsDB.チェック結果.登録年度異常) Then
-                MS.clsMsg.ShowMessage(objFrm, MS.clsMsg.メッセージID.年度不一致エラー, clsGlobal.G_Nendo.ToString, clsGlobal.G_Nendo.ToString)
+                ComShare.MS.clsMsg.ShowMessage(objFrm, ComShare.MS.clsMsg.メッセージID.年度不一致エラー, clsGlobal.G_Nendo.ToString, clsGlobal.G_Nendo.ToString)
                 Return False
             Else
 
@@ -205,7 +205,7 @@ Public Class MeiboCreatror
             Dim ret As ComLib.DB.clsDB.チェック結果 = _DB.CheckDB(appPath)
 
             If (ret = ComLib.DB.clsDB.チェック結果.バージョン不一致 OrElse ret = ComLib.DB.clsDB.チェック結果.登録年度異常) Then
-                MS.clsMsg.ShowMessage(objFrm, MS.clsMsg.メッセージID.年度不一致エラー, clsGlobal.G_Nendo.ToString, clsGlobal.G_Nendo.ToString)
+                ComShare.MS.clsMsg.ShowMessage(objFrm, ComShare.MS.clsMsg.メッセージID.年度不一致エラー, clsGlobal.G_Nendo.ToString, clsGlobal.G_Nendo.ToString)
                 Return False
             End If
         End If

@@ -287,7 +287,7 @@ Public Class F_SetteiHozon
         'DBをコピー
         If clsDB.CreateDataBase(directory) = False Then
             'メッセージ表示
-            clsMsg.ShowMessage(Me, MS.clsMsg.メッセージID.データ書き出しエラー)
+            clsMsg.ShowMessage(Me, ComShare.MS.clsMsg.メッセージID.データ書き出しエラー)
             Return False
         End If
 
@@ -426,7 +426,7 @@ Public Class F_SetteiHozon
         End Try
 
 
-        clsMsg.ShowMessage(Me, MS.clsMsg.メッセージID.オペレーション結果, "データの書き出し")
+        clsMsg.ShowMessage(Me, ComShare.MS.clsMsg.メッセージID.オペレーション結果, "データの書き出し")
 
         Return True
     End Function
@@ -691,9 +691,9 @@ Public Class F_SetteiHozon
         End Try
 
         If Amsg_flg = True Then
-            clsMsg.ShowMessage(Me, MS.clsMsg.メッセージID.補助単元対象学期成績あり)
+            clsMsg.ShowMessage(Me, ComShare.MS.clsMsg.メッセージID.補助単元対象学期成績あり)
         Else
-            clsMsg.ShowMessage(Me, MS.clsMsg.メッセージID.オペレーション結果, "データの読み込み")
+            clsMsg.ShowMessage(Me, ComShare.MS.clsMsg.メッセージID.オペレーション結果, "データの読み込み")
         End If
 
         Return True
@@ -770,7 +770,7 @@ Public Class F_SetteiHozon
                     Next
                     If existFlg = False Then
                         'メッセージを表示
-                        clsMsg.ShowMessage(Me, MS.clsMsg.メッセージID.コピー元の担当に選択中の教科の情報がない)
+                        clsMsg.ShowMessage(Me, ComShare.MS.clsMsg.メッセージID.コピー元の担当に選択中の教科の情報がない)
                         Return False
                     End If
                 End If
@@ -782,7 +782,7 @@ Public Class F_SetteiHozon
                 '書き出しファイルからでない場合、選択した教科の全科目からのコピーの場合はその担当がクラスでない
                 If sdLogin.TeacherKbn = CS.ToID(先生区分.専科) Then
                     'メッセージを表示
-                    clsMsg.ShowMessage(Me, MS.clsMsg.メッセージID.全科目は教科選択できない)
+                    clsMsg.ShowMessage(Me, ComShare.MS.clsMsg.メッセージID.全科目は教科選択できない)
                     Return False
                 End If
             End If
@@ -829,7 +829,7 @@ Public Class F_SetteiHozon
     Private Function CheckImportDB(DB As clsDB) As Boolean
 
         If DB.IsExist("M_EXPORT_TEST") = False Then
-            clsMsg.ShowMessage(Me, MS.clsMsg.メッセージID.読込不可)
+            clsMsg.ShowMessage(Me, ComShare.MS.clsMsg.メッセージID.読込不可)
             Return False
         End If
 
@@ -849,7 +849,7 @@ Public Class F_SetteiHozon
             If CType(dt.Rows(0)("Nendo").ToString, Integer) <> GL.clsGlobal.G_Nendo Then
 
                 '違う年度で書き出したデータです【(年度)】の年度
-                clsMsg.ShowMessage(Me, MS.clsMsg.メッセージID.違う年度で書き出したデータ, "ひまわり先生" + GL.clsGlobal.G_Nendo.ToString)
+                clsMsg.ShowMessage(Me, ComShare.MS.clsMsg.メッセージID.違う年度で書き出したデータ, "ひまわり先生" + GL.clsGlobal.G_Nendo.ToString)
                 Return False
             End If
 
@@ -857,7 +857,7 @@ Public Class F_SetteiHozon
             If CType(dt.Rows(0)("Nen").ToString, Integer) <> GL.clsGlobal.G_Nen Then
 
                 '現在使用中のデータベースの作成にご利用になれません
-                clsMsg.ShowMessage(Me, MS.clsMsg.メッセージID.学年度も一致しません)
+                clsMsg.ShowMessage(Me, ComShare.MS.clsMsg.メッセージID.学年度も一致しません)
                 Return False
             End If
 
@@ -900,7 +900,7 @@ Public Class F_SetteiHozon
                     Next
                     If existFlg = False Then
                         'メッセージを表示
-                        clsMsg.ShowMessage(Me, MS.clsMsg.メッセージID.コピー元の担当に選択中の教科の情報がない)
+                        clsMsg.ShowMessage(Me, ComShare.MS.clsMsg.メッセージID.コピー元の担当に選択中の教科の情報がない)
                         Return False
                     End If
                 End If
@@ -912,7 +912,7 @@ Public Class F_SetteiHozon
                 '書き出しファイルからの場合、選択した教科の全科目からのコピーの場合はその担当がクラスでない
                 If lstInfo.FindData(strTeacherId).TeacherKbn = CS.ToID(先生区分.専科) Then
                     'メッセージを表示
-                    clsMsg.ShowMessage(Me, MS.clsMsg.メッセージID.全科目は教科選択できない)
+                    clsMsg.ShowMessage(Me, ComShare.MS.clsMsg.メッセージID.全科目は教科選択できない)
                     Return False
                 End If
             End If

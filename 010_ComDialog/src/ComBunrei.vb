@@ -188,7 +188,7 @@ Public Class ComBunrei
                 ' An empty row cannot be inserted into the comment. It shows E006 and returns
                 ' focus to the row.
                 If String.IsNullOrEmpty(Me.L_Controls.Item(i).Bunrei.Text) Then
-                    MS.clsMsg.ShowMessage(Me, MS.clsMsg.メッセージID.E006, "文例")
+                    ComShare.MS.clsMsg.ShowMessage(Me, ComShare.MS.clsMsg.メッセージID.E006, "文例")
                     Me.L_Controls.Item(i).Bunrei.Focus()
                 Else
                     ' The text is kept for the PasteBunrei property as well as raised with the
@@ -204,7 +204,7 @@ Public Class ComBunrei
     Private Sub btnDelete_Click(sender As Object, e As EventArgs)
 
         If _
-            MS.clsMsg.ShowMessage(Me, MS.clsMsg.メッセージID.I024, "この文例") =
+            ComShare.MS.clsMsg.ShowMessage(Me, ComShare.MS.clsMsg.メッセージID.I024, "この文例") =
             DialogResult.No Then
             Return
         End If
@@ -249,9 +249,9 @@ Public Class ComBunrei
         Next
 
         If blnLengthOver = True Then
-            MS.clsMsg.ShowMessage(Me, MS.clsMsg.メッセージID.E041)
+            ComShare.MS.clsMsg.ShowMessage(Me, ComShare.MS.clsMsg.メッセージID.E041)
         ElseIf blnDuplicate = True Then
-            MS.clsMsg.ShowMessage(Me, MS.clsMsg.メッセージID.E042)
+            ComShare.MS.clsMsg.ShowMessage(Me, ComShare.MS.clsMsg.メッセージID.E042)
         End If
 
         Me.L_Controls.Item(tarIdx - 1).Bunrei.Focus()
@@ -495,7 +495,7 @@ Public Class ComBunrei
                 .CloseBook(True)
             End With
 
-            MS.clsMsg.ShowMessage(Me, MS.clsMsg.メッセージID.I016)
+            ComShare.MS.clsMsg.ShowMessage(Me, ComShare.MS.clsMsg.メッセージID.I016)
 
         End If
 
@@ -520,7 +520,7 @@ Public Class ComBunrei
             If Not String.IsNullOrEmpty(Bunrei1.Text) AndAlso String.IsNullOrEmpty(tarBunrei.Text) = False Then
                 If Trim(Bunrei1.Text) = Trim(tarBunrei.Text) Then
                     If blnMessage Then
-                        MS.clsMsg.ShowMessage(Me, MS.clsMsg.メッセージID.E042)
+                        ComShare.MS.clsMsg.ShowMessage(Me, ComShare.MS.clsMsg.メッセージID.E042)
                     End If
                     Return False
                 End If

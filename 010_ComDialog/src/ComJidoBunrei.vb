@@ -813,7 +813,7 @@ Public Class ComJidoBunrei : Inherits ComControl.ComHimaSubFormA
 
         End With
 
-        Call MS.clsMsg.ShowMessage(Me, ComShare.MS.clsMsg.メッセージID.ID016)
+        Call ComShare.MS.clsMsg.ShowMessage(Me, ComShare.MS.clsMsg.メッセージID.ID016)
 
     End Sub
 

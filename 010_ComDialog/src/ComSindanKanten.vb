@@ -80,9 +80,9 @@ Public Class ComSindanKanten
         ' texts not yet stored.
         ReflectSindanbun()
         '学期は全学期固定
-        ComShare.GL.clsGlobal.G_Gaki = ComClass.ComHimaSTD.LearnPeriod
+        ComShare.GL.clsGlobal.G_Gaki = ComShare.CS.clsCst.C_GakiSel
         '再検索
-        ProcSearch(COMMON_B.画面表示理由.単元コンボ選択)
+        ProcSearch(ComControl.ComHimaFormB.画面表示理由.単元コンボ選択)
     End Sub
 
     ''' <summary>

@@ -132,7 +132,7 @@ Public Class ComTenkeyTangen
         End Set
     End Property
 
-    Private _JidoOrder As ComClass.CL.児童並び順 = CL.児童並び順.なし
+    Private _JidoOrder As ComClass.CL.児童並び順 = CL.児童並び順.昇順
     Public Property JidoOrder() As ComClass.CL.児童並び順
         Get
             Return Me._JidoOrder

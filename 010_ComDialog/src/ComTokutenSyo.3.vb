@@ -597,7 +597,7 @@ Partial Public Class ComTokutenSyo
 
     Protected Overrides Function OnCancelButton() As Boolean
         ' Answering No keeps the dialog open and discards nothing.
-        If MS.clsMsg.ShowMessage(Me, MS.clsMsg.メッセージID.Q03, "○×入力したデータ") = DialogResult.No Then
+        If ComShare.MS.clsMsg.ShowMessage(Me, ComShare.MS.clsMsg.メッセージID.Q03, "○×入力したデータ") = DialogResult.No Then
             ' ************************************************************************
             ' 無効領域上で編集状態になっていた場合、編集を抜け、フォーカスをセットする。
             ' ************************************************************************

@@ -122,7 +122,7 @@ Public Class F_SetteiDotoku
         ' With materials present the teacher must confirm. No puts both combos back to the stored
         ' adoption. Yes saves pending edits first and stops if that save fails.
         If blnData Then
-            If MS.clsMsg.ShowMessage(Me, 433) = Windows.Forms.DialogResult.No Then
+            If ComShare.MS.clsMsg.ShowMessage(Me, 433) = Windows.Forms.DialogResult.No Then
                 _LoadFlag = True
                 Dim saiyoInfo As TC_DOTOKU_SAIYO = C_TCN.L_TC_DOTOKU_SAIYO.FindData
                 cmbMakerCd.Text = L_FX_DOTOKU.GetDotokuNm(saiyoInfo.MakerCd)
@@ -379,7 +379,7 @@ Public Class F_SetteiDotoku
             Exit Sub
         End If
         '教材順を初期値に戻します。よろしいですか？
-        If MS.clsMsg.ShowMessage(Me, 439) = Windows.Forms.DialogResult.No Then
+        If ComShare.MS.clsMsg.ShowMessage(Me, 439) = Windows.Forms.DialogResult.No Then
             FpSpread1.Focus()
             Exit Sub
         End If
@@ -395,7 +395,7 @@ Public Class F_SetteiDotoku
         End If
 
         '現在、登録されている教材を削除します。よろしいですか？
-        If MS.clsMsg.ShowMessage(Me, 448) = Windows.Forms.DialogResult.No Then
+        If ComShare.MS.clsMsg.ShowMessage(Me, 448) = Windows.Forms.DialogResult.No Then
             FpSpread1.Focus()
             Exit Sub
         End If
@@ -797,7 +797,7 @@ Public Class F_SetteiDotoku
         Dim tangen As TC_DOTOKU_TANGEN = FpSpread1_Sheet1.Cells(intRow, COL_Gaki).Tag
         If tangen Is Nothing OrElse String.IsNullOrEmpty(FpSpread1_Sheet1.Cells(intRow, COL_Kyozai).Value) Then
             '教材名を設定して下さい。
-            MS.clsMsg.ShowMessage(Me, 53, "教材名")
+            ComShare.MS.clsMsg.ShowMessage(Me, 53, "教材名")
             Exit Sub
         End If
 
@@ -930,7 +930,7 @@ Public Class F_SetteiDotoku
         End If
 
         '教材を削除します。よろしいですか？
-        If MS.clsMsg.ShowMessage(Me, 438, Pmsg) = Windows.Forms.DialogResult.No Then
+        If ComShare.MS.clsMsg.ShowMessage(Me, 438, Pmsg) = Windows.Forms.DialogResult.No Then
             Exit Sub
         End If
 
@@ -973,21 +973,21 @@ Public Class F_SetteiDotoku
         Dim strValue As String = FpSpread1_Sheet1.Cells(intRow, intCol).Text
         If InputNeedFlg(intRow, intCol) AndAlso String.IsNullOrEmpty(strValue) Then
             '単元名を入力して下さい。
-            MS.clsMsg.ShowMessage(Me, 0, "単元名")
+            ComShare.MS.clsMsg.ShowMessage(Me, 0, "単元名")
             Return False
         End If
 
         'データタイプチェック
         If Not ComShare.clsUtil.CheckNotStringNoSlash(strValue) Then
             '単元名は半角カナ以外、カンマ、ダブルクオーテーション、空白以外を入力して下さい。
-            MS.clsMsg.ShowMessage(Me, 271)
+            ComShare.MS.clsMsg.ShowMessage(Me, 271)
             Return False
         End If
 
         '単元名前後１バイト空白チェック
         If Not ComShare.clsUtil.CheckFirstLastSingle(strValue) Then
             '単元名の最初と最後の文字にスペースを入れることは出来ません。
-            MS.clsMsg.ShowMessage(Me, 9, "単元名の最初と最後の文字に")
+            ComShare.MS.clsMsg.ShowMessage(Me, 9, "単元名の最初と最後の文字に")
             Return False
         End If
 
@@ -1121,7 +1121,7 @@ Public Class F_SetteiDotoku
 
             If String.IsNullOrEmpty(FpSpread1_Sheet1.Cells(intRow, 2).Value) Then
                 '教材名を入力して下さい。
-                MS.clsMsg.ShowMessage(Me, 149, "教材名")
+                ComShare.MS.clsMsg.ShowMessage(Me, 149, "教材名")
                 FpSpread1.CustomSetActiveCell(intRow, 2, True)
                 FpSpread1.Focus()
                 Return False
@@ -1131,7 +1131,7 @@ Public Class F_SetteiDotoku
             If intGaki <> 4 AndAlso tangen.JisakuFlg = 1 Then
                 If FpSpread1_Sheet1.Cells(intRow, 3).Value = -1 Then
                     '視点を選択してください
-                    MS.clsMsg.ShowMessage(Me, 149, "視点")
+                    ComShare.MS.clsMsg.ShowMessage(Me, 149, "視点")
                     FpSpread1.CustomSetActiveCell(intRow, 3, True)
                     FpSpread1.Focus()
                     Return False
@@ -1139,7 +1139,7 @@ Public Class F_SetteiDotoku
 
                 If FpSpread1_Sheet1.Cells(intRow, 4).Value = -1 Then
                     '内容を選択してください
-                    MS.clsMsg.ShowMessage(Me, 149, "内容")
+                    ComShare.MS.clsMsg.ShowMessage(Me, 149, "内容")
                     FpSpread1.CustomSetActiveCell(intRow, 4, True)
                     FpSpread1.Focus()
                     Return False
@@ -1153,7 +1153,7 @@ Public Class F_SetteiDotoku
                 '当行と同じ教材はない
                 If FpSpread1_Sheet1.Cells(intRow, 2).Value = FpSpread1_Sheet1.Cells(Cnt, 2).Value Then
                     '既に存在する{0}です。別の{0}を入力して下さい。
-                    MS.clsMsg.ShowMessage(Me, 116, "教材名")
+                    ComShare.MS.clsMsg.ShowMessage(Me, 116, "教材名")
                     FpSpread1.CustomSetActiveCell(intRow, 2, True)
                     FpSpread1.Focus()
                     Return False

@@ -187,7 +187,7 @@ Public Class F_SetteiHozon
         If String.IsNullOrEmpty(SDFSavePath) Then Return False
 
         If Not (clsDB.CreateDataBase(SDFSavePath)) Then
-            ShowMessage(Me, MS.clsMsg.メッセージID.ファイルの作成ができませんでした_処理を中止します)
+            ShowMessage(Me, ComShare.MS.clsMsg.メッセージID.ファイルの作成ができませんでした_処理を中止します)
             Return False
         End If
 
@@ -244,7 +244,7 @@ Public Class F_SetteiHozon
             NewDB.DisConnect()
         End Try
 
-        ShowMessage(Me, MS.clsMsg.メッセージID.処理が終了しました, "データの書き出し")
+        ShowMessage(Me, ComShare.MS.clsMsg.メッセージID.処理が終了しました, "データの書き出し")
 
         Return True
 
@@ -274,7 +274,7 @@ Public Class F_SetteiHozon
                 ' Both results show the same message, with the current Nendo passed for both of
                 ' its values.
                 Case clsDB.チェック結果.異なる年度のデータベース, clsDB.チェック結果.古いバージョン
-                    ShowMessage(Me, MS.clsMsg.メッセージID.年度の異なるファイルを読み込もうとしています_処理を中止します _
+                    ShowMessage(Me, ComShare.MS.clsMsg.メッセージID.年度の異なるファイルを読み込もうとしています_処理を中止します _
                     , GL.clsGlobal.G_Nendo.ToString(), GL.clsGlobal.G_Nendo.ToString())
                     Return False
                 Case Else
@@ -436,7 +436,7 @@ Public Class F_SetteiHozon
             End If
         End Try
 
-        ShowMessage(Me, MS.clsMsg.メッセージID.処理が終了しました, "データの読み込み")
+        ShowMessage(Me, ComShare.MS.clsMsg.メッセージID.処理が終了しました, "データの読み込み")
 
         Return True
 
@@ -507,7 +507,7 @@ Public Class F_SetteiHozon
         ' 既存設定データ存在確認
         If Exist Then
             ' Answering No returns False, so OnOkButton keeps the form open.
-            If ShowMessage(Me, MS.clsMsg.メッセージID.すでに道徳設定が存在しています_再計算してもよろしいですか_) = Windows.Forms.DialogResult.No Then
+            If ShowMessage(Me, ComShare.MS.clsMsg.メッセージID.すでに道徳設定が存在しています_再計算してもよろしいですか_) = Windows.Forms.DialogResult.No Then
                 Return False
             End If
         End If
@@ -526,7 +526,7 @@ Public Class F_SetteiHozon
 
         ' Only files written by DataExport contain this table.
         If Not DB.IsExist("M_EXPORT_DOTOKU") Then
-            ShowMessage(Me, MS.clsMsg.メッセージID.選択したデータはコピー用のデータではありません)
+            ShowMessage(Me, ComShare.MS.clsMsg.メッセージID.選択したデータはコピー用のデータではありません)
             Return False
         End If
 
@@ -544,18 +544,18 @@ Public Class F_SetteiHozon
             '2018年度以降のバージョンでおこなわれていない場合
             If CInt(Dt.Rows(0)("Nendo").ToString()) <= 2017 Then
                 ' Files from Nendo 2017 or earlier are rejected before the Nen comparison below.
-                ShowMessage(Me, MS.clsMsg.メッセージID.異なるバージョンのファイルを読み込もうとしています_処理を中止します, "ひまわり先生2018以降")
+                ShowMessage(Me, ComShare.MS.clsMsg.メッセージID.異なるバージョンのファイルを読み込もうとしています_処理を中止します, "ひまわり先生2018以降")
                 Return False
             End If
 
             ' ログイン年度と異なる場合は読み込みしない
             If CInt(Dt.Rows(0)("Nendo").ToString()) <= 2017 OrElse CInt(Dt.Rows(0)("Nen").ToString()) <> GL.clsGlobal.G_Nen Then
-                ShowMessage(Me, MS.clsMsg.メッセージID.年度が異なるファイルを読み込む事は出来ません)
+                ShowMessage(Me, ComShare.MS.clsMsg.メッセージID.年度が異なるファイルを読み込む事は出来ません)
                 Return False
             End If
 
             ' 上書き確認
-            If ShowMessage(Me, MS.clsMsg.メッセージID.データの読み込みを行いますか, _
+            If ShowMessage(Me, ComShare.MS.clsMsg.メッセージID.データの読み込みを行いますか, _
                            CStr(Dt.Rows(0)("CreateDateTime").ToString())) = Windows.Forms.DialogResult.No Then
                 Return False
             End If

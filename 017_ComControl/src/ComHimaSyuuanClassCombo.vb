@@ -117,7 +117,7 @@ Public Class ComHimaSyuuanClassCombo
 
             Dim cmbItem As New ClassComboItem(clsClass, Nothing)
 
-            Dim l As Integer = Me.Items.Add(cmbItem)
+            Me.Items.Add(cmbItem)
             If ComShare.GL.G_ClassId = clsClass.ClassId Then
                 selectedItem = cmbItem
             End If
@@ -168,7 +168,7 @@ Public Class ComHimaSyuuanClassCombo
 
             Dim cmbItem As New ClassComboItem(clsClass, Nothing)
 
-            Dim l As Integer = Me.Items.Add(cmbItem)
+            Me.Items.Add(cmbItem)
             If ComShare.GL.G_ClassId = clsClass.ClassId Then
                 selectedItem = cmbItem
             End If

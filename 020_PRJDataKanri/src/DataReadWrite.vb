@@ -1122,7 +1122,7 @@ Public Class DataReadWrite
                 If prmTC.D_TC_INFO.TeacherKbn.ToString = 先生区分.学級担任.ToID Then
                     TC_ADDR = TC_INFO_Server.FindData(CL_INFO_2.TeacherId)
                     If (TC_ADDR.TeacherNm <> prmTC.D_TC_INFO.TeacherNm AndAlso CL_INFO_2.ClassKbn.ToString = クラス区分.学級.ToID) AndAlso (CL_INFO_1.Nen = CL_INFO_2.Nen AndAlso CL_INFO_1.Kumi = CL_INFO_2.Kumi) Then
-                        ShowMessage(objFrm, MS.clsMsg.メッセージID.メッセージ398, CL_INFO_1.Nen.ToString & "年" & CL_INFO_1.Kumi & "組", prmMsg)
+                        ShowMessage(objFrm, ComShare.MS.clsMsg.メッセージID.メッセージ398, CL_INFO_1.Nen.ToString & "年" & CL_INFO_1.Kumi & "組", prmMsg)
                         Return False
                     End If
                 End If

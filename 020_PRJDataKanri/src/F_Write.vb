@@ -143,12 +143,12 @@ Public Class F_Write
                 ' An empty password is allowed once the warning is confirmed; answering No returns
                 ' to the field.
                 If String.IsNullOrEmpty(txtPassword.Text) Then
-                    If MS.clsMsg.ShowMessage(Me, MS.clsMsg.メッセージID.警告21) = DialogResult.No Then
+                    If ComShare.MS.clsMsg.ShowMessage(Me, ComShare.MS.clsMsg.メッセージID.警告21) = DialogResult.No Then
                         Me.txtPassword.Focus()
                         Return False
                     End If
                 ElseIf DataReadWrite.CheckPassword(txtPassword.Text) = False Then
-                    MS.clsMsg.ShowMessage(Me, MS.clsMsg.メッセージID.警告56)
+                    ComShare.MS.clsMsg.ShowMessage(Me, ComShare.MS.clsMsg.メッセージID.警告56)
                     Me.txtPassword.Focus()
                     Return False
                 End If
@@ -204,7 +204,7 @@ Public Class F_Write
         End If
 
         If clsDB.CreateDataBase(savedir) = False Then
-            MS.clsMsg.ShowMessage(Me, MS.clsMsg.メッセージID.警告75)
+            ComShare.MS.clsMsg.ShowMessage(Me, ComShare.MS.clsMsg.メッセージID.警告75)
             Return False
         End If
 
@@ -244,7 +244,7 @@ Public Class F_Write
             ' before either database is connected.
             Select Case DB_Export.CheckDB(savedir)
                 Case clsDB.チェック結果.違うバージョンのファイル形式, clsDB.チェック結果.ファイル形式で無い
-                    MS.clsMsg.ShowMessage(Me, MS.clsMsg.メッセージID.警告20, G_Nendo.ToString, G_Nendo.ToString)
+                    ComShare.MS.clsMsg.ShowMessage(Me, ComShare.MS.clsMsg.メッセージID.警告20, G_Nendo.ToString, G_Nendo.ToString)
                     Return False
             End Select
 
@@ -320,11 +320,11 @@ Public Class F_Write
         End Try
 
         If senka Then
-            MS.clsMsg.ShowMessage(Me, MS.clsMsg.メッセージID.情報18, "ひまわり先生")
+            ComShare.MS.clsMsg.ShowMessage(Me, ComShare.MS.clsMsg.メッセージID.情報18, "ひまわり先生")
             ' Abort tells the caller that local class data no longer exists.
             Me.DialogResult = DialogResult.Abort
         Else
-            MS.clsMsg.ShowMessage(Me, MS.clsMsg.メッセージID.情報17)
+            ComShare.MS.clsMsg.ShowMessage(Me, ComShare.MS.clsMsg.メッセージID.情報17)
         End If
 
         Return True

@@ -182,7 +182,7 @@ Public Class F_AyumiPaste1
             If chkTangenCd.Checked Then flg = True
 
             If Not flg Then
-                MS.clsMsg.ShowMessage(Me, MS.clsMsg.メッセージID.入力項目がありません, "貼り付けする項目")
+                ComShare.MS.clsMsg.ShowMessage(Me, ComShare.MS.clsMsg.メッセージID.入力項目がありません, "貼り付けする項目")
                 For i As Integer = 0 To 6
                     chk = CType(Controls.Find("chkKantenCd" & i.ToString, True)(0), ComControl.ComCheckBox)
                     If chk.Enabled Then

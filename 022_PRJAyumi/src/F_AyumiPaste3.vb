@@ -99,7 +99,7 @@ Public Class F_AyumiPaste3
         Dim chk As ComControl.ComCheckBox
         '対象項目例外処理
         If chkHyoka.Checked = False AndAlso chkHyotei.Checked = False Then
-            ComShare.MS.clsMsg.ShowMessage(Me, MS.clsMsg.メッセージID.未入力エラー, "貼り付けする項目")
+            ComShare.MS.clsMsg.ShowMessage(Me, ComShare.MS.clsMsg.メッセージID.未入力エラー, "貼り付けする項目")
             chkHyoka.Focus()
             Return False
         End If
@@ -114,7 +114,7 @@ Public Class F_AyumiPaste3
             End If
         Next
         If b = False Then
-            ComShare.MS.clsMsg.ShowMessage(Me, MS.clsMsg.メッセージID.未入力エラー, "貼り付けする項目")
+            ComShare.MS.clsMsg.ShowMessage(Me, ComShare.MS.clsMsg.メッセージID.未入力エラー, "貼り付けする項目")
             ' Focus goes to the first enabled subject; if none is enabled, focus does not move.
             For i As Integer = 1 To 10
                 chk = Me.Controls.Find("chkSubjectCd" & i.ToString, True)(0)
@@ -166,7 +166,7 @@ Public Class F_AyumiPaste3
 
         ' AndAlso order means the confirmation shows only when ratings are being pasted and some
         ' rating for the current term is flagged automatic.
-        If blnFlg = True AndAlso chkHyotei.Checked AndAlso ComShare.MS.clsMsg.ShowMessage(Me, MS.clsMsg.メッセージID.貼り付け処理確認1) = Windows.Forms.DialogResult.No Then
+        If blnFlg = True AndAlso chkHyotei.Checked AndAlso ComShare.MS.clsMsg.ShowMessage(Me, ComShare.MS.clsMsg.メッセージID.貼り付け処理確認1) = Windows.Forms.DialogResult.No Then
             Return False
         End If
 

@@ -336,7 +336,7 @@ Partial Public Class F_SyokenIchiran
     ''' <param name="e"></param>
     ''' <remarks></remarks>
     Private Sub btnClear_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnClear.Click
-        If MS.clsMsg.ShowMessage(Me, MS.clsMsg.メッセージID.一括クリア, "全児童の入力データ") = Windows.Forms.DialogResult.No Then Exit Sub
+        If ComShare.MS.clsMsg.ShowMessage(Me, ComShare.MS.clsMsg.メッセージID.一括クリア, "全児童の入力データ") = Windows.Forms.DialogResult.No Then Exit Sub
         Me.AllClearUndoRedo()
 
         ' Row 0 is skipped and locked cells are kept.

@@ -355,7 +355,7 @@ Partial Class F_SyokenIchiran
 
             End If
 
-            Call MS.clsMsg.ShowMessage(Me, MS.clsMsg.メッセージID.出力完了)
+            Call ComShare.MS.clsMsg.ShowMessage(Me, ComShare.MS.clsMsg.メッセージID.出力完了)
         End Using
 
     End Sub

@@ -149,7 +149,7 @@ Public Class F_TenkeyGak
         Call Me.SetOyaHyoteiEx(btn.Text)
     End Sub
     Private Sub btnHyokaClear_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnHyokaClear.Click
-        If MS.clsMsg.ShowMessage(Me, MS.clsMsg.メッセージID.確認_クリア, "評価") = Windows.Forms.DialogResult.No Then
+        If ComShare.MS.clsMsg.ShowMessage(Me, ComShare.MS.clsMsg.メッセージID.確認_クリア, "評価") = Windows.Forms.DialogResult.No Then
             Exit Sub
         End If
 
@@ -164,19 +164,19 @@ Public Class F_TenkeyGak
                 ' In 指導要録一覧表 mode there is no check, and the button is hidden there.
                 If Me._OyaForm._HyoteiAutoFlg Then
                     '関心・意欲・態度にて自動連動設定された教科の場合メッセージを表示する。（2015/04/22）
-                    MS.clsMsg.ShowMessage(Me, MS.clsMsg.メッセージID.指定教科の評語はクリアできません)
+                    ComShare.MS.clsMsg.ShowMessage(Me, ComShare.MS.clsMsg.メッセージID.指定教科の評語はクリアできません)
                     Exit Sub
                 End If
             Case 起動モード.通知表一覧表
                 If Me._OyaFormL._HyoteiAutoFlg Then
                     '関心・意欲・態度にて自動連動設定された教科の場合メッセージを表示する。（2015/04/22）
-                    MS.clsMsg.ShowMessage(Me, MS.clsMsg.メッセージID.指定教科の評語はクリアできません)
+                    ComShare.MS.clsMsg.ShowMessage(Me, ComShare.MS.clsMsg.メッセージID.指定教科の評語はクリアできません)
                     Exit Sub
                 End If
 
         End Select
 
-        If MS.clsMsg.ShowMessage(Me, MS.clsMsg.メッセージID.確認_クリア, "評定") = Windows.Forms.DialogResult.No Then
+        If ComShare.MS.clsMsg.ShowMessage(Me, ComShare.MS.clsMsg.メッセージID.確認_クリア, "評定") = Windows.Forms.DialogResult.No Then
             Exit Sub
         End If
 

@@ -352,7 +352,7 @@ Partial Public Class F_EnglishL
                         MakeExcelFileKenin(savepath, p, tmpfilename)
                     End If
                 End If
-                MS.clsMsg.ShowMessage(Me, MS.clsMsg.メッセージID.保存しました)
+                ComShare.MS.clsMsg.ShowMessage(Me, ComShare.MS.clsMsg.メッセージID.保存しました)
             End If
         End If
 

@@ -9,6 +9,11 @@ Public Class ColInfo
         合計
         到達率
         評価
+
+        '呼び出し側が使う名前（同じ値）
+        単元 = 単元観点
+        他 = 態度
+        得点 = 合計
     End Enum
 
 

@@ -3086,6 +3086,20 @@ Public Class ExcelReadWrite
         'DB処理開始
         DBGlobal.G_DB.Connect()
         Try
+            DBGlobal.G_DB.BeginTransaction()
+
+            '読み込んだシートの表だけ更新
+            If blnMoji Then
+                CL.L_JD_AYUMI_HYOKA.updateD_AYUMI_HYOKA()
+                CL.L_JD_AYUMI_HYOTEI.updateD_AYUMI_HYOTEI()
+            End If
+            If blnSeikatsu Then CL.L_JD_AYUMI_SEIKATSU.updateD_AYUMI_SEIKATSU()
+            If blnTokubetsu Then CL.L_JD_INFO.updateD_JIDO_INFO()
+            If blnHanudan Then CL.L_JD_AYUMI_JIDO.updateD_AYUMI_JIDO()
+            If blnTokugaku Then CL.L_JD_AYUMI_TOKUGAKU.updateD_AYUMI_TOKUGAKU()
+
+            'DB処理確定
+            DBGlobal.G_DB.Commit()
 
         Catch ex As Exception
             'エラー処理

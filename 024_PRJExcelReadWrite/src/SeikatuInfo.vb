@@ -9,6 +9,9 @@ Public Class SeikatuInfo
     Public Enum Enum生活のようす
         評価 = 0
         合計 = 1
+
+        '呼び出し側が使う名前（同じ値）
+        空 = 合計
     End Enum
 
     ''' <summary>欄のタイプ（評価、合計）</summary>

@@ -7,6 +7,15 @@ Public Class ValidationInfo
         文字数上限
         特別活動項目
         特別活動評価
+
+        '呼び出し側が使う名前（同じ値）
+        IntegerRange = 得点
+        HyokaDankai = 評価
+        HyoteiDankai = 評定
+        Seikatu = 生活
+        TextLength = 文字数上限
+        TokubetuKatudo = 特別活動項目
+        SankaJigyo = 特別活動評価
     End Enum
 
     Public Property ValidationType As EnumValidationType

@@ -57,7 +57,7 @@ Public Class 入力規則Excel
 
                         ' The cell is released on every pass, locked or not, so COM references to
                         ' Excel do not pile up while the loop runs.
-                        System.Runtime.InteropServices.Marshal.ReleaseComObject(cell)
+                        If System.Runtime.InteropServices.Marshal.IsComObject(cell) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(cell)
 
                     Case ValidationInfo.EnumValidationType.HyokaDankai
                         cell = wkSheet.Range(ComShare.clsUtil.ExlR1C1ToA1(info.Row, info.Col))
@@ -96,7 +96,7 @@ Public Class 入力規則Excel
 
                         End If
 
-                        System.Runtime.InteropServices.Marshal.ReleaseComObject(cell)
+                        If System.Runtime.InteropServices.Marshal.IsComObject(cell) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(cell)
 
                     Case ValidationInfo.EnumValidationType.HyoteiDankai
 
@@ -118,7 +118,7 @@ Public Class 入力規則Excel
 
                         End If
 
-                        System.Runtime.InteropServices.Marshal.ReleaseComObject(cell)
+                        If System.Runtime.InteropServices.Marshal.IsComObject(cell) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(cell)
                     Case ValidationInfo.EnumValidationType.Seikatu
                         cell = wkSheet.Range(ComShare.clsUtil.ExlR1C1ToA1(info.Row, info.Col))
 
@@ -139,7 +139,7 @@ Public Class 入力規則Excel
 
                         End If
 
-                        System.Runtime.InteropServices.Marshal.ReleaseComObject(cell)
+                        If System.Runtime.InteropServices.Marshal.IsComObject(cell) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(cell)
 
                     Case ValidationInfo.EnumValidationType.TextLength
                         cell = wkSheet.Range(ComShare.clsUtil.ExlR1C1ToA1(info.Row, info.Col))
@@ -158,7 +158,7 @@ Public Class 入力規則Excel
 
                         End If
 
-                        System.Runtime.InteropServices.Marshal.ReleaseComObject(cell)
+                        If System.Runtime.InteropServices.Marshal.IsComObject(cell) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(cell)
 
                     Case ValidationInfo.EnumValidationType.TokubetuKatudo
                         cell = wkSheet.Range(ComShare.clsUtil.ExlR1C1ToA1(info.Row, info.Col))
@@ -176,7 +176,7 @@ Public Class 入力規則Excel
 
                         End If
 
-                        System.Runtime.InteropServices.Marshal.ReleaseComObject(cell)
+                        If System.Runtime.InteropServices.Marshal.IsComObject(cell) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(cell)
 
                         ' 2013/11/05 ○のチェックを追加
                     Case ValidationInfo.EnumValidationType.SankaJigyo
@@ -196,7 +196,7 @@ Public Class 入力規則Excel
 
                         End If
 
-                        System.Runtime.InteropServices.Marshal.ReleaseComObject(cell)
+                        If System.Runtime.InteropServices.Marshal.IsComObject(cell) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(cell)
 
                 End Select
 
@@ -204,7 +204,7 @@ Public Class 入力規則Excel
 
             ' The sheet is released only after all of its entries are done, because every cell
             ' lookup above goes through it.
-            System.Runtime.InteropServices.Marshal.ReleaseComObject(wkSheet)
+            If System.Runtime.InteropServices.Marshal.IsComObject(wkSheet) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(wkSheet)
 
         Next
 

@@ -32,7 +32,7 @@ Public Class 補助簿読込Excel
             Next
         End With
         If lst.Count > 0 Then
-            MS.clsMsg.ShowMessageEx(f, MS.clsMsg.メッセージID.警告641, String.Join(",", lst.ToArray))
+            ComShare.MS.clsMsg.ShowMessageEx(f, ComShare.MS.clsMsg.メッセージID.警告641, String.Join(",", lst.ToArray))
             Return False
         End If
         Return True

@@ -38,7 +38,7 @@ Public Class 得点入力読込Excel
         End With
 
         If strList.Count > 0 Then
-            clsMsg.ShowMessageEx(f, MS.clsMsg.メッセージID.Z118, String.Join(",", strList.ToArray()))
+            clsMsg.ShowMessageEx(f, ComShare.MS.clsMsg.メッセージID.Z118, String.Join(",", strList.ToArray()))
             Return False
         End If
 

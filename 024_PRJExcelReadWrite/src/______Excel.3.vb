@@ -32,9 +32,9 @@ Public Class 指導要録持出Excel
             ' the merged name cell. Inner dotted lines start at the viewpoint row so they do not
             ' cut through that merged cell.
             If gak.LastCol = True Then
-              .Right(intSubjectRow, gak.ColIndex, header.LastSumRow, gak.ColIndex) = AdvanceSoftware.ExcelCreator.BorderStyle.THIN
+              .Right(intSubjectRow, gak.ColIndex, header.LastSumRow, gak.ColIndex, AdvanceSoftware.ExcelCreator.BorderStyle.THIN)
             Else
-              .Right(intKantenRow, gak.ColIndex, header.LastSumRow, gak.ColIndex) = AdvanceSoftware.ExcelCreator.BorderStyle.DOTTED_L
+              .Right(intKantenRow, gak.ColIndex, header.LastSumRow, gak.ColIndex, AdvanceSoftware.ExcelCreator.BorderStyle.DOTTED_L)
             End If
             ' Viewpoint columns are coded with subject and viewpoint. Grade columns below are
             ' coded with the subject only.
@@ -45,7 +45,7 @@ Public Class 指導要録持出Excel
             .Orientation(intKantenRow, gak.ColIndex) = AdvanceSoftware.ExcelCreator.Orientation.VERTICAL
             .HorizontalAlignment(intKantenRow, gak.ColIndex) = AdvanceSoftware.ExcelCreator.HorizontalAlignment.Center
             .VerticalAlignment(intKantenRow, gak.ColIndex) = AdvanceSoftware.ExcelCreator.VerticalAlignment.Justify
-            .Right(intSubjectRow, gak.ColIndex, header.LastSumRow, gak.ColIndex) = AdvanceSoftware.ExcelCreator.BorderStyle.THIN
+            .Right(intSubjectRow, gak.ColIndex, header.LastSumRow, gak.ColIndex, AdvanceSoftware.ExcelCreator.BorderStyle.THIN)
             Dim TenKanten As New HyokaHyoteiInfo(gak.SubjectCd)
             TenKanten.Write(Me, gak.ColIndex)
           Case GaksyuInfo.Enum学習のようす.個人内評価
@@ -55,9 +55,9 @@ Public Class 指導要録持出Excel
             .HorizontalAlignment(intSubjectRow, gak.ColIndex) = AdvanceSoftware.ExcelCreator.HorizontalAlignment.Center
             .VerticalAlignment(intSubjectRow, gak.ColIndex) = AdvanceSoftware.ExcelCreator.VerticalAlignment.Center
             If gak.LastCol <> True Then
-              .Right(intSubjectRow, gak.ColIndex, header.LastSumRow, gak.ColIndex) = AdvanceSoftware.ExcelCreator.BorderStyle.DOTTED_L
+              .Right(intSubjectRow, gak.ColIndex, header.LastSumRow, gak.ColIndex, AdvanceSoftware.ExcelCreator.BorderStyle.DOTTED_L)
             Else
-              .Right(intSubjectRow, gak.ColIndex, header.LastSumRow, gak.ColIndex) = AdvanceSoftware.ExcelCreator.BorderStyle.THIN
+              .Right(intSubjectRow, gak.ColIndex, header.LastSumRow, gak.ColIndex, AdvanceSoftware.ExcelCreator.BorderStyle.THIN)
             End If
         End Select
       Next
@@ -156,9 +156,9 @@ Public Class 指導要録持出Excel
         Next
         ' Only the third summary row gets a thin bottom border, which closes the table.
         If i = 3 Then
-          .Under(Row, 2, Row, header.LastCol) = AdvanceSoftware.ExcelCreator.BorderStyle.THIN
+          .Under(Row, 2, Row, header.LastCol, AdvanceSoftware.ExcelCreator.BorderStyle.THIN)
         Else
-          .Under(Row, 2, Row, header.LastCol) = AdvanceSoftware.ExcelCreator.BorderStyle.DOTTED_L
+          .Under(Row, 2, Row, header.LastCol, AdvanceSoftware.ExcelCreator.BorderStyle.DOTTED_L)
         End If
         Row = Row + 1
       Next

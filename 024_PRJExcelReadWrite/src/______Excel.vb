@@ -42,8 +42,8 @@ Partial Public Class 得点入力持出Excel
                             If Not test_dat.Tokuten = -1 Then Me.SetValue(jido.Row, c.ColIndex, test_dat.Tokuten)
                         End If
 
-                        Me.HorizontalAlignment(jido.Row, c.ColIndex) = HorizontalAlignment.xlHAlignCenter
-                        Me.VerticalAlignment(jido.Row, c.ColIndex) = VerticalAlignment.xlVAlignCenter
+                        Me.HorizontalAlignment(jido.Row, c.ColIndex) = AdvanceSoftware.ExcelCreator.HorizontalAlignment.xlHAlignCenter
+                        Me.VerticalAlignment(jido.Row, c.ColIndex) = AdvanceSoftware.ExcelCreator.VerticalAlignment.xlVAlignCenter
 
                         ' A cell stays locked for a pupil with TenFlg 1 or a unit with Status
                         ' 1. Only unlocked cells get a score validation, capped by the
@@ -61,8 +61,8 @@ Partial Public Class 得点入力持出Excel
                     Case ColInfo.Enum列種類.他
                         Dim hojo_dat As JD_TOKUTEN_HOJO = HOJO.FindData(prmGaki, jido.DAT.JidoId, prmSubjectCd, c.TC_TANGEN.TangenCd, c.TC_HOJOBO.RenNo)
                         Me.SetValue(jido.Row, c.ColIndex, hojo_dat.Hyoka)
-                        Me.HorizontalAlignment(jido.Row, c.ColIndex) = HorizontalAlignment.xlHAlignRight
-                        Me.VerticalAlignment(jido.Row, c.ColIndex) = VerticalAlignment.xlVAlignCenter
+                        Me.HorizontalAlignment(jido.Row, c.ColIndex) = AdvanceSoftware.ExcelCreator.HorizontalAlignment.xlHAlignRight
+                        Me.VerticalAlignment(jido.Row, c.ColIndex) = AdvanceSoftware.ExcelCreator.VerticalAlignment.xlVAlignCenter
                         ' Ratings follow only the pupil's TenFlg. The unit Status is not
                         ' checked for these columns.
                         If jido.DAT.TenFlg <> 1 Then
@@ -96,8 +96,8 @@ Partial Public Class 得点入力持出Excel
 
                         strFormula = strFormula.Replace("{0}", R1C1)
                         Me.SetValue(jido.Row, c.ColIndex, strFormula)
-                        Me.HorizontalAlignment(jido.Row, c.ColIndex) = HorizontalAlignment.xlHAlignRight
-                        Me.VerticalAlignment(jido.Row, c.ColIndex) = VerticalAlignment.xlVAlignCenter
+                        Me.HorizontalAlignment(jido.Row, c.ColIndex) = AdvanceSoftware.ExcelCreator.HorizontalAlignment.xlHAlignRight
+                        Me.VerticalAlignment(jido.Row, c.ColIndex) = AdvanceSoftware.ExcelCreator.VerticalAlignment.xlVAlignCenter
                         Me.FontColor(jido.Row, c.ColIndex) = xlColor.xlColorBlack
 
                     Case ColInfo.Enum列種類.到達率
@@ -113,8 +113,8 @@ Partial Public Class 得点入力持出Excel
                         ' blank, and the result is truncated to a whole number.
                         Dim strFormula As String = ComLib.StringBuilderEx.Format("=IF(COUNTIF({V0},""=欠"")>0,"""",IF(COUNTIF({V0},"">=0"")>0,ROUNDDOWN(SUMIF({V0},"">=0"",{V0})/SUMIF({V0},"">=0"",{V1})*100,0),""""))", tokuten_R1C1, haiten_R1C1)
                         Me.SetValue(jido.Row, c.ColIndex, strFormula)
-                        Me.HorizontalAlignment(jido.Row, c.ColIndex) = HorizontalAlignment.xlHAlignRight
-                        Me.VerticalAlignment(jido.Row, c.ColIndex) = VerticalAlignment.xlVAlignCenter
+                        Me.HorizontalAlignment(jido.Row, c.ColIndex) = AdvanceSoftware.ExcelCreator.HorizontalAlignment.xlHAlignRight
+                        Me.VerticalAlignment(jido.Row, c.ColIndex) = AdvanceSoftware.ExcelCreator.VerticalAlignment.xlVAlignCenter
                 End Select
             Next
             Me.Height(jido.Row, 1) = sngJidoRowHeight '高さ調整
@@ -152,31 +152,31 @@ Partial Public Class 得点入力持出Excel
                         '単元名追加
                         Me.CellMergeEx(intTangenRow, c.ColIndex, 1, c.ColSpan)
                         Me.SetValue(intTangenRow, c.ColIndex, c.TC_TANGEN.TangenNm)
-                        Me.HorizontalAlignment(intTangenRow, c.ColIndex) = HorizontalAlignment.xlHAlignLeft
-                        Me.VerticalAlignment(intTangenRow, c.ColIndex) = VerticalAlignment.xlVAlignCenter
+                        Me.HorizontalAlignment(intTangenRow, c.ColIndex) = AdvanceSoftware.ExcelCreator.HorizontalAlignment.xlHAlignLeft
+                        Me.VerticalAlignment(intTangenRow, c.ColIndex) = AdvanceSoftware.ExcelCreator.VerticalAlignment.xlVAlignCenter
                         Me.WrapText(intTangenRow, c.ColIndex) = True
                         '単元配点
                         Me.CellMergeEx(intTangenHaitenRow, c.ColIndex, 1, c.ColSpan)
                         Me.SetValue(intTangenHaitenRow, c.ColIndex, c.TC_TANGEN.BaseHaitenGoukei)
-                        Me.HorizontalAlignment(intTangenHaitenRow, c.ColIndex) = HorizontalAlignment.xlHAlignLeft
-                        Me.VerticalAlignment(intTangenHaitenRow, c.ColIndex) = VerticalAlignment.xlVAlignCenter
+                        Me.HorizontalAlignment(intTangenHaitenRow, c.ColIndex) = AdvanceSoftware.ExcelCreator.HorizontalAlignment.xlHAlignLeft
+                        Me.VerticalAlignment(intTangenHaitenRow, c.ColIndex) = AdvanceSoftware.ExcelCreator.VerticalAlignment.xlVAlignCenter
                     End If
                     Dim data As New TokutenDataInfo(c.TC_TANGEN, c.TC_KANTEN)
                     data.Write(Me, c.ColIndex)
                     '観点
                     Me.Width(1, c.ColIndex) = sngTokutenWidth
                     Me.SetValue(intKantenRow, c.ColIndex, DBGlobal.G_SY.L_SY_KANTEN.FindData(c.TC_TANGEN.SubjectCd, c.TC_KANTEN.KantenCd).KantenNm)
-                    Me.Orientation(intKantenRow, c.ColIndex) = Orientation.xlOrientUpward
-                    Me.HorizontalAlignment(intKantenRow, c.ColIndex) = HorizontalAlignment.xlHAlignCenter
-                    Me.VerticalAlignment(intKantenRow, c.ColIndex) = VerticalAlignment.xlVAlignCenter
+                    Me.Orientation(intKantenRow, c.ColIndex) = AdvanceSoftware.ExcelCreator.Orientation.xlOrientUpward
+                    Me.HorizontalAlignment(intKantenRow, c.ColIndex) = AdvanceSoftware.ExcelCreator.HorizontalAlignment.xlHAlignCenter
+                    Me.VerticalAlignment(intKantenRow, c.ColIndex) = AdvanceSoftware.ExcelCreator.VerticalAlignment.xlVAlignCenter
                     '観点配点
                     Me.SetValue(intHaitenRow, c.ColIndex, c.TC_KANTEN.Haiten)
-                    Me.HorizontalAlignment(intHaitenRow, c.ColIndex) = HorizontalAlignment.xlHAlignRight
-                    Me.VerticalAlignment(intHaitenRow, c.ColIndex) = VerticalAlignment.xlVAlignCenter
+                    Me.HorizontalAlignment(intHaitenRow, c.ColIndex) = AdvanceSoftware.ExcelCreator.HorizontalAlignment.xlHAlignRight
+                    Me.VerticalAlignment(intHaitenRow, c.ColIndex) = AdvanceSoftware.ExcelCreator.VerticalAlignment.xlVAlignCenter
                     '学級平均
                     Me.SetValue(intAvgRow, c.ColIndex, ClassAverage(header, intSumTokutenRow, intNinzuRow, c.ColIndex))
-                    Me.HorizontalAlignment(intAvgRow, c.ColIndex) = HorizontalAlignment.xlHAlignRight
-                    Me.VerticalAlignment(intAvgRow, c.ColIndex) = VerticalAlignment.xlVAlignCenter
+                    Me.HorizontalAlignment(intAvgRow, c.ColIndex) = AdvanceSoftware.ExcelCreator.HorizontalAlignment.xlHAlignRight
+                    Me.VerticalAlignment(intAvgRow, c.ColIndex) = AdvanceSoftware.ExcelCreator.VerticalAlignment.xlVAlignCenter
                     '回答数
                     Dim R1C1 As String = clsUtil.ExlR1C1ToA1(header.JidoRow, c.ColIndex, header.LastRow, c.ColIndex)
                     ' These per-column aggregates cover every pupil row. The total and rate
@@ -193,23 +193,23 @@ Partial Public Class 得点入力持出Excel
                 Case ColInfo.Enum列種類.得点
                     Me.Width(1, c.ColIndex) = sngTokutenWidth
                     Me.SetValue(intKantenRow, c.ColIndex, "合計")
-                    Me.Orientation(intKantenRow, c.ColIndex) = Orientation.xlOrientUpward
-                    Me.HorizontalAlignment(intKantenRow, c.ColIndex) = HorizontalAlignment.xlHAlignCenter
-                    Me.VerticalAlignment(intKantenRow, c.ColIndex) = VerticalAlignment.xlVAlignCenter
+                    Me.Orientation(intKantenRow, c.ColIndex) = AdvanceSoftware.ExcelCreator.Orientation.xlOrientUpward
+                    Me.HorizontalAlignment(intKantenRow, c.ColIndex) = AdvanceSoftware.ExcelCreator.HorizontalAlignment.xlHAlignCenter
+                    Me.VerticalAlignment(intKantenRow, c.ColIndex) = AdvanceSoftware.ExcelCreator.VerticalAlignment.xlVAlignCenter
                     Me.FontColor(intKantenRow, c.ColIndex) = xlColor.xlColorBlack
 
                     '単元配点
                     Dim strR1C1 As String = clsUtil.ExlR1C1ToA1(intHaitenRow, c.StartIndex, intHaitenRow, c.ColIndex - 1)
                     Me.SetValue(intHaitenRow, c.ColIndex, ComLib.StringBuilderEx.Format("=SUM({V0})", strR1C1))
-                    Me.HorizontalAlignment(intHaitenRow, c.ColIndex) = HorizontalAlignment.xlHAlignRight
-                    Me.VerticalAlignment(intHaitenRow, c.ColIndex) = VerticalAlignment.xlVAlignCenter
+                    Me.HorizontalAlignment(intHaitenRow, c.ColIndex) = AdvanceSoftware.ExcelCreator.HorizontalAlignment.xlHAlignRight
+                    Me.VerticalAlignment(intHaitenRow, c.ColIndex) = AdvanceSoftware.ExcelCreator.VerticalAlignment.xlVAlignCenter
 
                     strR1C1 = clsUtil.ExlR1C1ToA1(intAvgRow, c.StartIndex, intAvgRow, c.ColIndex - 1)
                     ' The total column's average is the sum of the per-viewpoint class
                     ' averages. It is blank until at least one of them is numeric.
                     Me.SetValue(intAvgRow, c.ColIndex, ComLib.StringBuilderEx.Format("=IF(COUNTIF({V0},"">=0"")>0,SUM({V0}),"""")", strR1C1))
-                    Me.HorizontalAlignment(intAvgRow, c.ColIndex) = HorizontalAlignment.xlHAlignRight
-                    Me.VerticalAlignment(intAvgRow, c.ColIndex) = VerticalAlignment.xlVAlignCenter
+                    Me.HorizontalAlignment(intAvgRow, c.ColIndex) = AdvanceSoftware.ExcelCreator.HorizontalAlignment.xlHAlignRight
+                    Me.VerticalAlignment(intAvgRow, c.ColIndex) = AdvanceSoftware.ExcelCreator.VerticalAlignment.xlVAlignCenter
 
                     ' Each aggregate in the total column sums the same row across the group's
                     ' viewpoint columns, so the rate column can read it from one cell.
@@ -220,9 +220,9 @@ Partial Public Class 得点入力持出Excel
                 Case ColInfo.Enum列種類.到達率
                     Me.Width(1, c.ColIndex) = sngTokutenWidth
                     Me.SetValue(intKantenRow, c.ColIndex, "到達率")
-                    Me.Orientation(intKantenRow, c.ColIndex) = Orientation.xlOrientUpward
-                    Me.HorizontalAlignment(intKantenRow, c.ColIndex) = HorizontalAlignment.xlHAlignCenter
-                    Me.VerticalAlignment(intKantenRow, c.ColIndex) = VerticalAlignment.xlVAlignCenter
+                    Me.Orientation(intKantenRow, c.ColIndex) = AdvanceSoftware.ExcelCreator.Orientation.xlOrientUpward
+                    Me.HorizontalAlignment(intKantenRow, c.ColIndex) = AdvanceSoftware.ExcelCreator.HorizontalAlignment.xlHAlignCenter
+                    Me.VerticalAlignment(intKantenRow, c.ColIndex) = AdvanceSoftware.ExcelCreator.VerticalAlignment.xlVAlignCenter
 
                     Dim strSumTokutenR1C1 As String = clsUtil.ExlR1C1ToA1(intSumTokutenRow, c.ColIndex - 1)
                     Dim strSumHaitenR1C1 As String = clsUtil.ExlR1C1ToA1(intSumHaitenRow, c.ColIndex - 1)
@@ -234,8 +234,8 @@ Partial Public Class 得点入力持出Excel
                     ' answered points gives 75, truncated.
                     Dim str As String = ComLib.StringBuilderEx.Format("=IF({V2}>0,"""",IF({V1}>0,ROUNDDOWN({V0}/{V1}*100,0),""""))", strSumTokutenR1C1, strSumHaitenR1C1, strKetuR1C1)
                     Me.SetValue(intAvgRow, c.ColIndex, str)
-                    Me.HorizontalAlignment(intAvgRow, c.ColIndex) = HorizontalAlignment.xlHAlignRight
-                    Me.VerticalAlignment(intAvgRow, c.ColIndex) = VerticalAlignment.xlVAlignCenter
+                    Me.HorizontalAlignment(intAvgRow, c.ColIndex) = AdvanceSoftware.ExcelCreator.HorizontalAlignment.xlHAlignRight
+                    Me.VerticalAlignment(intAvgRow, c.ColIndex) = AdvanceSoftware.ExcelCreator.VerticalAlignment.xlVAlignCenter
 
                 Case ColInfo.Enum列種類.他
                     Dim data As New TokutenDataInfo(c.TC_TANGEN, c.TC_HOJOBO.RenNo)
@@ -243,9 +243,9 @@ Partial Public Class 得点入力持出Excel
                     '観点
                     Me.Width(1, c.ColIndex) = sngTokutenWidth
                     Me.SetValue(intKantenRow, c.ColIndex, "態度")
-                    Me.Orientation(intKantenRow, c.ColIndex) = Orientation.xlOrientUpward
-                    Me.HorizontalAlignment(intKantenRow, c.ColIndex) = HorizontalAlignment.xlHAlignCenter
-                    Me.VerticalAlignment(intKantenRow, c.ColIndex) = VerticalAlignment.xlVAlignCenter
+                    Me.Orientation(intKantenRow, c.ColIndex) = AdvanceSoftware.ExcelCreator.Orientation.xlOrientUpward
+                    Me.HorizontalAlignment(intKantenRow, c.ColIndex) = AdvanceSoftware.ExcelCreator.HorizontalAlignment.xlHAlignCenter
+                    Me.VerticalAlignment(intKantenRow, c.ColIndex) = AdvanceSoftware.ExcelCreator.VerticalAlignment.xlVAlignCenter
             End Select
             ' A group boundary gets a thin line starting from the unit row. Columns inside a
             ' group get a hairline starting at the viewpoint row, so the merged unit name
@@ -287,26 +287,26 @@ Partial Public Class 得点入力持出Excel
                         '観点名追加
                         Me.CellMergeEx(intKantenRow, c.ColIndex, 1, c.ColSpan)
                         Me.SetValue(intKantenRow, c.ColIndex, c.SY_KANTEN.KantenNm)
-                        Me.HorizontalAlignment(intKantenRow, c.ColIndex) = HorizontalAlignment.xlHAlignLeft
-                        Me.VerticalAlignment(intKantenRow, c.ColIndex) = VerticalAlignment.xlVAlignCenter
+                        Me.HorizontalAlignment(intKantenRow, c.ColIndex) = AdvanceSoftware.ExcelCreator.HorizontalAlignment.xlHAlignLeft
+                        Me.VerticalAlignment(intKantenRow, c.ColIndex) = AdvanceSoftware.ExcelCreator.VerticalAlignment.xlVAlignCenter
                     End If
                     Dim data As New TokutenDataInfo(c.TC_TANGEN, c.TC_KANTEN)
                     data.Write(Me, c.ColIndex)
                     '単元名
                     Me.Width(1, c.ColIndex) = sngTokutenWidth
                     Me.SetValue(intTangenRow, c.ColIndex, c.TC_TANGEN.TangenNm)
-                    Me.Orientation(intTangenRow, c.ColIndex) = Orientation.xlOrientUpward
-                    Me.HorizontalAlignment(intTangenRow, c.ColIndex) = HorizontalAlignment.xlHAlignCenter
-                    Me.VerticalAlignment(intTangenRow, c.ColIndex) = VerticalAlignment.xlVAlignCenter
+                    Me.Orientation(intTangenRow, c.ColIndex) = AdvanceSoftware.ExcelCreator.Orientation.xlOrientUpward
+                    Me.HorizontalAlignment(intTangenRow, c.ColIndex) = AdvanceSoftware.ExcelCreator.HorizontalAlignment.xlHAlignCenter
+                    Me.VerticalAlignment(intTangenRow, c.ColIndex) = AdvanceSoftware.ExcelCreator.VerticalAlignment.xlVAlignCenter
                     Me.WrapText(intTangenRow, c.ColIndex) = True
                     '観点配点
                     Me.SetValue(intHaitenRow, c.ColIndex, c.TC_KANTEN.Haiten)
-                    Me.HorizontalAlignment(intHaitenRow, c.ColIndex) = HorizontalAlignment.xlHAlignRight
-                    Me.VerticalAlignment(intHaitenRow, c.ColIndex) = VerticalAlignment.xlVAlignCenter
+                    Me.HorizontalAlignment(intHaitenRow, c.ColIndex) = AdvanceSoftware.ExcelCreator.HorizontalAlignment.xlHAlignRight
+                    Me.VerticalAlignment(intHaitenRow, c.ColIndex) = AdvanceSoftware.ExcelCreator.VerticalAlignment.xlVAlignCenter
                     '学級平均
                     Me.SetValue(intAvgRow, c.ColIndex, ClassAverage(header, intSumTokutenRow, intNinzuRow, c.ColIndex))
-                    Me.HorizontalAlignment(intAvgRow, c.ColIndex) = HorizontalAlignment.xlHAlignRight
-                    Me.VerticalAlignment(intAvgRow, c.ColIndex) = VerticalAlignment.xlVAlignCenter
+                    Me.HorizontalAlignment(intAvgRow, c.ColIndex) = AdvanceSoftware.ExcelCreator.HorizontalAlignment.xlHAlignRight
+                    Me.VerticalAlignment(intAvgRow, c.ColIndex) = AdvanceSoftware.ExcelCreator.VerticalAlignment.xlVAlignCenter
                     '回答数
                     Dim R1C1 As String = clsUtil.ExlR1C1ToA1(header.JidoRow, c.ColIndex, header.LastRow, c.ColIndex)
                     Me.SetValue(intSumTokutenRow, c.ColIndex, ComLib.StringBuilderEx.Format("=SUM({V0})", R1C1))
@@ -316,21 +316,21 @@ Partial Public Class 得点入力持出Excel
                 Case ColInfo.Enum列種類.得点
                     Me.Width(1, c.ColIndex) = sngTokutenWidth
                     Me.SetValue(intTangenRow, c.ColIndex, "合計")
-                    Me.Orientation(intTangenRow, c.ColIndex) = Orientation.xlOrientUpward
-                    Me.HorizontalAlignment(intTangenRow, c.ColIndex) = HorizontalAlignment.xlHAlignCenter
-                    Me.VerticalAlignment(intTangenRow, c.ColIndex) = VerticalAlignment.xlVAlignCenter
+                    Me.Orientation(intTangenRow, c.ColIndex) = AdvanceSoftware.ExcelCreator.Orientation.xlOrientUpward
+                    Me.HorizontalAlignment(intTangenRow, c.ColIndex) = AdvanceSoftware.ExcelCreator.HorizontalAlignment.xlHAlignCenter
+                    Me.VerticalAlignment(intTangenRow, c.ColIndex) = AdvanceSoftware.ExcelCreator.VerticalAlignment.xlVAlignCenter
                     Me.FontColor(intTangenRow, c.ColIndex) = xlColor.xlColorBlack
 
                     '単元配点
                     Dim strR1C1 As String = clsUtil.ExlR1C1ToA1(intHaitenRow, c.StartIndex, intHaitenRow, c.ColIndex - 1)
                     Me.SetValue(intHaitenRow, c.ColIndex, ComLib.StringBuilderEx.Format("=SUM({V0})", strR1C1))
-                    Me.HorizontalAlignment(intHaitenRow, c.ColIndex) = HorizontalAlignment.xlHAlignRight
-                    Me.VerticalAlignment(intHaitenRow, c.ColIndex) = VerticalAlignment.xlVAlignCenter
+                    Me.HorizontalAlignment(intHaitenRow, c.ColIndex) = AdvanceSoftware.ExcelCreator.HorizontalAlignment.xlHAlignRight
+                    Me.VerticalAlignment(intHaitenRow, c.ColIndex) = AdvanceSoftware.ExcelCreator.VerticalAlignment.xlVAlignCenter
 
                     strR1C1 = clsUtil.ExlR1C1ToA1(intAvgRow, c.StartIndex, intAvgRow, c.ColIndex - 1)
                     Me.SetValue(intAvgRow, c.ColIndex, ComLib.StringBuilderEx.Format("=IF(COUNTIF({V0},"">=0"")>0,SUM({V0}),"""")", strR1C1))
-                    Me.HorizontalAlignment(intAvgRow, c.ColIndex) = HorizontalAlignment.xlHAlignRight
-                    Me.VerticalAlignment(intAvgRow, c.ColIndex) = VerticalAlignment.xlVAlignCenter
+                    Me.HorizontalAlignment(intAvgRow, c.ColIndex) = AdvanceSoftware.ExcelCreator.HorizontalAlignment.xlHAlignRight
+                    Me.VerticalAlignment(intAvgRow, c.ColIndex) = AdvanceSoftware.ExcelCreator.VerticalAlignment.xlVAlignCenter
 
                     Me.SetValue(intSumTokutenRow, c.ColIndex, "=SUM(" & clsUtil.ExlR1C1ToA1(intSumTokutenRow, c.StartIndex, intSumTokutenRow, c.ColIndex - 1) & ")")
                     Me.SetValue(intNinzuRow, c.ColIndex, "=SUM(" & clsUtil.ExlR1C1ToA1(intNinzuRow, c.StartIndex, intNinzuRow, c.ColIndex - 1) & ")")
@@ -340,17 +340,17 @@ Partial Public Class 得点入力持出Excel
                 Case ColInfo.Enum列種類.到達率
                     Me.Width(1, c.ColIndex) = sngTokutenWidth
                     Me.SetValue(intTangenRow, c.ColIndex, "到達率")
-                    Me.Orientation(intTangenRow, c.ColIndex) = Orientation.xlOrientUpward
-                    Me.HorizontalAlignment(intTangenRow, c.ColIndex) = HorizontalAlignment.xlHAlignCenter
-                    Me.VerticalAlignment(intTangenRow, c.ColIndex) = VerticalAlignment.xlVAlignCenter
+                    Me.Orientation(intTangenRow, c.ColIndex) = AdvanceSoftware.ExcelCreator.Orientation.xlOrientUpward
+                    Me.HorizontalAlignment(intTangenRow, c.ColIndex) = AdvanceSoftware.ExcelCreator.HorizontalAlignment.xlHAlignCenter
+                    Me.VerticalAlignment(intTangenRow, c.ColIndex) = AdvanceSoftware.ExcelCreator.VerticalAlignment.xlVAlignCenter
 
                     Dim strSumTokutenR1C1 As String = clsUtil.ExlR1C1ToA1(intSumTokutenRow, c.ColIndex - 1)
                     Dim strSumHaitenR1C1 As String = clsUtil.ExlR1C1ToA1(intSumHaitenRow, c.ColIndex - 1)
                     Dim strKetuR1C1 As String = clsUtil.ExlR1C1ToA1(intKetuRow, c.ColIndex - 1)
                     Dim str As String = ComLib.StringBuilderEx.Format("=IF({V2}>0,"""",IF({V1}>0,ROUNDDOWN({V0}/{V1}*100,0),""""))", strSumTokutenR1C1, strSumHaitenR1C1, strKetuR1C1)
                     Me.SetValue(intAvgRow, c.ColIndex, str)
-                    Me.HorizontalAlignment(intAvgRow, c.ColIndex) = HorizontalAlignment.xlHAlignRight
-                    Me.VerticalAlignment(intAvgRow, c.ColIndex) = VerticalAlignment.xlVAlignCenter
+                    Me.HorizontalAlignment(intAvgRow, c.ColIndex) = AdvanceSoftware.ExcelCreator.HorizontalAlignment.xlHAlignRight
+                    Me.VerticalAlignment(intAvgRow, c.ColIndex) = AdvanceSoftware.ExcelCreator.VerticalAlignment.xlVAlignCenter
 
                 Case ColInfo.Enum列種類.他
                     Dim data As New TokutenDataInfo(c.TC_TANGEN, c.TC_HOJOBO.RenNo)
@@ -363,14 +363,14 @@ Partial Public Class 得点入力持出Excel
                         '観点名追加
                         Me.CellMergeEx(intKantenRow, c.ColIndex, 1, c.ColSpan)
                         Me.SetValue(intKantenRow, c.ColIndex, "態度")
-                        Me.HorizontalAlignment(intKantenRow, c.ColIndex) = HorizontalAlignment.xlHAlignCenter
-                        Me.VerticalAlignment(intKantenRow, c.ColIndex) = VerticalAlignment.xlVAlignCenter
+                        Me.HorizontalAlignment(intKantenRow, c.ColIndex) = AdvanceSoftware.ExcelCreator.HorizontalAlignment.xlHAlignCenter
+                        Me.VerticalAlignment(intKantenRow, c.ColIndex) = AdvanceSoftware.ExcelCreator.VerticalAlignment.xlVAlignCenter
                     End If
                     Me.SetValue(intTangenRow, c.ColIndex, c.TC_TANGEN.TangenNm)
-                    Me.Orientation(intTangenRow, c.ColIndex) = Orientation.xlOrientUpward
+                    Me.Orientation(intTangenRow, c.ColIndex) = AdvanceSoftware.ExcelCreator.Orientation.xlOrientUpward
                     Me.WrapText(intTangenRow, c.ColIndex) = True
-                    Me.HorizontalAlignment(intTangenRow, c.ColIndex) = HorizontalAlignment.xlHAlignCenter
-                    Me.VerticalAlignment(intTangenRow, c.ColIndex) = VerticalAlignment.xlVAlignCenter
+                    Me.HorizontalAlignment(intTangenRow, c.ColIndex) = AdvanceSoftware.ExcelCreator.HorizontalAlignment.xlHAlignCenter
+                    Me.VerticalAlignment(intTangenRow, c.ColIndex) = AdvanceSoftware.ExcelCreator.VerticalAlignment.xlVAlignCenter
             End Select
             ' Here the thin boundary starts at the viewpoint row and the hairline at the unit
             ' row, the reverse of OutputTangen.

@@ -83,14 +83,14 @@ Public Class F_SetteiClear
         '教科の場合は、学期が選択されているか？
         If rdbClear2.Checked = True AndAlso _
            chkGaki1.Checked = False AndAlso chkGaki2.Checked = False AndAlso chkGaki3.Checked = False Then
-            MS.clsMsg.ShowMessage(Me, MS.clsMsg.メッセージID.入力されていません, "学期")
+            ComShare.MS.clsMsg.ShowMessage(Me, ComShare.MS.clsMsg.メッセージID.入力されていません, "学期")
             chkGaki1.Focus()
             Return False
         End If
 
         If rdbClear1.Checked = True Then
             '単元の場合は、そのままの流れで通過させてしまう
-            If MS.clsMsg.ShowMessage(Me, MS.clsMsg.メッセージID.処理実行の確認, "現在表示中の単元") = DialogResult.Yes Then
+            If ComShare.MS.clsMsg.ShowMessage(Me, ComShare.MS.clsMsg.メッセージID.処理実行の確認, "現在表示中の単元") = DialogResult.Yes Then
                 Me.DialogResult = System.Windows.Forms.DialogResult.OK
                 _ClearMode = F_SetteiClear.クリアモード.単元
             Else
@@ -116,7 +116,7 @@ Public Class F_SetteiClear
                     Gaki.Add(ii)
                 End If
             Next
-            If MS.clsMsg.ShowMessage(Me, MS.clsMsg.メッセージID.処理実行の確認, GakiName) = DialogResult.Yes Then
+            If ComShare.MS.clsMsg.ShowMessage(Me, ComShare.MS.clsMsg.メッセージID.処理実行の確認, GakiName) = DialogResult.Yes Then
                 Me.DialogResult = System.Windows.Forms.DialogResult.OK
                 _ClearMode = F_SetteiClear.クリアモード.教科
             Else

@@ -36,7 +36,7 @@ Partial Public Class F_JidouBody
         ' cleared.
         JidoName = C_CL.L_JD_BASE.FindData(_JidoId).Name
         If TabControl1.SelectedTab Is TabPage1 Then
-            If MS.clsMsg.ShowMessage(Me, MDO.クリア_OK_CANCEL, "【" & JidoName & "】の身体の記録") = Windows.Forms.DialogResult.No Then
+            If ComShare.MS.clsMsg.ShowMessage(Me, MDO.クリア_OK_CANCEL, "【" & JidoName & "】の身体の記録") = Windows.Forms.DialogResult.No Then
                 Return
             End If
             ' The undo history is reset only after the user confirms; a cancelled clear leaves it
@@ -57,7 +57,7 @@ Partial Public Class F_JidouBody
             txtSMemo.Text = String.Empty
 
         ElseIf TabControl1.SelectedTab Is TabPage2 Then
-            If MS.clsMsg.ShowMessage(Me, MDO.クリア_OK_CANCEL, "【" & JidoName & "】の体力の記録") = Windows.Forms.DialogResult.No Then
+            If ComShare.MS.clsMsg.ShowMessage(Me, MDO.クリア_OK_CANCEL, "【" & JidoName & "】の体力の記録") = Windows.Forms.DialogResult.No Then
                 Return
             End If
             Me.ClearUndoRedo()

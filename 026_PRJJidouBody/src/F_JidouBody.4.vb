@@ -143,7 +143,7 @@ Partial Public Class F_JidouBody
             XlsCreator1.CloseBook(True)
 
             ' The completion message appears only after the book has been closed.
-            MS.clsMsg.ShowMessage(Me, MS.clsMsg.メッセージID.Excel作成完了)
+            ComShare.MS.clsMsg.ShowMessage(Me, ComShare.MS.clsMsg.メッセージID.Excel作成完了)
 
         End If
     End Sub
@@ -252,7 +252,7 @@ Partial Public Class F_JidouBody
             XlsCreator1.DeleteSheet(0, 1)
             XlsCreator1.CloseBook(True)
 
-            MS.clsMsg.ShowMessage(Me, MS.clsMsg.メッセージID.Excel作成完了)
+            ComShare.MS.clsMsg.ShowMessage(Me, ComShare.MS.clsMsg.メッセージID.Excel作成完了)
 
         End If
     End Sub

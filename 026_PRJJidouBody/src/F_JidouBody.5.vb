@@ -182,7 +182,7 @@ Partial Public Class F_JidouBody
             'テンプレートBOOKを閉じる
             XlsCreator1.CloseBook(True)
 
-            clsMsg.ShowMessage(Me, MS.clsMsg.メッセージID.正常処理I0004)
+            clsMsg.ShowMessage(Me, ComShare.MS.clsMsg.メッセージID.正常処理I0004)
 
         End If
     End Sub
@@ -282,7 +282,7 @@ Partial Public Class F_JidouBody
             'テンプレートBOOKを閉じる
             XlsCreator1.CloseBook(True)
 
-            clsMsg.ShowMessage(Me, MS.clsMsg.メッセージID.正常処理I0004)
+            clsMsg.ShowMessage(Me, ComShare.MS.clsMsg.メッセージID.正常処理I0004)
 
         End If
     End Sub

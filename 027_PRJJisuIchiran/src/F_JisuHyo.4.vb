@@ -26,7 +26,7 @@ Partial Public Class F_JisuHyo
             ' Both combos list the same months at the same indexes, so comparing indexes compares
             ' months. An inverted range warns and restores the changed combo's last valid index.
             If cmbFromMonth.SelectedIndex > cmbToMonth.SelectedIndex Then
-                MS.clsMsg.ShowMessage(Me, MS.clsMsg.メッセージID.警告e0007, "月の範囲")
+                ComShare.MS.clsMsg.ShowMessage(Me, ComShare.MS.clsMsg.メッセージID.警告e0007, "月の範囲")
 
                 ' コンボでスクロールさせて画面が切り替わった場合の処理
                 Dim CmbName = sender.name

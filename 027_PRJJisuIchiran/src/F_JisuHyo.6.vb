@@ -439,7 +439,7 @@ Partial Public Class F_JisuHyo
         If Not String.IsNullOrEmpty(strSaveFileName) Then
 
             MakeExcelFile(strSaveFileName, PrintAction, FromID, ToID, Gakisei)
-            MS.clsMsg.ShowMessage(Me, MS.clsMsg.メッセージID.出力完了)
+            ComShare.MS.clsMsg.ShowMessage(Me, ComShare.MS.clsMsg.メッセージID.出力完了)
 
         End If
 

@@ -46,7 +46,7 @@ Public Class F_DBAdmin
         ' An empty path skips the move entirely; the LAN mode step below still runs.
         If Not String.IsNullOrEmpty(txtPath.Text) Then
             If Not Directory.Exists(txtPath.Text) Then
-                MS.clsMsg.ShowMessage(Me, MS.clsMsg.メッセージID.PRJ_LOGON_指定フォルダ存在しない)
+                ComShare.MS.clsMsg.ShowMessage(Me, ComShare.MS.clsMsg.メッセージID.PRJ_LOGON_指定フォルダ存在しない)
                 txtPath.Focus()
                 Return False
             End If
@@ -56,21 +56,21 @@ Public Class F_DBAdmin
 
             ''パスがC:\の場合、エラーメッセージを呼ぶ
             If di.FullName = "C:\" Then
-                MS.clsMsg.ShowMessage(Me, MS.clsMsg.メッセージID.PRJ_LOGON_Cドライブを指定したときのエラーメッセージ)
+                ComShare.MS.clsMsg.ShowMessage(Me, ComShare.MS.clsMsg.メッセージID.PRJ_LOGON_Cドライブを指定したときのエラーメッセージ)
                 txtPath.Focus()
                 Return False
             End If
 
             ''パスが現在の保存先と同じならば、エラーメッセージを呼ぶ
             If Path.GetDirectoryName(GL.Path.P_DBPass) = di.FullName Then
-                MS.clsMsg.ShowMessage(Me, MS.clsMsg.メッセージID.PRJ_LOGON_移動先が現在の保存先と同じ)
+                ComShare.MS.clsMsg.ShowMessage(Me, ComShare.MS.clsMsg.メッセージID.PRJ_LOGON_移動先が現在の保存先と同じ)
                 txtPath.Focus()
                 Return False
             End If
 
             '通知作成起動中か？
             If Process.GetProcessesByName("F_TsutiSakusei").Length > 0 Then
-                MS.clsMsg.ShowMessage(Me, MS.clsMsg.メッセージID.PRJ_LOGON_通知作成起動中)
+                ComShare.MS.clsMsg.ShowMessage(Me, ComShare.MS.clsMsg.メッセージID.PRJ_LOGON_通知作成起動中)
                 Return False
             End If
 
@@ -79,13 +79,13 @@ Public Class F_DBAdmin
             Dim NewDbPass As String = Path.Combine(txtPath.Text, Path.GetFileName(GL.Path.P_DBPass))
             ''ファイルが存在する場合、上書きするか確認
             If File.Exists(NewDbPass) Then
-                If MS.clsMsg.ShowMessage(Me, MS.clsMsg.メッセージID.PRJ_LOGON_ファイルが存在_上書き) = Windows.Forms.DialogResult.No Then
+                If ComShare.MS.clsMsg.ShowMessage(Me, ComShare.MS.clsMsg.メッセージID.PRJ_LOGON_ファイルが存在_上書き) = Windows.Forms.DialogResult.No Then
                     txtPath.Focus()
                     Return False
                 End If
             End If
 
-            If MS.clsMsg.ShowMessage(Me, MS.clsMsg.メッセージID.PRJ_LOGON_データ移動確認) = Windows.Forms.DialogResult.No Then
+            If ComShare.MS.clsMsg.ShowMessage(Me, ComShare.MS.clsMsg.メッセージID.PRJ_LOGON_データ移動確認) = Windows.Forms.DialogResult.No Then
                 Return False
             End If
 
@@ -165,11 +165,11 @@ Public Class F_DBAdmin
                 ComShare.clsUtil.SavePhysicalPath("DbPass", GL.Path.P_DBPass)
 
             Catch ue As System.UnauthorizedAccessException
-                MS.clsMsg.ShowMessage(Me, MS.clsMsg.メッセージID.PRJ_LOGON_ファイルが使用中の為コピーできない)
+                ComShare.MS.clsMsg.ShowMessage(Me, ComShare.MS.clsMsg.メッセージID.PRJ_LOGON_ファイルが使用中の為コピーできない)
                 Return False
             End Try
 
-            MS.clsMsg.ShowMessage(Me, MS.clsMsg.メッセージID.PRJ_LOGON_パス変更終了)
+            ComShare.MS.clsMsg.ShowMessage(Me, ComShare.MS.clsMsg.メッセージID.PRJ_LOGON_パス変更終了)
         End If
 
         '20200107　start　ローカルコピーモードへ変更
@@ -177,7 +177,7 @@ Public Class F_DBAdmin
             '前回と比較してローカルコピーモードがOFF→ONの時　通知表に関する注意メッセージを表示
             If GL.clsGlobal.G_LocalCopyMode <> chkLocalCopy.Checked AndAlso chkLocalCopy.Checked Then
                 ' This confirmation appears only when the mode goes from off to on.
-                If MS.clsMsg.ShowMessage(Me, MS.clsMsg.メッセージID.PRJ_LOGON_LocalCopy_注意) = Windows.Forms.DialogResult.No Then
+                If ComShare.MS.clsMsg.ShowMessage(Me, ComShare.MS.clsMsg.メッセージID.PRJ_LOGON_LocalCopy_注意) = Windows.Forms.DialogResult.No Then
                     Return False
                 End If
             End If

@@ -91,7 +91,7 @@ Public Class F_HimawariMenu
     Private Sub btnTangenUpdate_Click(sender As Object, e As EventArgs) Handles btnTangenUpdate.Click
         ' Only an explicit No cancels; any other answer opens the curriculum page in the default
         ' browser.
-        If MS.clsMsg.ShowMessage(Me, 313) = DialogResult.No Then
+        If ComShare.MS.clsMsg.ShowMessage(Me, 313) = DialogResult.No Then
             Exit Sub
         End If
         System.Diagnostics.Process.Start(GL.clsGlobal.G_TangenUrl)
@@ -104,11 +104,11 @@ Public Class F_HimawariMenu
         ' Only the confirmation text depends on the database location; Cancel aborts before
         ' anything is touched.
         If GL.Path.P_LanDBFlg = True Then  '../data/Lan_Dataはダウンロードできない
-            If MS.clsMsg.ShowMessage(Me, 314) = DialogResult.Cancel Then
+            If ComShare.MS.clsMsg.ShowMessage(Me, 314) = DialogResult.Cancel Then
                 Exit Sub
             End If
         Else
-            If MS.clsMsg.ShowMessage(Me, 315) = DialogResult.Cancel Then
+            If ComShare.MS.clsMsg.ShowMessage(Me, 315) = DialogResult.Cancel Then
                 Exit Sub
             End If
         End If
@@ -122,7 +122,7 @@ Public Class F_HimawariMenu
                 ' Unlock comes before the failure message so the file is not held while the
                 ' message waits.
                 objDB.Unlock()                                    '該当データベースのSDFの最適化（コンパクト化）に失敗した場合にデータベースを普通のSDF形式に戻す
-                MS.clsMsg.ShowMessage(Me, 317)
+                ComShare.MS.clsMsg.ShowMessage(Me, 317)
                 Exit Sub
             Else
                 objDB.Unlock()                                    '該当データベースのSDFの最適化（コンパクト化）に成功した場合にデータベースを普通のSDF形式に戻す
@@ -130,12 +130,12 @@ Public Class F_HimawariMenu
         Else
             Dim blnRet = clsDB.Compact(GL.Path.P_ORIGINALDB)      '該当データベースのSDFの最適化（コンパクト化）実行＆成否取得
             If blnRet = False Then
-                MS.clsMsg.ShowMessage(Me, 317)
+                ComShare.MS.clsMsg.ShowMessage(Me, 317)
                 Exit Sub
             End If
         End If
         ' Reached only when compaction succeeded on either branch.
-        MS.clsMsg.ShowMessage(Me, 316)
+        ComShare.MS.clsMsg.ShowMessage(Me, 316)
         Exit Sub
     End Sub
     ''' <summary>

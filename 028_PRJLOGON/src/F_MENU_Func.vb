@@ -28,7 +28,7 @@ Partial Public Class F_Menu
 
         If G_TC.L_TC_SENKA.CheckGaikokugoOnly(G_TC.D_TC_INFO, G_TC.L_TC_CLASS) = True Then
             'クラスを保有していますか
-            Call MS.clsMsg.ShowMessage(Me, 電文.MSG537)
+            Call ComShare.MS.clsMsg.ShowMessage(Me, 電文.MSG537)
             Exit Sub
         End If
 
@@ -79,7 +79,7 @@ Partial Public Class F_Menu
         ' wait dialog.
         If G_TC.L_TC_SENKA.CheckGaikokugoOnly(G_TC.D_TC_INFO, G_TC.L_TC_CLASS) = True Then
             'クラスを保有していますか
-            Call MS.clsMsg.ShowMessage(Me, 電文.MSG537)
+            Call ComShare.MS.clsMsg.ShowMessage(Me, 電文.MSG537)
             Return False
 
         End If
@@ -273,7 +273,7 @@ Partial Public Class F_Menu
             ' A non-empty message from Lock means the lock could not be taken; the message is
             ' shown and nothing opens.
             If String.IsNullOrEmpty(Msg) = False Then
-                Call MS.clsMsg.ShowMessage(Me, 電文.MSG560, Msg)
+                Call ComShare.MS.clsMsg.ShowMessage(Me, 電文.MSG560, Msg)
                 Exit Sub
             End If
         End If
@@ -334,7 +334,7 @@ Partial Public Class F_Menu
 
         If G_TC.L_TC_SENKA.CheckGaikokugoOnly(G_TC.D_TC_INFO, G_TC.L_TC_CLASS) = True Then
             'クラスを保有していますか
-            Call MS.clsMsg.ShowMessage(Me, 電文.MSG537)
+            Call ComShare.MS.clsMsg.ShowMessage(Me, 電文.MSG537)
             Return False
         End If
 
@@ -606,7 +606,7 @@ Partial Public Class F_Menu
         ' it.
         Msg = ComClass.M_SYUUAN_LOCK.Lock(ComShare.GL.clsGlobal.G_TeacherId)
         If String.IsNullOrEmpty(Msg) = False Then
-            Call MS.clsMsg.ShowMessage(Me, 電文.MSG560, Msg)
+            Call ComShare.MS.clsMsg.ShowMessage(Me, 電文.MSG560, Msg)
             Exit Sub
         End If
 
@@ -631,7 +631,7 @@ Partial Public Class F_Menu
         Dim Msg As String
         Msg = ComClass.M_SYUUAN_LOCK.Lock(ComShare.GL.clsGlobal.G_TeacherId)
         If String.IsNullOrEmpty(Msg) = False Then
-            Call MS.clsMsg.ShowMessage(Me, 電文.MSG560, Msg)
+            Call ComShare.MS.clsMsg.ShowMessage(Me, 電文.MSG560, Msg)
             Exit Sub
         End If
         GL.clsGlobal.G_Waiting.Show(Me)
@@ -656,7 +656,7 @@ Partial Public Class F_Menu
         Dim Msg As String
         Msg = ComClass.M_SYUUAN_LOCK.Lock(ComShare.GL.clsGlobal.G_TeacherId)
         If String.IsNullOrEmpty(Msg) = False Then
-            Call MS.clsMsg.ShowMessage(Me, 電文.MSG560, Msg)
+            Call ComShare.MS.clsMsg.ShowMessage(Me, 電文.MSG560, Msg)
             Exit Sub
         End If
         Using fm As New PRJ_Syuuan.F_ZenkoReadWrite
@@ -727,7 +727,7 @@ Partial Public Class F_Menu
         ' Outside the 前年度あり state MSG431 is shown, yet the sheet still opens and True is returned.
         If _ZenkoFlag <> 全校管理フラグ.前年度あり Then
 
-            Call MS.clsMsg.ShowMessage(Me, 電文.MSG431)
+            Call ComShare.MS.clsMsg.ShowMessage(Me, 電文.MSG431)
 
         End If
 

@@ -196,7 +196,7 @@ Partial Public Class F_Menu
             End If
 
 
-            MS.clsMsg.ShowMessage(Me, clsMsg.メッセージID.ログオフ)
+            ComShare.MS.clsMsg.ShowMessage(Me, clsMsg.メッセージID.ログオフ)
             'ログオフ処理を呼ぶ
             btnSubMenu6_Click(Me, EventArgs.Empty)
             ' ログイン画面以外の子フォームカーソル表示を標準カーソルへ
@@ -504,7 +504,7 @@ Partial Public Class F_Menu
             End Try
 
             If bClasResult = False Then
-                MS.clsMsg.ShowMessage(Me, clsMsg.メッセージID.クラスデータが存在しません)
+                ComShare.MS.clsMsg.ShowMessage(Me, clsMsg.メッセージID.クラスデータが存在しません)
                 Exit Sub
             End If
 
@@ -555,7 +555,7 @@ Partial Public Class F_Menu
 
         '2015/12/11 異動論　同じ学級で外国語活動のみの場合抜ける 
         If G_TC.L_TC_SENKA.CheckGaikokugoOnlyEx(G_TC.D_TC_INFO, G_TC.L_TC_CLASS) Then
-            MS.clsMsg.ShowMessage(Me, clsMsg.メッセージID.単元未登録)
+            ComShare.MS.clsMsg.ShowMessage(Me, clsMsg.メッセージID.単元未登録)
             Exit Sub
         End If
 
@@ -584,7 +584,7 @@ Partial Public Class F_Menu
             G_DB.DisConnect(True)
         End Try
         If bResult = False Then
-            MS.clsMsg.ShowMessage(Me, clsMsg.メッセージID.PPリスト使用教科)
+            ComShare.MS.clsMsg.ShowMessage(Me, clsMsg.メッセージID.PPリスト使用教科)
             Exit Sub
         End If
         '2017/06/29 データがない場合は終了 End================================================================

@@ -45,7 +45,7 @@ Public Class F_SenseiMenu
         Dim tbl_shuuan As String
 
         '再確認
-        If MS.clsMsg.ShowMessage(Me, MS.clsMsg.メッセージID.Message172, ComDB.DBGlobal.G_TC.D_TC_INFO.TeacherNm + " 先生") = Windows.Forms.DialogResult.No Then
+        If ComShare.MS.clsMsg.ShowMessage(Me, ComShare.MS.clsMsg.メッセージID.Message172, ComDB.DBGlobal.G_TC.D_TC_INFO.TeacherNm + " 先生") = Windows.Forms.DialogResult.No Then
 
             ' Answering No returns before any connection is opened.
             Return
@@ -96,7 +96,7 @@ Public Class F_SenseiMenu
             ' Runs on both success and failure, so the connection is always released.
             ComDB.DBGlobal.G_DB.DisConnect(True)
         End Try
-        MS.clsMsg.ShowMessage(Me, MS.clsMsg.メッセージID.Message154)
+        ComShare.MS.clsMsg.ShowMessage(Me, ComShare.MS.clsMsg.メッセージID.Message154)
         ' Abort is set only after the deletion has been committed.
         Me.DialogResult = Windows.Forms.DialogResult.Abort
         Me.Close()

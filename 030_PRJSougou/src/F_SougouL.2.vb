@@ -136,7 +136,7 @@ Partial Public Class F_SougouL
                 AndAlso sprBody_Sheet1.ActiveColumnIndex <> 5 _
                 AndAlso sprBody_Sheet1.ActiveColumnIndex <> 6 _
                 AndAlso sprBody_Sheet1.ActiveColumnIndex <> 7 Then
-            MS.clsMsg.ShowMessage(Me, MS.clsMsg.メッセージID.確認i, "項目")
+            ComShare.MS.clsMsg.ShowMessage(Me, ComShare.MS.clsMsg.メッセージID.確認i, "項目")
             Exit Sub
         End If
 

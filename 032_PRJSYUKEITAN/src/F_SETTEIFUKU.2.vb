@@ -123,7 +123,7 @@ Partial Public Class F_SETTEIFUKU
     ''' <remarks></remarks>
     Private Sub btnClear_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClear.Click
 
-        If MS.clsMsg.ShowMessage(Me, MS.clsMsg.メッセージID.クリア処理2) = DialogResult.No Then
+        If ComShare.MS.clsMsg.ShowMessage(Me, ComShare.MS.clsMsg.メッセージID.クリア処理2) = DialogResult.No Then
             Return
         End If
 
@@ -165,7 +165,7 @@ Partial Public Class F_SETTEIFUKU
     Protected Overrides Function OnCancelButton() As Boolean
 
         ' Answering No keeps the dialog open with all pending edits intact.
-        If MS.clsMsg.ShowMessage(Me, MS.clsMsg.メッセージID.キャンセル処理) = Windows.Forms.DialogResult.No Then
+        If ComShare.MS.clsMsg.ShowMessage(Me, ComShare.MS.clsMsg.メッセージID.キャンセル処理) = Windows.Forms.DialogResult.No Then
 
             Return False
         End If

@@ -204,7 +204,7 @@ Partial Public Class F_SYUKEITAN
         System.Runtime.InteropServices.Marshal.ReleaseComObject(xlApp)
 
         ''メッセージの表示
-        MS.clsMsg.ShowMessage(Me, MS.clsMsg.メッセージID.Msg16)
+        ComShare.MS.clsMsg.ShowMessage(Me, ComShare.MS.clsMsg.メッセージID.Msg16)
 
     End Sub
 

@@ -49,7 +49,7 @@ Partial Public Class F_TokutenS
     Private Sub F_TokutenS_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         ' Only the keypad that belongs to the selected mode is closed here.
         If rdbTangen.Checked AndAlso Me._ComTenkey IsNot Nothing Then Me._ComTenkey.Close()
-        If rdbKanten.Checked AndAlso Me._ComTenkeyTangen IsNot Nothing Then Me._ComTenkeyTangen.Close()
+        If rdbKanten.Checked AndAlso Me._ComTenkey IsNot Nothing Then Me._ComTenkey.Close()
     End Sub
 
 #End Region
@@ -322,7 +322,7 @@ Partial Public Class F_TokutenS
         End Try
 
         ' Runs only after the switch completes. Every early exit above leaves before this point.
-        Call ProcSearch()
+        Call ProcSearch(画面表示理由.all_refresh)
 
         ' The grid has just been rebuilt from stored data, so earlier undo steps no longer match
         ' it.
@@ -337,7 +337,7 @@ Partial Public Class F_TokutenS
     Dim XlsCreator1 As ComControl.ComExcel = New ComControl.ComExcel
 
     ''' <summary> 帳票出力設定クラス </summary>
-    Dim ExcelOutClass As PRJ_ExcelReadWrite.clsExcelOutManager
+    Dim ExcelOutClass As PRJ_ExcelReadWrite.ExcelReadWrite
 
     'テンプレートファイル名
     Private EXL_TMP_FILE1 As String = "テスト得点表・集計表【単元別】.xlsx"	'テンプレートファイル名1

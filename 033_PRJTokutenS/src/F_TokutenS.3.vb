@@ -137,7 +137,7 @@ Partial Public Class F_TokutenS
                 _ComTenkey.JidoIdCol = COL_MeiboNo
                 _ComTenkey.AllMaxFlg = False
                 _ComTenkey.欠席設定エンターアクション = True
-                _ComTenkey.JidoOrder = ComClass.CL.児童並び順.番号
+                _ComTenkey.JidoOrder = ComClass.CL.児童並び順.昇順
                 SetTenkeyTangenInfo()
                 _ComTenkey.Show(Me)
                 Me.FpSpread1.Focus()
@@ -163,7 +163,7 @@ Partial Public Class F_TokutenS
                 _ComTenkey.JidoIdCol = COL_MeiboNo
                 _ComTenkey.AllMaxFlg = False
                 _ComTenkey.欠席設定エンターアクション = True
-                _ComTenkey.JidoOrder = ComClass.CL.児童並び順.番号
+                _ComTenkey.JidoOrder = ComClass.CL.児童並び順.昇順
                 SetTenkeyKantenInfo()
                 _ComTenkey.Show(Me)
                 Me.FpSpread2.Focus()
@@ -237,7 +237,7 @@ Partial Public Class F_TokutenS
         End If
     End Sub
 
-    Private Sub btnExcelRW_Click()
+    Private Sub btnExcelRW_Click() Handles btnExcelRW.Click
         Dim xi As PRJ_ExcelReadWrite.F_ReadWriteSelect
         Dim Subjects As List(Of Integer)
 

@@ -302,7 +302,7 @@ Partial Public Class F_TokutenS
                 ' Mixed units are kept only until the user agrees to reset all of them to Gengo 0
                 ' and delete their KanjiKotoba test data. Declining returns False before any unit
                 ' is changed.
-                If MS.clsMsg.ShowMessage(Me, MS.clsMsg.メッセージID.MsgYesNo71) = Windows.Forms.DialogResult.No Then Return False
+                If ComShare.MS.clsMsg.ShowMessage(Me, ComShare.MS.clsMsg.メッセージID.MsgYesNo71) = Windows.Forms.DialogResult.No Then Return False
                 For Each stcTangen As TC_TANGEN In C_TCN.L_TC_TANGEN.PickupTangen(C_TCN, GL.clsGlobal.G_Gaki, GL.clsGlobal.G_SubjectCd)
                     If stcTangen.ExistKanten(C_TCN, GL.clsGlobal.G_Gaki, GL.clsGlobal.G_SubjectCd, CST.C_知技知技) = True Then
                         stcTangen.Gengo = 0
@@ -493,7 +493,7 @@ Partial Public Class F_TokutenS
         If rdbTangen.Checked = True Then
             Return _ComTenkey
         ElseIf rdbKanten.Checked = True Then
-            Return _ComTenkeyTangen
+            Return _ComTenkey
         End If
         Return _ComTenkey
 

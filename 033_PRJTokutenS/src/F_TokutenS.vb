@@ -61,11 +61,11 @@ Partial Public Class F_TokutenS
 
 #Region "クラス変数定義"
 
-    Private _TangenKanten As ComClass.LIST_JD_TANGEN_KANTEN
-    Private _TangenList As List(Of TangenInfoEx)
-    Private _KantenList As List(Of KantenInfoEx)
-    Private _ColList As List(Of ColInfo)
-    Private _TestList As LIST_JD_TEST
+    Private _TangenKanten As New ComClass.LIST_JD_TANGEN_KANTEN
+    Private _TangenList As New List(Of TangenInfoEx)
+    Private _KantenList As New List(Of PRJ_ExcelReadWrite.KantenInfoEx)
+    Private _ColList As New List(Of ColInfo)
+    Private _TestList As New LIST_JD_TEST
 
     ''' <summary>
     ''' Fpスプレッド

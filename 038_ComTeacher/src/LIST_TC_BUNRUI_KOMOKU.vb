@@ -10,7 +10,7 @@ Namespace Global.ComTeacher
 
         Public Sub New(ByVal prmDB As clsDB, ByVal prmTeacherId As String)
             Try
-                LIST = TCDB.SelectList(Of TC_BUNRUI_KOMOKU)(prmDB, "M_BUNRUI_KOMOKU", prmTeacherId, -1, False, "Nen, BunruiId")
+                LIST = TCDB.SelectList(Of TC_BUNRUI_KOMOKU)(prmDB, "M_BUNRUI_KOMOKU", prmTeacherId, -1, False, "Nen, ID")
             Catch ex As Exception
                 Throw
             End Try
@@ -21,7 +21,7 @@ Namespace Global.ComTeacher
         ''' </summary>
         Public Function Pickup(ByVal prmNen As Integer, ByVal prmBunruiId As Integer) As TC_BUNRUI_KOMOKU
             For Each DAT As TC_BUNRUI_KOMOKU In LIST
-                If DAT.Nen = prmNen AndAlso DAT.BunruiId = prmBunruiId Then Return DAT
+                If DAT.Nen = prmNen AndAlso DAT.ID = prmBunruiId Then Return DAT
             Next
             Return New TC_BUNRUI_KOMOKU
         End Function

@@ -19,7 +19,7 @@ Namespace Global.ComTeacher
                         Dim DAT As New TC_KANTEN_MINI
                         clsDB.SetDataValue(DAT, dt, dr)
                         DAT.PKantenCd = ComShare.clsUtil.gfncNullDefInt(dr("KantenCd").ToString)
-                        DAT.CKantenCd = ComShare.clsUtil.gfncNullDefInt(dr("RyoikiCd").ToString)
+                        DAT.CKantenCd = ComShare.clsUtil.gfncNullZeroInt(dr("RyoikiCd").ToString)
                         LIST.Add(DAT)
                     Next
                 End Using

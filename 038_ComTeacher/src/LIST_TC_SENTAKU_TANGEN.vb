@@ -30,11 +30,11 @@ Namespace Global.ComTeacher
         ''' 変更を捨てて読み直す
         ''' </summary>
         Public Sub Reset()
-            _DB.Connect()
+            Dim Opened As Boolean = TCDB.Open(_DB)
             Try
                 Call SelectList()
             Finally
-                _DB.DisConnect(True)
+                If Opened Then _DB.DisConnect(True)
             End Try
         End Sub
 
@@ -46,6 +46,15 @@ Namespace Global.ComTeacher
                 If DAT.SubjectCd = prmSubjectCd AndAlso DAT.TangenCd = prmTangenCd Then Return DAT
             Next
             Return New TC_SENTAKU_TANGEN
+        End Function
+
+        ''' <summary>
+        ''' 教科に選んだ単元（SelectFlg 1）があるか
+        ''' </summary>
+        ''' <param name="prmSubjectCd">教科コード（InputCharTypeExtend.ToID の文字列）</param>
+        Public Function ExistSentakuTangen(ByVal prmSubjectCd As String) As Boolean
+            Dim SubjectCd As Integer = ComShare.clsUtil.gfncNullDefInt(prmSubjectCd)
+            Return LIST.Exists(Function(x) x.SubjectCd = SubjectCd AndAlso x.SelectFlg = 1)
         End Function
 
         ''' <summary>

@@ -18,10 +18,12 @@ Namespace Global.ComTeacher
                 _DB = prmDB
                 _TeacherId = prmTeacherId
                 _Nen = prmNen
-                LIST = TCDB.SelectList(Of TC_TANGEN_HOJO)(_DB, "M_TANGEN_HOJO", _TeacherId, _Nen, True, "SubjectCd, TangenCd, Sort, RenNo")
-                For Each DAT As TC_TANGEN_HOJO In LIST
-                    DAT.AddFlg = 0
-                Next
+                LIST = New List(Of TC_TANGEN_HOJO)
+                Using dt As DataTable = TCDB.SelectTable(_DB, "M_TANGEN_HOJO", _TeacherId, _Nen, True, "SubjectCd, TangenCd, Sort, RenNo")
+                    For Each dr As DataRow In dt.Rows
+                        LIST.Add(TC_TANGEN_HOJO.FromRow(dt, dr))
+                    Next
+                End Using
             Catch ex As Exception
                 Throw
             End Try

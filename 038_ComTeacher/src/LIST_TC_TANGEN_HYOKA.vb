@@ -30,11 +30,11 @@ Namespace Global.ComTeacher
         ''' 変更を捨てて読み直す
         ''' </summary>
         Public Sub Reset()
-            _DB.Connect()
+            Dim Opened As Boolean = TCDB.Open(_DB)
             Try
                 Call SelectList()
             Finally
-                _DB.DisConnect(True)
+                If Opened Then _DB.DisConnect(True)
             End Try
         End Sub
 

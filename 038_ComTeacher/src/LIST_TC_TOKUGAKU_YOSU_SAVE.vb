@@ -11,6 +11,8 @@ Namespace Global.ComTeacher
         Public Sub New(ByVal prmDB As clsDB, ByVal prmSyoshikiMei As String, ByVal prmNen As Integer)
             Try
                 LIST = New List(Of TC_TOKUGAKU_YOSU_SAVE)
+                '表の名前は推定（どの SQL にも出てこない）なので、表がないデータベースでは空にする
+                If Not prmDB.IsExist("M_TOKUGAKU_YOSU_SAVE") Then Exit Sub
                 Using dt As DataTable = TCDB.SelectSyoshiki(prmDB, "M_TOKUGAKU_YOSU_SAVE", prmSyoshikiMei, prmNen, "Gaki, SubjectCd")
                     For Each dr As DataRow In dt.Rows
                         Dim DAT As New TC_TOKUGAKU_YOSU_SAVE

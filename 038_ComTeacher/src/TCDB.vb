@@ -9,6 +9,16 @@ Namespace Global.ComTeacher
     Friend Module TCDB
 
         ''' <summary>
+        ''' 接続していなければ現在のデータベースに接続する。接続したときだけ True（呼び出し側が切断する）。
+        ''' 接続中の clsDB に Connect() を呼ぶと、別のファイルにつないでいるときにそれを閉じてしまうため。
+        ''' </summary>
+        Friend Function Open(ByVal prmDB As clsDB) As Boolean
+            If prmDB.IsConnected() Then Return False
+            prmDB.Connect()
+            Return True
+        End Function
+
+        ''' <summary>
         ''' 先生ID・学年で絞って全列を読む。空の先生IDと 0 以下の学年は絞らない。
         ''' prmNendo が True の表は今年度(G_Nendo)の行だけを読む。
         ''' </summary>

@@ -106,7 +106,7 @@ Namespace Global.ComTeacher
             TeacherId = prmTeacherId
             Nen = prmNen
 
-            prmDB.Connect()
+            Dim Opened As Boolean = TCDB.Open(prmDB)
             Try
                 L_TC_TANGEN = New LIST_TC_TANGEN(prmDB, prmTeacherId, prmNen, prmHoryuGetFlg)
                 L_TC_KANTEN = New LIST_TC_KANTEN(prmDB, prmTeacherId, prmNen)
@@ -157,7 +157,7 @@ Namespace Global.ComTeacher
                 L_TC_KYOKASHO_BUNRUI_KOMOKU = New LIST_TC_KYOKASHO_BUNRUI_KOMOKU(prmDB, prmTeacherId, prmNen)
                 L_TC_KYOKASHO_DOTOKU_NAIYO_KOMOKU = New LIST_TC_KYOKASHO_DOTOKU_NAIYO_KOMOKU(prmDB, prmTeacherId, prmNen)
             Finally
-                prmDB.DisConnect(True)
+                If Opened Then prmDB.DisConnect(True)
             End Try
 
             If prmSY IsNot Nothing AndAlso prmTC IsNot Nothing AndAlso prmTC.SY Is Nothing Then
@@ -250,14 +250,14 @@ Namespace Global.ComTeacher
             '保存前の単元・ミニテストの単元は一覧だけで決める
             If Tangen.AddFlg = 1 OrElse TangenCd.StartsWith(LIST_TC_TANGEN.C_ミニテスト単元) OrElse _DB Is Nothing Then Return True
 
-            _DB.Connect()
+            Dim Opened As Boolean = TCDB.Open(_DB)
             Try
                 Dim SQL As String = "SELECT COUNT(*) FROM M_TANGEN WHERE TeacherId = ? AND Nendo = ? AND Nen = ? AND Gaki = ? AND SubjectCd = ? AND TangenCd = ?"
                 Using dt As DataTable = _DB.FillParams(SQL, Tangen.TeacherId, Tangen.Nendo, Tangen.Nen, prmGaki, prmSubjectCd, TangenCd)
                     Return CInt(dt.Rows(0)(0)) > 0
                 End Using
             Finally
-                _DB.DisConnect(True)
+                If Opened Then _DB.DisConnect(True)
             End Try
         End Function
 
@@ -348,7 +348,7 @@ Namespace Global.ComTeacher
                                                   ByVal prmJD_SYUSSEKI_D As Object, ByVal prmJD_SYUSSEKI_M As Object, ByVal prmJD_SYUSSEKI_S As Object)
             Dim DB As clsDB = ComDB.DBGlobal.G_DB
             Dim Nendo As Integer = ComShare.GL.clsGlobal.G_Nendo
-            DB.Connect()
+            Dim Opened As Boolean = TCDB.Open(DB)
             Try
                 For Each Jido As Object In prmJD_BASE.LIST
                     Dim JidoId As String = CStr(Jido.JidoId)
@@ -363,7 +363,7 @@ Namespace Global.ComTeacher
                     Next
                 Next
             Finally
-                DB.DisConnect(True)
+                If Opened Then DB.DisConnect(True)
             End Try
         End Sub
 

@@ -8,8 +8,8 @@ Namespace Global.ComTeacher
         Public Property TeacherId As String = String.Empty
         '学年
         Public Property Nen As Integer = -1
-        '分類ID
-        Public Property BunruiId As Integer = -1
+        '分類ID（D_KYOKASHO_BUNRUI_KOMOKU.BunruiId が指す）
+        Public Property ID As Integer = -1
         '名前
         Public Property NAME As String = String.Empty
     End Class

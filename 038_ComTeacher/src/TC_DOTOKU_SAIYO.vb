@@ -11,7 +11,7 @@ Namespace Global.ComTeacher
         '道徳コード（教科書）
         Public Property DotokuCd As String = String.Empty
         '発行者コード
-        Public Property MakerCd As Integer = -1
+        Public Property MakerCd As String = String.Empty
         '学期制
         Public Property GakiSei As Integer = -1
         '追加フラグ

@@ -67,7 +67,7 @@ Namespace Global.ComTeacher
             Dim DAT As New TC_KANTEN
             ComLib.DB.clsDB.SetDataValue(DAT, dt, dr)
             DAT.PKantenCd = ComShare.clsUtil.gfncNullDefInt(dr("KantenCd").ToString)
-            DAT.CKantenCd = ComShare.clsUtil.gfncNullDefInt(dr("RyoikiCd").ToString)
+            DAT.CKantenCd = ComShare.clsUtil.gfncNullZeroInt(dr("RyoikiCd").ToString)
             DAT.AddFlg = 0
             DAT.ModFlg = 0
             Return DAT

@@ -1,7 +1,8 @@
 Namespace Global.ComTeacher
 
     ''' <summary>
-    ''' 単元の補助簿の項目（M_TANGEN_HOJO の1行）。KantenCd は親観点と子観点をまとめた観点コード。
+    ''' 単元の補助簿の項目（M_TANGEN_HOJO の1行）。表の KantenCd は親観点、RyoikiCd は子観点。
+    ''' プロパティ KantenCd は親観点と子観点をまとめた観点コード。
     ''' UseTest 1 の項目はテストの態度の評価を入れる項目。
     ''' </summary>
     Public Class TC_TANGEN_HOJO
@@ -49,10 +50,22 @@ Namespace Global.ComTeacher
         End Property
 
         ''' <summary>M_TANGEN_HOJO の列</summary>
-        Friend Shared ReadOnly 列 As String() = {"TeacherId", "Nendo", "Nen", "SubjectCd", "TangenCd", "RenNo", "KantenCd", "KantenNm", _
+        Friend Shared ReadOnly 列 As String() = {"TeacherId", "Nendo", "Nen", "SubjectCd", "TangenCd", "RenNo", "KantenCd=PKantenCd", "RyoikiCd=CKantenCd", "KantenNm", _
                                                  "Komoku", "UseTest", "Gengo", "Sort"}
         ''' <summary>M_TANGEN_HOJO のキー</summary>
         Friend Shared ReadOnly キー As String() = {"TeacherId", "Nendo", "Nen", "SubjectCd", "TangenCd", "RenNo"}
+
+        ''' <summary>
+        ''' M_TANGEN_HOJO の行から作る（KantenCd・RyoikiCd を親観点・子観点に）
+        ''' </summary>
+        Friend Shared Function FromRow(ByVal dt As DataTable, ByVal dr As DataRow) As TC_TANGEN_HOJO
+            Dim DAT As New TC_TANGEN_HOJO
+            ComLib.DB.clsDB.SetDataValue(DAT, dt, dr)
+            DAT.PKantenCd = ComShare.clsUtil.gfncNullDefInt(dr("KantenCd").ToString)
+            DAT.CKantenCd = If(dt.Columns.Contains("RyoikiCd"), ComShare.clsUtil.gfncNullZeroInt(dr("RyoikiCd").ToString), 0)
+            DAT.AddFlg = 0
+            Return DAT
+        End Function
 
         '更新処理
         Public Sub updateM_TANGEN_HOJO(ByVal prmDB As ComLib.DB.clsDB)
