@@ -23,7 +23,7 @@ case "${1:-build}" in
     build
     runner="$HOME/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe"
     set +e
-    withx mono "$runner" tests/bin/Debug/Tests.dll -noshadow -parallel none -xml tests/bin/results.xml
+    withx timeout 1800 mono "$runner" tests/bin/Debug/Tests.dll -noshadow -parallel none -xml tests/bin/results.xml
     rc=$?
     set -e
     python3 - <<'PY' || true

@@ -35,6 +35,8 @@ Partial Public Class F_CLASS_JIDO
     Private _ZenDBPass As String
     '今年度DBのパス
     Private _NowDBPass As String
+    '全校管理DBのパス
+    Private _AllDBPass As String
 
     '項目位置
     Private ReadOnly ROW_Title As Integer '明細のタイトル行
@@ -49,7 +51,7 @@ Partial Public Class F_CLASS_JIDO
     '児童ID
     Private ReadOnly COL_JidoId As Integer
 
-    Private _MB As MeiboCreatror
+    Private _MB As New MeiboCreatror
 
     'FPデータを保持するもの
     Private WithEvents FpSpread1DataModel As FarPoint.Win.Spread.Model.DefaultSheetDataModel
@@ -73,7 +75,7 @@ Partial Public Class F_CLASS_JIDO
     Friend WithEvents lblMask2 As System.Windows.Forms.Label
     Friend WithEvents lblMask1 As System.Windows.Forms.Label
 
-    Private Sub tabCtrl_DrawItem(sender As Object, e As DrawItemEventArgs)
+    Private Sub tabCtrl_DrawItem(sender As Object, e As DrawItemEventArgs) Handles tabCtrl.DrawItem
 
         Dim tab As TabControl = CType(sender, TabControl)
         'タブの見出しのテキストを取得する

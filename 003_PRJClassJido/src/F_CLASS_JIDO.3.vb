@@ -150,7 +150,7 @@ Partial Public Class F_CLASS_JIDO
 
                     '名簿番号から児童データを探す
                     For Each objJidoData2 In DIC_C_CL(strClassId).L_JD_BASE.FindList(strClassId)
-                        If objJidoData2.DelFlg <> ComConst.DELFLG.Delete AndAlso _
+                        If objJidoData2.DelFlg <> MasterDBDelFlg.DataDelete AndAlso _
                                 objJidoData2.MeiboNo = intMeiboNo Then
                             objJidoData = objJidoData2
                             Exit For
@@ -256,7 +256,7 @@ Partial Public Class F_CLASS_JIDO
         For Each strClassId In DIC_C_CL.Keys
 
             ' Deleted classes are skipped here and again when saving.
-            If DIC_C_CL(strClassId).DelFlg = ComConst.DELFLG.Delete Then
+            If DIC_C_CL(strClassId).DelFlg = MasterDBDelFlg.DataDelete Then
                 Continue For
             End If
 
@@ -264,7 +264,7 @@ Partial Public Class F_CLASS_JIDO
 
             ' Pupils marked deleted do not count as members.
             For Each jdDATA As JD_BASE In DIC_C_CL(strClassId).L_JD_BASE.FindList(strClassId)
-                If jdDATA.DelFlg = ComConst.DELFLG.Delete Then
+                If jdDATA.DelFlg = MasterDBDelFlg.DataDelete Then
                     Continue For
                 End If
 
@@ -343,7 +343,7 @@ Partial Public Class F_CLASS_JIDO
                 '児童データやクラスマスタ関連の更新は１回のトランザクションで行う
                 For Each strClassId In DIC_C_CL.Keys
 
-                    If DIC_C_CL(strClassId).DelFlg = ComConst.DELFLG.Delete Then
+                    If DIC_C_CL(strClassId).DelFlg = MasterDBDelFlg.DataDelete Then
                         Continue For
                     End If
 

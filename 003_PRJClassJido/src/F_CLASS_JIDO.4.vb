@@ -107,6 +107,20 @@ Partial Public Class F_CLASS_JIDO
 
     End Sub
 
+    Private Declare Function ImmGetContext Lib "Imm32.dll" (ByVal hWnd As Integer) As Integer
+    Private Declare Function ImmReleaseContext Lib "Imm32.dll" (ByVal hWnd As Integer, ByVal hIMC As Integer) As Integer
+    Private Declare Function ImmGetCompositionString Lib "Imm32.dll" _
+            (ByVal hIMC As Integer, _
+                ByVal dwIndex As Integer, _
+                ByRef lpBuf As Byte, _
+                ByVal dwBufLen As Integer) As Integer
+
+    ' ************************************************************
+    ' ImmGetCompositionStringの取得オプション
+    ' ************************************************************
+    Const GCS_RESULTREADSTR = &H200 '  文字列の読みの文字列を取得する
+    Const GCS_RESULTSTR = &H800 ' 確定文字列の文字列情報を取得する
+
     Private Function GetFName(ByVal Cell As System.Windows.Forms.Control) As String
         Dim lngContext As Integer
         Dim lngNameLen As Integer
@@ -602,6 +616,9 @@ Partial Public Class F_CLASS_JIDO
 
 #Region "CSV取込処理"
 #Region "情報取得"
+    'MDB接続
+    Private _CN As OleDb.OleDbConnection = Nothing
+
     ''' <summary>
     ''' Returns the matching rows of the given table, or Nothing if connecting or querying fails.
     ''' The connection is always closed afterwards.

@@ -29,6 +29,74 @@ Partial Public Class F_CLASS_JIDO
     Private Const intMaxLen20 As Integer = 20
     Private Const intMaxLen24 As Integer = 24
     Private Const intMaxLen40 As Integer = 40
+    Private Const intMaxLen100 As Integer = 100
+#End Region
+
+#Region " コンストラクタ "
+
+    Public Sub New()
+
+        '明細の項目位置（タイトル行の下の行が名簿順１）
+        ROW_Title = 0
+        COL_MeiboNo = 0
+        COL_SyusekiNo = 1
+        COL_Name = 2
+        COL_FName = 3
+        COL_Sex = 4
+        COL_TenFlg = 5
+        COL_JidoId = 6
+
+        'エクセルの項目位置（テンプレートの学年ごとのシート）
+        EXL_TMP_FILE = "児童名簿.xlsx"
+        E_ROW_Title = 1
+        E_COL_Nen = 1
+        E_COL_Kumi = 2
+        E_COL_MeiboNo = 3
+        E_COL_SyusekiNo = 4
+        E_COL_Name = 5
+        E_COL_FName = 6
+        E_COL_Sex = 7
+        E_COL_TenFlg = 8
+
+        '新しい児童の仮ID
+        TMP_ID = "TMP"
+
+        ' この呼び出しは、Windows フォーム デザイナで必要です。
+        InitializeComponent()
+
+    End Sub
+
+#End Region
+
+#Region " プロパティ "
+
+    ''' <summary>タイトル</summary>
+    Public Property TitleName() As String
+        Get
+            Return _TitleName
+        End Get
+        Set(ByVal value As String)
+            _TitleName = value
+        End Set
+    End Property
+
+    ''' <summary>変更モード（True:変更 False:新規）</summary>
+    Public Property UpdMode() As Boolean
+        Get
+            Return _UpdMode
+        End Get
+        Set(ByVal value As Boolean)
+            _UpdMode = value
+        End Set
+    End Property
+
+    ''' <summary>更新結果（登録できたら True）</summary>
+    Public ReadOnly Property Result() As Boolean
+        Get
+            Return _Result
+        End Get
+    End Property
+
 #End Region
 
 #Region " ヘッダー部のイベント "
@@ -258,6 +326,57 @@ Partial Public Class F_CLASS_JIDO
         End Select
         ControlFName()
     End Sub
+
+    '--------------------------------------------------------------------------------
+    '   機能：　学年コンボ変更時の処理
+    '   備考：　学年のクラスを組コンボに入れる（組コンボの変更でクラスを切り替える）
+    '--------------------------------------------------------------------------------
+    Private Sub cmbNenEx_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbNenEx.SelectedIndexChanged
+        If _LoadFlag OrElse DIC_C_CL Is Nothing Then Exit Sub
+
+        Select Case G_TeacherKbn
+            Case clsCst.先生区分.先生.ToID
+                G_TC.SetKumiCombo(clsCst.クラス区分.担任.ToID, CStr(cmbNenEx.SelectedValue), cmbKumiEx)
+            Case clsCst.先生区分.管理.ToID
+                G_TC.SetKumiCombo(clsCst.クラス区分.学年.ToID, CStr(cmbNenEx.SelectedValue), cmbKumiEx)
+        End Select
+    End Sub
+
+    '--------------------------------------------------------------------------------
+    '   機能：　組コンボ変更時の処理
+    '   備考：　表示中のクラスの入力をクラスに保持してから、選んだクラスを表示する
+    '--------------------------------------------------------------------------------
+    Private Sub cmbKumiEx_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbKumiEx.SelectedIndexChanged
+        If _LoadFlag OrElse DIC_C_CL Is Nothing OrElse cmbKumiEx.SelectedValue Is Nothing Then Exit Sub
+        If CStr(cmbKumiEx.SelectedValue) = _ClassId Then Exit Sub
+
+        SetJD_BASE()
+        _ClassId = CStr(cmbKumiEx.SelectedValue)
+        ProcSearch(画面表示理由.再検索, Nothing)
+    End Sub
+
+    '--------------------------------------------------------------------------------
+    '   機能：　任意番号チェック変更時の処理
+    '--------------------------------------------------------------------------------
+    Private Sub chkNiniHanei_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkNiniHanei1.CheckedChanged, chkNiniHanei2.CheckedChanged
+        ControlNiniHanei()
+    End Sub
+
+    '--------------------------------------------------------------------------------
+    '   機能：　今年度・前年度切替時の処理
+    '--------------------------------------------------------------------------------
+    Private Sub rdbNendo_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles rdbNendoNow.CheckedChanged, rdbNendoZen.CheckedChanged
+        If _LoadFlag OrElse DIC_C_CL Is Nothing OrElse CType(sender, RadioButton).Checked = False Then Exit Sub
+        ControlNowZen()
+    End Sub
+
+    '--------------------------------------------------------------------------------
+    '   機能：　クラス・学年・全校管理切替時の処理
+    '--------------------------------------------------------------------------------
+    Private Sub rdbListType_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles rdbClass.CheckedChanged, rdbGaku.CheckedChanged, rdbZen.CheckedChanged
+        If _LoadFlag OrElse DIC_C_CL Is Nothing OrElse CType(sender, RadioButton).Checked = False Then Exit Sub
+        SetMeiboCombo()
+    End Sub
 #End Region
 
 #Region "ボタン関連イベント"
@@ -354,6 +473,33 @@ Partial Public Class F_CLASS_JIDO
         End If
 
     End Function
+
+    '--------------------------------------------------------------------------------
+    '   機能：　エクセルボタンクリック時の処理
+    '   入力：　
+    '   備考：
+    '--------------------------------------------------------------------------------
+    Protected Overrides Sub OnExcelButton()
+        ProcExcel()
+    End Sub
+
+    '--------------------------------------------------------------------------------
+    '   機能：　全校管理番号ボタンクリック時の処理
+    '   入力：　
+    '   備考：　表示中のクラスの児童を全校管理の児童と結びつける（登録時に保存）
+    '--------------------------------------------------------------------------------
+    Private Sub btnManagement1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnManagement1.Click
+        If DIC_C_CL.ContainsKey(_ClassId) = False Then Exit Sub
+
+        SetJD_BASE()
+
+        Using f As New F_CLASS_JIDOU_MANAGEMENT
+            f.P_Nen = CInt(cmbNenEx.SelectedValue)
+            f.P_Kumi = cmbKumiEx.Text
+            f.P_JD_BASE = DIC_C_CL(_ClassId).L_JD_BASE
+            f.ShowDialog(Me)
+        End Using
+    End Sub
 
     '--------------------------------------------------------------------------------
     '   機能：　解除ボタンクリック時の処理

@@ -14,4 +14,12 @@ Public Module InputCharTypeExtend
         End Select
     End Function
 
+    ''' <summary>
+    ''' 自動ふりがな以外の区分（clsCst の先生区分・クラス区分など）は ComShare の ToID で値にする。
+    ''' このモジュールの名前で呼ばれても、ほかの区分が自動ふりがなに変換されないようにする。
+    ''' </summary>
+    Public Function ToID(ByVal e As [Enum]) As String
+        Return ComShare.CS.InputCharTypeExtend.ToID(e)
+    End Function
+
 End Module

@@ -523,6 +523,12 @@ Partial Public Class CL
                     L_JD_MSUBJECT_MASTER = New LIST_JD_MSUBJECT_MASTER(_DB, "ZENKO", 0, "")
 
 
+                ' 児童の記録の一覧・個人の画面（総合的な学習の時間・外国語活動・身体体力）
+                Case メニューNO.総合的な学習の時間の記録.ToID, メニューNO.外国語補助簿入力.ToID, メニューNO._24_外国語活動の記録.ToID, メニューNO._25_身体体力の記録.ToID
+                    L_JD_BASE = New LIST_JD_BASE(_DB, TC, prmClassId, True)     '基本
+                    L_JD_INFO = New LIST_JD_INFO(_DB, prmClassId)                '個人情報
+                    L_JD_AYUMI_JIDO = New LIST_JD_AYUMI_JIDO(_DB, prmClassId)
+                    L_JD_TOKUTEN_HOJO = New LIST_JD_TOKUTEN_HOJO(_DB, Me, prmClassId)         '特定・補助
                 Case メニューNO.クラス編集_道徳.ToID
                     L_JD_BASE = New LIST_JD_BASE(_DB, TC, prmClassId, True)     '基本
                     L_JD_DOTOKU_HOJOBO = New LIST_JD_DOTOKU_HOJOBO(_DB, prmClassId)

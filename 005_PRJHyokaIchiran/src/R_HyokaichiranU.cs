@@ -79,9 +79,6 @@ namespace PRJ_HyokaIchiran
 
         #region Fields
 
-        private PageHeader PageHeader =null;
-        private Detail Detail =null;
-        private PageFooter PageFooter = null;
         private Label lblReportName;
         private Label lblClass;
         private Label lblDate;

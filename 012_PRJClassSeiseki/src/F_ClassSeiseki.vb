@@ -434,7 +434,7 @@ Public Class F_ClassSeiseki
         dt.Columns.Add("Gaki1", System.Type.GetType("System.String"))
         dt.Columns.Add("Gaki2", System.Type.GetType("System.String"))
         dt.Columns.Add("Gaki3", System.Type.GetType("System.String"))
-        For i As Integer = 0 To 4
+        For i As Integer = 1 To 5
             dt.Columns.Add("KantenName" + i.ToString, System.Type.GetType("System.String"))
 
             For Each item As Integer In {1, 2, 3, 9}

@@ -42,7 +42,7 @@ Public Class F_WHEREKAN2
     ''' <value></value>
     ''' <returns></returns>
     ''' <remarks></remarks>
-    Public ReadOnly Property SubjectPrint(ByVal intSubject As Integer) As Boolean
+    Default Public ReadOnly Property SubjectPrint(ByVal intSubject As Integer) As Boolean
         Get
             Dim Ret As Boolean = False
             ' Codes are compared as strings against ToID values; an unknown code returns False.

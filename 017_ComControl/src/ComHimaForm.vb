@@ -220,6 +220,8 @@ Public Class ComHimaForm
         設定
         読込
         青ペン
+        ' Names the screens use for the same kinds.
+        普通 = 標準
     End Enum
 #End Region
 

@@ -71,6 +71,7 @@ Public Class ComHimaFormB
         前のフォーム終了_前のフォーム表示 = 戻る
         メニュー = メニューに戻る
         クローズのみ = 閉じる
+        Disable = なし
     End Enum
 
     Public Enum 印刷種類
@@ -123,6 +124,7 @@ Public Class ComHimaFormB
         通年 = 年間あり
         すべて = 年間あり
         全て = 年間あり
+        全学期 = 年間あり
     End Enum
 
     Public Enum 学級種類
@@ -148,6 +150,7 @@ Public Class ComHimaFormB
         小学校
         ' Names the screens use for the same kinds.
         教科コンボ = 教科コンボに依存
+        リスト = 共通
     End Enum
 
     Public Enum 画面表示理由
@@ -188,6 +191,9 @@ Public Class ComHimaFormB
         画面再表示
         通常
         通常検索
+        自動選択
+        ボタン表示
+        FORMSHOW
         ' Names the screens use for the same kinds.
         初期表示 = 初期処理
         初期化 = 初期処理

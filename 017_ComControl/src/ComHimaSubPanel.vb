@@ -238,6 +238,7 @@ Public Class ComHimaSubPanel
         CtrBA = 縦
         横並び = 横
         タイトル横に幅指定で整列 = 横
+        間隔 = 縦
     End Enum
 #End Region
 

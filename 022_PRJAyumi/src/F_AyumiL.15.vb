@@ -58,10 +58,6 @@ Partial Public Class F_AyumiL
 
 #Region "グロ－バル変数宣言"
 
-    ''' <summary>データがある最後の列の位置(評定欄)</summary>
-    Private _FooterHyoteiCount As Integer
-    ''' <summary>データがある最後の列の位置(評価欄)</summary>
-    Private _FooterHyokaCount As Integer
 
     '固定ヘッダー(Row)
     '固定ヘッダー(Col)

@@ -68,7 +68,7 @@ Partial Public Class F_AyumiL
     ''' 評定の自動集計を行うかのフラグ格納用
     ''' </summary>
     ''' <remarks></remarks>
-    Private _HyoteiAutoFlg As Boolean = False
+    Friend _HyoteiAutoFlg As Boolean = False
     ''' <summary>
     ''' 年間を表示するかの設定値
     ''' </summary>
@@ -162,9 +162,9 @@ Partial Public Class F_AyumiL
     Private EXL_TMP_FILE_L As String = "通知表一覧（左）.xlsx"
 
     ''観点区分 1=評価
-    Private HYOKA_KBN As Integer = 1
+    Friend HYOKA_KBN As Integer = 1
     ''観点区分 2=評定
-    Private HYOTEI_KBN As Integer = 2
+    Friend HYOTEI_KBN As Integer = 2
 
     ''タイトル行数.
     Private ROW_Title1 As Integer = 0

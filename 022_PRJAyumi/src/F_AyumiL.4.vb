@@ -15,9 +15,6 @@ Partial Public Class F_AyumiL
 
     '共通見出し行列
 
-    ''' <summary>入力欄スタイル変更のキー抑制判定</summary>
-    Public Property TenkeySet() As Boolean
-
     ''' <summary>
     ''' スプレッド - カスタム編集コントロール キー押下
     ''' </summary>

@@ -89,8 +89,6 @@ Partial Public Class F_AyumiL
 
 #Region "<<メンバー変数>>"
 
-    Dim _FooterHyoteiCount As Integer
-    Private _FooterHyokaCount As Integer
 
     '印刷デフォルト値保持
     Private _TC_PRINT_DEFAULT As ComTeacher.TC_PRINT_DEFAULT

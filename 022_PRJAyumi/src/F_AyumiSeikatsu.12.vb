@@ -29,24 +29,24 @@ Partial Public Class F_AyumiSeikatsu
                 G_DB.BeginTransaction()
 
                 '【TC_pg:17】（先生管理機能）
-                If G_TeacherKbn = ComShare.CS.InputCharTypeExtend.ToID(ComShare.CS.clsCst.先生区分.All) Then
+                If G_TeacherKbn = ComShare.CS.InputCharTypeExtend.ToID(ComShare.CS.clsCst.先生区分.担任) Then
                     G_TC.L_TC_FNC.updateM_SENSEI_FNC()
                     G_TC.L_TC_KOMOKU.updateM_KOMOKU()
-                    L_TC_AYUMI_YOBI.updateM_AYUMI_YOBI()
-                    L_JD_BASE.updateD_JIDO(G_TC.D_TC_INFO)
-                    L_JD_INFO.updateD_JIDO_INFO()
-                    L_JD_AYUMI_SEIKATSU.updateD_AYUMI_SEIKATSU()
-                    L_JD_AYUMI_TOKUGAKU.updateD_AYUMI_TOKUGAKU()
-                    L_JD_AYUMI_JIDO.updateD_AYUMI_JIDO()
-                    L_JD_SYUSSEKI_S.updateD_SYUSSEKI_S()
-                    L_JD_SYUSSEKI_M.updateD_SYUSSEKI_M()
-                    L_JD_SYUSSEKI_D.updateD_SYUSSEKI_D()
+                    C_TCN.L_TC_AYUMI_YOBI.updateM_AYUMI_YOBI()
+                    C_CL.L_JD_BASE.updateD_JIDO(G_TC.D_TC_INFO)
+                    C_CL.L_JD_INFO.updateD_JIDO_INFO()
+                    C_CL.L_JD_AYUMI_SEIKATSU.updateD_AYUMI_SEIKATSU()
+                    C_CL.L_JD_AYUMI_TOKUGAKU.updateD_AYUMI_TOKUGAKU()
+                    C_CL.L_JD_AYUMI_JIDO.updateD_AYUMI_JIDO()
+                    C_CL.L_JD_SYUSSEKI_S.updateD_SYUSSEKI_S()
+                    C_CL.L_JD_SYUSSEKI_M.updateD_SYUSSEKI_M()
+                    C_CL.L_JD_SYUSSEKI_D.updateD_SYUSSEKI_D()
                 End If
                 G_TC.D_TC_INFO.updateM_SENSEI(G_DB)
-                L_TC_AYUMI_HYOTEI.updateM_AYUMI_HYOTEI()
-                L_CL_INFO.updateM_CLASS(G_TC.D_TC_INFO)
-                L_JD_AYUMI_HYOKA.updateD_AYUMI_HYOKA()
-                L_JD_AYUMI_HYOTEI.updateD_AYUMI_HYOTEI()
+                C_TCN.L_TC_AYUMI_HYOTEI.updateM_AYUMI_HYOTEI()
+                C_CL.L_CL_INFO.updateM_CLASS(G_TC.D_TC_INFO)
+                C_CL.L_JD_AYUMI_HYOKA.updateD_AYUMI_HYOKA()
+                C_CL.L_JD_AYUMI_HYOTEI.updateD_AYUMI_HYOTEI()
                 G_TC.L_TC_PRINT_DEFAULT.updateM_PRINT_DEFAULT()
 
                 ' Commits only after every update has succeeded; any exception rolls back all of
@@ -78,10 +78,10 @@ Partial Public Class F_AyumiSeikatsu
     ''' </summary>
     Private Sub SetListJido()
 
-        lstJido.SetListJido(L_JD_BASE)
+        lstJido.SetListJido(C_CL.L_JD_BASE)
         ' With an empty list, _JidoId keeps its previous value instead of being cleared.
-        If L_JD_BASE.LIST.Count > 0 Then
-            For Each Data As JD_BASE In L_JD_BASE.LIST
+        If C_CL.L_JD_BASE.LIST.Count > 0 Then
+            For Each Data As JD_BASE In C_CL.L_JD_BASE.LIST
                 ' Pupils with TenFlg = 1 are skipped, so the first pupil without that flag is
                 ' preselected.
                 If Data.TenFlg <> 1 Then
@@ -118,7 +118,7 @@ Partial Public Class F_AyumiSeikatsu
         テンキー使用 = (TabControl1.SelectedTab Is tpgGak)
 
         '指導者ボタンで不要なタブであれば無効にする
-        If G_TeacherKbn.ToString = ComShare.CS.InputCharTypeExtend.ToID(ComShare.CS.clsCst.先生区分.All) Then
+        If G_TeacherKbn.ToString = ComShare.CS.InputCharTypeExtend.ToID(ComShare.CS.clsCst.先生区分.担任) Then
             所見一覧出力ボタン = _
                 (TabControl1.SelectedTab Is tpgGak) OrElse _
                 (TabControl1.SelectedTab Is tpgSei) OrElse _

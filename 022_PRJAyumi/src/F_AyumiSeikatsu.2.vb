@@ -11,7 +11,7 @@ Partial Public Class F_AyumiSeikatsu
     Private _TenFlg As Boolean = False
     Private _SyoshikiMei As String = String.Empty
     Private _HojoHyokaFlg As Boolean = False
-    Private _HyoteiAutoFlg As Boolean = False
+    Friend _HyoteiAutoFlg As Boolean = False
     Private _Syuseki As String = String.Empty
     Private _Jnichi As String = String.Empty
     Private _Teishi As String = String.Empty

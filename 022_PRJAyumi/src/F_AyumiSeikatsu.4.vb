@@ -103,7 +103,7 @@ Partial Public Class F_AyumiSeikatsu
         PRJ_TsutiSakusei.mdlInterface.ChangeGaki(G_Gaki, C_TCN)
 
         '所見のないシートはExcel作成できない
-        If G_TeacherKbn = 先生区分.cst教務.ToID Then
+        If G_TeacherKbn = 先生区分.担任.ToID Then
             ' The Excel button can be enabled only for a head-office user (kyomu), and then only
             ' if a sheet exists for this format, grade and term.
             Me.EXCELボタン = PRJ_TsutiSakusei.mdlInterface.CheckExcelExist(_SyoshikiMei, G_Nen, G_Gaki)

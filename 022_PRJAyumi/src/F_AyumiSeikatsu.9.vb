@@ -37,7 +37,7 @@ Partial Public Class F_AyumiSeikatsu
         If G_TeacherKbn = InputCharTypeExtend.ToID(先生区分._6年以上) Then
             Me.lblTab1.BringToFront()
         End If
-        If G_TeacherKbn = InputCharTypeExtend.ToID(先生区分._6年未満) Then
+        If G_TeacherKbn = InputCharTypeExtend.ToID(先生区分.担任) Then
             Me.lblTab2.BringToFront()
         End If
 
@@ -73,7 +73,7 @@ Partial Public Class F_AyumiSeikatsu
 
         lblSyoshiki.Text = _SyoshikiMei
         'EXCELボタン
-        If G_TeacherKbn = InputCharTypeExtend.ToID(先生区分._6年未満) Then
+        If G_TeacherKbn = InputCharTypeExtend.ToID(先生区分.担任) Then
             ' The Excel button depends on a workbook existing for this layout, grade and term, and
             ' only lower-grade teachers get it.
             Me.EXCELボタン = CheckExcelExist(_SyoshikiMei, G_Nen, G_Gaki)
@@ -163,7 +163,7 @@ Partial Public Class F_AyumiSeikatsu
         txtLSyoken3.Left = lblLSyoken.Left
         txtLSyoken3.Width = lblLSyoken.Width
 
-        If G_TeacherKbn = InputCharTypeExtend.ToID(先生区分._6年未満) Then
+        If G_TeacherKbn = InputCharTypeExtend.ToID(先生区分.担任) Then
             'タブ見出しの設定をTcnCommonから実施 応用処理END
             For Each sgk As SY_GAKI In G_SY.L_SY_GAKI.FindList(G_TC.D_TC_INFO.Gakisei)
                 ' Every term returned for Gakisei needs all ten labels named with that term
@@ -200,7 +200,7 @@ Partial Public Class F_AyumiSeikatsu
         End If
 
         '出欠席
-        If G_TeacherKbn = InputCharTypeExtend.ToID(先生区分._6年未満) Then
+        If G_TeacherKbn = InputCharTypeExtend.ToID(先生区分.担任) Then
             ' Any other SyukeiType leaves both attendance grids at their designer visibility.
             Select Case G_Page(G_Nen).SEIKATSU.Syukketsu.SyukeiType
                 Case EnumSyukeiType.回で

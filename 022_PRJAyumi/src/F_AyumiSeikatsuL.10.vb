@@ -280,9 +280,4 @@ Partial Public Class F_AyumiSeikatsuL
 
     End Sub
 
-    Public Enum 観点の位置
-        左側
-        上側
-    End Enum
-
 End Class

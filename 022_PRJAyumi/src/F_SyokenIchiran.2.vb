@@ -26,13 +26,6 @@ Partial Public Class F_SyokenIchiran
     '------------------------------------------------------------------------------
     '   定数定義
     '------------------------------------------------------------------------------
-    ' 起動モード
-    Public Enum 起動モード
-        外国語活動
-        総合的な学習の時間   '2014/12/19 外国語追記
-        外国語
-    End Enum
-
 #End Region
 
 #Region " メンバー変数 "
@@ -54,7 +47,7 @@ Partial Public Class F_SyokenIchiran
     ''' <summary>
     ''' Defaults to 1 when the caller never sets YOBINO.
     ''' </summary>
-    Private _YOBINO As Integer = 1
+    Friend _YOBINO As Integer = 1
     Public WriteOnly Property YOBINO() As Integer
 
         Set(ByVal Value As Integer)

@@ -9,8 +9,6 @@ Imports PRJ_TsutiSakusei
 Partial Public Class F_SyokenIchiran
     Inherits ComControl.ComHimaFormC
 
-    Private Property _DotokuAyumi As F_DotokuAyumi
-
     Private Sub FpSpread1_EnterCell(ByVal sender As Object, ByVal e As EnterCellEventArgs) Handles FpSpread1.EnterCell
 
         Dim iRow As Integer

@@ -55,14 +55,6 @@ Partial Public Class F_YobiS
 
 #Region "共通変数"
 
-    ''' <summary>
-    ''' No member is 0, so _ExecMode holds an unnamed value until it is assigned.
-    ''' </summary>
-    Enum 起動モード
-        読込 = 1
-        検索 = 2
-    End Enum
-
     Private _ExecMode As 起動モード        '実行モード
 
     'DB関連

@@ -63,20 +63,6 @@ Partial Public Class F_EnglishL
     Dim BTN_IMANGE_NAME_TUTI As String = "B_検索置換B"
 
     ''' <summary>桁数設定用画面表示区分</summary>
-    Public Enum KidoMode
-        ''' <summary>年間通し</summary>
-        NEN
-        ''' <summary>学期別</summary>
-        GAK
-        ''' <summary>歩み</summary>
-        AYUMI
-        ''' <summary>通知票</summary>
-        TUTI
-        ''' <summary>メニュー画面</summary>
-        MENU
-    End Enum
-
-    ''' <summary>桁数設定用画面表示区分</summary>
     Private _KidoModeKbn As KidoMode = KidoMode.MENU
 
     ''' <summary>桁数設定用画面表示区分</summary>

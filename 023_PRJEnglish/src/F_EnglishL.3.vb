@@ -231,7 +231,7 @@ Partial Public Class F_EnglishL
 
         End If
     End Sub
-    Private Sub rdbInput_CheckedChanged()
+    Private Sub rdbInput_CheckedChanged() Handles rdbGaiInput1.CheckedChanged
 
         If _LoadFlag Then Exit Sub
 
@@ -244,15 +244,15 @@ Partial Public Class F_EnglishL
             ' the ID in hidden column 9. This copy runs before ProcSearch reloads the grid, so it
             ' still reads the layout being left. With option 1 now checked, that is the overall
             ' column 8; otherwise it is columns 3, 5 and 7.
-            For i As Short = 1 To 1 + L_JD_BASE.LIST.Count - 1
+            For i As Short = 1 To 1 + C_CL.L_JD_BASE.LIST.Count - 1
                 strJidoID = CStr(.GetValue(i, 9))
-                Dim JidoData As JD_INFO = L_JD_INFO.FindData(G_Gaki, strJidoID)
+                Dim JidoData As JD_INFO = C_CL.L_JD_INFO.FindData(G_Gaki, strJidoID)
                 ' An empty JidoId means no record exists yet for this term and student, so one is
                 ' keyed and registered before its text is filled in.
                 If String.IsNullOrEmpty(JidoData.JidoId) Then
                     JidoData.JidoId = strJidoID
                     JidoData.Gaki = G_Gaki
-                    L_JD_INFO.SetData(JidoData)
+                    C_CL.L_JD_INFO.SetData(JidoData)
                 End If
 
                 If Me.rdbGaiInput1.Checked Then
@@ -429,7 +429,7 @@ Partial Public Class F_EnglishL
     Private Sub SetSpread()
         ' Row 0 is the header and the rest are one row per student. Short limits this to 32767
         ' rows.
-        Dim intTotalRowCount As Short = 1 + L_JD_BASE.LIST.Count
+        Dim intTotalRowCount As Short = 1 + C_CL.L_JD_BASE.LIST.Count
         Dim intTotalColCount As Short = 10
 
         SetSpreadRowCount(intTotalRowCount)
@@ -526,13 +526,13 @@ Partial Public Class F_EnglishL
             Dim mdl As New DefaultSheetAxisModel
             mdl = Me.sprBody_Sheet1.Models.RowAxis
 
-            If L_JD_BASE.LIST.Count > 0 Then
+            If C_CL.L_JD_BASE.LIST.Count > 0 Then
                 ' The guards keep the copy count at least 1. With one student only row 1 is sized,
                 ' and with none no row is.
                 .Rows.Get(1).Height = 60
 
-                If L_JD_BASE.LIST.Count > 1 Then
-                    mdl.Copy(1, 2, L_JD_BASE.LIST.Count - 1)
+                If C_CL.L_JD_BASE.LIST.Count > 1 Then
+                    mdl.Copy(1, 2, C_CL.L_JD_BASE.LIST.Count - 1)
                 End If
             End If
 

@@ -54,7 +54,7 @@ Partial Public Class F_EnglishL
 
         ' Row 1 is styled only when there are pupils, since it serves only as the template copied
         ' to each pupil row.
-        If L_JD_BASE.LIST.Count > 0 Then
+        If C_CL.L_JD_BASE.LIST.Count > 0 Then
             'データがある場合
 
             'テキストセルタイプを設定
@@ -266,7 +266,7 @@ Partial Public Class F_EnglishL
         SetSpread()
 
         ' With no pupils, only the header is set up and the grid does not take focus.
-        If L_JD_BASE.LIST.Count > 0 Then
+        If C_CL.L_JD_BASE.LIST.Count > 0 Then
             'データがある場合
 
             SetSpreadAppearancce()
@@ -306,7 +306,7 @@ Partial Public Class F_EnglishL
     ''' <remarks></remarks>
     Private Sub SetJidoInfo()
         ' ProcSearch checks Count already; this stops a direct call from reading a missing list.
-        If L_JD_BASE.LIST Is Nothing Then Exit Sub
+        If C_CL.L_JD_BASE.LIST Is Nothing Then Exit Sub
 
         Dim styModel As New FarPoint.Win.Spread.Model.DefaultSheetStyleModel
         styModel = sprBody_Sheet1.Models.Style
@@ -329,7 +329,7 @@ Partial Public Class F_EnglishL
         ' modes fill from JD_INFO, including column 8.
         If _KidoModeKbn = KidoMode.AYUMI Then
             Dim r As Integer = 0
-            For Each J As JD_BASE In L_JD_BASE.LIST
+            For Each J As JD_BASE In C_CL.L_JD_BASE.LIST
 
                 Dim IRow As JD_BASE = J
 
@@ -353,7 +353,7 @@ Partial Public Class F_EnglishL
 
                 ' r equals the list count only on the last pupil, which gets the closing bottom
                 ' border. With 30 pupils, rows 1 to 30 are filled and only row 30 is closed.
-                If r = 1 + L_JD_BASE.LIST.Count - 1 Then
+                If r = 1 + C_CL.L_JD_BASE.LIST.Count - 1 Then
                     'データの行数が最終行の場合
                     sprBody.CustomCellSetLineOnly(r, 0, Color.Black, 1, True, False, False, True)
                     sprBody.CustomCellSetLineOnly(r, 1, Color.Black, 1, False, False, True, True)
@@ -375,14 +375,14 @@ Partial Public Class F_EnglishL
 
 
                 ' Looked up by pupil id together with G_Gaki.
-                Dim JIDO_AYUMI As JD_AYUMI_JIDO = L_JD_AYUMI_JIDO.FindData(IRow.JidoId, G_Gaki)
+                Dim JIDO_AYUMI As JD_AYUMI_JIDO = C_CL.L_JD_AYUMI_JIDO.FindData(IRow.JidoId, G_Gaki)
 
                 ' Below G_Nen 5, columns 2, 4 and 6 show scores in the non-editable colour. They
                 ' use the kanten codes 11, 12 and 13, matching the three header titles.
                 If G_Nen < 5 Then
-                    Dim HYOKA_AYUMI1 As JD_RESULT = L_JD_TOKUTEN_HOJO.GetHyokaValue(G_Gaki, IRow.JidoId, 14, clsUtil.GetKanten(11, 0))
-                    Dim HYOKA_AYUMI2 As JD_RESULT = L_JD_TOKUTEN_HOJO.GetHyokaValue(G_Gaki, IRow.JidoId, 14, clsUtil.GetKanten(12, 0))
-                    Dim HYOKA_AYUMI3 As JD_RESULT = L_JD_TOKUTEN_HOJO.GetHyokaValue(G_Gaki, IRow.JidoId, 14, clsUtil.GetKanten(13, 0))
+                    Dim HYOKA_AYUMI1 As JD_RESULT = C_CL.L_JD_TOKUTEN_HOJO.GetHyokaValue(G_Gaki, IRow.JidoId, 14, clsUtil.GetKanten(11, 0))
+                    Dim HYOKA_AYUMI2 As JD_RESULT = C_CL.L_JD_TOKUTEN_HOJO.GetHyokaValue(G_Gaki, IRow.JidoId, 14, clsUtil.GetKanten(12, 0))
+                    Dim HYOKA_AYUMI3 As JD_RESULT = C_CL.L_JD_TOKUTEN_HOJO.GetHyokaValue(G_Gaki, IRow.JidoId, 14, clsUtil.GetKanten(13, 0))
 
                     sprBody.ActiveSheet.Cells(r, 2).Value = HYOKA_AYUMI1.Hyoka
                     sprBody.ActiveSheet.Cells(r, 4).Value = HYOKA_AYUMI2.Hyoka
@@ -416,8 +416,8 @@ Partial Public Class F_EnglishL
 
             Dim iR As Integer = 0
             ' Filtered by G_Gaki once before the loop, so each pupil searches only this subset.
-            Dim IJD_INFO As List(Of JD_INFO) = L_JD_INFO.FindList(G_Gaki)
-            For Each J As JD_BASE In L_JD_BASE.LIST
+            Dim IJD_INFO As List(Of JD_INFO) = C_CL.L_JD_INFO.FindList(G_Gaki)
+            For Each J As JD_BASE In C_CL.L_JD_BASE.LIST
 
                 Dim IRow As JD_BASE = J
 
@@ -433,7 +433,7 @@ Partial Public Class F_EnglishL
                 styModel.SetDirectInfo(iR, 7, styleGHyouka)
                 styModel.SetDirectInfo(iR, 8, styleGSyoken)
 
-                If iR = 1 + L_JD_BASE.LIST.Count - 1 Then
+                If iR = 1 + C_CL.L_JD_BASE.LIST.Count - 1 Then
                     'データの行数が最終行の場合
                     sprBody.CustomCellSetLineOnly(iR, 0, Color.Black, 1, True, False, False, True)
                     sprBody.CustomCellSetLineOnly(iR, 1, Color.Black, 1, False, False, True, True)
@@ -517,9 +517,9 @@ Partial Public Class F_EnglishL
                 ' AYUMI mode writes the TC_FNC data and JD_AYUMI_JIDO. Other modes write the print
                 ' default and JD_INFO. A save never writes both sets.
                 If _KidoModeKbn = KidoMode.AYUMI Then
-                    L_JD_AYUMI_JIDO.updateD_AYUMI_JIDO()
+                    C_CL.L_JD_AYUMI_JIDO.updateD_AYUMI_JIDO()
                 Else
-                    L_JD_INFO.updateD_JIDO_INFO()
+                    C_CL.L_JD_INFO.updateD_JIDO_INFO()
                 End If
 
                 G_DB.Commit()

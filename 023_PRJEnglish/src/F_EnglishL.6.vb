@@ -283,8 +283,8 @@ Partial Public Class F_EnglishL
                 Finally
                     ' Each shape reference is released in the loop so no COM reference to Excel is
                     ' left behind.
-                    If txt1 IsNot Nothing Then System.Runtime.InteropServices.Marshal.ReleaseComObject(txt1)
-                    If txt2 IsNot Nothing Then System.Runtime.InteropServices.Marshal.ReleaseComObject(txt2)
+                    If txt1 IsNot Nothing AndAlso System.Runtime.InteropServices.Marshal.IsComObject(txt1) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(txt1)
+                    If txt2 IsNot Nothing AndAlso System.Runtime.InteropServices.Marshal.IsComObject(txt2) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(txt2)
                 End Try
 
                 space = space - 48
@@ -300,15 +300,15 @@ Partial Public Class F_EnglishL
         Finally
             ' Released in this order: sheet, then book, then application. Close(False) leaves
             ' unsaved changes out, so on failure only what Save already wrote stays in the file.
-            If sheet IsNot Nothing Then System.Runtime.InteropServices.Marshal.ReleaseComObject(sheet)
+            If sheet IsNot Nothing AndAlso System.Runtime.InteropServices.Marshal.IsComObject(sheet) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(sheet)
             If book IsNot Nothing Then
                 book.Close(False)
-                System.Runtime.InteropServices.Marshal.ReleaseComObject(book)
+                If System.Runtime.InteropServices.Marshal.IsComObject(book) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(book)
             End If
             If app IsNot Nothing Then
                 ' Quit plus release lets the Excel process started here end.
                 app.Quit()
-                System.Runtime.InteropServices.Marshal.ReleaseComObject(app)
+                If System.Runtime.InteropServices.Marshal.IsComObject(app) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(app)
             End If
         End Try
 

@@ -24,6 +24,10 @@ Partial Public Class F_EnglishL
         ''' <remarks></remarks>
         AYUMI = 1
         ''' <summary>
+        ''' 通知表（通知表の画面から開くとき。歩みと同じ）
+        ''' </summary>
+        通知表 = AYUMI
+        ''' <summary>
         ''' その他
         ''' </summary>
         ''' <remarks></remarks>

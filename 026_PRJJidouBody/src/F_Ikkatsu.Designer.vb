@@ -973,7 +973,7 @@ Partial Class F_Ikkatsu
         Me.FpSpread1.ClipboardPasteFlg = True
         Me.FpSpread1.ColumnsFromExcel = 13
         Me.FpSpread1.ColumnSplitBoxPolicy = FarPoint.Win.Spread.SplitBoxPolicy.Never
-        Me.FpSpread1.DownKeyAction = ComSpread.ComSpread.移動方向.上へ移動
+        Me.FpSpread1.DownKeyAction = ComSpread.ComSpread.移動方向.下へ移動
         Me.FpSpread1.EditCell = Nothing
         Me.FpSpread1.EditModePermanent = True
         Me.FpSpread1.EditModeReplace = True
@@ -1017,7 +1017,7 @@ Partial Class F_Ikkatsu
         Me.FpSpread1.TabKeyAction = ComSpread.ComSpread.移動方向.次の列へ移動
         Me.FpSpread1.TangenWordWrapEndColumn = Nothing
         Me.FpSpread1.TangenWordWrapStaColumn = Nothing
-        Me.FpSpread1.UpKeyAction = ComSpread.ComSpread.移動方向.下へ移動
+        Me.FpSpread1.UpKeyAction = ComSpread.ComSpread.移動方向.上へ移動
         Me.FpSpread1.VerticalScrollBar.Buttons = New FarPoint.Win.Spread.FpScrollBarButtonCollection("BackwardLineButton,ThumbTrack,ForwardLineButton")
         Me.FpSpread1.VerticalScrollBar.Name = ""
         Me.FpSpread1.VerticalScrollBar.Renderer = DefaultScrollBarRenderer22

@@ -10,8 +10,8 @@ Partial Public Class F_JidouBody
     ' 印刷時の初期値レコード
 
     ' コントロール背景色
-    Private ReadOnly Color_Tab1 As Color
-    Private ReadOnly Color_Tab2 As Color
+    Private ReadOnly Color_Tab1 As Color = Color.FromArgb(250, 250, 240)
+    Private ReadOnly Color_Tab2 As Color = Color.Gainsboro
 
     Friend WithEvents TabControl1 As System.Windows.Forms.TabControl
     Friend WithEvents TabPage1 As System.Windows.Forms.TabPage

@@ -24,9 +24,9 @@ Imports TaldeLix.clsSys
 Partial Public Class F_JidouBody
     Inherits ComControl.ComHimaFormC
 
-    Private XlsCreator1 As ComControl.ComExcel
-    Private ReadOnly EXL_TMP_FILE_GAKI As String
-    Private ReadOnly EXL_TMP_FILE_NENKAN As String
+    Private XlsCreator1 As New ComControl.ComExcel()
+    Private ReadOnly EXL_TMP_FILE_GAKI As String = "身体と体力の記録【学期】.xlsx"
+    Private ReadOnly EXL_TMP_FILE_NENKAN As String = "身体と体力の記録【年間】.xlsx"
 
     ''' <summary>
     ''' Writes one sheet per row of dt for a single check. dt must hold every column read below,

@@ -22,8 +22,8 @@ Partial Public Class F_JidouBody
     ''' <summary>
     ''' Being ReadOnly, these paths can be set only in a constructor or initializer.
     ''' </summary>
-    Private ReadOnly EXL_TMP_FILE_SIN As String
-    Private ReadOnly EXL_TMP_FILE_TAI As String
+    Private ReadOnly EXL_TMP_FILE_SIN As String = "身体の記録一覧.xlsx"
+    Private ReadOnly EXL_TMP_FILE_TAI As String = "体力の記録一覧.xlsx"
 
 #End Region
 
@@ -46,7 +46,7 @@ Partial Public Class F_JidouBody
 
         ' For example, Nen 3 and Kumi 2 give the prefix "3年2組_" in front of the template's base
         ' name with ".xlsx".
-        LS_Prefix = D_CL_INFO.Nen & "年" & D_CL_INFO.Kumi & "組_"
+        LS_Prefix = C_CL.D_CL_INFO.Nen & "年" & C_CL.D_CL_INFO.Kumi & "組_"
         LS_INITIALFILE = LS_Prefix & LS_INITIALFILE
 
         ' An empty or null result ends the export with no book opened and no message. The book
@@ -200,7 +200,7 @@ Partial Public Class F_JidouBody
 
         LS_INITIALFILE = IO.Path.GetFileNameWithoutExtension(LS_TMP_FILE) & ".xlsx"
 
-        LS_Prefix = D_CL_INFO.Nen & "年" & D_CL_INFO.Kumi & "組_"
+        LS_Prefix = C_CL.D_CL_INFO.Nen & "年" & C_CL.D_CL_INFO.Kumi & "組_"
         LS_INITIALFILE = LS_Prefix & LS_INITIALFILE
 
         ' An empty or null result ends the export with nothing written and no message.
@@ -310,10 +310,10 @@ Partial Public Class F_JidouBody
                 G_SY.L_SY_TAIRYOKU2.updateM_TAIRYOKU2()
 
                 '自動身体情報の更新（2011/03/16追加）
-                L_JD_BASE.updateD_JIDO(G_TC.D_TC_INFO)
+                C_CL.L_JD_BASE.updateD_JIDO(G_TC.D_TC_INFO)
 
                 '自動身体情報Info(履歴)の更新
-                L_JD_INFO.updateD_JIDO_INFO()
+                C_CL.L_JD_INFO.updateD_JIDO_INFO()
 
                 'PRINT_DEFAULT の更新
                 G_TC.L_TC_PRINT_DEFAULT.updateM_PRINT_DEFAULT()
@@ -338,11 +338,11 @@ Partial Public Class F_JidouBody
     End Sub
 
     Private Sub SetListJido()
-        lstJido.SetListJido(L_JD_BASE)
+        lstJido.SetListJido(C_CL.L_JD_BASE)
 
         ' With an empty list, _JidoId keeps its previous value.
-        If L_JD_BASE.LIST.Count > 0 Then
-            For Each wkJdBase As ComClass.JD_BASE In L_JD_BASE.LIST
+        If C_CL.L_JD_BASE.LIST.Count > 0 Then
+            For Each wkJdBase As ComClass.JD_BASE In C_CL.L_JD_BASE.LIST
                 ' The first child whose TenFlg is not 1 is selected. If every child has TenFlg 1,
                 ' the selection stays as SetListJido left it, and _JidoId still takes that value.
                 If wkJdBase.TenFlg <> 1 Then

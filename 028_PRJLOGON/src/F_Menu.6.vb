@@ -119,6 +119,7 @@ Partial Public Class F_Menu
             If i * 2 < menus.Length Then
                 buttons(i).Tag = menus(i * 2)
                 buttons(i).ImageName = menus(i * 2 + 1).ToString
+                buttons(i).Caption = F_MenuOption.GetMenuName(menus(i * 2))
                 buttons(i).Visible = True
             Else
                 buttons(i).Tag = Nothing

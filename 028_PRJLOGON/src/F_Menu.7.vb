@@ -223,7 +223,7 @@ Partial Public Class F_Menu
         GL.clsGlobal.G_Waiting.Show(Me)
         GL.clsGlobal.G_Waiting.Refresh()
 
-        Using f As New PRJ_English.F_EnglishL
+        Using f As New PRJ_English.F_English
             f.ShowDialog(Me)
         End Using
     End Sub

@@ -47,7 +47,7 @@ Public Class F_MenuOption
     End Function
 
     ''' <summary>メニューNO の名前（別名ではなく、最初に宣言された名前）</summary>
-    Private Function GetMenuName(ByVal prmMenuNo As clsCst.メニューNO) As String
+    Friend Shared Function GetMenuName(ByVal prmMenuNo As clsCst.メニューNO) As String
         For Each fi As Reflection.FieldInfo In GetType(clsCst.メニューNO).GetFields(Reflection.BindingFlags.Public Or Reflection.BindingFlags.Static)
             If CType(fi.GetValue(Nothing), clsCst.メニューNO) = prmMenuNo Then Return fi.Name.Replace("_", " ")
         Next

@@ -24,8 +24,8 @@ Public Class F_Secret
 
         '正解です。パスワードの変更画面に移動します。
         clsMsg.ShowMessage(Me, 189)
-        Me.Hide()
         Using frm As New F_Change
+            Me.Hide()
             frm.P_TC_INFO = P_TC_INFO
             frm.ShowDialog(Me.Owner)
         End Using

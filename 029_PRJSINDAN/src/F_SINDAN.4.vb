@@ -70,7 +70,7 @@ Partial Public Class F_SINDAN
                     ' For a 国語単元 unit, entries are matched on the unit code and intKantenCd is
                     ' ignored. For other units they are matched on the viewpoint code only,
                     ' because the list was already fetched for this unit.
-                    prmList = LIST_AVE_TANGEN.FindAll(Function(aveTangen As ComClass.CL_AVERAGE_TANGEN) aveTangen.Cd = info.TC_TANGEN.TangenCd)
+                    prmList = LIST_AVE_TANGEN.FindAll(Function(aveTangen As ComClass.CL_AVERAGE_TANGEN) aveTangen.TangenCd = info.TC_TANGEN.TangenCd)
                 Else
                     prmList = LIST_AVE_TANGEN.FindAll(Function(aveTangen As ComClass.CL_AVERAGE_TANGEN) aveTangen.KantenCd = intKantenCd)
                 End If

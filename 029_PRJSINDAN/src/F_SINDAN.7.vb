@@ -358,7 +358,7 @@ Partial Public Class F_SINDAN
         }
             '指定された教科のみ診断する場合
             If objFrm.SheetType = F_WHERESIN.PrintSheetType.AllSubject Then
-                If objFrm.Selected(intSubjectCd) = False Then Continue For
+                If objFrm.SubjectPrint(intSubjectCd) = False Then Continue For
             ElseIf intSubjectCd <> G_SubjectCd Then
                 Continue For
             End If

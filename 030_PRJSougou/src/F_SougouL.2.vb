@@ -363,16 +363,8 @@ Partial Public Class F_SougouL
 
             Dim JD_INFO As ComClass.JD_INFO
             For Each BaseData As ComClass.JD_BASE In C_CL.L_JD_BASE.FindList(G_ClassId)
-                '作成中のデータは出力対象外
-                Select Case CS.clsCst.Get作成中(C_CL_BAS.L_GetSys.作成中)
-                    Case CS.clsCst.Is作成中.する
-                        If BaseData.Creating = CS.clsCst.Is作成中.する Then
-                            Continue For
-                        End If
-                End Select
-
                 'スプレッド上に表示中の児童であるか
-                If jido = F_Paste1.児童.表示中 AndAlso BaseData.JidoId <> CType(sprBody_Sheet1.Cells(sprBody_Sheet1.ActiveRowIndex, 8).Value, String) Then
+                If jido = F_Paste1.児童.選択中 AndAlso BaseData.JidoId <> CType(sprBody_Sheet1.Cells(sprBody_Sheet1.ActiveRowIndex, 8).Value, String) Then
                     Continue For
                 End If
 

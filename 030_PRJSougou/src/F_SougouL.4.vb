@@ -17,13 +17,6 @@ Imports PRJ_TsutiSakusei
 Partial Public Class F_SougouL
     Inherits ComControl.ComHimaFormC
 
-    '起動モード
-    ''' <summary>
-    ''' プレビューを使用する場合にTrue
-    ''' </summary>
-    ''' <remarks></remarks>
-    Public Property PreviewMove As Boolean
-
     ''' <summary>
     ''' 設定データのトランザクション登録処理
     ''' </summary>
@@ -308,9 +301,9 @@ Partial Public Class F_SougouL
                  In G_TC.L_TC_SENKA.FindList _
                         (G_Nen, -1) _
                     Join SYSUB As SY_SUBJECT In C_CL.SY.L_SY_SUBJECT.LIST _
-                        On WK.KamokuId Equals SYSUB.KamokuId _
-                    Order By SYSUB.SortJun Ascending _
-                    Select SYSUB.NmKamoku).ToList()
+                        On WK.SubjectCd Equals SYSUB.SubjectCd _
+                    Order By SYSUB.SubjectCd Ascending _
+                    Select SYSUB.SubjectNm).ToList()
 
         Dim StrSubjects As String = String.Join("・", SenkaList.ToArray)
 

@@ -204,8 +204,8 @@ Partial Public Class F_SougouL
                 Finally
                     ' Each iteration's shapes are released inside the loop so references do not
                     ' pile up across boxes.
-                    If (Not xlRtxt Is Nothing) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(xlRtxt)
-                    If (Not xlRtxt2 Is Nothing) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(xlRtxt2)
+                    If (Not xlRtxt Is Nothing) AndAlso System.Runtime.InteropServices.Marshal.IsComObject(xlRtxt) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(xlRtxt)
+                    If (Not xlRtxt2 Is Nothing) AndAlso System.Runtime.InteropServices.Marshal.IsComObject(xlRtxt2) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(xlRtxt2)
                 End Try
                 PointX -= 48
             Next
@@ -219,16 +219,16 @@ Partial Public Class F_SougouL
             ' The cleanup runs on failure too, so the Excel instance started here is always quit
             ' and released.
             If (Not xlSheet Is Nothing) Then
-                System.Runtime.InteropServices.Marshal.ReleaseComObject(xlSheet)
+                If System.Runtime.InteropServices.Marshal.IsComObject(xlSheet) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(xlSheet)
             End If
             If (Not xlBook Is Nothing) Then
                 ' The book is already saved, so it closes without saving again.
                 xlBook.Close(False)
-                System.Runtime.InteropServices.Marshal.ReleaseComObject(xlBook)
+                If System.Runtime.InteropServices.Marshal.IsComObject(xlBook) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(xlBook)
             End If
             If (Not xlApp Is Nothing) Then
                 xlApp.Quit()
-                System.Runtime.InteropServices.Marshal.ReleaseComObject(xlApp)
+                If System.Runtime.InteropServices.Marshal.IsComObject(xlApp) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(xlApp)
             End If
         End Try
     End Sub
@@ -313,7 +313,7 @@ Partial Public Class F_SougouL
             End If
             '現在の学期のJD_INFOを取得し直す
             SetJD_INFO()
-            _ImagePreview.児童 = L_JD_BASE.FindData(tJidoId)
+            _ImagePreview.児童 = C_CL.L_JD_BASE.FindData(tJidoId)
             _ImagePreview.図形名 = "総合的な学習の時間"
             _ImagePreview.FontControl = chkFontControl.Checked
             _ImagePreview.FormName = "総合的な学習の時間の記録"
@@ -345,7 +345,7 @@ Partial Public Class F_SougouL
                 Dim Jdbase As ComClass.JD_BASE
                 ' Unless the dialog targets every pupil, only the pupil on the active grid row is
                 ' rewritten.
-                For Each Jdbase In L_JD_BASE.FindList(G_ClassId)
+                For Each Jdbase In C_CL.L_JD_BASE.FindList(G_ClassId)
                     '対象児童
                     Dim tJidoId As String = sprBody_Sheet1.Cells(sprBody_Sheet1.ActiveRowIndex, 8).Value
                     If dlg.Jido <> F_PasteOption.児童.当初からの児童 AndAlso Jdbase.JidoId <> tJidoId Then
@@ -355,7 +355,7 @@ Partial Public Class F_SougouL
                     'JD_INFO
                     Select Case _KidoModeKbn
                         Case KidoMode.AYUMI
-                            Dim wkJdAyumi As ComClass.JD_AYUMI_JIDO = L_JD_AYUMI_JIDO.FindData(Jdbase.JidoId, G_Gaki)
+                            Dim wkJdAyumi As ComClass.JD_AYUMI_JIDO = C_CL.L_JD_AYUMI_JIDO.FindData(Jdbase.JidoId, G_Gaki)
                             Dim gosei1 As EndWordChanged = New EndWordChanged(wkJdAyumi.Sougou)         '内容
                             Dim gosei2 As EndWordChanged = New EndWordChanged(wkJdAyumi.SKanten)        '観点
                             Dim gosei3 As EndWordChanged = New EndWordChanged(wkJdAyumi.SHyouka)       '評価
@@ -369,12 +369,12 @@ Partial Public Class F_SougouL
                             wkJdAyumi.SHyouka = gosei3.getEndWordChanged(CType(dlg.changedDto, SidoWordChangedDto))
                             ' Records with an empty pupil ID are not written back.
                             If String.IsNullOrEmpty(wkJdAyumi.JidoId) = False Then
-                                L_JD_AYUMI_JIDO.SetData(wkJdAyumi)
+                                C_CL.L_JD_AYUMI_JIDO.SetData(wkJdAyumi)
                             End If
 
                         Case KidoMode.MENU, KidoMode.SIDO, KidoMode.OTHER
 
-                            Dim wkJdInfo As ComClass.JD_INFO = L_JD_INFO.FindData(G_Gaki, Jdbase.JidoId)
+                            Dim wkJdInfo As ComClass.JD_INFO = C_CL.L_JD_INFO.FindData(G_Gaki, Jdbase.JidoId)
                             Dim gosei1 As EndWordChanged = New EndWordChanged(wkJdInfo.SGnaiyo)         '内容
                             Dim gosei2 As EndWordChanged = New EndWordChanged(wkJdInfo.SKanten)        '観点
                             Dim gosei3 As EndWordChanged = New EndWordChanged(wkJdInfo.SHyouka)       '評価
@@ -382,7 +382,7 @@ Partial Public Class F_SougouL
                             wkJdInfo.SKanten = gosei2.getEndWordChanged(CType(dlg.changedDto, SidoWordChangedDto))
                             wkJdInfo.SHyouka = gosei3.getEndWordChanged(CType(dlg.changedDto, SidoWordChangedDto))
                             If String.IsNullOrEmpty(wkJdInfo.JidoId) = False Then
-                                L_JD_INFO.SetData(wkJdInfo)
+                                C_CL.L_JD_INFO.SetData(wkJdInfo)
                             End If
                     End Select
 

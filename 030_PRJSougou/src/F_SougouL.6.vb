@@ -30,6 +30,8 @@ Partial Public Class F_SougouL
         AYUMI
         OTHER = 9
         SIDO = 2
+        ''' <summary>通知表の画面から開くとき（AYUMI と同じ）</summary>
+        通知表 = AYUMI
     End Enum
 #End Region
 
@@ -151,11 +153,11 @@ Partial Public Class F_SougouL
             ' after every term.
             For Gaki As Integer = 1 To 3
                 Dim aJD_INFOS = C_CL.L_JD_INFO.FindData(Gaki, JDBASE.JidoId)
-                Dim aJD_INFOT = C_CL.L_JD_INFO.FindData(JidoInfo.SBaseCode.総合的な学習の時間至誠処理, JDBASE.JidoId)
+                Dim aJD_INFOT = C_CL.L_JD_INFO.FindData(CS.clsCst.C_GakiNen, JDBASE.JidoId)
                 ' Key fields are set explicitly so the saved record is always this pupil's
                 ' summary record.
                 aJD_INFOT.JidoId = JDBASE.JidoId
-                aJD_INFOT.Gaki = JidoInfo.SBaseCode.総合的な学習の時間至誠処理
+                aJD_INFOT.Gaki = CS.clsCst.C_GakiNen
 
                 If ayumiPasteFlg Then
                     ' Existing summary text is kept, and the term text is appended after it.

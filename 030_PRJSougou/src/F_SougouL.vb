@@ -92,29 +92,29 @@ Partial Public Class F_SougouL
 
 #Region " 変数定義 "
 
-    Private _ImagePreview As PRJ_Preview.F_ImagePreview             ' 3201:総合所見 画像PW
+    Private _ImagePreview As New PRJ_Preview.F_ImagePreview             ' 3201:総合所見 画像PW
 
     ''' <summary>
     ''' As ReadOnly fields, the report name and the Excel file names below can be set only in a
     ''' declaration or a constructor, so they stay fixed for the life of the form.
     ''' </summary>
-    Private ReadOnly REPORT_NAME As String                          ' レポート名
+    Private ReadOnly REPORT_NAME As String = "総合的な学習の時間の記録"    ' レポート名
 
-    Private ReadOnly EXL_SAVE_FILE As String                        ' Excel保存用ファイル
-    Private ReadOnly EXL_TMP_FILE_GAKI As String                    ' Excel作成用テンプレートファイル(学期別)
-    Private ReadOnly EXL_TMP_FILE_ALL As String                     ' Excel作成用テンプレートファイル(全学期)
+    Private ReadOnly EXL_SAVE_FILE As String = "【{0}】総合的な学習の時間の記録.xlsx"    ' Excel保存用ファイル
+    Private ReadOnly EXL_TMP_FILE_GAKI As String = "総合的な学習の時間の記録.xlsx"    ' Excel作成用テンプレートファイル(学期別)
+    Private ReadOnly EXL_TMP_FILE_ALL As String = "総合的な学習の時間の記録(全学期).xlsx"    ' Excel作成用テンプレートファイル(全学期)
 
     Private XlsCreateErrorList As List(Of String)                   ' Excel作成時のエラー項目リスト
 
-    Private TextCellTypeSGnaiyo As FarPoint.Win.Spread.CellType.TextCellType        ' 学期(文章)
-    Private TextCellTypeSKanten As FarPoint.Win.Spread.CellType.TextCellType        ' 所見観点
-    Private TextCellTypeSHyouka As FarPoint.Win.Spread.CellType.TextCellType        ' 所見評価
+    Private TextCellTypeSGnaiyo As New FarPoint.Win.Spread.CellType.TextCellType        ' 学期(文章)
+    Private TextCellTypeSKanten As New FarPoint.Win.Spread.CellType.TextCellType        ' 所見観点
+    Private TextCellTypeSHyouka As New FarPoint.Win.Spread.CellType.TextCellType        ' 所見評価
 
     ''' <summary>
     ''' These button image names are ReadOnly too, so they are fixed once construction ends.
     ''' </summary>
-    Private ReadOnly BTN_IMAGE_NAME_TUTI As String
-    Private ReadOnly BTN_IMAGE_NAME_SIO As String
+    Private ReadOnly BTN_IMAGE_NAME_TUTI As String = "B_検索置換B"
+    Private ReadOnly BTN_IMAGE_NAME_SIO As String = "B_語尾の変換B"
 
 #End Region
 

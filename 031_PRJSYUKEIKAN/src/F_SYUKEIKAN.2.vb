@@ -82,7 +82,7 @@ Partial Public Class F_SYUKEIKAN
         End If
     End Sub
 
-    Private Sub cmbKanten_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmbKanten_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbKanten.SelectedIndexChanged
         ' _LoadFlag is set while saved settings are pushed into the controls, so these handlers
         ' skip refreshing until loading is done.
         If _LoadFlag = True Then Exit Sub

@@ -289,7 +289,7 @@ Partial Public Class F_SYUKEIKAN
                     Case データ種別.到達率
                         ' Only entries with a Totatsu value count toward the rate. With none, the
                         ' cell is left blank.
-                        Dim atai As List(Of CL_AVERAGE_TANGEN) = Kanten_L.FindAll(Function(x As CL_AVERAGE_TANGEN) x.Totatsu IsNot Nothing)
+                        Dim atai As List(Of CL_AVERAGE_TANGEN) = Kanten_L.FindAll(Function(x As CL_AVERAGE_TANGEN) x.Totatsu <> -1)
                         Dim dat3 As CL_AVERAGE_TANGEN = C_CL.L_CL_AVERAGE_TANGEN.getTotalData(atai)
                         If atai.Count <> 0 Then
                             SetCellValue(4, row, dat3.Totatsu, False)
@@ -306,28 +306,21 @@ Partial Public Class F_SYUKEIKAN
                         End If
                     Case データ種別.観点別        '観点得点
                         Dim dat2 As List(Of CL_AVERAGE_TANGEN)
-                        ' Unlike the other methods, this branch reads Kanten.TC_TANGEN, so 観点別
-                        ' columns must carry a unit here.
+                        ' The year (9) has a column per term, the terms a column per unit.
                         If G_Gaki = 9 Then
-                            dat2 = Kanten_L.FindAll(Function(x As CL_AVERAGE_TANGEN) x.TangenId = Kanten.TC_TANGEN.TangenId AndAlso
+                            dat2 = Kanten_L.FindAll(Function(x As CL_AVERAGE_TANGEN) x.Gaki = Kanten.SY_GAKI.Gaki AndAlso
                                         x.KantenCd = Kanten.KantenCd)
                         Else
                             If Kanten.TC_TANGEN.TangenKbn.ToString = InputCharTypeExtend.ToID(ComShare.CS.clsCst.単元区分.国算) Then
                                 dat2 = Kanten_L.FindAll(Function(x As CL_AVERAGE_TANGEN) x.SubjectCd = Kanten.TC_TANGEN.SubjectCd AndAlso
                                         x.Gaki = Kanten.TC_TANGEN.TangenKbn AndAlso
-                                        x.TangenId = Kanten.TC_TANGEN.TangenId AndAlso
+                                        x.TangenCd = Kanten.TC_TANGEN.TangenId AndAlso
                                         x.KantenCd = Kanten.KantenCd)
                             Else
 
-                                ' & binds looser than *, so the expected TangenId is the text of
-                                ' SubjectCd * 1000000, then Gaki * C_Kokugo, then
-                                ' C_Chugaku_Kokugo_Kokuhan joined as digits. For example,
-                                ' SubjectCd 2 gives the prefix 2000000.
-                                dat2 = Kanten_L.FindAll(Function(x As CL_AVERAGE_TANGEN) x.SubjectCd = Kanten.SY_GAKI.SubjectCd AndAlso
-                                        x.Gaki = Kanten.SY_GAKI.Gaki AndAlso
-                                        x.TangenId = Kanten.SY_GAKI.SubjectCd * 1000000 &
-                                        Kanten.SY_GAKI.Gaki * C_Kokugo &
-                                        C_Chugaku_Kokugo_Kokuhan AndAlso
+                                dat2 = Kanten_L.FindAll(Function(x As CL_AVERAGE_TANGEN) x.SubjectCd = Kanten.TC_TANGEN.SubjectCd AndAlso
+                                        x.Gaki = Kanten.TC_TANGEN.Gaki AndAlso
+                                        x.TangenCd = Kanten.TC_TANGEN.TangenCd AndAlso
                                         x.KantenCd = Kanten.KantenCd)
                             End If
 

@@ -97,6 +97,17 @@ Namespace Global.ComTeacher
         End Function
 
         ''' <summary>
+        ''' 複数の単元の項目を、単元ごとに観点ごと（親観点なら親観点ごと）に1つずつ返す
+        ''' </summary>
+        Public Function PickupKanten(ByVal prmTC_TANGEN As List(Of TC_TANGEN), ByVal prmType As clsCst.Enum集計単位) As List(Of TC_TANGEN_HOJO)
+            Dim ret As New List(Of TC_TANGEN_HOJO)
+            For Each Tangen As TC_TANGEN In prmTC_TANGEN
+                ret.AddRange(PickupKanten(Tangen, prmType))
+            Next
+            Return ret
+        End Function
+
+        ''' <summary>
         ''' 補助簿の既定の項目（固定DBの S_KANTEN_HOJO）で単元の項目を作り直して保存する。
         ''' </summary>
         Public Sub DefaultSet(ByVal prmL_FX_KANTEN_HOJO As ComTangen.LIST_FX_KANTEN_HOJO, ByVal prmSubjectCd As Integer, ByVal prmTangenCd As String)

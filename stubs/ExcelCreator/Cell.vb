@@ -120,7 +120,7 @@ Namespace AdvanceSoftware.ExcelCreator
             End With
         End Sub
 
-        Public Sub Box(ByVal enmType As BoxType, ByVal enmStyle As BorderStyle, ByVal enmColor As xlColor)
+        Public Sub Box(Optional ByVal enmType As BoxType = BoxType.Box, Optional ByVal enmStyle As BorderStyle = BorderStyle.Thin, Optional ByVal enmColor As xlColor = xlColor.Black)
             Select Case enmType
                 Case BoxType.Left : LineLeft(enmStyle, enmColor)
                 Case BoxType.Right : LineRight(enmStyle, enmColor)

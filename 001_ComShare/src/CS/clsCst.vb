@@ -344,6 +344,12 @@ Public Module clsCst
     ''' <summary>学級平均背景色</summary>
     Public ReadOnly Color_学級平均 As Color = Color.FromArgb(255, 255, 192)
 
+    ''' <summary>Excel 罫線：細罫線</summary>
+    Public Const ExcelLine細罫線 As AdvanceSoftware.ExcelCreator.BorderStyle = AdvanceSoftware.ExcelCreator.BorderStyle.Thin
+
+    ''' <summary>Excel 罫線：細破線</summary>
+    Public Const ExcelLine細破線 As AdvanceSoftware.ExcelCreator.BorderStyle = AdvanceSoftware.ExcelCreator.BorderStyle.Hair
+
     ''' <summary>評価A</summary>
     Public ReadOnly Color_評価A As Color = Color.Red
 

@@ -516,8 +516,8 @@ CREATE TABLE [M_AYUMI_HYOTEI] (
   [SubjectCd] INTEGER,
   [HyoteiA] DOUBLE,
   [HyoteiB] DOUBLE,
-  [Hyotei4] INTEGER,
-  [Hyotei5] INTEGER,
+  [Hyotei4] DOUBLE,
+  [Hyotei5] DOUBLE,
   [AutoFlg] INTEGER
 );
 CREATE TABLE [M_AYUMI_YOBI] (
@@ -959,6 +959,20 @@ CREATE TABLE [M_NENKANSHIDOU_JUNKYO] (
   [TestNm] TEXT,
   [SyubetsuCd] TEXT
 );
+CREATE TABLE [M_NENKANSHIDOU_SUBJECT] (
+  [TeacherId] TEXT,
+  [Nendo] INTEGER,
+  [ClassId] TEXT,
+  [SubjectSeqNo] INTEGER,
+  [Nen] INTEGER,
+  [SubjectCd] INTEGER,
+  [SubjectNm] TEXT,
+  [PrintSubNm] TEXT,
+  [ChangeFlg] DOUBLE,
+  [Sort] INTEGER,
+  [ParentSeqNo] INTEGER,
+  [BaseFlg] INTEGER
+);
 CREATE TABLE [M_PERIOD] (
   [TeacherId] TEXT,
   [Nendo] INTEGER,
@@ -1055,10 +1069,20 @@ CREATE TABLE [M_SAIYO_MINI] (
   [Gaki] INTEGER,
   [SubjectCd] INTEGER,
   [MiniKbn] INTEGER,
-  [OmomiRitu] INTEGER,
+  [OmomiRitu] DOUBLE,
   [HaneiFlg] INTEGER,
   [PerA] INTEGER,
   [PerB] INTEGER
+);
+CREATE TABLE [M_SEIKATSU_YOSU_SAVE] (
+  [SyoshikiMei] TEXT,
+  [TeacherId] TEXT,
+  [Nen] INTEGER,
+  [Gaki] INTEGER,
+  [RenNo] INTEGER,
+  [Komoku] TEXT,
+  [Yosu] TEXT,
+  [HyojiFlg] INTEGER
 );
 CREATE TABLE [M_SENKA_TANTO] (
   [TeacherId] TEXT,
@@ -1331,6 +1355,7 @@ CREATE TABLE [M_SYUUAN_MEMO_JIDO] (
   [ClassId] TEXT
 );
 CREATE TABLE [M_SYUUAN_OPEN] (
+  [Nendo] INTEGER,
   [Nen] INTEGER,
   [OpenFlg] INTEGER
 );
@@ -1414,6 +1439,7 @@ CREATE TABLE [M_TANGEN_HOJO] (
   [RenNo] INTEGER,
   [KantenCd] INTEGER,
   [RyoikiCd] INTEGER,
+  [KantenNm] TEXT,
   [Komoku] TEXT,
   [UseTest] INTEGER,
   [Sort] INTEGER,
@@ -1454,6 +1480,18 @@ CREATE TABLE [M_TANGEN_SYO] (
   [Daisetsu] TEXT,
   [Cyusetsu] TEXT,
   [Syosetsu] TEXT
+);
+CREATE TABLE [M_TOKUGAKU_YOSU_SAVE] (
+  [SyoshikiMei] TEXT,
+  [TeacherId] TEXT,
+  [Nen] INTEGER,
+  [Gaki] INTEGER,
+  [SubjectCd] INTEGER,
+  [SubjectNm2] TEXT,
+  [Komoku] TEXT,
+  [KomokuMeyasu] TEXT,
+  [HyokaMeyasu] TEXT,
+  [HyojiFlg] INTEGER
 );
 CREATE TABLE [M_YOTEI] (
   [TeacherId] TEXT,

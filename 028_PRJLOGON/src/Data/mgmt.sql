@@ -21,6 +21,17 @@ CREATE TABLE [D_CLASS_SEISEKI] (
   [Totatsu] DOUBLE,
   [RyoikiCd] INTEGER
 );
+CREATE TABLE [D_CLASS_TANGEN] (
+  [Nendo] INTEGER,
+  [Nen] INTEGER,
+  [Kumi] TEXT,
+  [Gaki] INTEGER,
+  [SubjectCd] INTEGER,
+  [TangenCd] TEXT,
+  [TangenNm] TEXT,
+  [Totatsu] DOUBLE,
+  [Sort] INTEGER
+);
 CREATE TABLE [D_JIDO] (
   [Nendo] INTEGER,
   [Nen] INTEGER,

@@ -1,0 +1,57 @@
+Imports GrapeCity.ActiveReports.SectionReportModel
+
+''' <summary>
+''' 外国語活動の記録（３観点の形式）の一覧。
+''' データは F_EnglishL.GetPrintDataGaki（クラスの児童１人１行）。
+''' </summary>
+Public Class R_English
+    Inherits GrapeCity.ActiveReports.SectionReport
+
+    ''' <summary>観点１の名称</summary>
+    Public Property KANTEN1 As String
+    ''' <summary>観点２の名称</summary>
+    Public Property KANTEN2 As String
+    ''' <summary>観点３の名称</summary>
+    Public Property KANTEN3 As String
+
+    Public Sub New()
+        Me.PageSettings.Margins.Left = 0.5!
+        Me.PageSettings.Margins.Right = 0.5!
+        Me.PageSettings.Margins.Top = 0.5!
+        Me.PageSettings.Margins.Bottom = 0.5!
+
+        'ページヘッダー（帳票名・クラス・学期・出力日）
+        Dim header As New PageHeader With {.Height = 0.6!}
+        header.Controls.Add(New TextBox With {.DataField = "ReportName", .Left = 0, .Top = 0, .Width = 4.0!, .Height = 0.3!, .Font = New Font("MS UI Gothic", 14.0!, FontStyle.Bold)})
+        header.Controls.Add(New TextBox With {.DataField = "ClassName", .Left = 0, .Top = 0.32!, .Width = 1.5!, .Height = 0.22!})
+        header.Controls.Add(New TextBox With {.DataField = "GakkiName", .Left = 1.5!, .Top = 0.32!, .Width = 1.0!, .Height = 0.22!})
+        header.Controls.Add(New TextBox With {.DataField = "OutputDate", .Left = 5.5!, .Top = 0.32!, .Width = 1.7!, .Height = 0.22!})
+        header.Controls.Add(New Label With {.Name = "lblKanten", .Left = 2.6!, .Top = 0.32!, .Width = 2.9!, .Height = 0.22!})
+        Me.Sections.Add(header)
+
+        '列見出しと明細（１人１行）
+        Dim colHeader As New GroupHeader With {.Height = 0.25!}
+        Dim detail As New Detail With {.Height = 0.3!}
+        colHeader.Controls.Add(New Label With {.Text = "番号", .Left = 0.00!, .Top = 0, .Width = 0.40!, .Height = 0.25!})
+        detail.Controls.Add(New TextBox With {.DataField = "Syuseki", .Left = 0.00!, .Top = 0, .Width = 0.40!, .Height = 0.3!})
+        colHeader.Controls.Add(New Label With {.Text = "氏名", .Left = 0.40!, .Top = 0, .Width = 1.20!, .Height = 0.25!})
+        detail.Controls.Add(New TextBox With {.DataField = "SeitoName", .Left = 0.40!, .Top = 0, .Width = 1.20!, .Height = 0.3!})
+        colHeader.Controls.Add(New Label With {.Text = "学習活動", .Left = 1.60!, .Top = 0, .Width = 1.90!, .Height = 0.25!})
+        detail.Controls.Add(New TextBox With {.DataField = "GKatsudo", .Left = 1.60!, .Top = 0, .Width = 1.90!, .Height = 0.3!})
+        colHeader.Controls.Add(New Label With {.Text = "観点", .Left = 3.50!, .Top = 0, .Width = 1.90!, .Height = 0.25!})
+        detail.Controls.Add(New TextBox With {.DataField = "GKanten", .Left = 3.50!, .Top = 0, .Width = 1.90!, .Height = 0.3!})
+        colHeader.Controls.Add(New Label With {.Text = "評価", .Left = 5.40!, .Top = 0, .Width = 1.80!, .Height = 0.25!})
+        detail.Controls.Add(New TextBox With {.DataField = "GHyouka", .Left = 5.40!, .Top = 0, .Width = 1.80!, .Height = 0.3!})
+        Me.Sections.Add(colHeader)
+        Me.Sections.Add(detail)
+    End Sub
+
+    ''' <summary>
+    ''' 印刷を始める前に、呼び出し元が設定した見出しを置く
+    ''' </summary>
+    Private Sub R_English_ReportStart(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.ReportStart
+        Dim header As Section = Me.Sections.OfType(Of PageHeader)().First()
+        CType(header.Controls("lblKanten"), Label).Text = "観点：" & String.Join("／", New String() {KANTEN1, KANTEN2, KANTEN3})
+    End Sub
+
+End Class
