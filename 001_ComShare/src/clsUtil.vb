@@ -368,7 +368,7 @@ Public Module clsUtil
 
     ''' <summary>チェックボックスの値（True/False）を 1/0 にする</summary>
     Public Function GetCheckBoxValue(ByVal prmValue As Object) As Integer
-        If prmValue Is Nothing OrElse IsDBNull(prmValue) Then Return 0
+        If prmValue Is Nothing OrElse IsDBNull(prmValue) OrElse prmValue.ToString() = String.Empty Then Return 0
         If CBool(prmValue) Then Return 1
         Return 0
     End Function

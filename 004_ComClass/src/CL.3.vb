@@ -529,6 +529,13 @@ Partial Public Class CL
                     L_JD_INFO = New LIST_JD_INFO(_DB, prmClassId)                '個人情報
                     L_JD_AYUMI_JIDO = New LIST_JD_AYUMI_JIDO(_DB, prmClassId)
                     L_JD_TOKUTEN_HOJO = New LIST_JD_TOKUTEN_HOJO(_DB, Me, prmClassId)         '特定・補助
+                ' 単元テストの得点入力（単元別入力・集計表入力）
+                Case メニューNO.単元テスト_単元別入力.ToID, メニューNO.単元テスト_集計表入力.ToID
+                    L_JD_BASE = New LIST_JD_BASE(_DB, TC, prmClassId, True)     '基本
+                    L_JD_TEST = New LIST_JD_TEST(_DB, Me, prmClassId)            'テスト
+                    L_JD_TOKUTEN_SYO = New LIST_JD_TOKUTEN_SYO(_DB, prmClassId)    '特定
+                    L_JD_TOKUTEN_HOJO = New LIST_JD_TOKUTEN_HOJO(_DB, Me, prmClassId)         '特定・補助
+                    L_JD_TANGEN_KANTEN = New LIST_JD_TANGEN_KANTEN(_DB, Me)    '単元観点
                 Case メニューNO.クラス編集_道徳.ToID
                     L_JD_BASE = New LIST_JD_BASE(_DB, TC, prmClassId, True)     '基本
                     L_JD_DOTOKU_HOJOBO = New LIST_JD_DOTOKU_HOJOBO(_DB, prmClassId)

@@ -780,6 +780,13 @@ Public Class LIST_JD_BASE
     End Function
 
     ''' <summary>
+    ''' 連携番号（生徒管理コード）の児童を返す。ないときは Nothing。
+    ''' </summary>
+    Public Function FindByRenkeiNo(ByVal prmRenkeiNo As String) As JD_BASE
+        Return LIST.Find(Function(x) x.RenkeiNo = prmRenkeiNo)
+    End Function
+
+    ''' <summary>
     ''' 座席位置を返す
     ''' </summary>
     ''' <param name="prmClassId"></param>

@@ -79,7 +79,7 @@ Partial Public Class ComTenkey
         If TypeOf fpsptmp.ActiveSheet.ActiveCell.CellType Is ComSpread.CustomHyokaCellType Then
             Dim intEnterKeyAction As Integer = -1
             Select Case TenkeyMode
-                Case ComShare.CS.clsCst.テンキーモード.差に基づく値
+                Case ComShare.CS.clsCst.テンキーモード.得点
                     intEnterKeyAction = 1
                 Case ComShare.CS.clsCst.テンキーモード.欠席
                     intEnterKeyAction = 2
@@ -103,7 +103,7 @@ Partial Public Class ComTenkey
 
 
         Select Case TenkeyMode
-            Case ComShare.CS.clsCst.テンキーモード.差に基づく値, ComShare.CS.clsCst.テンキーモード.もっとも近い値
+            Case ComShare.CS.clsCst.テンキーモード.得点, ComShare.CS.clsCst.テンキーモード.空白
                 If Me.CRT AndAlso (TypeOf fpsptmp.ActiveSheet.ActiveCell.CellType Is ComSpread.CustomHyokaCellType) Then
                     ' CRT evaluation cells take grades, so digits map to letters: 1 gives C, 2
                     ' gives B, 3 gives A; any other digit clears the cell.
@@ -120,7 +120,7 @@ Partial Public Class ComTenkey
 
                 End If
                 If TypeOf fpsptmp.ActiveSheet.ActiveCell.CellType Is ComSpread.CustomHyoteiCellType Then
-                    If TenkeyMode = ComShare.CS.clsCst.テンキーモード.差に基づく値 Then
+                    If TenkeyMode = ComShare.CS.clsCst.テンキーモード.得点 Then
                         ' A Hyotei cell accepts only 1 to 3 in this mode; for example "4" is
                         ' cleared to an empty value.
                         If CInt(Value) > 3 Then
@@ -136,7 +136,7 @@ Partial Public Class ComTenkey
                     Exit Sub
                 End If
                 fpsptmp.SetValue(fpsptmp.ActiveSheet.ActiveRowIndex, fpsptmp.ActiveSheet.ActiveColumnIndex, Value)
-            Case ComShare.CS.clsCst.テンキーモード.最大値
+            Case ComShare.CS.clsCst.テンキーモード.最大
                 fpsptmp.CustomSetManten(intRow, intCol)
             Case ComShare.CS.clsCst.テンキーモード.欠席
                 fpsptmp.SetValue(fpsptmp.ActiveSheet.ActiveRowIndex, fpsptmp.ActiveSheet.ActiveColumnIndex, "欠")

@@ -90,13 +90,13 @@ Partial Public Class F_CLASS
         If _UpdMode = True Then
             ' A Gakisei value that matches none of these cases leaves every term radio unchecked.
             Select Case D_TC_INFO.Gakisei.ToString
-                Case 学期制.二学期制.ToID
+                Case 学期制.三学期制.ToID
                     rdbGakisei1.Checked = True
 
-                Case 学期制.三学期制.ToID
+                Case 学期制.二学期制前後.ToID
                     rdbGakisei2.Checked = True
 
-                Case 学期制.前期後期制.ToID
+                Case 学期制.二学期制一二.ToID
                     rdbGakisei3.Checked = True
 
             End Select

@@ -438,15 +438,15 @@ Partial Public Class F_CLASS
 
             Case rdbGakisei1.Checked
 
-                intGakisei = InputCharTypeExtend.ToID(clsCst.学期制.一学期制)
+                intGakisei = InputCharTypeExtend.ToID(clsCst.学期制.三学期制)
 
             Case rdbGakisei2.Checked
 
-                intGakisei = InputCharTypeExtend.ToID(clsCst.学期制.二学期制)
+                intGakisei = InputCharTypeExtend.ToID(clsCst.学期制.二学期制前後)
 
             Case rdbGakisei3.Checked
 
-                intGakisei = InputCharTypeExtend.ToID(clsCst.学期制.三学期制)
+                intGakisei = InputCharTypeExtend.ToID(clsCst.学期制.二学期制一二)
 
         End Select
 

@@ -160,6 +160,22 @@ Public Class ComClassicComboBox : Inherits ComboBox
     End Sub
 
     ''' <summary>
+    ''' 選択値（値の型が違っても、文字にして同じ値の項目を選ぶ）
+    ''' </summary>
+    Public Shadows Property SelectedValue() As Object
+        Get
+            Return MyBase.SelectedValue
+        End Get
+        Set(value As Object)
+            MyBase.SelectedValue = value
+            If value Is Nothing OrElse Equals(MyBase.SelectedValue, value) Then Return
+            For i As Integer = 0 To Me.Items.Count - 1
+                If Convert.ToString(Me.FilterItemOnProperty(Me.Items(i), Me.ValueMember)) = value.ToString() Then Me.SelectedIndex = i : Return
+            Next
+        End Set
+    End Property
+
+    ''' <summary>
     ''' リスト作成
     ''' </summary>
     ''' <param name="dt">設定するリスト</param>

@@ -88,7 +88,7 @@ Public Class ComExcel
             _WorkFileName = System.IO.Path.Combine(ComShare.GL.Path.P_TemporaryPath, ComShare.GL.clsGlobal.G_ExcelId & ".xls")
         End If
         _SaveFileName = strFileName
-        MyBase.OpenBook(_WorkFileName, strOverlay)
+        MyBase.OpenBook(_WorkFileName, If(String.IsNullOrEmpty(strOverlay), strFileName, strOverlay))
     End Sub
 
     ''' <summary>

@@ -193,21 +193,21 @@ Partial Public Class F_AyumiL
                     Case 起動モード.通知表
                         '通信票
                         'M_AYUMI_HYOTEI
-                        Call L_TC_AYUMI_HYOTEI.updateM_AYUMI_HYOTEI()
+                        Call C_TCN.L_TC_AYUMI_HYOTEI.updateM_AYUMI_HYOTEI()
                         'D_AYUMI_HYOKA
-                        Call L_JD_AYUMI_HYOKA.updateD_AYUMI_HYOKA()
+                        Call C_CL.L_JD_AYUMI_HYOKA.updateD_AYUMI_HYOKA()
                         'D_AYUMI_HYOTEI
-                        Call L_JD_AYUMI_HYOTEI.updateD_AYUMI_HYOTEI()
+                        Call C_CL.L_JD_AYUMI_HYOTEI.updateD_AYUMI_HYOTEI()
 
                     ' With any other mode, only M_PRINT_DEFAULT is written.
                     Case 起動モード.指導要録
 
                         'M_SIDO_HYOTEI
-                        Call L_TC_SIDO_HYOTEI.updateM_SIDO_HYOTEI()
+                        Call C_TCN.L_TC_SIDO_HYOTEI.updateM_SIDO_HYOTEI()
                         'D_SIDO_HYOKA
-                        Call L_JD_SIDO_HYOKA.updateD_SIDO_HYOKA()
+                        Call C_CL.L_JD_SIDO_HYOKA.updateD_SIDO_HYOKA()
                         'D_SIDO_HYOTEI
-                        Call L_JD_SIDO_HYOTEI.updateD_SIDO_HYOTEI()
+                        Call C_CL.L_JD_SIDO_HYOTEI.updateD_SIDO_HYOTEI()
 
                 End Select
 

@@ -67,7 +67,7 @@ Partial Public Class F_AyumiL
                 End If
         End Select
 
-        Fnm = D_CL_INFO.Nen.ToString & "年" & D_CL_INFO.Kumi & "組_"    'default filename
+        Fnm = C_CL.D_CL_INFO.Nen.ToString & "年" & C_CL.D_CL_INFO.Kumi & "組_"    'default filename
 
         Fnm = Fnm & F_Nm
 
@@ -79,7 +79,7 @@ Partial Public Class F_AyumiL
         If Not String.IsNullOrEmpty(ExlFile) Then
 
             XlsCreator1.OpenBook(ExlFile, String.Empty)
-            XlsCreator1.SheetName = D_CL_INFO.Nen.ToString & " 年 " & D_CL_INFO.Kumi & " 組"
+            XlsCreator1.SheetName = C_CL.D_CL_INFO.Nen.ToString & " 年 " & C_CL.D_CL_INFO.Kumi & " 組"
 
             Select Case _ExecMode
                 Case 起動モード.通知表
@@ -91,9 +91,9 @@ Partial Public Class F_AyumiL
 
             'タイトル
             If G_Gaki = 9 Then
-                XlsCreator1.Cell("O1").Value = D_CL_INFO.Nen.ToString & " 年 " & D_CL_INFO.Kumi & " 組" + "　　" + "年　間"
+                XlsCreator1.Cell("O1").Value = C_CL.D_CL_INFO.Nen.ToString & " 年 " & C_CL.D_CL_INFO.Kumi & " 組" + "　　" + "年　間"
             Else
-                XlsCreator1.Cell("O1").Value = D_CL_INFO.Nen.ToString & " 年 " & D_CL_INFO.Kumi & " 組" + "　　" + G_SY.L_SY_GAKI.FindData(G_TC.D_TC_INFO.Gakisei, G_Gaki).NmGaki
+                XlsCreator1.Cell("O1").Value = C_CL.D_CL_INFO.Nen.ToString & " 年 " & C_CL.D_CL_INFO.Kumi & " 組" + "　　" + G_SY.L_SY_GAKI.FindData(G_TC.D_TC_INFO.Gakisei, G_Gaki).NmGaki
             End If
 
             Dim prevTitle1 As Integer = -1

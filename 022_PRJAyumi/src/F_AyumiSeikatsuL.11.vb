@@ -13,4 +13,11 @@ Partial Public Class F_AyumiSeikatsuL
     Private Const KOMOKU_CNT_15 As Integer = 15
 #End Region
 
+    ''' <summary>
+    ''' 右クリックメニューで貼り付けたあとも、入力と同じ確認をする
+    ''' </summary>
+    Private Sub FpSpreadGak_CostomContextMenuClicked() Handles FpSpreadGak.CostomContextMenuClicked
+        FpSpreadGak_Validating(FpSpreadGak, New System.ComponentModel.CancelEventArgs())
+    End Sub
+
 End Class

@@ -31,7 +31,7 @@ Partial Public Class F_AyumiSeikatsuL
     Private Sub btnClear_Click(sender As Object, e As EventArgs) Handles btnClear.Click
 
         ' Answering No leaves the grid untouched.
-        If ShowMessage(Me, CInt(MsgLst.DEL確認) + 2) = MsgBoxResult.No Then Exit Sub
+        If ShowMessage(Me, メッセージID.クリア確認) = MsgBoxResult.No Then Exit Sub
 
         AllClearUndoRedo()
 
@@ -99,7 +99,7 @@ Partial Public Class F_AyumiSeikatsuL
 
     End Sub
 
-    Private Sub FpSpreadGak_Validating(sender As Object, e As CancelEventArgs) Handles FpSpreadGak.CostomContextMenuClicked, FpSpreadGak.Validating
+    Private Sub FpSpreadGak_Validating(sender As Object, e As CancelEventArgs) Handles FpSpreadGak.Validating
 
         Dim Row As Int32 = FpSpreadGak.ActiveSheet.ActiveRowIndex
         Dim Col As Int32 = FpSpreadGak.ActiveSheet.ActiveColumnIndex

@@ -8,6 +8,7 @@ Partial Class F_SyokenExcel
     Private Sub InitializeComponent()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(F_SyokenExcel))
         Me.pnlGaki = New ComControl.ComHimaSubPanel()
+        Me.S_BAR1 = New System.Windows.Forms.ProgressBar()
         Me.cmbGaki = New ComControl.ComClassicComboBox()
         Me.pnlNenkan = New ComControl.ComHimaSubPanel()
         Me.rdbNenkan2 = New ComControl.ComRadioButton()
@@ -558,6 +559,13 @@ Partial Class F_SyokenExcel
         Me.cmbKenin.TabIndex = 0
         Me.cmbKenin.Value = ""
         '
+        'S_BAR1
+        '
+        Me.S_BAR1.Location = New System.Drawing.Point(4, 632)
+        Me.S_BAR1.Name = "S_BAR1"
+        Me.S_BAR1.Size = New System.Drawing.Size(424, 12)
+        Me.S_BAR1.TabIndex = 99
+        '
         'F_SyokenExcel
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(7.0!, 13.0!)
@@ -566,6 +574,7 @@ Partial Class F_SyokenExcel
         Me.Controls.Add(Me.pnlFnc2)
         Me.Controls.Add(Me.ComHimaSubPanel3)
         Me.Controls.Add(Me.pnlGaki)
+        Me.Controls.Add(Me.S_BAR1)
         Me.Cursor = System.Windows.Forms.Cursors.Default
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
         Me.IconImage = "アイコン_Excel出力"

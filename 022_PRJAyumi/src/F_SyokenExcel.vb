@@ -41,6 +41,7 @@ Partial Public Class F_SyokenExcel
     ''' new control, those handlers move to it.
     ''' </summary>
     Friend WithEvents pnlGaki As ComControl.ComHimaSubPanel
+    Friend WithEvents S_BAR1 As System.Windows.Forms.ProgressBar
     Friend WithEvents cmbGaki As ComControl.ComClassicComboBox
     Friend WithEvents pnlNenkan As ComControl.ComHimaSubPanel
     Friend WithEvents rdbNenkan2 As ComControl.ComRadioButton

@@ -51,9 +51,9 @@ Partial Public Class F_SyokenIchiran
 
         ' One row per pupil of the current class, in the order the list returns them. An empty
         ' class gives a table with all columns and no rows.
-        For Each id As ComClass.JD_BASE In L_JD_BASE.FindList(clsGlobal.G_ClassId)
+        For Each id As ComClass.JD_BASE In C_CL.L_JD_BASE.FindList(clsGlobal.G_ClassId)
             Dim r As DataRow = dt.NewRow
-            r("ClassName") = String.Format("{0} 年 {1} 組", ComShare.clsUtil.gfncEmptyCnvInt(D_CL_INFO.Nen), D_CL_INFO.Kumi)
+            r("ClassName") = String.Format("{0} 年 {1} 組", ComShare.clsUtil.gfncEmptyCnvInt(C_CL.D_CL_INFO.Nen), C_CL.D_CL_INFO.Kumi)
             ' The date is read per row, with month and day padded to two digits, for example month
             ' 3 day 5 gives "03/05".
             r("OutputDate") = "出力日:" & String.Format("{0}/{1}/{2}", Now.Year, Now.Month.ToString.PadLeft(2, CChar("0")), Now.Day.ToString.PadLeft(2, CChar("0")))
@@ -176,7 +176,7 @@ Partial Public Class F_SyokenIchiran
                 Dim nSeikaku As Integer
                 nSeikaku = GetSyoshikiGaki(mdlDefine.EnumPage.Tokubetu)
 
-                Dim data As ComTeacher.TC_TOKUGAKU_YOSU_SAVE = L_TC_TOKUGAKU_YOSU_SAVE.FindData(nSeikaku, _KYOUKACD)
+                Dim data As ComTeacher.TC_TOKUGAKU_YOSU_SAVE = C_TCN.L_TC_TOKUGAKU_YOSU_SAVE.FindData(nSeikaku, _KYOUKACD)
                 r("HYOKAKOMOKU") = data.Komoku
                 r("Title") = "教科別所見" & "(" & data.SubjectNm2 & ")"
 
@@ -206,7 +206,7 @@ Partial Public Class F_SyokenIchiran
                         ' terms 1 to 3 only.
                         If _ExecMode = 起動モード.指導要録 OrElse _ExecMode = 起動モード.指導要録特別支援 OrElse _ExecMode = 起動モード.指導要録道徳 OrElse gaki <> 9 Then
                             If _ExecMode = 起動モード.特別支援 Then
-                                Dim jd_ayumi As ComClass.JD_AYUMI_TOKUGAKU = L_JD_AYUMI_TOKUGAKU.FindData(id.JidoId, gaki, _KYOUKACD)
+                                Dim jd_ayumi As ComClass.JD_AYUMI_TOKUGAKU = C_CL.L_JD_AYUMI_TOKUGAKU.FindData(id.JidoId, gaki, _KYOUKACD)
                                 ' With KobetsuOption on, the current term's own item replaces the
                                 ' saved subject item set in the block above.
                                 If G_Page(G_Nen).GAKUSYU.TokuGakuYosu.HeaderKihon.KobetsuOption AndAlso gaki = G_Gaki Then r("HYOKAKOMOKU") = jd_ayumi.Komoku
@@ -220,7 +220,7 @@ Partial Public Class F_SyokenIchiran
                             ElseIf _ExecMode = 起動モード.指導要録特別支援 Then
                                 ' This lookup does not depend on gaki, so each pass over terms 1,
                                 ' 2, 3 and 9 writes the same HYOKA value.
-                                Dim jd_Toku As ComClass.JD_SIDO_TOKUGAKU = L_JD_SIDO_TOKUGAKU.FindData(id.JidoId)
+                                Dim jd_Toku As ComClass.JD_SIDO_TOKUGAKU = C_CL.L_JD_SIDO_TOKUGAKU.FindData(id.JidoId)
                                 If _KEISIKI = 0 Then
                                     r("HYOKA") = jd_Toku.Hyoka
                                 Else
@@ -249,11 +249,11 @@ Partial Public Class F_SyokenIchiran
                                 r("HYOKA1") = id.FName
                                 r("HYOKA2") = id.Hogo
                             Else
-                                Dim jd_ayumi As ComClass.JD_AYUMI_JIDO = L_JD_AYUMI_JIDO.FindData(id.JidoId, gaki)
+                                Dim jd_ayumi As ComClass.JD_AYUMI_JIDO = C_CL.L_JD_AYUMI_JIDO.FindData(id.JidoId, gaki)
                                 ' The argument order here is term first, the reverse of the
                                 ' JD_AYUMI_JIDO lookup. jd_info is used only by the 指導要録 and
                                 ' 指導要録道徳 cases.
-                                Dim jd_info As ComClass.JD_INFO = L_JD_INFO.FindData(gaki, id.JidoId)
+                                Dim jd_info As ComClass.JD_INFO = C_CL.L_JD_INFO.FindData(gaki, id.JidoId)
 
                                 Select Case _ExecMode
                                     Case 起動モード.学習所見
@@ -278,7 +278,7 @@ Partial Public Class F_SyokenIchiran
                                                     ' Hojo values are filled only for the current term,
                                                     ' although the Kanten names are written for every
                                                     ' row.
-                                                    r("Hojo" & i.ToString) = L_JD_TOKUTEN_HOJO.GetHyokaValue(gaki, id.JidoId, 14, cls.KantenCd).Hyoka
+                                                    r("Hojo" & i.ToString) = C_CL.L_JD_TOKUTEN_HOJO.GetHyokaValue(gaki, id.JidoId, 14, cls.KantenCd).Hyoka
                                                     i += 1
                                                 Next
                                             End If

@@ -66,24 +66,24 @@ Partial Public Class F_SyokenIchiran
         If _ExecMode = 起動モード.特別支援 Then
             ' Term used to pick the template entry for the current subject.
             Dim g As Integer = GetSyoshikiGaki(EnumPage.TokuGaku)
-            TgtTokugaku = L_TC_TOKUGAKU_YOSU_SAVE.FindData(g, _KYOUKACD)
+            TgtTokugaku = C_TCN.L_TC_TOKUGAKU_YOSU_SAVE.FindData(g, _KYOUKACD)
         End If
 
         Dim intRow As Integer = 1
-        For Each Kihon As JD_BASE In L_JD_BASE.FindList(G_ClassId)
+        For Each Kihon As JD_BASE In C_CL.L_JD_BASE.FindList(G_ClassId)
 
             Dim Ayumi_Tokugaku As JD_AYUMI_TOKUGAKU
 
             'データが無い場合作成追加
-            If _ExecMode = 起動モード.特別支援 AndAlso L_JD_AYUMI_TOKUGAKU.FindList(Kihon.JidoId).Count = 0 Then
-                For Each Save As TC_TOKUGAKU_YOSU_SAVE In L_TC_TOKUGAKU_YOSU_SAVE.LIST
+            If _ExecMode = 起動モード.特別支援 AndAlso C_CL.L_JD_AYUMI_TOKUGAKU.FindList(Kihon.JidoId).Count = 0 Then
+                For Each Save As TC_TOKUGAKU_YOSU_SAVE In C_TCN.L_TC_TOKUGAKU_YOSU_SAVE.LIST
                     Ayumi_Tokugaku = New JD_AYUMI_TOKUGAKU
                     Ayumi_Tokugaku.JidoId = Kihon.JidoId
                     Ayumi_Tokugaku.Gaki = Save.Gaki
                     Ayumi_Tokugaku.SubjectCd = Save.SubjectCd
                     Ayumi_Tokugaku.Komoku = Save.Komoku
                     Ayumi_Tokugaku.UpdFlg = 1
-                    L_JD_AYUMI_TOKUGAKU.LIST.Add(Ayumi_Tokugaku)
+                    C_CL.L_JD_AYUMI_TOKUGAKU.LIST.Add(Ayumi_Tokugaku)
                 Next
 
             End If
@@ -117,7 +117,7 @@ Partial Public Class F_SyokenIchiran
                                 ' Tokugaku is used without a Nothing check, so a record must
                                 ' exist for this pupil and subject for each of terms 1 to 3
                                 ' and for G_Gaki.
-                                Dim Tokugaku As JD_AYUMI_TOKUGAKU = L_JD_AYUMI_TOKUGAKU.FindData(Kihon.JidoId, g, _KYOUKACD)
+                                Dim Tokugaku As JD_AYUMI_TOKUGAKU = C_CL.L_JD_AYUMI_TOKUGAKU.FindData(Kihon.JidoId, g, _KYOUKACD)
 
                                 ' With KobetsuOption, the item text comes from the pupil's
                                 ' record for the selected term only. Without it, every pass
@@ -159,7 +159,7 @@ Partial Public Class F_SyokenIchiran
                                 ' other value leaves column 5 empty.
                                 If g = 1 Then
 
-                                    Dim Sido As JD_SIDO_TOKUGAKU = L_JD_SIDO_TOKUGAKU.FindData(Kihon.JidoId)
+                                    Dim Sido As JD_SIDO_TOKUGAKU = C_CL.L_JD_SIDO_TOKUGAKU.FindData(Kihon.JidoId)
 
                                     If CType(rdbKeisiki1, RadioButton).Checked Then
                                         FpSpread1_Sheet1.Cells(intRow, 5).Value = Sido.Hyoka
@@ -189,8 +189,8 @@ Partial Public Class F_SyokenIchiran
                             Case Else
                                 ' Both records are fetched for every mode in this branch,
                                 ' though JD_Info is read only by the two 指導要録 cases.
-                                Dim Ayumi_Jido As JD_AYUMI_JIDO = L_JD_AYUMI_JIDO.FindData(Kihon.JidoId, g)
-                                Dim JD_Info As JD_INFO = L_JD_INFO.FindData(g, Kihon.JidoId)
+                                Dim Ayumi_Jido As JD_AYUMI_JIDO = C_CL.L_JD_AYUMI_JIDO.FindData(Kihon.JidoId, g)
+                                Dim JD_Info As JD_INFO = C_CL.L_JD_INFO.FindData(g, Kihon.JidoId)
 
                                 Select Case _ExecMode
                                     Case 起動モード.学習所見
@@ -263,7 +263,7 @@ Partial Public Class F_SyokenIchiran
                                             If G_Nen < 5 Then
                                                 Dim intCnt As Integer = 0
                                                 For Each Kanten As TaldeLix.SY_KANTEN In DBGlobal.G_SY.L_SY_KANTEN.GetKantenRyoiki(CInt(InputCharTypeExtend.ToID(clsCst.教科コード.特別活動)), False)
-                                                    FpSpread1_Sheet1.Cells(intRow, 2 + intCnt).Value = L_JD_TOKUTEN_HOJO.GetHyokaValue(g, Kihon.JidoId, 14, Kanten.KantenCd).Hyoka
+                                                    FpSpread1_Sheet1.Cells(intRow, 2 + intCnt).Value = C_CL.L_JD_TOKUTEN_HOJO.GetHyokaValue(g, Kihon.JidoId, 14, Kanten.KantenCd).Hyoka
                                                     intCnt += 1
                                                 Next
                                             End If

@@ -251,7 +251,7 @@ Public Class clsGakusyuYosu
                                                     jd_ayumi_hyokaC.Hyoka = Str
                                                 End If
                                             Else
-                                                Dim res4 As String = Me.C_CL.L_JD_TOKUTEN_HOJO.GetHyokaValue(Gaki, JD_BASE.JidoId, SY_SUBJECT.SubjectCd, TangenOme)
+                                                Dim res4 As String = Me.C_CL.L_JD_TOKUTEN_HOJO.GetHyokaValue(Gaki, JD_BASE.JidoId, SY_SUBJECT.SubjectCd, TangenOme).Hyoka
                                                 If Not String.IsNullOrEmpty(res4) Then
                                                     jd_ayumi_hyokaC.Hyoka = res4
                                                 End If
@@ -375,7 +375,7 @@ Public Class clsGakusyuYosu
                                                     jd_ayumi_hyokaKOUMUEX.Hyoka = Str
                                                 End If
                                             Else
-                                                Dim res4 As String = Me.C_CL.L_JD_TOKUTEN_HOJO.GetHyokaValue(Gaki, JD_BASE.JidoId, SY_SUBJECT.SubjectCd, TangenOme)
+                                                Dim res4 As String = Me.C_CL.L_JD_TOKUTEN_HOJO.GetHyokaValue(Gaki, JD_BASE.JidoId, SY_SUBJECT.SubjectCd, TangenOme).Hyoka
                                                 If Not String.IsNullOrEmpty(res4) Then
                                                     jd_ayumi_hyokaKOUMUEX.Hyoka = res4
                                                 End If

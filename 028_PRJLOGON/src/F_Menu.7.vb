@@ -299,7 +299,7 @@ Partial Public Class F_Menu
         GL.clsGlobal.G_Waiting.Show(Me)
         GL.clsGlobal.G_Waiting.Refresh()
 
-        Using f As New PRJ_Ayumi.F_AyumiL
+        Using f As New PRJ_Ayumi.F_AyumiSeikatsu
             f.ShowDialog(Me)
         End Using
 

@@ -110,6 +110,13 @@ Namespace Global.ComTeacher
             Try
                 L_TC_TANGEN = New LIST_TC_TANGEN(prmDB, prmTeacherId, prmNen, prmHoryuGetFlg)
                 L_TC_KANTEN = New LIST_TC_KANTEN(prmDB, prmTeacherId, prmNen)
+                '重みを掛けた配点・基準（単元の重み OmomiRitsu で。LIST_JD_TEST の到達率・評価が使う）
+                For Each Kanten As TC_KANTEN In L_TC_KANTEN.LIST
+                    Dim OmomiRitsu As Integer = L_TC_TANGEN.FindData(Kanten.Gaki, Kanten.SubjectCd, Kanten.TangenCd).OmomiRitsu
+                    Kanten.HaitenEx = CDec(ComShare.clsUtil.ToRoundDown(CInt(Kanten.Haiten * OmomiRitsu) / 100, 0))
+                    Kanten.HyokaAEx = CDec(CInt(Kanten.HyokaA * OmomiRitsu) / 100)
+                    Kanten.HyokaBEx = CDec(CInt(Kanten.HyokaB * OmomiRitsu) / 100)
+                Next
                 L_TC_SAIYO = New LIST_TC_SAIYO(prmDB, prmTeacherId, prmNen)
                 L_TC_SAIYOKANTEN = New LIST_TC_SAIYOKANTEN(prmDB, prmTeacherId, prmNen)
                 L_TC_SAIYO_MINI = New LIST_TC_SAIYO_MINI(prmDB, prmTeacherId, prmNen)

@@ -39,6 +39,7 @@ Public Module mdlDefine
         TokuGaku = 学習
         Tokubetu = 学習
         P_２ = 学習
+        Page_All = 学習
         SEIKATSU = 生活
         Seikastu = 生活
         生活の記録 = 生活

@@ -90,6 +90,15 @@ Public Module mdlInterface
     End Sub
 
     ''' <summary>
+    ''' グループ帳票の中の書式名（標準の書式はグループ帳票でないので、書式名のまま）
+    ''' </summary>
+    ''' <param name="prmGroupFlg">グループ帳票のとき True</param>
+    Public Function GetSyosikiNmInGroup(ByVal prmSyoshikiMei As String, ByVal prmGaki As Integer, ByVal prmNen As Integer, ByRef prmGroupFlg As Boolean) As String
+        prmGroupFlg = False
+        Return prmSyoshikiMei
+    End Function
+
+    ''' <summary>
     ''' 通知表を Excel に出せるか
     ''' </summary>
     ''' <remarks>標準の書式は雛形を使わずに書き出すので、どの学年・学期も出せる。</remarks>

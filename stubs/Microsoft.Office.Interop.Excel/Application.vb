@@ -69,9 +69,15 @@ Namespace Microsoft.Office.Interop.Excel
         End Sub
 
         ''' <summary>
-        ''' Opens a workbook file; the content must be Open XML, whatever the extension.
+        ''' Opens a workbook file; the content must be Open XML, whatever the extension. The other
+        ''' arguments of Excel's Open (update links, read-only, format, passwords, …) are accepted
+        ''' as callers pass them and have no effect.
         ''' </summary>
-        Public Function Open(ByVal Filename As String) As Workbook
+        Public Function Open(ByVal Filename As String, Optional ByVal UpdateLinks As Object = Nothing, Optional ByVal [ReadOnly] As Object = Nothing,
+                             Optional ByVal Format As Object = Nothing, Optional ByVal Password As Object = Nothing, Optional ByVal WriteResPassword As Object = Nothing,
+                             Optional ByVal IgnoreReadOnlyRecommended As Object = Nothing, Optional ByVal Origin As Object = Nothing, Optional ByVal Delimiter As Object = Nothing,
+                             Optional ByVal Editable As Object = Nothing, Optional ByVal Notify As Object = Nothing, Optional ByVal Converter As Object = Nothing,
+                             Optional ByVal AddToMru As Object = Nothing) As Workbook
             Dim book As New Workbook(_app, Filename)
             _books.Add(book)
             Return book

@@ -1,0 +1,100 @@
+''' <summary>
+''' 一覧表の印刷・Excel 出力の設定（用紙の大きさと向き）
+''' </summary>
+''' <remarks>
+''' 印刷のときは、OK で呼び出し元にヘッダー・フッターの文字を求め（RequestHeaderFooterString）、
+''' 一覧表のシートをその設定で印刷する。Excel のときは設定だけ返し、出力は呼び出し元が行う。
+''' </remarks>
+Public Class F_PrintSetteiAyumi
+
+    ''' <summary>起動モード</summary>
+    Public Enum 起動モード
+        印刷
+        Excel
+    End Enum
+
+    ''' <summary>印刷する一覧表</summary>
+    Public Enum 印刷モード
+        学習
+        生活
+        指導要録
+    End Enum
+
+    ''' <summary>ヘッダー・フッターの文字を求める（呼び出し元が HeaderString・FooterString・PrintTopMargin を入れる）</summary>
+    Public Event RequestHeaderFooterString(ByVal sender As Object, ByVal e As System.EventArgs)
+
+#Region "プロパティ"
+    Public Property _TC_PRINT_DEFAULT As ComTeacher.TC_PRINT_DEFAULT = Nothing
+    Public Property ExecMode As 起動モード = 起動モード.印刷
+    Public Property PrintMode As 印刷モード = 印刷モード.学習
+    Public Property FpSpread As ComSpread.ComSpread = Nothing
+    Public Property Title As String = String.Empty
+    Public Property FormName As String = String.Empty
+    Public Property Orientation As FarPoint.Win.Spread.PrintOrientation = FarPoint.Win.Spread.PrintOrientation.Portrait
+    Public Property PaperKind As System.Drawing.Printing.PaperKind = System.Drawing.Printing.PaperKind.A4
+    Public Property HeaderString As String = String.Empty
+    Public Property FooterString As String = String.Empty
+    Public Property PrintTopMargin As Integer = 0
+#End Region
+
+    Private Sub Form_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        If ExecMode = 起動モード.Excel Then
+            pnlFnc.Title = "Excel 出力の設定"
+        Else
+            pnlFnc.Title = "印刷の設定"
+        End If
+        Me.TitleString = pnlFnc.Title
+        Select Case PaperKind
+            Case System.Drawing.Printing.PaperKind.A3
+                rdbA3.Checked = True
+            Case System.Drawing.Printing.PaperKind.B4
+                rdbB4.Checked = True
+            Case Else
+                rdbA4.Checked = True
+        End Select
+        If Orientation = FarPoint.Win.Spread.PrintOrientation.Landscape Then
+            rdbYoko.Checked = True
+        Else
+            rdbTate.Checked = True
+        End If
+    End Sub
+
+    Protected Overrides Function OnOkButton() As Boolean
+
+        Select Case True
+            Case rdbA3.Checked
+                PaperKind = System.Drawing.Printing.PaperKind.A3
+            Case rdbB4.Checked
+                PaperKind = System.Drawing.Printing.PaperKind.B4
+            Case Else
+                PaperKind = System.Drawing.Printing.PaperKind.A4
+        End Select
+        If rdbYoko.Checked Then
+            Orientation = FarPoint.Win.Spread.PrintOrientation.Landscape
+        Else
+            Orientation = FarPoint.Win.Spread.PrintOrientation.Portrait
+        End If
+
+        If ExecMode = 起動モード.印刷 AndAlso FpSpread IsNot Nothing Then
+            RaiseEvent RequestHeaderFooterString(Me, EventArgs.Empty)
+
+            Dim info As New FarPoint.Win.Spread.PrintInfo
+            info.Orientation = Orientation
+            info.Header = HeaderString
+            info.Footer = FooterString
+            info.Margin.Top = PrintTopMargin
+            info.Preview = True
+            For Each ps As System.Drawing.Printing.PaperSize In New System.Drawing.Printing.PrinterSettings().PaperSizes
+                If ps.Kind = PaperKind Then
+                    info.PaperSize = ps
+                    Exit For
+                End If
+            Next
+            FpSpread.ActiveSheet.PrintInfo = info
+            FpSpread.PrintSheet(FpSpread.ActiveSheet)
+        End If
+        Return True
+
+    End Function
+
+End Class
