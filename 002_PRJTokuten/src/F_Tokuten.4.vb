@@ -393,6 +393,7 @@ Partial Public Class F_Tokuten
             ' the exception is passed on.
             DBGlobal.G_DB.Connect()
             Try
+                DBGlobal.G_DB.BeginTransaction()
 
                 tc.updateM_TANGEN(DBGlobal.G_DB)
 

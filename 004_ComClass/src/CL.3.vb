@@ -529,6 +529,23 @@ Partial Public Class CL
                     L_JD_INFO = New LIST_JD_INFO(_DB, prmClassId)                '個人情報
                     L_JD_AYUMI_JIDO = New LIST_JD_AYUMI_JIDO(_DB, prmClassId)
                     L_JD_TOKUTEN_HOJO = New LIST_JD_TOKUTEN_HOJO(_DB, Me, prmClassId)         '特定・補助
+                ' 通知表の作成（児童ごとの入力・生活の記録の一覧）：あゆみ・出欠・記録と、評価の貼り付けに使うテスト・補助簿
+                Case メニューNO.通知表の作成.ToID, メニューNO.学校生活部評価入力.ToID
+                    L_JD_BASE = New LIST_JD_BASE(_DB, TC, prmClassId, True)     '基本
+                    L_JD_INFO = New LIST_JD_INFO(_DB, prmClassId)                '個人情報
+                    L_JD_INFO_M = New LIST_JD_INFO_M(_DB, prmClassId)
+                    L_JD_SYUSSEKI_D = New LIST_JD_SYUSSEKI_D(_DB, prmClassId)
+                    L_JD_SYUSSEKI_M = New LIST_JD_SYUSSEKI_M(_DB, prmClassId)
+                    L_JD_SYUSSEKI_S = New LIST_JD_SYUSSEKI_S(_DB, prmClassId)
+                    L_JD_SYUSSEKI_BO = New LIST_JD_SYUSSEKI_BO(_DB, prmClassId)
+                    L_JD_AYUMI_HYOKA = New LIST_JD_AYUMI_HYOKA(_DB, prmClassId)     'あゆみ評価
+                    L_JD_AYUMI_HYOTEI = New LIST_JD_AYUMI_HYOTEI(_DB, prmClassId)    'あゆみ評定
+                    L_JD_AYUMI_JIDO = New LIST_JD_AYUMI_JIDO(_DB, prmClassId)
+                    L_JD_AYUMI_SEIKATSU = New LIST_JD_AYUMI_SEIKATSU(_DB, prmClassId)  'あゆみ生活
+                    L_JD_AYUMI_TOKUGAKU = New LIST_JD_AYUMI_TOKUGAKU(_DB, prmClassId)  'あゆみ特活
+                    L_JD_TEST = New LIST_JD_TEST(_DB, Me, prmClassId)            'テスト
+                    L_JD_TOKUTEN_HOJO = New LIST_JD_TOKUTEN_HOJO(_DB, Me, prmClassId)         '特定・補助
+                    L_JD_TANGEN_KANTEN = New LIST_JD_TANGEN_KANTEN(_DB, Me)    '単元観点
                 ' 単元テストの得点入力（単元別入力・集計表入力）
                 Case メニューNO.単元テスト_単元別入力.ToID, メニューNO.単元テスト_集計表入力.ToID
                     L_JD_BASE = New LIST_JD_BASE(_DB, TC, prmClassId, True)     '基本

@@ -7,7 +7,7 @@ Imports ComShare
 Imports ComShare.GL.clsDefine
 Imports ComShare.GL.clsGlobal
 Imports ComLib
-Imports MS = ComShare.MS.clsMsg
+Imports ComShare.MS.clsMsg
 
 Public Class F_ReadSenka
     Inherits ComControl.ComHimaSubFormA

@@ -4248,30 +4248,33 @@ Partial Class F_AyumiSeikatsu
         Me.btnAllInputGak.Size = New System.Drawing.Size(185, 33)
         Me.btnAllInputGak.BackColor = System.Drawing.Color.Transparent
         Me.btnAllInputGak.ImageName = "B_一覧表入力"
+        Me.btnAllInputGak.Caption = "一覧表入力"
         Me.btnAllInputGak.Name = "btnAllInputGak"
         Me.btnAllInputGak.TabIndex = 0
         '
         'btnFncHyotei
         '
-        Me.btnFncHyotei.Location = New System.Drawing.Point(0, 0)
+        Me.btnFncHyotei.Location = New System.Drawing.Point(13, 90)
         Me.btnFncHyotei.Size = New System.Drawing.Size(185, 33)
         Me.btnFncHyotei.BackColor = System.Drawing.Color.Transparent
         Me.btnFncHyotei.ImageName = "B_評定の設定"
+        Me.btnFncHyotei.Caption = "評定の設定"
         Me.btnFncHyotei.Name = "btnFncHyotei"
         Me.btnFncHyotei.TabIndex = 1
         '
         'btnPasteHyoka
         '
-        Me.btnPasteHyoka.Location = New System.Drawing.Point(0, 0)
+        Me.btnPasteHyoka.Location = New System.Drawing.Point(13, 133)
         Me.btnPasteHyoka.Size = New System.Drawing.Size(185, 33)
         Me.btnPasteHyoka.BackColor = System.Drawing.Color.Transparent
         Me.btnPasteHyoka.ImageName = "B_テスト補助簿の評価を貼り付け"
+        Me.btnPasteHyoka.Caption = "テスト・補助簿の評価を貼り付け"
         Me.btnPasteHyoka.Name = "btnPasteHyoka"
         Me.btnPasteHyoka.TabIndex = 2
         '
         'btnTangenHyoka
         '
-        Me.btnTangenHyoka.Location = New System.Drawing.Point(0, 0)
+        Me.btnTangenHyoka.Location = New System.Drawing.Point(13, 176)
         Me.btnTangenHyoka.Size = New System.Drawing.Size(185, 33)
         Me.btnTangenHyoka.BackColor = System.Drawing.Color.Transparent
         Me.btnTangenHyoka.ImageName = "B_blue"
@@ -4282,7 +4285,7 @@ Partial Class F_AyumiSeikatsu
         'pnlNenkanHyoka
         '
         Me.pnlNenkanHyoka.Controls.Add(Me.chkNenkanHyoka)
-        Me.pnlNenkanHyoka.Location = New System.Drawing.Point(0, 0)
+        Me.pnlNenkanHyoka.Location = New System.Drawing.Point(0, 219)
         Me.pnlNenkanHyoka.Size = New System.Drawing.Size(212, 65)
         Me.pnlNenkanHyoka.BackColor = System.Drawing.Color.White
         Me.pnlNenkanHyoka.Font = New System.Drawing.Font("メイリオ", 11.0!, System.Drawing.FontStyle.Bold)
@@ -4303,7 +4306,7 @@ Partial Class F_AyumiSeikatsu
         '
         'btnExcelRWGak
         '
-        Me.btnExcelRWGak.Location = New System.Drawing.Point(0, 0)
+        Me.btnExcelRWGak.Location = New System.Drawing.Point(13, 294)
         Me.btnExcelRWGak.Size = New System.Drawing.Size(185, 33)
         Me.btnExcelRWGak.BackColor = System.Drawing.Color.Transparent
         Me.btnExcelRWGak.ImageName = "B_blue"
@@ -4324,16 +4327,17 @@ Partial Class F_AyumiSeikatsu
         '
         'btnAllInputSei
         '
-        Me.btnAllInputSei.Location = New System.Drawing.Point(0, 0)
+        Me.btnAllInputSei.Location = New System.Drawing.Point(13, 0)
         Me.btnAllInputSei.Size = New System.Drawing.Size(185, 33)
         Me.btnAllInputSei.BackColor = System.Drawing.Color.Transparent
         Me.btnAllInputSei.ImageName = "B_一覧表入力"
+        Me.btnAllInputSei.Caption = "一覧表入力"
         Me.btnAllInputSei.Name = "btnAllInputSei"
         Me.btnAllInputSei.TabIndex = 0
         '
         'btnExcelRWSei
         '
-        Me.btnExcelRWSei.Location = New System.Drawing.Point(0, 0)
+        Me.btnExcelRWSei.Location = New System.Drawing.Point(13, 43)
         Me.btnExcelRWSei.Size = New System.Drawing.Size(185, 33)
         Me.btnExcelRWSei.BackColor = System.Drawing.Color.Transparent
         Me.btnExcelRWSei.ImageName = "B_blue"
@@ -4359,16 +4363,17 @@ Partial Class F_AyumiSeikatsu
         '
         'btnAllInputTok
         '
-        Me.btnAllInputTok.Location = New System.Drawing.Point(0, 0)
+        Me.btnAllInputTok.Location = New System.Drawing.Point(13, 0)
         Me.btnAllInputTok.Size = New System.Drawing.Size(185, 33)
         Me.btnAllInputTok.BackColor = System.Drawing.Color.Transparent
         Me.btnAllInputTok.ImageName = "B_一覧表入力"
+        Me.btnAllInputTok.Caption = "一覧表入力"
         Me.btnAllInputTok.Name = "btnAllInputTok"
         Me.btnAllInputTok.TabIndex = 0
         '
         'btnPastePreGaki
         '
-        Me.btnPastePreGaki.Location = New System.Drawing.Point(0, 0)
+        Me.btnPastePreGaki.Location = New System.Drawing.Point(13, 43)
         Me.btnPastePreGaki.Size = New System.Drawing.Size(185, 33)
         Me.btnPastePreGaki.BackColor = System.Drawing.Color.Transparent
         Me.btnPastePreGaki.ImageName = "B_blue"
@@ -4378,7 +4383,7 @@ Partial Class F_AyumiSeikatsu
         '
         'btnKatsuEdit
         '
-        Me.btnKatsuEdit.Location = New System.Drawing.Point(0, 0)
+        Me.btnKatsuEdit.Location = New System.Drawing.Point(13, 86)
         Me.btnKatsuEdit.Size = New System.Drawing.Size(185, 33)
         Me.btnKatsuEdit.BackColor = System.Drawing.Color.Transparent
         Me.btnKatsuEdit.ImageName = "B_blue"
@@ -4389,7 +4394,7 @@ Partial Class F_AyumiSeikatsu
         'pnlImagePreviewTok
         '
         Me.pnlImagePreviewTok.Controls.Add(Me.chkImagePreviewTok)
-        Me.pnlImagePreviewTok.Location = New System.Drawing.Point(0, 0)
+        Me.pnlImagePreviewTok.Location = New System.Drawing.Point(0, 129)
         Me.pnlImagePreviewTok.Size = New System.Drawing.Size(212, 65)
         Me.pnlImagePreviewTok.BackColor = System.Drawing.Color.White
         Me.pnlImagePreviewTok.Font = New System.Drawing.Font("メイリオ", 11.0!, System.Drawing.FontStyle.Bold)
@@ -4411,7 +4416,7 @@ Partial Class F_AyumiSeikatsu
         'pnlFontControlTok
         '
         Me.pnlFontControlTok.Controls.Add(Me.chkFontControlTok)
-        Me.pnlFontControlTok.Location = New System.Drawing.Point(0, 0)
+        Me.pnlFontControlTok.Location = New System.Drawing.Point(0, 204)
         Me.pnlFontControlTok.Size = New System.Drawing.Size(212, 65)
         Me.pnlFontControlTok.BackColor = System.Drawing.Color.White
         Me.pnlFontControlTok.Font = New System.Drawing.Font("メイリオ", 11.0!, System.Drawing.FontStyle.Bold)
@@ -4432,16 +4437,17 @@ Partial Class F_AyumiSeikatsu
         '
         'btnMimamoriTok
         '
-        Me.btnMimamoriTok.Location = New System.Drawing.Point(0, 0)
+        Me.btnMimamoriTok.Location = New System.Drawing.Point(13, 279)
         Me.btnMimamoriTok.Size = New System.Drawing.Size(185, 33)
         Me.btnMimamoriTok.BackColor = System.Drawing.Color.Transparent
         Me.btnMimamoriTok.ImageName = "B_みまもりノートの貼り付け"
+        Me.btnMimamoriTok.Caption = "みまもりノートの貼り付け"
         Me.btnMimamoriTok.Name = "btnMimamoriTok"
         Me.btnMimamoriTok.TabIndex = 5
         '
         'btnExcelRWTok
         '
-        Me.btnExcelRWTok.Location = New System.Drawing.Point(0, 0)
+        Me.btnExcelRWTok.Location = New System.Drawing.Point(13, 322)
         Me.btnExcelRWTok.Size = New System.Drawing.Size(185, 33)
         Me.btnExcelRWTok.BackColor = System.Drawing.Color.Transparent
         Me.btnExcelRWTok.ImageName = "B_blue"
@@ -4484,13 +4490,14 @@ Partial Class F_AyumiSeikatsu
         Me.btnAllInputSyu.Size = New System.Drawing.Size(185, 33)
         Me.btnAllInputSyu.BackColor = System.Drawing.Color.Transparent
         Me.btnAllInputSyu.ImageName = "B_一覧表入力"
+        Me.btnAllInputSyu.Caption = "一覧表入力"
         Me.btnAllInputSyu.Name = "btnAllInputSyu"
         Me.btnAllInputSyu.TabIndex = 0
         '
         'pnlAllInputSbk
         '
         Me.pnlAllInputSbk.Controls.Add(Me.btnAllInputSbk)
-        Me.pnlAllInputSbk.Location = New System.Drawing.Point(0, 0)
+        Me.pnlAllInputSbk.Location = New System.Drawing.Point(0, 90)
         Me.pnlAllInputSbk.Size = New System.Drawing.Size(212, 80)
         Me.pnlAllInputSbk.BackColor = System.Drawing.Color.White
         Me.pnlAllInputSbk.Font = New System.Drawing.Font("メイリオ", 11.0!, System.Drawing.FontStyle.Bold)
@@ -4505,12 +4512,13 @@ Partial Class F_AyumiSeikatsu
         Me.btnAllInputSbk.Size = New System.Drawing.Size(185, 33)
         Me.btnAllInputSbk.BackColor = System.Drawing.Color.Transparent
         Me.btnAllInputSbk.ImageName = "B_一覧表入力"
+        Me.btnAllInputSbk.Caption = "一覧表入力"
         Me.btnAllInputSbk.Name = "btnAllInputSbk"
         Me.btnAllInputSbk.TabIndex = 0
         '
         'btnSyuseki
         '
-        Me.btnSyuseki.Location = New System.Drawing.Point(0, 0)
+        Me.btnSyuseki.Location = New System.Drawing.Point(13, 180)
         Me.btnSyuseki.Size = New System.Drawing.Size(185, 33)
         Me.btnSyuseki.BackColor = System.Drawing.Color.Transparent
         Me.btnSyuseki.ImageName = "B_blue"
@@ -4520,7 +4528,7 @@ Partial Class F_AyumiSeikatsu
         '
         'btnMonthPasteGaki
         '
-        Me.btnMonthPasteGaki.Location = New System.Drawing.Point(0, 0)
+        Me.btnMonthPasteGaki.Location = New System.Drawing.Point(13, 223)
         Me.btnMonthPasteGaki.Size = New System.Drawing.Size(185, 33)
         Me.btnMonthPasteGaki.BackColor = System.Drawing.Color.Transparent
         Me.btnMonthPasteGaki.ImageName = "B_blue"
@@ -4531,7 +4539,7 @@ Partial Class F_AyumiSeikatsu
         'pnlImagePreviewSyu
         '
         Me.pnlImagePreviewSyu.Controls.Add(Me.chkImagePreviewSyu)
-        Me.pnlImagePreviewSyu.Location = New System.Drawing.Point(0, 0)
+        Me.pnlImagePreviewSyu.Location = New System.Drawing.Point(0, 266)
         Me.pnlImagePreviewSyu.Size = New System.Drawing.Size(212, 65)
         Me.pnlImagePreviewSyu.BackColor = System.Drawing.Color.White
         Me.pnlImagePreviewSyu.Font = New System.Drawing.Font("メイリオ", 11.0!, System.Drawing.FontStyle.Bold)
@@ -4553,7 +4561,7 @@ Partial Class F_AyumiSeikatsu
         'ComHimaSubPanel4
         '
         Me.ComHimaSubPanel4.Controls.Add(Me.chkFontControlSyu)
-        Me.ComHimaSubPanel4.Location = New System.Drawing.Point(0, 0)
+        Me.ComHimaSubPanel4.Location = New System.Drawing.Point(0, 341)
         Me.ComHimaSubPanel4.Size = New System.Drawing.Size(212, 65)
         Me.ComHimaSubPanel4.BackColor = System.Drawing.Color.White
         Me.ComHimaSubPanel4.Font = New System.Drawing.Font("メイリオ", 11.0!, System.Drawing.FontStyle.Bold)
@@ -4574,7 +4582,7 @@ Partial Class F_AyumiSeikatsu
         '
         'btnExcelRWSyu
         '
-        Me.btnExcelRWSyu.Location = New System.Drawing.Point(0, 0)
+        Me.btnExcelRWSyu.Location = New System.Drawing.Point(13, 416)
         Me.btnExcelRWSyu.Size = New System.Drawing.Size(185, 33)
         Me.btnExcelRWSyu.BackColor = System.Drawing.Color.Transparent
         Me.btnExcelRWSyu.ImageName = "B_blue"
@@ -4584,7 +4592,7 @@ Partial Class F_AyumiSeikatsu
         '
         'btnKomuSyu
         '
-        Me.btnKomuSyu.Location = New System.Drawing.Point(0, 0)
+        Me.btnKomuSyu.Location = New System.Drawing.Point(13, 459)
         Me.btnKomuSyu.Size = New System.Drawing.Size(185, 33)
         Me.btnKomuSyu.BackColor = System.Drawing.Color.Transparent
         Me.btnKomuSyu.ImageName = "B_blue"
@@ -4609,26 +4617,28 @@ Partial Class F_AyumiSeikatsu
         '
         'btnAllInputSou
         '
-        Me.btnAllInputSou.Location = New System.Drawing.Point(0, 0)
+        Me.btnAllInputSou.Location = New System.Drawing.Point(13, 0)
         Me.btnAllInputSou.Size = New System.Drawing.Size(185, 33)
         Me.btnAllInputSou.BackColor = System.Drawing.Color.Transparent
         Me.btnAllInputSou.ImageName = "B_一覧表入力"
+        Me.btnAllInputSou.Caption = "一覧表入力"
         Me.btnAllInputSou.Name = "btnAllInputSou"
         Me.btnAllInputSou.TabIndex = 0
         '
         'btnPasteJidoSou
         '
-        Me.btnPasteJidoSou.Location = New System.Drawing.Point(0, 0)
+        Me.btnPasteJidoSou.Location = New System.Drawing.Point(13, 43)
         Me.btnPasteJidoSou.Size = New System.Drawing.Size(185, 33)
         Me.btnPasteJidoSou.BackColor = System.Drawing.Color.Transparent
         Me.btnPasteJidoSou.ImageName = "B_児童情報の貼り付け"
+        Me.btnPasteJidoSou.Caption = "児童情報の貼り付け"
         Me.btnPasteJidoSou.Name = "btnPasteJidoSou"
         Me.btnPasteJidoSou.TabIndex = 1
         '
         'pnlImagePreviewSou
         '
         Me.pnlImagePreviewSou.Controls.Add(Me.chkImagePreviewSou)
-        Me.pnlImagePreviewSou.Location = New System.Drawing.Point(0, 0)
+        Me.pnlImagePreviewSou.Location = New System.Drawing.Point(0, 86)
         Me.pnlImagePreviewSou.Size = New System.Drawing.Size(212, 65)
         Me.pnlImagePreviewSou.BackColor = System.Drawing.Color.White
         Me.pnlImagePreviewSou.Font = New System.Drawing.Font("メイリオ", 11.0!, System.Drawing.FontStyle.Bold)
@@ -4650,7 +4660,7 @@ Partial Class F_AyumiSeikatsu
         'pnlFontControlSou
         '
         Me.pnlFontControlSou.Controls.Add(Me.chkFontControlSou)
-        Me.pnlFontControlSou.Location = New System.Drawing.Point(0, 0)
+        Me.pnlFontControlSou.Location = New System.Drawing.Point(0, 161)
         Me.pnlFontControlSou.Size = New System.Drawing.Size(212, 65)
         Me.pnlFontControlSou.BackColor = System.Drawing.Color.White
         Me.pnlFontControlSou.Font = New System.Drawing.Font("メイリオ", 11.0!, System.Drawing.FontStyle.Bold)
@@ -4671,16 +4681,17 @@ Partial Class F_AyumiSeikatsu
         '
         'btnMimamoriSou
         '
-        Me.btnMimamoriSou.Location = New System.Drawing.Point(0, 0)
+        Me.btnMimamoriSou.Location = New System.Drawing.Point(13, 236)
         Me.btnMimamoriSou.Size = New System.Drawing.Size(185, 33)
         Me.btnMimamoriSou.BackColor = System.Drawing.Color.Transparent
         Me.btnMimamoriSou.ImageName = "B_みまもりノートの貼り付け"
+        Me.btnMimamoriSou.Caption = "みまもりノートの貼り付け"
         Me.btnMimamoriSou.Name = "btnMimamoriSou"
         Me.btnMimamoriSou.TabIndex = 4
         '
         'btnExcelRWSou
         '
-        Me.btnExcelRWSou.Location = New System.Drawing.Point(0, 0)
+        Me.btnExcelRWSou.Location = New System.Drawing.Point(13, 279)
         Me.btnExcelRWSou.Size = New System.Drawing.Size(185, 33)
         Me.btnExcelRWSou.BackColor = System.Drawing.Color.Transparent
         Me.btnExcelRWSou.ImageName = "B_blue"
@@ -4709,10 +4720,11 @@ Partial Class F_AyumiSeikatsu
         '
         'btnAllInputGai
         '
-        Me.btnAllInputGai.Location = New System.Drawing.Point(0, 0)
+        Me.btnAllInputGai.Location = New System.Drawing.Point(13, 0)
         Me.btnAllInputGai.Size = New System.Drawing.Size(185, 33)
         Me.btnAllInputGai.BackColor = System.Drawing.Color.Transparent
         Me.btnAllInputGai.ImageName = "B_一覧表入力"
+        Me.btnAllInputGai.Caption = "一覧表入力"
         Me.btnAllInputGai.Name = "btnAllInputGai"
         Me.btnAllInputGai.TabIndex = 0
         '
@@ -4720,7 +4732,7 @@ Partial Class F_AyumiSeikatsu
         '
         Me.ComHimaSubPanel2.Controls.Add(Me.rdbGaiInput2)
         Me.ComHimaSubPanel2.Controls.Add(Me.rdbGaiInput1)
-        Me.ComHimaSubPanel2.Location = New System.Drawing.Point(0, 0)
+        Me.ComHimaSubPanel2.Location = New System.Drawing.Point(0, 43)
         Me.ComHimaSubPanel2.Size = New System.Drawing.Size(212, 90)
         Me.ComHimaSubPanel2.BackColor = System.Drawing.Color.White
         Me.ComHimaSubPanel2.Font = New System.Drawing.Font("メイリオ", 11.0!, System.Drawing.FontStyle.Bold)
@@ -4751,44 +4763,48 @@ Partial Class F_AyumiSeikatsu
         '
         'btnPasteJidoGai
         '
-        Me.btnPasteJidoGai.Location = New System.Drawing.Point(0, 0)
+        Me.btnPasteJidoGai.Location = New System.Drawing.Point(13, 143)
         Me.btnPasteJidoGai.Size = New System.Drawing.Size(185, 33)
         Me.btnPasteJidoGai.BackColor = System.Drawing.Color.Transparent
         Me.btnPasteJidoGai.ImageName = "B_児童情報の貼り付け"
+        Me.btnPasteJidoGai.Caption = "児童情報の貼り付け"
         Me.btnPasteJidoGai.Name = "btnPasteJidoGai"
         Me.btnPasteJidoGai.TabIndex = 2
         '
         'btnBunreiGai
         '
-        Me.btnBunreiGai.Location = New System.Drawing.Point(0, 0)
+        Me.btnBunreiGai.Location = New System.Drawing.Point(13, 186)
         Me.btnBunreiGai.Size = New System.Drawing.Size(185, 33)
         Me.btnBunreiGai.BackColor = System.Drawing.Color.Transparent
         Me.btnBunreiGai.ImageName = "文例集を開く"
+        Me.btnBunreiGai.Caption = "文例集を開く"
         Me.btnBunreiGai.Name = "btnBunreiGai"
         Me.btnBunreiGai.TabIndex = 3
         '
         'btnBunreiGaiSel
         '
-        Me.btnBunreiGaiSel.Location = New System.Drawing.Point(0, 0)
+        Me.btnBunreiGaiSel.Location = New System.Drawing.Point(13, 229)
         Me.btnBunreiGaiSel.Size = New System.Drawing.Size(185, 33)
         Me.btnBunreiGaiSel.BackColor = System.Drawing.Color.Transparent
         Me.btnBunreiGaiSel.ImageName = "文例集へ登録_選択"
+        Me.btnBunreiGaiSel.Caption = "文例集へ登録（選択）"
         Me.btnBunreiGaiSel.Name = "btnBunreiGaiSel"
         Me.btnBunreiGaiSel.TabIndex = 4
         '
         'btnBunreiGaiAll
         '
-        Me.btnBunreiGaiAll.Location = New System.Drawing.Point(0, 0)
+        Me.btnBunreiGaiAll.Location = New System.Drawing.Point(13, 272)
         Me.btnBunreiGaiAll.Size = New System.Drawing.Size(185, 33)
         Me.btnBunreiGaiAll.BackColor = System.Drawing.Color.Transparent
         Me.btnBunreiGaiAll.ImageName = "文例集へ登録_全文"
+        Me.btnBunreiGaiAll.Caption = "文例集へ登録（全文）"
         Me.btnBunreiGaiAll.Name = "btnBunreiGaiAll"
         Me.btnBunreiGaiAll.TabIndex = 5
         '
         'pnlImagePreviewGai
         '
         Me.pnlImagePreviewGai.Controls.Add(Me.chkImagePreviewGai)
-        Me.pnlImagePreviewGai.Location = New System.Drawing.Point(0, 0)
+        Me.pnlImagePreviewGai.Location = New System.Drawing.Point(0, 315)
         Me.pnlImagePreviewGai.Size = New System.Drawing.Size(212, 65)
         Me.pnlImagePreviewGai.BackColor = System.Drawing.Color.White
         Me.pnlImagePreviewGai.Font = New System.Drawing.Font("メイリオ", 11.0!, System.Drawing.FontStyle.Bold)
@@ -4810,7 +4826,7 @@ Partial Class F_AyumiSeikatsu
         'pnlFontControlGai
         '
         Me.pnlFontControlGai.Controls.Add(Me.chkFontControlGai)
-        Me.pnlFontControlGai.Location = New System.Drawing.Point(0, 0)
+        Me.pnlFontControlGai.Location = New System.Drawing.Point(0, 390)
         Me.pnlFontControlGai.Size = New System.Drawing.Size(212, 65)
         Me.pnlFontControlGai.BackColor = System.Drawing.Color.White
         Me.pnlFontControlGai.Font = New System.Drawing.Font("メイリオ", 11.0!, System.Drawing.FontStyle.Bold)
@@ -4831,16 +4847,17 @@ Partial Class F_AyumiSeikatsu
         '
         'btnMimamoriGai
         '
-        Me.btnMimamoriGai.Location = New System.Drawing.Point(0, 0)
+        Me.btnMimamoriGai.Location = New System.Drawing.Point(13, 465)
         Me.btnMimamoriGai.Size = New System.Drawing.Size(185, 33)
         Me.btnMimamoriGai.BackColor = System.Drawing.Color.Transparent
         Me.btnMimamoriGai.ImageName = "B_みまもりノートの貼り付け"
+        Me.btnMimamoriGai.Caption = "みまもりノートの貼り付け"
         Me.btnMimamoriGai.Name = "btnMimamoriGai"
         Me.btnMimamoriGai.TabIndex = 8
         '
         'btnExcelRWGai
         '
-        Me.btnExcelRWGai.Location = New System.Drawing.Point(0, 0)
+        Me.btnExcelRWGai.Location = New System.Drawing.Point(13, 508)
         Me.btnExcelRWGai.Size = New System.Drawing.Size(185, 33)
         Me.btnExcelRWGai.BackColor = System.Drawing.Color.Transparent
         Me.btnExcelRWGai.ImageName = "B_blue"
@@ -4871,62 +4888,68 @@ Partial Class F_AyumiSeikatsu
         '
         'btnAllInputSkn
         '
-        Me.btnAllInputSkn.Location = New System.Drawing.Point(0, 0)
+        Me.btnAllInputSkn.Location = New System.Drawing.Point(13, 0)
         Me.btnAllInputSkn.Size = New System.Drawing.Size(185, 33)
         Me.btnAllInputSkn.BackColor = System.Drawing.Color.Transparent
         Me.btnAllInputSkn.ImageName = "B_一覧表入力"
+        Me.btnAllInputSkn.Caption = "一覧表入力"
         Me.btnAllInputSkn.Name = "btnAllInputSkn"
         Me.btnAllInputSkn.TabIndex = 0
         '
         'btnPasteJidoSkn
         '
-        Me.btnPasteJidoSkn.Location = New System.Drawing.Point(0, 0)
+        Me.btnPasteJidoSkn.Location = New System.Drawing.Point(13, 43)
         Me.btnPasteJidoSkn.Size = New System.Drawing.Size(185, 33)
         Me.btnPasteJidoSkn.BackColor = System.Drawing.Color.Transparent
         Me.btnPasteJidoSkn.ImageName = "B_児童情報の貼り付け"
+        Me.btnPasteJidoSkn.Caption = "児童情報の貼り付け"
         Me.btnPasteJidoSkn.Name = "btnPasteJidoSkn"
         Me.btnPasteJidoSkn.TabIndex = 1
         '
         'btnPasteNote
         '
-        Me.btnPasteNote.Location = New System.Drawing.Point(0, 0)
+        Me.btnPasteNote.Location = New System.Drawing.Point(13, 86)
         Me.btnPasteNote.Size = New System.Drawing.Size(185, 33)
         Me.btnPasteNote.BackColor = System.Drawing.Color.Transparent
         Me.btnPasteNote.ImageName = "B_みまもりノートの貼り付け"
+        Me.btnPasteNote.Caption = "みまもりノートの貼り付け"
         Me.btnPasteNote.Name = "btnPasteNote"
         Me.btnPasteNote.TabIndex = 2
         '
         'btnBunrei
         '
-        Me.btnBunrei.Location = New System.Drawing.Point(0, 0)
+        Me.btnBunrei.Location = New System.Drawing.Point(13, 129)
         Me.btnBunrei.Size = New System.Drawing.Size(185, 33)
         Me.btnBunrei.BackColor = System.Drawing.Color.Transparent
         Me.btnBunrei.ImageName = "文例集を開く"
+        Me.btnBunrei.Caption = "文例集を開く"
         Me.btnBunrei.Name = "btnBunrei"
         Me.btnBunrei.TabIndex = 3
         '
         'btnBunreiSel
         '
-        Me.btnBunreiSel.Location = New System.Drawing.Point(0, 0)
+        Me.btnBunreiSel.Location = New System.Drawing.Point(13, 172)
         Me.btnBunreiSel.Size = New System.Drawing.Size(185, 33)
         Me.btnBunreiSel.BackColor = System.Drawing.Color.Transparent
         Me.btnBunreiSel.ImageName = "文例集へ登録_選択"
+        Me.btnBunreiSel.Caption = "文例集へ登録（選択）"
         Me.btnBunreiSel.Name = "btnBunreiSel"
         Me.btnBunreiSel.TabIndex = 4
         '
         'btnBunreiAll
         '
-        Me.btnBunreiAll.Location = New System.Drawing.Point(0, 0)
+        Me.btnBunreiAll.Location = New System.Drawing.Point(13, 215)
         Me.btnBunreiAll.Size = New System.Drawing.Size(185, 33)
         Me.btnBunreiAll.BackColor = System.Drawing.Color.Transparent
         Me.btnBunreiAll.ImageName = "文例集へ登録_全文"
+        Me.btnBunreiAll.Caption = "文例集へ登録（全文）"
         Me.btnBunreiAll.Name = "btnBunreiAll"
         Me.btnBunreiAll.TabIndex = 5
         '
         'pnlImagePreviewSkn
         '
         Me.pnlImagePreviewSkn.Controls.Add(Me.chkImagePreviewSkn)
-        Me.pnlImagePreviewSkn.Location = New System.Drawing.Point(0, 0)
+        Me.pnlImagePreviewSkn.Location = New System.Drawing.Point(0, 258)
         Me.pnlImagePreviewSkn.Size = New System.Drawing.Size(212, 65)
         Me.pnlImagePreviewSkn.BackColor = System.Drawing.Color.White
         Me.pnlImagePreviewSkn.Font = New System.Drawing.Font("メイリオ", 11.0!, System.Drawing.FontStyle.Bold)
@@ -4948,7 +4971,7 @@ Partial Class F_AyumiSeikatsu
         'pnlFontControlSkn
         '
         Me.pnlFontControlSkn.Controls.Add(Me.chkFontControlSkn)
-        Me.pnlFontControlSkn.Location = New System.Drawing.Point(0, 0)
+        Me.pnlFontControlSkn.Location = New System.Drawing.Point(0, 333)
         Me.pnlFontControlSkn.Size = New System.Drawing.Size(212, 65)
         Me.pnlFontControlSkn.BackColor = System.Drawing.Color.White
         Me.pnlFontControlSkn.Font = New System.Drawing.Font("メイリオ", 11.0!, System.Drawing.FontStyle.Bold)
@@ -4970,7 +4993,7 @@ Partial Class F_AyumiSeikatsu
         'pnlAllInputGks
         '
         Me.pnlAllInputGks.Controls.Add(Me.btnAllInputGks)
-        Me.pnlAllInputGks.Location = New System.Drawing.Point(0, 0)
+        Me.pnlAllInputGks.Location = New System.Drawing.Point(0, 408)
         Me.pnlAllInputGks.Size = New System.Drawing.Size(212, 80)
         Me.pnlAllInputGks.BackColor = System.Drawing.Color.White
         Me.pnlAllInputGks.Font = New System.Drawing.Font("メイリオ", 11.0!, System.Drawing.FontStyle.Bold)
@@ -4985,13 +5008,14 @@ Partial Class F_AyumiSeikatsu
         Me.btnAllInputGks.Size = New System.Drawing.Size(185, 33)
         Me.btnAllInputGks.BackColor = System.Drawing.Color.Transparent
         Me.btnAllInputGks.ImageName = "B_一覧表入力"
+        Me.btnAllInputGks.Caption = "一覧表入力"
         Me.btnAllInputGks.Name = "btnAllInputGks"
         Me.btnAllInputGks.TabIndex = 0
         '
         'pnlImagePreviewGks
         '
         Me.pnlImagePreviewGks.Controls.Add(Me.chkImagePreviewGks)
-        Me.pnlImagePreviewGks.Location = New System.Drawing.Point(0, 0)
+        Me.pnlImagePreviewGks.Location = New System.Drawing.Point(0, 498)
         Me.pnlImagePreviewGks.Size = New System.Drawing.Size(212, 65)
         Me.pnlImagePreviewGks.BackColor = System.Drawing.Color.White
         Me.pnlImagePreviewGks.Font = New System.Drawing.Font("メイリオ", 11.0!, System.Drawing.FontStyle.Bold)
@@ -5013,7 +5037,7 @@ Partial Class F_AyumiSeikatsu
         'pnlFontControlGks
         '
         Me.pnlFontControlGks.Controls.Add(Me.chkFontControlGks)
-        Me.pnlFontControlGks.Location = New System.Drawing.Point(0, 0)
+        Me.pnlFontControlGks.Location = New System.Drawing.Point(0, 573)
         Me.pnlFontControlGks.Size = New System.Drawing.Size(212, 65)
         Me.pnlFontControlGks.BackColor = System.Drawing.Color.White
         Me.pnlFontControlGks.Font = New System.Drawing.Font("メイリオ", 11.0!, System.Drawing.FontStyle.Bold)
@@ -5034,7 +5058,7 @@ Partial Class F_AyumiSeikatsu
         '
         'btnExcelRWSkn
         '
-        Me.btnExcelRWSkn.Location = New System.Drawing.Point(0, 0)
+        Me.btnExcelRWSkn.Location = New System.Drawing.Point(13, 648)
         Me.btnExcelRWSkn.Size = New System.Drawing.Size(185, 33)
         Me.btnExcelRWSkn.BackColor = System.Drawing.Color.Transparent
         Me.btnExcelRWSkn.ImageName = "B_blue"
@@ -5138,7 +5162,7 @@ Partial Class F_AyumiSeikatsu
         'pnlImagePreviewKou
         '
         Me.pnlImagePreviewKou.Controls.Add(Me.chkImagePreviewKou)
-        Me.pnlImagePreviewKou.Location = New System.Drawing.Point(0, 0)
+        Me.pnlImagePreviewKou.Location = New System.Drawing.Point(0, 213)
         Me.pnlImagePreviewKou.Size = New System.Drawing.Size(212, 65)
         Me.pnlImagePreviewKou.BackColor = System.Drawing.Color.White
         Me.pnlImagePreviewKou.Font = New System.Drawing.Font("メイリオ", 11.0!, System.Drawing.FontStyle.Bold)
@@ -5159,17 +5183,18 @@ Partial Class F_AyumiSeikatsu
         '
         'btnMimamoriKou
         '
-        Me.btnMimamoriKou.Location = New System.Drawing.Point(0, 0)
+        Me.btnMimamoriKou.Location = New System.Drawing.Point(13, 288)
         Me.btnMimamoriKou.Size = New System.Drawing.Size(185, 33)
         Me.btnMimamoriKou.BackColor = System.Drawing.Color.Transparent
         Me.btnMimamoriKou.ImageName = "B_みまもりノートの貼り付け"
+        Me.btnMimamoriKou.Caption = "みまもりノートの貼り付け"
         Me.btnMimamoriKou.Name = "btnMimamoriKou"
         Me.btnMimamoriKou.TabIndex = 2
         '
         'pnlAllInputTks
         '
         Me.pnlAllInputTks.Controls.Add(Me.btnAllInputTks)
-        Me.pnlAllInputTks.Location = New System.Drawing.Point(0, 0)
+        Me.pnlAllInputTks.Location = New System.Drawing.Point(0, 331)
         Me.pnlAllInputTks.Size = New System.Drawing.Size(212, 80)
         Me.pnlAllInputTks.BackColor = System.Drawing.Color.White
         Me.pnlAllInputTks.Font = New System.Drawing.Font("メイリオ", 11.0!, System.Drawing.FontStyle.Bold)
@@ -5184,13 +5209,14 @@ Partial Class F_AyumiSeikatsu
         Me.btnAllInputTks.Size = New System.Drawing.Size(185, 33)
         Me.btnAllInputTks.BackColor = System.Drawing.Color.Transparent
         Me.btnAllInputTks.ImageName = "B_一覧表入力"
+        Me.btnAllInputTks.Caption = "一覧表入力"
         Me.btnAllInputTks.Name = "btnAllInputTks"
         Me.btnAllInputTks.TabIndex = 0
         '
         'pnlAllInputKou
         '
         Me.pnlAllInputKou.Controls.Add(Me.btnAllInputKou)
-        Me.pnlAllInputKou.Location = New System.Drawing.Point(0, 0)
+        Me.pnlAllInputKou.Location = New System.Drawing.Point(0, 421)
         Me.pnlAllInputKou.Size = New System.Drawing.Size(212, 80)
         Me.pnlAllInputKou.BackColor = System.Drawing.Color.White
         Me.pnlAllInputKou.Font = New System.Drawing.Font("メイリオ", 11.0!, System.Drawing.FontStyle.Bold)
@@ -5205,12 +5231,13 @@ Partial Class F_AyumiSeikatsu
         Me.btnAllInputKou.Size = New System.Drawing.Size(185, 33)
         Me.btnAllInputKou.BackColor = System.Drawing.Color.Transparent
         Me.btnAllInputKou.ImageName = "B_一覧表入力"
+        Me.btnAllInputKou.Caption = "一覧表入力"
         Me.btnAllInputKou.Name = "btnAllInputKou"
         Me.btnAllInputKou.TabIndex = 0
         '
         'ComHimaSubPanel3
         '
-        Me.ComHimaSubPanel3.Location = New System.Drawing.Point(0, 0)
+        Me.ComHimaSubPanel3.Location = New System.Drawing.Point(0, 511)
         Me.ComHimaSubPanel3.Size = New System.Drawing.Size(212, 10)
         Me.ComHimaSubPanel3.BackColor = System.Drawing.Color.White
         Me.ComHimaSubPanel3.Font = New System.Drawing.Font("メイリオ", 11.0!, System.Drawing.FontStyle.Bold)
@@ -5221,7 +5248,7 @@ Partial Class F_AyumiSeikatsu
         '
         'btnExcelRWKou
         '
-        Me.btnExcelRWKou.Location = New System.Drawing.Point(0, 0)
+        Me.btnExcelRWKou.Location = New System.Drawing.Point(13, 531)
         Me.btnExcelRWKou.Size = New System.Drawing.Size(185, 33)
         Me.btnExcelRWKou.BackColor = System.Drawing.Color.Transparent
         Me.btnExcelRWKou.ImageName = "B_blue"
@@ -5261,13 +5288,14 @@ Partial Class F_AyumiSeikatsu
         Me.btnAllInputYobS.Size = New System.Drawing.Size(185, 33)
         Me.btnAllInputYobS.BackColor = System.Drawing.Color.Transparent
         Me.btnAllInputYobS.ImageName = "B_一覧表入力"
+        Me.btnAllInputYobS.Caption = "一覧表入力"
         Me.btnAllInputYobS.Name = "btnAllInputYobS"
         Me.btnAllInputYobS.TabIndex = 0
         '
         'pnlAllInputYobL
         '
         Me.pnlAllInputYobL.Controls.Add(Me.btnAllInputYobL)
-        Me.pnlAllInputYobL.Location = New System.Drawing.Point(0, 0)
+        Me.pnlAllInputYobL.Location = New System.Drawing.Point(0, 90)
         Me.pnlAllInputYobL.Size = New System.Drawing.Size(212, 80)
         Me.pnlAllInputYobL.BackColor = System.Drawing.Color.White
         Me.pnlAllInputYobL.Font = New System.Drawing.Font("メイリオ", 11.0!, System.Drawing.FontStyle.Bold)
@@ -5282,13 +5310,14 @@ Partial Class F_AyumiSeikatsu
         Me.btnAllInputYobL.Size = New System.Drawing.Size(185, 33)
         Me.btnAllInputYobL.BackColor = System.Drawing.Color.Transparent
         Me.btnAllInputYobL.ImageName = "B_一覧表入力"
+        Me.btnAllInputYobL.Caption = "一覧表入力"
         Me.btnAllInputYobL.Name = "btnAllInputYobL"
         Me.btnAllInputYobL.TabIndex = 0
         '
         'pnlImagePreviewYob
         '
         Me.pnlImagePreviewYob.Controls.Add(Me.chkImagePreviewYob)
-        Me.pnlImagePreviewYob.Location = New System.Drawing.Point(0, 0)
+        Me.pnlImagePreviewYob.Location = New System.Drawing.Point(0, 180)
         Me.pnlImagePreviewYob.Size = New System.Drawing.Size(212, 65)
         Me.pnlImagePreviewYob.BackColor = System.Drawing.Color.White
         Me.pnlImagePreviewYob.Font = New System.Drawing.Font("メイリオ", 11.0!, System.Drawing.FontStyle.Bold)
@@ -5310,7 +5339,7 @@ Partial Class F_AyumiSeikatsu
         'pnlFontControlYob
         '
         Me.pnlFontControlYob.Controls.Add(Me.chkFontControlYob)
-        Me.pnlFontControlYob.Location = New System.Drawing.Point(0, 0)
+        Me.pnlFontControlYob.Location = New System.Drawing.Point(0, 255)
         Me.pnlFontControlYob.Size = New System.Drawing.Size(212, 65)
         Me.pnlFontControlYob.BackColor = System.Drawing.Color.White
         Me.pnlFontControlYob.Font = New System.Drawing.Font("メイリオ", 11.0!, System.Drawing.FontStyle.Bold)
@@ -5331,7 +5360,7 @@ Partial Class F_AyumiSeikatsu
         '
         'btnExcelRWYob
         '
-        Me.btnExcelRWYob.Location = New System.Drawing.Point(0, 0)
+        Me.btnExcelRWYob.Location = New System.Drawing.Point(13, 330)
         Me.btnExcelRWYob.Size = New System.Drawing.Size(185, 33)
         Me.btnExcelRWYob.BackColor = System.Drawing.Color.Transparent
         Me.btnExcelRWYob.ImageName = "B_blue"
@@ -5369,12 +5398,13 @@ Partial Class F_AyumiSeikatsu
         Me.btnAllInputSin.Size = New System.Drawing.Size(185, 33)
         Me.btnAllInputSin.BackColor = System.Drawing.Color.Transparent
         Me.btnAllInputSin.ImageName = "B_一覧表入力"
+        Me.btnAllInputSin.Caption = "一覧表入力"
         Me.btnAllInputSin.Name = "btnAllInputSin"
         Me.btnAllInputSin.TabIndex = 0
         '
         'btnAllInputFur
         '
-        Me.btnAllInputFur.Location = New System.Drawing.Point(0, 0)
+        Me.btnAllInputFur.Location = New System.Drawing.Point(13, 90)
         Me.btnAllInputFur.Size = New System.Drawing.Size(185, 33)
         Me.btnAllInputFur.BackColor = System.Drawing.Color.Transparent
         Me.btnAllInputFur.ImageName = "B_blue"
@@ -5384,7 +5414,7 @@ Partial Class F_AyumiSeikatsu
         '
         'btnExcelRWOth
         '
-        Me.btnExcelRWOth.Location = New System.Drawing.Point(0, 0)
+        Me.btnExcelRWOth.Location = New System.Drawing.Point(13, 133)
         Me.btnExcelRWOth.Size = New System.Drawing.Size(185, 33)
         Me.btnExcelRWOth.BackColor = System.Drawing.Color.Transparent
         Me.btnExcelRWOth.ImageName = "B_blue"
@@ -5412,16 +5442,17 @@ Partial Class F_AyumiSeikatsu
         '
         'btnAllInputDtk
         '
-        Me.btnAllInputDtk.Location = New System.Drawing.Point(0, 0)
+        Me.btnAllInputDtk.Location = New System.Drawing.Point(13, 0)
         Me.btnAllInputDtk.Size = New System.Drawing.Size(185, 33)
         Me.btnAllInputDtk.BackColor = System.Drawing.Color.Transparent
         Me.btnAllInputDtk.ImageName = "B_一覧表入力"
+        Me.btnAllInputDtk.Caption = "一覧表入力"
         Me.btnAllInputDtk.Name = "btnAllInputDtk"
         Me.btnAllInputDtk.TabIndex = 0
         '
         'btnDotokuAyumi
         '
-        Me.btnDotokuAyumi.Location = New System.Drawing.Point(0, 0)
+        Me.btnDotokuAyumi.Location = New System.Drawing.Point(13, 43)
         Me.btnDotokuAyumi.Size = New System.Drawing.Size(185, 33)
         Me.btnDotokuAyumi.BackColor = System.Drawing.Color.Transparent
         Me.btnDotokuAyumi.ImageName = "B_blue"
@@ -5431,35 +5462,38 @@ Partial Class F_AyumiSeikatsu
         '
         'btnBunreiDtk
         '
-        Me.btnBunreiDtk.Location = New System.Drawing.Point(0, 0)
+        Me.btnBunreiDtk.Location = New System.Drawing.Point(13, 86)
         Me.btnBunreiDtk.Size = New System.Drawing.Size(185, 33)
         Me.btnBunreiDtk.BackColor = System.Drawing.Color.Transparent
         Me.btnBunreiDtk.ImageName = "文例集を開く"
+        Me.btnBunreiDtk.Caption = "文例集を開く"
         Me.btnBunreiDtk.Name = "btnBunreiDtk"
         Me.btnBunreiDtk.TabIndex = 2
         '
         'btnBunreiDtkSel
         '
-        Me.btnBunreiDtkSel.Location = New System.Drawing.Point(0, 0)
+        Me.btnBunreiDtkSel.Location = New System.Drawing.Point(13, 129)
         Me.btnBunreiDtkSel.Size = New System.Drawing.Size(185, 33)
         Me.btnBunreiDtkSel.BackColor = System.Drawing.Color.Transparent
         Me.btnBunreiDtkSel.ImageName = "文例集へ登録_選択"
+        Me.btnBunreiDtkSel.Caption = "文例集へ登録（選択）"
         Me.btnBunreiDtkSel.Name = "btnBunreiDtkSel"
         Me.btnBunreiDtkSel.TabIndex = 3
         '
         'btnBunreiDtkAll
         '
-        Me.btnBunreiDtkAll.Location = New System.Drawing.Point(0, 0)
+        Me.btnBunreiDtkAll.Location = New System.Drawing.Point(13, 172)
         Me.btnBunreiDtkAll.Size = New System.Drawing.Size(185, 33)
         Me.btnBunreiDtkAll.BackColor = System.Drawing.Color.Transparent
         Me.btnBunreiDtkAll.ImageName = "文例集へ登録_全文"
+        Me.btnBunreiDtkAll.Caption = "文例集へ登録（全文）"
         Me.btnBunreiDtkAll.Name = "btnBunreiDtkAll"
         Me.btnBunreiDtkAll.TabIndex = 4
         '
         'ComHimaSubPanel5
         '
         Me.ComHimaSubPanel5.Controls.Add(Me.chkImagePreviewDtk)
-        Me.ComHimaSubPanel5.Location = New System.Drawing.Point(0, 0)
+        Me.ComHimaSubPanel5.Location = New System.Drawing.Point(0, 215)
         Me.ComHimaSubPanel5.Size = New System.Drawing.Size(212, 65)
         Me.ComHimaSubPanel5.BackColor = System.Drawing.Color.White
         Me.ComHimaSubPanel5.Font = New System.Drawing.Font("メイリオ", 11.0!, System.Drawing.FontStyle.Bold)
@@ -5481,7 +5515,7 @@ Partial Class F_AyumiSeikatsu
         'ComHimaSubPanel6
         '
         Me.ComHimaSubPanel6.Controls.Add(Me.chkFontControlDtk)
-        Me.ComHimaSubPanel6.Location = New System.Drawing.Point(0, 0)
+        Me.ComHimaSubPanel6.Location = New System.Drawing.Point(0, 290)
         Me.ComHimaSubPanel6.Size = New System.Drawing.Size(212, 65)
         Me.ComHimaSubPanel6.BackColor = System.Drawing.Color.White
         Me.ComHimaSubPanel6.Font = New System.Drawing.Font("メイリオ", 11.0!, System.Drawing.FontStyle.Bold)
@@ -5502,16 +5536,17 @@ Partial Class F_AyumiSeikatsu
         '
         'btnMimamoriDtk
         '
-        Me.btnMimamoriDtk.Location = New System.Drawing.Point(0, 0)
+        Me.btnMimamoriDtk.Location = New System.Drawing.Point(13, 365)
         Me.btnMimamoriDtk.Size = New System.Drawing.Size(185, 33)
         Me.btnMimamoriDtk.BackColor = System.Drawing.Color.Transparent
         Me.btnMimamoriDtk.ImageName = "B_みまもりノートの貼り付け"
+        Me.btnMimamoriDtk.Caption = "みまもりノートの貼り付け"
         Me.btnMimamoriDtk.Name = "btnMimamoriDtk"
         Me.btnMimamoriDtk.TabIndex = 7
         '
         'btnExcelRWDtk
         '
-        Me.btnExcelRWDtk.Location = New System.Drawing.Point(0, 0)
+        Me.btnExcelRWDtk.Location = New System.Drawing.Point(13, 408)
         Me.btnExcelRWDtk.Size = New System.Drawing.Size(185, 33)
         Me.btnExcelRWDtk.BackColor = System.Drawing.Color.Transparent
         Me.btnExcelRWDtk.ImageName = "B_blue"

@@ -26,25 +26,25 @@ Public Class R_English_Sido2
         Me.PageSettings.Margins.Top = 0.5!
         Me.PageSettings.Margins.Bottom = 0.5!
 
-        'ページヘッダー（帳票名・クラス・学期・出力日・検印欄）
+        'ページヘッダー（帳票名・検印欄）
         Dim header As New PageHeader With {.Height = 1.3!}
-        header.Controls.Add(New TextBox With {.DataField = "ReportName", .Left = 0, .Top = 0, .Width = 4.0!, .Height = 0.3!, .Font = New Font("MS UI Gothic", 14.0!, FontStyle.Bold)})
-        header.Controls.Add(New TextBox With {.DataField = "ClassName", .Left = 0, .Top = 0.32!, .Width = 1.5!, .Height = 0.22!})
-        header.Controls.Add(New TextBox With {.DataField = "GakkiName", .Left = 1.5!, .Top = 0.32!, .Width = 1.0!, .Height = 0.22!})
-        header.Controls.Add(New TextBox With {.DataField = "OutputDate", .Left = 5.5!, .Top = 0.32!, .Width = 1.7!, .Height = 0.22!})
+        header.Controls.Add(New Label With {.Text = "外国語活動の記録", .Left = 0, .Top = 0, .Width = 4.0!, .Height = 0.3!, .Font = New Font("MS UI Gothic", 14.0!, FontStyle.Bold)})
         For i As Integer = 1 To 5
             header.Controls.Add(New Label With {.Name = "lblKenin" & i.ToString, .Left = 7.3! - CSng(i) * 0.7!, .Top = 0.6!, .Width = 0.7!, .Height = 0.65!, .Alignment = GrapeCity.ActiveReports.Document.Section.TextAlignment.Center})
         Next
         Me.Sections.Add(header)
 
-        '列見出しと明細（１人１行）
-        Dim colHeader As New GroupHeader With {.Height = 0.25!}
+        'クラス・学期・出力日と列見出し（最初の児童の値）、明細（１人１行）
+        Dim colHeader As New GroupHeader With {.Height = 0.55!}
+        colHeader.Controls.Add(New TextBox With {.DataField = "ClassName", .Left = 0, .Top = 0, .Width = 1.5!, .Height = 0.22!})
+        colHeader.Controls.Add(New TextBox With {.DataField = "GakkiName", .Left = 1.5!, .Top = 0, .Width = 1.0!, .Height = 0.22!})
+        colHeader.Controls.Add(New TextBox With {.DataField = "OutputDate", .Left = 5.5!, .Top = 0, .Width = 1.7!, .Height = 0.22!})
         Dim detail As New Detail With {.Height = 0.3!}
-        colHeader.Controls.Add(New Label With {.Text = "番号", .Left = 0.00!, .Top = 0, .Width = 0.40!, .Height = 0.25!})
+        colHeader.Controls.Add(New Label With {.Text = "番号", .Left = 0.00!, .Top = 0.3!, .Width = 0.40!, .Height = 0.25!})
         detail.Controls.Add(New TextBox With {.DataField = "Syuseki", .Left = 0.00!, .Top = 0, .Width = 0.40!, .Height = 0.3!})
-        colHeader.Controls.Add(New Label With {.Text = "氏名", .Left = 0.40!, .Top = 0, .Width = 1.20!, .Height = 0.25!})
+        colHeader.Controls.Add(New Label With {.Text = "氏名", .Left = 0.40!, .Top = 0.3!, .Width = 1.20!, .Height = 0.25!})
         detail.Controls.Add(New TextBox With {.DataField = "SeitoName", .Left = 0.40!, .Top = 0, .Width = 1.20!, .Height = 0.3!})
-        colHeader.Controls.Add(New Label With {.Text = "所見", .Left = 1.60!, .Top = 0, .Width = 5.60!, .Height = 0.25!})
+        colHeader.Controls.Add(New Label With {.Text = "所見", .Left = 1.60!, .Top = 0.3!, .Width = 5.60!, .Height = 0.25!})
         detail.Controls.Add(New TextBox With {.DataField = "GSyoken", .Left = 1.60!, .Top = 0, .Width = 5.60!, .Height = 0.3!})
         Me.Sections.Add(colHeader)
         Me.Sections.Add(detail)

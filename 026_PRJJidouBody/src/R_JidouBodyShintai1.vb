@@ -17,9 +17,13 @@ Public Class R_JidouBodyShintai1
         'ページヘッダー（表題）
         Dim header As New PageHeader With {.Height = 0.5!}
         header.Controls.Add(New Label With {.Text = "身体の記録（身長・体重・座高）", .Left = 0, .Top = 0, .Width = 4.0!, .Height = 0.3!, .Font = New Font("MS UI Gothic", 14.0!, FontStyle.Bold)})
-        header.Controls.Add(New TextBox With {.DataField = "ClassName", .Left = 4.2!, .Top = 0.05!, .Width = 2.0!, .Height = 0.25!})
-        header.Controls.Add(New TextBox With {.DataField = "OutputDate", .Left = 6.2!, .Top = 0.05!, .Width = 2.0!, .Height = 0.25!})
         Me.Sections.Add(header)
+
+        'クラス・学期など（最初の児童の値）
+        Dim group As New GroupHeader With {.Height = 0.3!}
+        group.Controls.Add(New TextBox With {.DataField = "ClassName", .Left = 0.0!, .Top = 0, .Width = 2.0!, .Height = 0.25!})
+        group.Controls.Add(New TextBox With {.DataField = "OutputDate", .Left = 2.0!, .Top = 0, .Width = 2.0!, .Height = 0.25!})
+        Me.Sections.Add(group)
 
         '明細（１件１行）
         Dim detail As New Detail
@@ -39,7 +43,7 @@ Public Class R_JidouBodyShintai1
             {"体重3", "Weight3"},
             {"座高3", "Zako3"}
         }
-        Dim colHeader As New GroupHeader With {.Height = 0.25!}
+        Dim colHeader As New GroupHeader With {.Height = 0.25!, .DataField = "ClassName"}
         For i As Integer = 0 To items.GetLength(0) - 1
             colHeader.Controls.Add(New Label With {.Text = items(i, 0), .Left = CSng(i) * 0.65!, .Top = 0, .Width = 0.65!, .Height = 0.25!})
             detail.Controls.Add(New TextBox With {.DataField = items(i, 1), .Left = CSng(i) * 0.65!, .Top = 0, .Width = 0.65!, .Height = 0.22!})

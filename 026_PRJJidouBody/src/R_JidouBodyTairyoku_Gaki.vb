@@ -16,9 +16,13 @@ Public Class R_JidouBodyTairyoku_Gaki
         'ページヘッダー（表題）
         Dim header As New PageHeader With {.Height = 0.5!}
         header.Controls.Add(New Label With {.Text = "身体＆体力の記録", .Left = 0, .Top = 0, .Width = 4.0!, .Height = 0.3!, .Font = New Font("MS UI Gothic", 14.0!, FontStyle.Bold)})
-        header.Controls.Add(New TextBox With {.DataField = "Nen", .Left = 4.2!, .Top = 0.05!, .Width = 2.0!, .Height = 0.25!})
-        header.Controls.Add(New TextBox With {.DataField = "Kumi", .Left = 6.2!, .Top = 0.05!, .Width = 2.0!, .Height = 0.25!})
         Me.Sections.Add(header)
+
+        'クラス・学期など（最初の児童の値）
+        Dim group As New GroupHeader With {.Height = 0.3!}
+        group.Controls.Add(New TextBox With {.DataField = "Nen", .Left = 0.0!, .Top = 0, .Width = 2.0!, .Height = 0.25!})
+        group.Controls.Add(New TextBox With {.DataField = "Kumi", .Left = 2.0!, .Top = 0, .Width = 2.0!, .Height = 0.25!})
+        Me.Sections.Add(group)
 
         '明細（１件１ページ）：項目名と値
         Dim detail As New Detail With {.NewPage = NewPage.After}

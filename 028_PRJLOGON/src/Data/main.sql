@@ -1761,18 +1761,16 @@ CREATE TABLE [S_TOKUGAKU_YOSU_SUBJECT_DEFAULT] (
 -- 認証コードは製品ごとのもの。ここには持たない（行は一つ要る: SY_AUTHENTICATION）
 INSERT INTO S_AUTHENTICATION (TestCode, MiniCode, KaijoCode) VALUES (NULL, NULL, NULL);
 
--- 学期（Gakisei 0: 三学期制、1: 二学期制（前期・後期）、2: 二学期制（1学期・2学期）。Gaki 9 は学年）
+-- 学期（Gakisei 0: 三学期制、1: 二学期制（前期・後期）、2: 二学期制（1学期・2学期）。学年（Gaki 9）は行を持たない：
+-- 画面は FindList の学期ごとにその学期の欄を探し、年間は学期コンボが自分で足す）
 INSERT INTO S_GAKI (Gakisei, Gaki, NmGaki, NmGakiOmit1, NmGakiOmit2, NmGakiSpace) VALUES
  (0, 1, '1学期', '1学期', '1', '１ 学 期'),
  (0, 2, '2学期', '2学期', '2', '２ 学 期'),
  (0, 3, '3学期', '3学期', '3', '３ 学 期'),
- (0, 9, '学年', '学年', '年', '学　　年'),
  (1, 1, '前期', '前期', '前', '前　　期'),
  (1, 2, '後期', '後期', '後', '後　　期'),
- (1, 9, '学年', '学年', '年', '学　　年'),
  (2, 1, '1学期', '1学期', '1', '１ 学 期'),
- (2, 2, '2学期', '2学期', '2', '２ 学 期'),
- (2, 9, '学年', '学年', '年', '学　　年');
+ (2, 2, '2学期', '2学期', '2', '２ 学 期');
 
 -- 教科
 INSERT INTO S_SUBJECT (SubjectCd, SubjectNm) VALUES

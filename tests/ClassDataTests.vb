@@ -1,0 +1,370 @@
+Imports System.IO
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports ComLib.DB
+Imports Xunit
+
+''' <summary>
+''' 学級と児童のデータ（003 児童名簿 F_CLASS_JIDO、012 クラス別成績一覧表、013 前学年の復習）を、
+''' 出荷する SQL から作った年度データベースで画面を開いて確かめる。画面の操作はボタンのクリックと
+''' グリッドのセルへの入力で行い、メッセージは出さない（G_ShowMessage = False）。
+''' </summary>
+Public Class ClassDataTests
+    Implements IDisposable
+
+    Private ReadOnly _Dir As String = Path.Combine(Path.GetTempPath(), "ClassDataTests_" & Guid.NewGuid().ToString("N"))
+    Private ReadOnly _DBFile As String = Path.Combine(_Dir, "2024data.db")
+
+    Public Sub New()
+        Directory.CreateDirectory(_Dir)
+        ComShare.GL.clsGlobal.G_Nendo = 2024
+        ComShare.GL.clsGlobal.G_TeacherId = "T01"
+        ComShare.GL.clsGlobal.G_TeacherKbn = 0
+        ComShare.GL.clsGlobal.G_ClassId = "T01C01"
+        ComShare.GL.clsGlobal.G_Nen = 3
+        ComShare.GL.clsGlobal.G_ShowMessage = False
+        ComShare.GL.clsGlobal.G_Waiting = New Form
+        ComShare.GL.Path.P_DBPass = _DBFile
+        ComShare.GL.Path.P_ORIGINALDB = _DBFile
+        ComShare.GL.Path.P_CURRENTDB = _DBFile
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        If ComDB.DBGlobal.G_DB IsNot Nothing Then ComDB.DBGlobal.G_DB.DisConnect(True)
+        ComShare.GL.clsGlobal.G_ShowMessage = True
+        Directory.Delete(_Dir, True)
+    End Sub
+
+    ''' <summary>出荷する SQL（028_PRJLOGON/src/Data/＜名前＞）</summary>
+    Private Shared Function DataSql(ByVal prmName As String) As String
+        Dim dir As New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
+        While dir IsNot Nothing
+            Dim file As String = Path.Combine(dir.FullName, "028_PRJLOGON", "src", "Data", prmName)
+            If IO.File.Exists(file) Then Return IO.File.ReadAllText(file)
+            dir = dir.Parent
+        End While
+        Throw New FileNotFoundException(prmName)
+    End Function
+
+    ''' <summary>SQL から作ったデータベース（切断して返す）に、続けて SQL を流す</summary>
+    Private Shared Sub NewDB(ByVal prmFile As String, ByVal prmSql As String, ByVal ParamArray prmRows As Object()())
+        Assert.True(clsDB.CreateDataBase(prmFile))
+        Dim db As New clsDB
+        db.Connect(prmFile, False)
+        db.Execute(DataSql(prmSql), False)
+        For Each row As Object() In prmRows
+            db.ExecuteParams(CStr(row(0)), row.Skip(1).ToArray())
+        Next
+        db.DisConnect(True)
+    End Sub
+
+    ''' <summary>担任 T01（3年1組 T01C01）のデータベースを作り、ログインと同じく G_DB・G_SY・G_TC を置く</summary>
+    Private Sub ログイン(ByVal ParamArray prmRows As Object()())
+        Dim rows As New List(Of Object())
+        rows.Add(New Object() {"INSERT INTO M_SENSEI (TeacherId, Nendo, TeacherNm, TeacherKbn, Gakisei, NiniHanei, Security) VALUES (?, ?, ?, ?, ?, ?, ?)", "T01", 2024, "山田", 0, 0, 0, 0})
+        rows.Add(New Object() {"INSERT INTO M_CLASS (Nendo, Nen, Kumi, ClassKbn, ClassId, TeacherId, ClassNo) VALUES (?, ?, ?, ?, ?, ?, ?)", 2024, 3, "1", 0, "T01C01", "T01", 1})
+        rows.AddRange(prmRows)
+        NewDB(_DBFile, "main.sql", rows.ToArray())
+
+        ComDB.DBGlobal.G_DB = New clsDB
+        ComDB.DBGlobal.G_DB.Connect(_DBFile, False)
+        ComDB.DBGlobal.G_SY = New TaldeLix.SY(ComDB.DBGlobal.G_DB)
+        ComDB.DBGlobal.G_TC = New ComTeacher.TC(ComDB.DBGlobal.G_DB, ComDB.DBGlobal.G_SY, "T01")
+        ComDB.DBGlobal.G_DB.DisConnect(True)
+    End Sub
+
+    ''' <summary>児童 1 人（D_JIDO と D_JIDO_CLASS）の行</summary>
+    Private Shared Function Pupil(ByVal prmClassId As String, ByVal prmJidoId As String, ByVal prmMeiboNo As Integer, ByVal prmName As String) As Object()()
+        Return {New Object() {"INSERT INTO D_JIDO (JidoId, Nendo, ClassId, Name, FName, Sex, TenFlg) VALUES (?, ?, ?, ?, ?, ?, 0)", prmJidoId, 2024, prmClassId, prmName, "", "1"},
+                New Object() {"INSERT INTO D_JIDO_CLASS (ClassId, ClassIdJido, JidoId, MeiboNo, SyusekiNo) VALUES (?, ?, ?, ?, ?)", prmClassId, prmClassId, prmJidoId, prmMeiboNo, prmMeiboNo}}
+    End Function
+
+    ''' <summary>保存された学級の児童名（名簿順）</summary>
+    Private Function SavedNames(ByVal prmClassId As String) As String()
+        Dim db As New clsDB
+        db.Connect(_DBFile, False)
+        Try
+            Return New ComClass.LIST_JD_BASE(db, Nothing, prmClassId).LIST.Select(Function(x) x.Name).ToArray()
+        Finally
+            db.DisConnect(True)
+        End Try
+    End Function
+
+    ''' <summary>画面のボタンを左クリックする（ComHimaButton は MouseClick から Click を出す）</summary>
+    Private Shared Sub Click(ByVal btn As Control)
+        ' マウスの押下と同じく先にボタンを選んでから（前のコントロールの検証が済む）クリックする
+        btn.FindForm().Activate()
+        btn.Select()
+        Application.DoEvents()
+        GetType(Control).GetMethod("OnMouseClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(btn, {New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)})
+        Application.DoEvents()
+    End Sub
+
+    Private Shared Function Find(Of T As Control)(ByVal frm As Form, ByVal prmName As String) As T
+        Return CType(frm.Controls.Find(prmName, True)(0), T)
+    End Function
+
+    ''' <summary>児童名簿（クラス情報の変更）を開く</summary>
+    Private Shared Function OpenMeibo() As PRJ_ClassJido.F_CLASS_JIDO
+        Dim frm As New PRJ_ClassJido.F_CLASS_JIDO
+        frm.TitleName = "児童名簿・学期制の変更"
+        frm.UpdMode = True
+        frm.Show()
+        Application.DoEvents()
+        Return frm
+    End Function
+
+    Private Shared Function MeiboSheet(ByVal frm As Form) As FarPoint.Win.Spread.SheetView
+        Return Find(Of ComSpread.ComSpread)(frm, "FpSpread1").ActiveSheet
+    End Function
+
+    ''' <summary>名簿に入れた 2 人は「登録して戻る」で保存され、開き直すと名簿順の行に出る</summary>
+    <Fact>
+    Public Sub 名簿に入れた二人は登録して戻ると保存され開き直すと同じ行に出る()
+        ログイン()
+
+        Using frm As PRJ_ClassJido.F_CLASS_JIDO = OpenMeibo()
+            Dim sheet As FarPoint.Win.Spread.SheetView = MeiboSheet(frm)
+            sheet.Cells(1, 2).Value = "小野 さくら"
+            sheet.Cells(1, 3).Value = "おの さくら"
+            sheet.Cells(1, 4).Value = "女"
+            sheet.Cells(2, 2).Value = "佐藤 はると"
+            sheet.Cells(2, 3).Value = "さとう はると"
+            sheet.Cells(2, 4).Value = "男"
+            Click(frm.btnClose)
+            Assert.True(frm.IsDisposed OrElse Not frm.Visible)
+        End Using
+
+        Assert.Equal({"小野 さくら", "佐藤 はると"}, SavedNames("T01C01"))
+
+        Using frm As PRJ_ClassJido.F_CLASS_JIDO = OpenMeibo()
+            Dim sheet As FarPoint.Win.Spread.SheetView = MeiboSheet(frm)
+            Assert.Equal("小野 さくら", sheet.Cells(1, 2).Text)
+            Assert.Equal("おの さくら", sheet.Cells(1, 3).Text)
+            Assert.Equal("女", sheet.Cells(1, 4).Text)
+            Assert.Equal("佐藤 はると", sheet.Cells(2, 2).Text)
+            Assert.Equal("男", sheet.Cells(2, 4).Text)
+            Assert.Equal(String.Empty, sheet.Cells(3, 2).Text)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' prmAction の間、ShowDialog で開いた画面が出るたびに prmAnswer に渡す（prmAnswer が閉じる）。
+    ''' </summary>
+    Private Shared Sub WithDialogs(ByVal prmAction As Action, ByVal prmAnswer As Action(Of Form))
+        Dim done As New List(Of Form)
+        Using tmr As New Timer With {.Interval = 100}
+            AddHandler tmr.Tick, Sub()
+                                     For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                         If f.Visible AndAlso f.Modal AndAlso Not done.Contains(f) Then
+                                             done.Add(f)
+                                             prmAnswer(f)
+                                         End If
+                                     Next
+                                 End Sub
+            tmr.Start()
+            prmAction()
+            tmr.Stop()
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' 名簿の読み込み: 今年度のデータベース（別のファイル）の別の先生のクラスを選んで呼び込むと、その児童が
+    ''' 名簿に入り、登録すると自分のクラスの児童になる
+    ''' </summary>
+    <Fact>
+    Public Sub 別のデータベースのクラスを選んで呼び込んだ児童が名簿に入り登録される()
+        Dim other As String = Path.Combine(_Dir, "other", "2024data.db")
+        Directory.CreateDirectory(Path.GetDirectoryName(other))
+        Dim rows As New List(Of Object())
+        rows.Add(New Object() {"INSERT INTO M_SENSEI (TeacherId, Nendo, TeacherNm, TeacherKbn) VALUES (?, ?, ?, ?)", "T02", 2024, "鈴木", 0})
+        rows.Add(New Object() {"INSERT INTO M_CLASS (Nendo, Nen, Kumi, ClassKbn, ClassId, TeacherId, ClassNo) VALUES (?, ?, ?, ?, ?, ?, ?)", 2024, 3, "2", 0, "T02C01", "T02", 1})
+        rows.AddRange(Pupil("T02C01", "T020001", 1, "青木 ゆい"))
+        rows.AddRange(Pupil("T02C01", "T020002", 2, "石川 そら"))
+        NewDB(other, "main.sql", rows.ToArray())
+        ログイン()
+        ' 今年度の名簿はこのファイルから読む
+        ComShare.GL.Path.P_DBPass = other
+
+        Using frm As PRJ_ClassJido.F_CLASS_JIDO = OpenMeibo()
+            Dim cmbMeibo As ComboBox = Find(Of ComboBox)(frm, "cmbMeibo")
+            Assert.Equal({"2024年度 3年2組 鈴木先生"}, cmbMeibo.Items.Cast(Of Object)().Select(Function(x) x.ToString()).ToArray())
+            cmbMeibo.SelectedIndex = 0
+            Click(Find(Of Control)(frm, "btnRead"))
+
+            Dim sheet As FarPoint.Win.Spread.SheetView = MeiboSheet(frm)
+            Assert.Equal("青木 ゆい", sheet.Cells(1, 2).Text)
+            Assert.Equal("石川 そら", sheet.Cells(2, 2).Text)
+            Click(frm.btnClose)
+        End Using
+
+        Assert.Equal({"青木 ゆい", "石川 そら"}, SavedNames("T01C01"))
+    End Sub
+
+    ''' <summary>名簿順: 2 人目を選んで「上へ」を押すと入れ替わり、その順で保存される</summary>
+    <Fact>
+    Public Sub 上へで入れ替えた名簿順が保存される()
+        Dim rows As New List(Of Object())
+        rows.AddRange(Pupil("T01C01", "T010001", 1, "小野 さくら"))
+        rows.AddRange(Pupil("T01C01", "T010002", 2, "佐藤 はると"))
+        ログイン(rows.ToArray())
+
+        Using frm As PRJ_ClassJido.F_CLASS_JIDO = OpenMeibo()
+            MeiboSheet(frm).SetActiveCell(2, 2)
+            Click(Find(Of Control)(frm, "btnUp"))
+            Assert.Equal("佐藤 はると", MeiboSheet(frm).Cells(1, 2).Text)
+            Click(frm.btnClose)
+        End Using
+
+        Assert.Equal({"佐藤 はると", "小野 さくら"}, SavedNames("T01C01"))
+    End Sub
+
+    ''' <summary>名前をすべて消した名簿（児童のいないクラス）は登録せず、画面を閉じない</summary>
+    <Fact>
+    Public Sub 名前をすべて消した名簿は登録しない()
+        Dim rows As New List(Of Object())
+        rows.AddRange(Pupil("T01C01", "T010001", 1, "小野 さくら"))
+        rows.AddRange(Pupil("T01C01", "T010002", 2, "佐藤 はると"))
+        ログイン(rows.ToArray())
+
+        Using frm As PRJ_ClassJido.F_CLASS_JIDO = OpenMeibo()
+            MeiboSheet(frm).Cells(1, 2).Value = String.Empty
+            MeiboSheet(frm).Cells(2, 2).Value = String.Empty
+            Click(frm.btnClose)
+            Assert.True(frm.Visible)
+        End Using
+
+        Assert.Equal({"小野 さくら", "佐藤 はると"}, SavedNames("T01C01"))
+    End Sub
+
+    ''' <summary>学年の名簿から選ぶ画面: 50 人をまとめて右へ移しても 45 人までしか入らない</summary>
+    <Fact>
+    Public Sub 学年の名簿から選べるのは45人まで()
+        ログイン()
+        Dim list As New List(Of PRJ_ClassJido.JidoInfo)
+        For i As Integer = 1 To 50
+            list.Add(New PRJ_ClassJido.JidoInfo With {.Kumi = CStr((i - 1) \ 25 + 1), .SyusekiNo = i, .Name = "児童" & i, .Furigana = "じどう", .Sex = "男"})
+        Next
+
+        Using frm As New PRJ_ClassJido.F_CLASS_JIDOU_CHOICE
+            frm.C_TC = ComDB.DBGlobal.G_TC
+            frm.JidoList = list
+            frm.Nendo = 2023
+            frm.DataNen = 2
+            frm.Nen = 3
+            frm.Kumi = "1"
+            frm.Show()
+            Application.DoEvents()
+
+            ' 左の表の全員を選び、右の表へドラッグする
+            Dim left As ComSpread.ComSpread = Find(Of ComSpread.ComSpread)(frm, "FpSpreadL")
+            Dim right As ComSpread.ComSpread = Find(Of ComSpread.ComSpread)(frm, "FpSpreadR")
+            left.ActiveSheet.AddSelection(1, 0, 50, left.ActiveSheet.ColumnCount)
+            GetType(Control).GetMethod("OnMouseUp", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(left, {New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)})
+            GetType(Control).GetMethod("OnDragDrop", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(right, {New DragEventArgs(Nothing, 0, 5, 5, DragDropEffects.Move, DragDropEffects.Move)})
+
+            Click(Find(Of Control)(frm, "btnOK"))
+            Assert.Equal(45, frm.Result.Count)
+            Assert.Equal("児童1", frm.Result(0).Name)
+            Assert.Equal("児童45", frm.Result(44).Name)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' クラス別成績一覧表: 全校管理データのクラスの到達率と評価、学年平均を出し、印刷では 5 つ目の観点まで
+    ''' 出す（2019 年度の旧観点、算数）
+    ''' </summary>
+    <Fact>
+    Public Sub クラス別成績一覧表は管理データの到達率と評価を出し五つ目の観点まで印刷する()
+        Dim kanten As New List(Of Object())
+        For k As Integer = 1 To 5
+            kanten.Add(New Object() {"INSERT INTO S_KANTEN (SubjectCd, KantenCd, RyoikiCd, KantenNm, KantenRkNm, KantenSeiNm) VALUES (3, ?, 0, ?, ?, ?)", k, "旧観点" & k, "旧" & k, "旧観点" & k})
+        Next
+        ログイン(kanten.ToArray())
+
+        Dim mgmt As String = Path.Combine(_Dir, "Management.db")
+        Dim rows As New List(Of Object())
+        rows.Add(New Object() {"INSERT INTO M_CLASS (Nendo, Nen, Kumi, GakiSei) VALUES (2019, 3, '1', 0)"})
+        rows.Add(New Object() {"INSERT INTO M_CLASS (Nendo, Nen, Kumi, GakiSei) VALUES (2019, 3, '2', 0)"})
+        For k As Integer = 1 To 5
+            rows.Add(New Object() {"INSERT INTO D_CLASS_SEISEKI (Nendo, Nen, Kumi, Gaki, SubjectCd, KantenCd, Totatsu, RyoikiCd) VALUES (2019, 3, '1', 1, 3, ?, ?, 0)", k, 85.6 - k})
+            rows.Add(New Object() {"INSERT INTO D_CLASS_SEISEKI (Nendo, Nen, Kumi, Gaki, SubjectCd, KantenCd, Totatsu, RyoikiCd) VALUES (2019, 3, '2', 1, 3, ?, ?, 0)", k, 40.0})
+            rows.Add(New Object() {"INSERT INTO D_NEN_SEISEKI (Nendo, Nen, Gaki, SubjectCd, KantenCd, Totatsu, RyoikiCd) VALUES (2019, 3, 1, 3, ?, ?, 0)", k, 62.3})
+        Next
+        NewDB(mgmt, "mgmt.sql", rows.ToArray())
+        ComShare.GL.Path.P_ManagementPass = mgmt
+        ComShare.GL.clsGlobal.G_SubjectCd = 3
+
+        Dim texts As New List(Of String)
+        Using frm As New PRJ_ClassSeiseki.F_ClassSeiseki
+            frm.MenuNo = ComShare.CS.clsCst.メニューNO.クラス別一覧
+            frm.Show()
+            Application.DoEvents()
+
+            ' 1組は到達率（上の行）と評価（下の行）、2組の評価、学年平均
+            Dim sheet As FarPoint.Win.Spread.SheetView = Find(Of ComSpread.ComSpread)(frm, "FpSpread1").ActiveSheet
+            Assert.Equal("旧観点1", sheet.Cells(1, 2).Text)
+            Assert.Equal("3  年  1  組", sheet.Cells(3, 0).Text)
+            Assert.Equal("84.6", sheet.Cells(3, 2).Text)
+            Assert.Equal("A", sheet.Cells(4, 2).Text)
+            Assert.Equal("C", sheet.Cells(6, 2).Text)
+            Assert.Equal("学年平均", sheet.Cells(7, 0).Text)
+            Assert.Equal("62.3", sheet.Cells(7, 2).Text)
+
+            ' 印刷: 教科を選ぶ画面は OK、プレビューは頁の文字を取って閉じる
+            WithDialogs(Sub() Click(frm.btnPrint),
+                        Sub(f As Form)
+                            If TypeOf f Is ComReport.ComViewer Then
+                                For Each pg In CType(f, ComReport.ComViewer).Report.Document.Pages
+                                    texts.AddRange(pg.Items.OfType(Of GrapeCity.ActiveReports.Document.Section.PageText)().Select(Function(t) t.Text))
+                                Next
+                                f.Close()
+                            Else
+                                Click(Find(Of Control)(f, "btnOK"))
+                            End If
+                        End Sub)
+        End Using
+
+        Assert.Contains("旧観点5", texts)
+        Assert.Contains("80.6", texts)
+        Assert.Contains("3 年 2 組", texts)
+    End Sub
+
+    ''' <summary>前学年の復習: 表と裏の得点を入れて戻ると D_TEICHAKU に保存される</summary>
+    <Fact>
+    Public Sub 前学年の復習の得点は戻ると保存される()
+        Dim rows As New List(Of Object())
+        rows.AddRange(Pupil("T01C01", "T010001", 1, "小野 さくら"))
+        rows.AddRange(Pupil("T01C01", "T010002", 2, "佐藤 はると"))
+        ログイン(rows.ToArray())
+        ComShare.GL.clsGlobal.G_SubjectCd = 3
+
+        Dim subject As Integer
+        Using frm As New PRJ_Teichaku.F_Teichaku
+            frm.Show()
+            Application.DoEvents()
+            subject = ComShare.GL.clsGlobal.G_SubjectCd
+
+            ' 1 人目（2 行目）の表 80・裏 70 を入れて、セルを離れる
+            Dim spread As ComSpread.ComSpread = Find(Of ComSpread.ComSpread)(frm, "FpSpread1")
+            spread.Select()
+            spread.ActiveSheet.SetActiveCell(2, 2)
+            spread.ActiveSheet.Cells(2, 2).Value = 80
+            spread.ActiveSheet.Cells(2, 3).Value = 70
+            Click(frm.btnClose)
+            Assert.False(frm.Visible)
+        End Using
+
+        Dim db As New clsDB
+        db.Connect(_DBFile, False)
+        Try
+            Dim dt As DataTable = db.FillParams("SELECT Tokuten1, Tokuten2, Ketsu FROM D_TEICHAKU WHERE JidoId = ? AND SubjectCd = ?", "T010001", subject)
+            Assert.Equal(1, dt.Rows.Count)
+            Assert.Equal(80, CInt(dt.Rows(0)("Tokuten1")))
+            Assert.Equal(70, CInt(dt.Rows(0)("Tokuten2")))
+        Finally
+            db.DisConnect(True)
+        End Try
+    End Sub
+
+End Class
