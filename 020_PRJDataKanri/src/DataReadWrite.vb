@@ -1063,6 +1063,43 @@ Public Class DataReadWrite
 
     ''-------------------------------------------------------------------------------
     ''' <summary>
+    ''' 専科の先生から受け渡された評価・評定の読み込み
+    ''' </summary>
+    ''' <param name="prmDB1">受け渡しデータ(専科の先生の書き出しファイル)</param>
+    ''' <param name="prmDB2">担任の先生のDB</param>
+    ''' <param name="prmJidoMap">児童の対応(key:専科側ID val:担任側ID)</param>
+    ''' <param name="prmSubject">専科の先生が受け持つ教科</param>
+    ''' <remarks>対応する児童の受け持ち教科の評価・評定を、専科の先生のデータに置き換える。</remarks>
+    Public Shared Sub ImportSenkaData(ByVal prmDB1 As clsDB, ByVal prmDB2 As clsDB, ByVal prmJidoMap As Hashtable, ByVal prmSubject As List(Of Integer))
+
+        For Each strTable As String In New String() {"D_AYUMI_HYOKA", "D_AYUMI_HYOTEI"}
+            For Each SubjectCd As Integer In prmSubject
+                For Each JidoId As String In prmJidoMap.Keys
+                    Dim ToJidoId As String = CStr(prmJidoMap.Item(JidoId))
+
+                    '担任側の評価・評定を削除（専科の先生が未入力ならクリアされる）
+                    prmDB2.ExecuteParams("DELETE FROM " & strTable & " WHERE JidoId = ? AND SubjectCd = ?", ToJidoId, SubjectCd)
+
+                    Using dt As DataTable = prmDB1.FillParams("SELECT * FROM " & strTable & " WHERE JidoId = ? AND SubjectCd = ?", JidoId, SubjectCd)
+                        For Each dr As DataRow In dt.Rows
+                            Dim lstColumn As New List(Of String)
+                            Dim lstMark As New List(Of String)
+                            For Each col As DataColumn In dt.Columns
+                                lstColumn.Add(col.ColumnName)
+                                lstMark.Add("?")
+                            Next
+                            dr("JidoId") = ToJidoId
+                            prmDB2.ExecuteParams("INSERT INTO " & strTable & " (" & String.Join(",", lstColumn) & ") VALUES (" & String.Join(",", lstMark) & ")", dr.ItemArray)
+                        Next
+                    End Using
+                Next
+            Next
+        Next
+
+    End Sub
+
+    ''-------------------------------------------------------------------------------
+    ''' <summary>
     ''' パスワードの検査（全角文字チェック用）
     ''' </summary>
     Public Shared Function CheckPassword(ByVal prmPassword As String) As Boolean

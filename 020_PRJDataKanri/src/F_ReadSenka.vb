@@ -31,13 +31,13 @@ Public Class F_ReadSenka
 
 #Region "インスタンス変数定義部"
     Dim C_TCN As TCN = Nothing
-    Dim C_CL As CL = Nothing
+    Protected C_CL As CL = Nothing
 
-    Dim E_TC As TC = Nothing
+    Protected E_TC As TC = Nothing
     Dim E_TCN As TCN = Nothing
-    Dim E_CL As CL = Nothing
+    Protected E_CL As CL = Nothing
 
-    Dim JidoIdMap As Hashtable = Nothing
+    Protected JidoIdMap As Hashtable = Nothing
 #End Region
 
 #Region "フォームLOADイベント処理"
@@ -79,7 +79,7 @@ Public Class F_ReadSenka
             If Not Me.ImportSyuuanData(strSDF) Then Return False
         End If
 
-        ComShare.MS.ShowMessage(Me, MS.メッセージID.インポートしました)
+        ComShare.MS.ShowMessage(Me, ComShare.MS.メッセージID.インポートしました)
 
         Return True
 
@@ -101,7 +101,7 @@ Public Class F_ReadSenka
         Dim ExportData As M_EXPORT = Me.CheckExportData(strSDF, True, True)
         If ExportData Is Nothing Then Return False
         ' Answering No stops the import before any database is opened.
-        If ComShare.MS.ShowMessage(Me, MS.メッセージID.データインポート確認, ExportData.ExportDate) = Windows.Forms.DialogResult.No Then Return False
+        If ComShare.MS.ShowMessage(Me, ComShare.MS.メッセージID.データインポート確認, ExportData.ExportDate) = Windows.Forms.DialogResult.No Then Return False
 
         Dim db As New ComLib.DB.clsDB
 
@@ -186,7 +186,7 @@ Public Class F_ReadSenka
         '読み込みSDFの検証
         Dim ExportData As M_EXPORT = Me.CheckExportData(strSDF, True, False)
         If ExportData Is Nothing Then Return False
-        If ComShare.MS.ShowMessage(Me, MS.メッセージID.データインポート確認, ExportData.ExportDate) = Windows.Forms.DialogResult.No Then Return False
+        If ComShare.MS.ShowMessage(Me, ComShare.MS.メッセージID.データインポート確認, ExportData.ExportDate) = Windows.Forms.DialogResult.No Then Return False
 
         Dim db As New ComLib.DB.clsDB
 
@@ -232,7 +232,7 @@ Public Class F_ReadSenka
     ''' <param name="prmAllData">True:全データ読込チェック、False:週案のみ読込チェック</param>
     ''' <returns>チェックOK:M_EXPORTデータ、チェックNG:Nothing</returns>
     ''' <remarks></remarks>
-    Private Function CheckExportData(strSDF As String, _
+    Protected Function CheckExportData(strSDF As String, _
                                      prmCheckTeacherNm As Boolean, _
                                      prmAllData As Boolean) As M_EXPORT
         Dim data As M_EXPORT = Nothing
@@ -265,7 +265,7 @@ Public Class F_ReadSenka
             Using dt As DataTable = db.Fill(sql.ToString)
 
                 If dt.Rows.Count = 0 Then
-                    ComShare.MS.ShowMessage(Me, MS.メッセージID.読込ファイル異常, _
+                    ComShare.MS.ShowMessage(Me, ComShare.MS.メッセージID.読込ファイル異常, _
                                    "ひまわり先生" + G_Nendo.ToString)
                     ' Exit Try skips the Return below, so data stays Nothing and the caller stops.
                     ' The Finally block still closes the file.
@@ -273,7 +273,7 @@ Public Class F_ReadSenka
                 End If
                 ' Only the first row of M_EXPORT is read, and the year is compared as text.
                 If dt.Rows(0)("Nendo").ToString <> G_Nendo.ToString Then
-                    ComShare.MS.ShowMessage(Me, MS.メッセージID.読込ファイル異常, _
+                    ComShare.MS.ShowMessage(Me, ComShare.MS.メッセージID.読込ファイル異常, _
                                    "ひまわり先生" + G_Nendo.ToString)
                     Exit Try
                 End If
@@ -283,27 +283,27 @@ Public Class F_ReadSenka
                 If prmCheckTeacherNm Then
 
                     If dt.Rows(0)("TeacherNm").ToString <> G_TC.D_TC_INFO.TeacherNm Then
-                        ComShare.MS.ShowMessage(Me, MS.メッセージID.先生名異常)
+                        ComShare.MS.ShowMessage(Me, ComShare.MS.メッセージID.先生名異常)
                         Exit Try
                     End If
 
                     If prmAllData Then
                         'データタイプ
                         If dt.Rows(0)("ExportType").ToString = "1" Then
-                            ComShare.MS.ShowMessage(Me, MS.メッセージID.週案のみ異常)
+                            ComShare.MS.ShowMessage(Me, ComShare.MS.メッセージID.週案のみ異常)
                             Exit Try
                         End If
                     End If
 
                     '読込処理前にデータ失敗処理のため削除
                     If dt.Rows(0)("ExportType").ToString = "2" Then
-                        ComShare.MS.ShowMessage(Me, MS.メッセージID.読込処理異常終了)
+                        ComShare.MS.ShowMessage(Me, ComShare.MS.メッセージID.読込処理異常終了)
                         Exit Try
                     End If
                 Else
                     'データタイプ
                     If dt.Rows(0)("ExportType").ToString <> "2" Then
-                        ComShare.MS.ShowMessage(Me, MS.メッセージID.全データ異常)
+                        ComShare.MS.ShowMessage(Me, ComShare.MS.メッセージID.全データ異常)
                         Exit Try
                     End If
                 End If
@@ -323,7 +323,7 @@ Public Class F_ReadSenka
         Catch ex As Exception
             ' Any failure while reading, such as a missing column or a file that is not a
             ' database, is reported as a bad file and returns Nothing.
-            ComShare.MS.ShowMessage(Me, MS.メッセージID.読込ファイル異常, _
+            ComShare.MS.ShowMessage(Me, ComShare.MS.メッセージID.読込ファイル異常, _
                            "ひまわり先生" + G_Nendo.ToString)
 
         Finally

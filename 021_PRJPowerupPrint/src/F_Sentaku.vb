@@ -32,7 +32,7 @@ Public Class F_Sentaku
     ''' subjects compare Hyoka and all other subjects compare SHyoka. The selection state is read
     ''' from the toggle cell's Tag, not its image.
     ''' </summary>
-    Public ReadOnly Property IsSelected(ByVal FX_CHIRYO As ComTangen.FX_CHIRYO) As Boolean
+    Default Public ReadOnly Property IsSelected(ByVal FX_CHIRYO As ComTangen.FX_CHIRYO) As Boolean
         Get
             IsSelected = False
             For index = FIXED_ROWS To FpSpread2_Sheet1.RowCount - 1

@@ -400,7 +400,7 @@ Partial Public Class F_AyumiSeikatsu
                         boIns = True
                         '先生区分教務のときは必ず挿入。
                         '先生区分が先生の場合は担当の教科しかセットしない
-                        If G_TeacherKbn = 先生区分.cst先生.ToID Then
+                        If G_TeacherKbn = 先生区分.専科.ToID Then
                             ' For a teacher, a subject is included when any TeacherId is set for
                             ' it in this grade. For a head-office user (kyomu), every subject is
                             ' included. IIf returns Object, which is narrowed back to Boolean.

@@ -640,6 +640,7 @@ Partial Class F_AyumiSeikatsu
         Me.tpgGak.Controls.Add(Me.Panel9)
         Me.tpgGak.Controls.Add(Me.Panel10)
         Me.tpgGak.Text = "学習"
+        Me.tpgGak.AutoScroll = True
         Me.tpgGak.BackColor = System.Drawing.Color.FromArgb(CType(CType(250, Byte), Integer), CType(CType(250, Byte), Integer), CType(CType(240, Byte), Integer))
         Me.tpgGak.Padding = New System.Windows.Forms.Padding(3)
         Me.tpgGak.Location = New System.Drawing.Point(4, 26)
@@ -888,6 +889,7 @@ Partial Class F_AyumiSeikatsu
         Me.tpgSei.Controls.Add(Me.Label73)
         Me.tpgSei.Controls.Add(Me.Label68)
         Me.tpgSei.Text = "生活"
+        Me.tpgSei.AutoScroll = True
         Me.tpgSei.BackColor = System.Drawing.Color.FromArgb(CType(CType(250, Byte), Integer), CType(CType(250, Byte), Integer), CType(CType(240, Byte), Integer))
         Me.tpgSei.Padding = New System.Windows.Forms.Padding(3)
         Me.tpgSei.Location = New System.Drawing.Point(4, 26)
@@ -1123,6 +1125,7 @@ Partial Class F_AyumiSeikatsu
         Me.tpgTok.Controls.Add(Me.txtTSyoken3)
         Me.tpgTok.Controls.Add(Me.Label20)
         Me.tpgTok.Text = "特別活動"
+        Me.tpgTok.AutoScroll = True
         Me.tpgTok.BackColor = System.Drawing.Color.FromArgb(CType(CType(250, Byte), Integer), CType(CType(250, Byte), Integer), CType(CType(240, Byte), Integer))
         Me.tpgTok.Padding = New System.Windows.Forms.Padding(3)
         Me.tpgTok.Location = New System.Drawing.Point(4, 26)
@@ -1738,6 +1741,7 @@ Partial Class F_AyumiSeikatsu
         Me.tpgSyu.Controls.Add(Me.Label22)
         Me.tpgSyu.Controls.Add(Me.Label24)
         Me.tpgSyu.Text = "出欠"
+        Me.tpgSyu.AutoScroll = True
         Me.tpgSyu.BackColor = System.Drawing.Color.FromArgb(CType(CType(250, Byte), Integer), CType(CType(250, Byte), Integer), CType(CType(240, Byte), Integer))
         Me.tpgSyu.Padding = New System.Windows.Forms.Padding(3)
         Me.tpgSyu.Location = New System.Drawing.Point(4, 26)
@@ -1904,6 +1908,7 @@ Partial Class F_AyumiSeikatsu
         Me.tpgSou.Controls.Add(Me.Label26)
         Me.tpgSou.Controls.Add(Me.Label28)
         Me.tpgSou.Text = "総合"
+        Me.tpgSou.AutoScroll = True
         Me.tpgSou.BackColor = System.Drawing.Color.FromArgb(CType(CType(250, Byte), Integer), CType(CType(250, Byte), Integer), CType(CType(240, Byte), Integer))
         Me.tpgSou.Padding = New System.Windows.Forms.Padding(3)
         Me.tpgSou.Location = New System.Drawing.Point(4, 26)
@@ -2177,6 +2182,7 @@ Partial Class F_AyumiSeikatsu
         Me.tpgGai.Controls.Add(Me.lblCounterGai)
         Me.tpgGai.Controls.Add(Me.lblSetsumeiGai)
         Me.tpgGai.Text = "外国語"
+        Me.tpgGai.AutoScroll = True
         Me.tpgGai.BackColor = System.Drawing.Color.FromArgb(CType(CType(250, Byte), Integer), CType(CType(250, Byte), Integer), CType(CType(240, Byte), Integer))
         Me.tpgGai.Padding = New System.Windows.Forms.Padding(3)
         Me.tpgGai.Location = New System.Drawing.Point(4, 26)
@@ -2643,6 +2649,7 @@ Partial Class F_AyumiSeikatsu
         Me.tpgSkn.Controls.Add(Me.Label34)
         Me.tpgSkn.Controls.Add(Me.Label56)
         Me.tpgSkn.Text = "所見"
+        Me.tpgSkn.AutoScroll = True
         Me.tpgSkn.BackColor = System.Drawing.Color.FromArgb(CType(CType(250, Byte), Integer), CType(CType(250, Byte), Integer), CType(CType(240, Byte), Integer))
         Me.tpgSkn.Padding = New System.Windows.Forms.Padding(3)
         Me.tpgSkn.Location = New System.Drawing.Point(4, 26)
@@ -2814,6 +2821,7 @@ Partial Class F_AyumiSeikatsu
         Me.tpgKou.Controls.Add(Me.Label65)
         Me.tpgKou.Controls.Add(Me.Label71)
         Me.tpgKou.Text = "教科所見・交流"
+        Me.tpgKou.AutoScroll = True
         Me.tpgKou.BackColor = System.Drawing.Color.FromArgb(CType(CType(250, Byte), Integer), CType(CType(250, Byte), Integer), CType(CType(240, Byte), Integer))
         Me.tpgKou.Padding = New System.Windows.Forms.Padding(3)
         Me.tpgKou.Location = New System.Drawing.Point(4, 26)
@@ -2927,6 +2935,7 @@ Partial Class F_AyumiSeikatsu
         Me.tpgYob.Controls.Add(Me.Panel11)
         Me.tpgYob.Controls.Add(Me.Label32)
         Me.tpgYob.Text = "予備項目"
+        Me.tpgYob.AutoScroll = True
         Me.tpgYob.BackColor = System.Drawing.Color.FromArgb(CType(CType(250, Byte), Integer), CType(CType(250, Byte), Integer), CType(CType(240, Byte), Integer))
         Me.tpgYob.Padding = New System.Windows.Forms.Padding(3)
         Me.tpgYob.Location = New System.Drawing.Point(4, 26)
@@ -3551,6 +3560,7 @@ Partial Class F_AyumiSeikatsu
         Me.tpgOth.Controls.Add(Me.Label6)
         Me.tpgOth.Controls.Add(Me.Label12)
         Me.tpgOth.Text = "その他"
+        Me.tpgOth.AutoScroll = True
         Me.tpgOth.BackColor = System.Drawing.Color.FromArgb(CType(CType(250, Byte), Integer), CType(CType(250, Byte), Integer), CType(CType(240, Byte), Integer))
         Me.tpgOth.Padding = New System.Windows.Forms.Padding(3)
         Me.tpgOth.Location = New System.Drawing.Point(4, 26)
@@ -4067,6 +4077,7 @@ Partial Class F_AyumiSeikatsu
         Me.tpgDtk.Controls.Add(Me.lblCounterDtk)
         Me.tpgDtk.Controls.Add(Me.Label13)
         Me.tpgDtk.Text = "道徳"
+        Me.tpgDtk.AutoScroll = True
         Me.tpgDtk.BackColor = System.Drawing.Color.FromArgb(CType(CType(250, Byte), Integer), CType(CType(250, Byte), Integer), CType(CType(240, Byte), Integer))
         Me.tpgDtk.Padding = New System.Windows.Forms.Padding(3)
         Me.tpgDtk.Location = New System.Drawing.Point(4, 26)

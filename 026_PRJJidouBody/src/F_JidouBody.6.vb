@@ -275,7 +275,7 @@ Partial Public Class F_JidouBody
             jdi.Tai1RAvg, jdi.Tai1LAvg, jdi.Tai1Avg, jdi.Tai2Avg, jdi.Tai3Avg, jdi.Tai4Avg, jdi.Tai5Avg, jdi.Tai6Avg, jdi.Tai7Avg, jdi.Tai8Avg}
 
         ' 測定のない学期は空
-        If String.IsNullOrEmpty(jdi.JidoId) Then values = New String(KOBETU_COLUMNS.Length - 1) {}
+        If String.IsNullOrEmpty(jdi.JidoId) Then values = Enumerable.Repeat(String.Empty, KOBETU_COLUMNS.Length).ToArray()
 
         For i As Integer = 0 To KOBETU_COLUMNS.Length - 1
             dr(KOBETU_COLUMNS(i) & prmSuffix) = values(i)

@@ -245,17 +245,17 @@ Partial Public Class F_JisuHyo
             Throw
         End Try
     End Sub
-    Private Sub panGlaff1_MouseWheel()
+    Private Sub panGlaff1_MouseWheel() Handles panGlaff1.MouseWheel
         ' Copy the panel's own wheel position into its bar, then reuse the bar handler to align
         ' the others.
         vsbTime.Value = panGlaff1.VerticalScroll.Value
         panGlaff1_Scroll(vsbTime, System.EventArgs.Empty)
     End Sub
-    Private Sub panGlaff2_MouseWheel()
+    Private Sub panGlaff2_MouseWheel() Handles panGlaff2.MouseWheel
         vsbTime2.Value = panGlaff2.VerticalScroll.Value
         panGlaff2_Scroll(vsbTime2, System.EventArgs.Empty)
     End Sub
-    Private Sub panGlaff3_MouseWheel()
+    Private Sub panGlaff3_MouseWheel() Handles panGlaff3.MouseWheel
         vsbTime3.Value = panGlaff3.VerticalScroll.Value
         panGlaff3_Scroll(vsbTime3, System.EventArgs.Empty)
     End Sub
@@ -444,7 +444,7 @@ Partial Public Class F_JisuHyo
         ' The value is split into an integer part and a fraction. For example, Seisu "2", Bunsi
         ' "1" and Bunbo "3" show as "2" with "1/3" on the next line. An empty integer part shows
         ' the fraction alone.
-        Dim strSeisu As JISUU_STRING = New JISUU_STRING(decValue, JISUU_STRING.Enum算出単位.SettingValue)
+        Dim strSeisu As JISUU_STRING = New JISUU_STRING(decValue, JISUU_STRING.Enum算出単位.分数)
 
         If Not String.IsNullOrEmpty(strSeisu.Seisu) Then
             If strSeisu.Bunsu Then

@@ -594,7 +594,7 @@ Partial Public Class F_JisuHyo
 
     Private Sub SetJisuu(ByVal dtRow As DataRow, ByVal strName As String, ByVal decValue As Decimal)
 
-        Dim j As New ComClass.JISUU_STRING(decValue, ComClass.JISUU_STRING.Enum算出単位.小数点第1位)
+        Dim j As New ComClass.JISUU_STRING(decValue, ComClass.JISUU_STRING.Enum算出単位.分数)
         Try
             ' The two parts are joined with a space only when both are present, so a single part
             ' is written without padding.

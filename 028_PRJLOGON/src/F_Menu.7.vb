@@ -215,6 +215,8 @@ Partial Public Class F_Menu
         GL.clsGlobal.G_Waiting.Refresh()
 
         Using f As New PRJ_Sougou.F_SougouL
+            ' メニューからは一覧だけを開くので、学級・先生のデータは画面が自分で読む
+            f.IsSubDialog = False
             f.ShowDialog(Me)
         End Using
     End Sub
