@@ -163,6 +163,8 @@ Namespace DB
             Using cmd As SqliteCommand = CreateCommand(prmSQL, prmValues)
                 Using reader As SqliteDataReader = cmd.ExecuteReader()
                     ' 式の列（型宣言の無い列）は行ごとに値の型が変わりうるので Object の列にする
+                    ' tinyint の列（M_EXPORT.Nen など）は SQLite では -1 なども持つので、整数の列にして読む
+                    Dim tinyints As New List(Of Integer)
                     For i As Integer = 0 To reader.FieldCount - 1
                         Dim name As String = reader.GetName(i)
                         Dim no As Integer = 0
@@ -170,11 +172,21 @@ Namespace DB
                             no += 1
                         End While
                         Dim colType As Type = If(String.IsNullOrEmpty(reader.GetDataTypeName(i)), GetType(Object), reader.GetFieldType(i))
+                        If colType Is GetType(Byte) Then
+                            tinyints.Add(i)
+                            colType = GetType(Integer)
+                        End If
                         dt.Columns.Add(If(no = 0, name, name & no.ToString()), colType)
                     Next
                     Dim values(reader.FieldCount - 1) As Object
                     While reader.Read()
-                        reader.GetValues(values)
+                        For i As Integer = 0 To values.Length - 1
+                            If tinyints.Contains(i) AndAlso Not reader.IsDBNull(i) Then
+                                values(i) = CInt(reader.GetInt64(i))
+                            Else
+                                values(i) = reader.GetValue(i)
+                            End If
+                        Next
                         dt.Rows.Add(values)
                     End While
                 End Using
