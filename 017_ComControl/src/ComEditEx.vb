@@ -213,7 +213,7 @@ Public Partial Class ComEditEx
 
     Protected Overloads Overrides Sub OnImeModeChanged(e As EventArgs)
         MyBase.OnImeModeChanged(e)
-        txtText.ImeMode = Me.ImeModeBase
+        txtText.ImeMode = Me.ImeMode
     End Sub
 
     Protected Overloads Overrides Sub OnBackColorChanged(e As EventArgs)

@@ -1428,6 +1428,8 @@ Public Class DataReadWrite
         ''' </summary>
         ''' <remarks></remarks>
         先生学級専科を残す = 2
+        ' F_SenseiMenu's account deletion: the teacher's whole year goes.
+        Type_Deleteyear = 全削除
     End Enum
 
     ''' <summary>

@@ -140,12 +140,12 @@ Partial Public Class F_SetteiHojobo
                         G_DB.BeginTransaction()
                         If frm.ClearMode = F_SetteiClear.クリアモード.単元 Then
                             'レコード削除
-                            L_TC_TANGEN_HOJO.TangenHojoClear(G_Gaki, G_SubjectCd, P_TANGEN.TangenCd)
+                            C_TCN.L_TC_TANGEN_HOJO.TangenHojoClear(G_Gaki, G_SubjectCd, P_TANGEN.TangenCd)
                         Else
                             ' Whole-grade mode passes an empty unit code for each chosen grade.
                             For Each gak As Integer In frm.Gaki
                                 'レコード削除
-                                L_TC_TANGEN_HOJO.TangenHojoClear(gak, G_SubjectCd, String.Empty)
+                                C_TCN.L_TC_TANGEN_HOJO.TangenHojoClear(gak, G_SubjectCd, String.Empty)
                             Next
                         End If
                         ' All deletions commit together. Any failure rolls back every grade and

@@ -19,8 +19,6 @@ Partial Public Class F_SetteiHojobo
 
 #Region "プロパティ"
 
-    Public Property P_FX_KANTEN_HOJO() As ComTangen.LIST_FX_KANTEN_HOJO
-    Public Property P_TANGEN() As ComTeacher.TC_TANGEN
 
 #End Region
 

@@ -20,7 +20,6 @@ Partial Public Class F_SetteiHojobo
 
 #Region "Public Property"
     ''' <summary>単元情報データ</summary>
-    Public Property P_TANGEN As ComTeacher.TC_TANGEN
 #End Region
 
     ''' <summary>

@@ -73,8 +73,6 @@ Partial Public Class F_SetteiHojobo
     Friend WithEvents pnlTangen As ComControl.ComHimaSubPanel
     Friend WithEvents chkUseTest As ComControl.ComCheckBox
 
-    Private Property P_FX_KANTEN_HOJO As Global.ComTangen.LIST_FX_KANTEN_HOJO
 
-    Private Property P_TANGEN As Global.ComTeacher.TC_TANGEN
 
 End Class

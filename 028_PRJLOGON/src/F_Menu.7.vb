@@ -376,7 +376,7 @@ Partial Public Class F_Menu
         GL.clsGlobal.G_Waiting.Show(Me)
         GL.clsGlobal.G_Waiting.Refresh()
 
-        Using f As New PRJ_DotokuInput.F_DotokuHojobo
+        Using f As New PRJ_DotokuHojobo.F_DotokuHojobo
             f.ShowDialog(Me)
         End Using
     End Sub

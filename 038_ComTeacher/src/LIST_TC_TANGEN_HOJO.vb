@@ -134,6 +134,31 @@ Namespace Global.ComTeacher
             Call updateM_TANGEN_HOJO()
         End Sub
 
+        ''' <summary>
+        ''' 単元の項目を消して保存する。単元コードが空のときは学期・教科の単元すべての項目を消す。
+        ''' </summary>
+        Public Sub TangenHojoClear(ByVal prmGaki As Integer, ByVal prmSubjectCd As Integer, ByVal prmTangenCd As String)
+            Dim TangenCd As New List(Of String)
+            If String.IsNullOrEmpty(prmTangenCd) Then
+                Using dt As DataTable = TCDB.SelectTable(_DB, "M_TANGEN", _TeacherId, _Nen, True, "Sort")
+                    For Each dr As DataRow In dt.Rows
+                        If ComShare.clsUtil.gfncNullDefInt(dr("Gaki").ToString) = prmGaki AndAlso _
+                           ComShare.clsUtil.gfncNullDefInt(dr("SubjectCd").ToString) = prmSubjectCd Then
+                            TangenCd.Add(dr("TangenCd").ToString)
+                        End If
+                    Next
+                End Using
+            Else
+                TangenCd.Add(prmTangenCd)
+            End If
+            For Each Cd As String In TangenCd
+                For Each DAT As TC_TANGEN_HOJO In FindList(prmSubjectCd, Cd)
+                    DAT.DelFlg = 1
+                Next
+            Next
+            Call updateM_TANGEN_HOJO()
+        End Sub
+
         Private Sub SetDefaultTangen(ByVal prmL_FX_KANTEN_HOJO As ComTangen.LIST_FX_KANTEN_HOJO, ByVal prmSubjectCd As Integer, ByVal prmTangenCd As String)
             For Each DAT As TC_TANGEN_HOJO In FindList(prmSubjectCd, prmTangenCd)
                 DAT.DelFlg = 1
