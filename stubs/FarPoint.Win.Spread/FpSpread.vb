@@ -57,7 +57,7 @@ Namespace FarPoint.Win.Spread
         Public Sub New()
             MyBase.New()
             SetStyle(ControlStyles.AllPaintingInWmPaint Or ControlStyles.OptimizedDoubleBuffer Or ControlStyles.UserPaint Or
-                     ControlStyles.ResizeRedraw Or ControlStyles.Selectable, True)
+                     ControlStyles.ResizeRedraw Or ControlStyles.Selectable Or ControlStyles.SupportsTransparentBackColor, True)
             _Sheets = New SheetViewCollection(Me)
             _View = New SpreadView(Me)
             For Each name As String In SpreadActions.All
