@@ -32,6 +32,7 @@ Public Class RecordsTests
         ComShare.GL.Path.P_ORIGINALDB = _DBFile
         ComShare.GL.Path.P_CURRENTDB = _DBFile
         ComShare.GL.Path.P_ExcelPass = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Excel")
+        ComShare.GL.Path.P_TemporaryPath = _Dir
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose

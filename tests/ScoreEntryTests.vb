@@ -33,6 +33,7 @@ Public Class ScoreEntryTests
         ComShare.GL.Path.P_CURRENTDB = _DBFile
         ComShare.GL.Path.P_FixPass = _FixFile
         ComShare.GL.Path.P_ExcelPass = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Excel")
+        ComShare.GL.Path.P_TemporaryPath = _Dir
         ComShare.GL.Path.P_LogPass = Path.Combine(_Dir, "ErrorLog.txt")
         ' 画面のエラーの知らせ（MessageBox）で止まらないよう閉じる。エラーはログに残る。
         _Watch.Interval = 100

@@ -88,7 +88,7 @@ Partial Public Class F_Setteikyo
         C_DB_FX = New ComLib.DB.clsDB
         Try
             C_DB_FX.Connect(Path.P_FixPass, False)
-            C_FX = New FX(C_DB_FX)
+            C_FX = New FX(C_DB_FX, G_Nen, メニューNO.分編集)
         Finally
             C_DB_FX.DisConnect(True)
         End Try
@@ -319,7 +319,13 @@ Partial Public Class F_Setteikyo
             If _PreSearchMode = 前回検索状況.未登録 Then
                 ' テストが変わったので学級の診断を消し、診断観を作り直す
                 SetTC_SINDAN_KAN()
-                If C_CL IsNot Nothing Then SetJD_SINDAN_TAN()
+                If C_CL IsNot Nothing Then
+                    ' この画面の学級データは学級の情報だけなので、診断の消去に使う児童と単元の診断を読む
+                    C_CL.L_JD_BASE = New ComClass.LIST_JD_BASE(G_DB, G_TC, G_ClassId)
+                    C_CL.L_JD_SINDAN_TAN = New ComClass.LIST_JD_SINDAN_TAN(G_DB, G_ClassId)
+                    SetJD_SINDAN_TAN()
+                    C_CL.L_JD_SINDAN_TAN.updateD_SINDAN_TAN()
+                End If
             End If
 
             G_TC.L_TC_PRINT_DEFAULT.updateM_PRINT_DEFAULT()

@@ -37,7 +37,8 @@ Public Class F_SENSEI
         End If
 
         Dim D_TC_INFO As New ComTeacher.TC_INFO
-        D_TC_INFO.TeacherId = "T" & Now.ToString("yyyyMMddHHmmss")
+        ' 先生IDは数字（固定DBの診断文を引くときに数値として比べる）
+        D_TC_INFO.TeacherId = Now.ToString("yyyyMMddHHmmss")
         D_TC_INFO.TeacherNm = txtTeacherNm.Text.Trim
         If rdbTeacherKbn1.Checked Then
             D_TC_INFO.TeacherKbn = CInt(InputCharTypeExtend.ToID(clsCst.先生区分.専科))

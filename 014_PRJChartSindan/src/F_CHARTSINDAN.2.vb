@@ -199,7 +199,7 @@ Partial Public Class F_CHARTSINDAN
     ''' <summary>
     ''' イベント ～選択された観点の変更～
     ''' </summary>
-    Private Sub chkKanitai_CheckedChnaged() Handles chkKanitai.CheckedChanged
+    Private Sub chkKanitai_CheckedChnaged()
         ' While _LoadFlag is set, restoring this check box in ModuleInitialize doesn't trigger a
         ' rebuild or search.
         If _LoadFlag Then

@@ -18,6 +18,7 @@ Partial Public Class F_CHARTSINDAN
         With XlsCreator1
             'AppSpread出力パラメーターを設定
             .AppParams = New Object() {TC_FNC, objFrm}
+            AddHandler XlsCreator1.UpdateWorkbook, AddressOf AdjustObject3
             'エクセルを開く
             .OpenBook(strExcelName, "")
 
@@ -183,6 +184,7 @@ Partial Public Class F_CHARTSINDAN
             .DeleteSheet(.SheetNo2("雛形"), 1)
             .ActiveSheet = 0
             .CloseBook(True)
+            RemoveHandler XlsCreator1.UpdateWorkbook, AddressOf AdjustObject3
         End With
 
 
@@ -208,12 +210,12 @@ Partial Public Class F_CHARTSINDAN
             MoveChartLabel1(xlsSheet, TC_FNC, objFrm)
             xlsSheet.Protect(DrawingObjects:=True, Contents:=False, Scenarios:=True)
 
-            System.Runtime.InteropServices.Marshal.ReleaseComObject(xlsSheet)
+            If System.Runtime.InteropServices.Marshal.IsComObject(xlsSheet) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(xlsSheet)
             xlsSheet = Nothing
         Next
         xlsSheets(1).Activate()
         xlsBook.Save()
-        System.Runtime.InteropServices.Marshal.ReleaseComObject(xlsSheets)
+        If System.Runtime.InteropServices.Marshal.IsComObject(xlsSheets) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(xlsSheets)
         xlsSheets = Nothing
 
     End Sub
@@ -237,12 +239,12 @@ Partial Public Class F_CHARTSINDAN
             MoveChartLabel2(xlsSheet, TC_FNC, objFrm)
             xlsSheet.Protect(DrawingObjects:=True, Contents:=False, Scenarios:=True)
 
-            System.Runtime.InteropServices.Marshal.ReleaseComObject(xlsSheet)
+            If System.Runtime.InteropServices.Marshal.IsComObject(xlsSheet) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(xlsSheet)
             xlsSheet = Nothing
         Next
         xlsSheets(1).Activate()
         xlsBook.Save()
-        System.Runtime.InteropServices.Marshal.ReleaseComObject(xlsSheets)
+        If System.Runtime.InteropServices.Marshal.IsComObject(xlsSheets) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(xlsSheets)
         xlsSheets = Nothing
 
     End Sub
@@ -262,12 +264,12 @@ Partial Public Class F_CHARTSINDAN
             xlsSheet.Unprotect()
             xlsSheet.Protect(DrawingObjects:=True, Contents:=False, Scenarios:=True)
 
-            System.Runtime.InteropServices.Marshal.ReleaseComObject(xlsSheet)
+            If System.Runtime.InteropServices.Marshal.IsComObject(xlsSheet) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(xlsSheet)
             xlsSheet = Nothing
         Next
         xlsSheets(1).Activate()
         xlsBook.Save()
-        System.Runtime.InteropServices.Marshal.ReleaseComObject(xlsSheets)
+        If System.Runtime.InteropServices.Marshal.IsComObject(xlsSheets) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(xlsSheets)
         xlsSheets = Nothing
 
     End Sub

@@ -143,7 +143,7 @@ Partial Class F_PowerupInstall
         Me.Name = "F_PowerupInstall"
         Me.Text = "個別パワーアッププリント"
         Me.TitleString = "個別パワーアッププリント"
-        Me.ボタン = ComControl.ComHimaSubFormA.ボタン種類.閉じるのみ
+        Me.ボタン = ComControl.ComHimaSubFormA.ボタン種類.ＯＫ＿キャンセル
         Me.Controls.SetChildIndex(Me.Label1, 0)
         Me.Controls.SetChildIndex(Me.Label2, 0)
         Me.Controls.SetChildIndex(Me.ComHimaPanel1, 0)

@@ -10,6 +10,14 @@ Public Class F_PowerupInstall
         End Get
     End Property
 
+    ''' <summary>
+    ''' [OK]でひまわりROMからプリントをインストールする
+    ''' </summary>
+    Protected Overrides Function OnOkButton() As Boolean
+        _Installed = True
+        Return True
+    End Function
+
     Private Sub btnAccess_Click() Handles btnAccess.Click
         Try
             ' Starting the update URL through the shell opens it in the default browser.

@@ -925,7 +925,12 @@ Public Class F_PowerupPrint
             ' The scan stops at the first CD-ROM drive from A to Z; later CD-ROM drives are not
             ' examined.
             For c As Integer = Asc("A") To Asc("Z")
-                cd = New DriveInfo(Chr(c))
+                Try
+                    cd = New DriveInfo(Chr(c))
+                Catch ex As ArgumentException
+                    'ドライブ名の無い環境（Windows 以外）ではドライブなし
+                    Continue For
+                End Try
 
                 If cd.DriveType = DriveType.CDRom Then
                     flg = True
@@ -1009,7 +1014,14 @@ Public Class F_PowerupPrint
             fileOpStruct.lpszProgressTitle = vbNullChar
 
             ' A nonzero return marks this subject as failed and adds its name to SubjectName.
-            If SHFileOperation(fileOpStruct) <> 0 Then
+            Dim ret As Integer
+            Try
+                ret = SHFileOperation(fileOpStruct)
+            Catch ex As DllNotFoundException
+                'shell32 の無い環境（Windows 以外）ではコピーできない
+                ret = -1
+            End Try
+            If ret <> 0 Then
                 If Not String.IsNullOrEmpty(SubjectName) Then
                     SubjectName &= "・"
                 End If

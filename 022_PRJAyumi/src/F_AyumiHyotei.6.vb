@@ -86,9 +86,20 @@ Partial Public Class F_AyumiHyotei
     End Sub
 
     ''' <summary>
-    ''' 明細（教科名の列は入力しない、教科のない行は使わない）
+    ''' 明細（起動モードの教科の数の行。教科名の列は入力しない）
     ''' </summary>
     Private Sub DetailCellSetInfo()
+
+        Dim intCount As Integer
+        Select Case _ExecMode
+            Case 起動モード.通知表
+                intCount = C_TCN.L_TC_GAKUSYU_HYOTEI.FindList(GetSyoshikiGaki(PRJ_TsutiSakusei.mdlDefine.EnumPage.Page_All)).Count
+            Case 起動モード.校務連携
+                intCount = C_TCN.L_TC_GAKUSYU_HYOTEI_KOUMU.FindList(G_Gaki).Count
+            Case Else
+                intCount = ComDB.DBGlobal.G_SY.L_SY_SUBJECT.LIST.FindAll(Function(x) x.SubjectCd <= CInt(ComShare.CS.InputCharTypeExtend.ToID(ComShare.CS.clsCst.教科コード.道徳))).Count
+        End Select
+        FpSpreadHyo.ActiveSheet.RowCount = ROW_HYO_TITLE + 1 + intCount
 
         For intRow As Integer = ROW_HYO_TITLE + 1 To FpSpreadHyo.ActiveSheet.RowCount - 1
             FpSpreadHyo.ActiveSheet.Cells(intRow, COL_HYO_SubjectNm).Locked = True

@@ -176,7 +176,7 @@ Public Class F_AyumiInputAll
 
             ' For a homeroom teacher, subjects that fail CheckSenkaSubject are left out of the
             ' list.
-            If clsGlobal.G_TeacherKbn.ToString() = CS.clsCst.先生区分.担任.ToID() Then
+            If clsGlobal.G_TeacherKbn.ToString() = CS.clsCst.先生区分.専科.ToID() Then
                 If Not DBGlobal.G_TC.CheckSenkaSubject(clsGlobal.G_Nen, testItem.SubjectCd) Then
                     Continue For
                 End If

@@ -50,7 +50,7 @@ Partial Public Class F_AyumiL
         'まずは観点の数を数える
         Select Case _ExecMode
             Case 起動モード.通知表
-                ' Only rows with HyojiFlg 1 count, and when G_TeacherKbn is 先生区分.担任 a subject with
+                ' Only rows with HyojiFlg 1 count, and when G_TeacherKbn is 先生区分.専科 a subject with
                 ' no TeacherId in L_TC_SENKA is left out; both drawing loops apply the same
                 ' filters.
                 Dim syoshiki As Integer = GetSyoshikiGaki(EnumPage.Gaku)
@@ -61,7 +61,7 @@ Partial Public Class F_AyumiL
                     End If
 
                     '先生区分の場合、未登録なら飛ばす
-                    If G_TeacherKbn = 先生区分.担任.ToID() Then
+                    If G_TeacherKbn = 先生区分.専科.ToID() Then
                         If G_TC.L_TC_SENKA.FindData(G_Nen, row.SubjectCd).TeacherId = String.Empty Then
                             Continue For
                         End If
@@ -92,7 +92,7 @@ Partial Public Class F_AyumiL
                 ' criterion, with no HyojiFlg filter.
                 For Each SubjectRow As TaldeLix.SY_SUBJECT In G_SY.L_SY_SUBJECT.GetTestSubject(False, G_Nen)
                     '先生区分の場合、未登録なら飛ばす
-                    If G_TeacherKbn = 先生区分.担任.ToID() Then
+                    If G_TeacherKbn = 先生区分.専科.ToID() Then
                         If G_TC.L_TC_SENKA.FindData(G_Nen, SubjectRow.SubjectCd).TeacherId = String.Empty Then
                             Continue For
                         End If
@@ -193,7 +193,7 @@ Partial Public Class F_AyumiL
                             End If
 
                             '先生区分の場合、未登録なら飛ばす
-                            If G_TeacherKbn = 先生区分.担任.ToID() Then
+                            If G_TeacherKbn = 先生区分.専科.ToID() Then
                                 If G_TC.L_TC_SENKA.FindData(G_Nen, row.SubjectCd).TeacherId = String.Empty Then
                                     Continue For
                                 End If
@@ -275,7 +275,7 @@ Partial Public Class F_AyumiL
 
                         For Each SubjectRow As TaldeLix.SY_SUBJECT In G_SY.L_SY_SUBJECT.GetTestSubject(False, G_Nen)
                             '先生区分の場合、未登録なら飛ばす
-                            If G_TeacherKbn = 先生区分.担任.ToID() Then
+                            If G_TeacherKbn = 先生区分.専科.ToID() Then
                                 If G_TC.L_TC_SENKA.FindData(G_Nen, SubjectRow.SubjectCd).TeacherId = String.Empty Then
                                     Continue For
                                 End If
@@ -478,7 +478,7 @@ Partial Public Class F_AyumiL
                             End If
 
                             '先生区分の場合、未登録なら飛ばす
-                            If G_TeacherKbn = 先生区分.担任.ToID() Then
+                            If G_TeacherKbn = 先生区分.専科.ToID() Then
                                 If G_TC.L_TC_SENKA.FindData(G_Nen, row.SubjectCd).TeacherId = String.Empty Then
                                     Continue For
                                 End If
@@ -537,7 +537,7 @@ Partial Public Class F_AyumiL
                         HyoteiUmu = True
                         For Each SubjectRow As TaldeLix.SY_SUBJECT In G_SY.L_SY_SUBJECT.GetTestSubject(False, G_Nen)
                             '先生区分の場合、未登録なら飛ばす
-                            If G_TeacherKbn = 先生区分.担任.ToID() Then
+                            If G_TeacherKbn = 先生区分.専科.ToID() Then
                                 If G_TC.L_TC_SENKA.FindData(G_Nen, SubjectRow.SubjectCd).TeacherId = String.Empty Then
                                     Continue For
                                 End If

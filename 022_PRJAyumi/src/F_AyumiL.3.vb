@@ -542,7 +542,7 @@ Partial Public Class F_AyumiL
                                 End If
 
                                 '2014-2015 Change Start
-                                If G_TeacherKbn = InputCharTypeExtend.ToID(clsCst.先生区分.担任) Then
+                                If G_TeacherKbn = InputCharTypeExtend.ToID(clsCst.先生区分.専科) Then
                                     If String.IsNullOrEmpty(G_TC.L_TC_SENKA.FindData(G_Nen, SY_SUBJECT.SubjectCd).TeacherId) Then
                                         Continue For
                                     End If

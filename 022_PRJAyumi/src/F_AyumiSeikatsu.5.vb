@@ -347,8 +347,9 @@ Partial Public Class F_AyumiSeikatsu
     End Sub
 
     ''' <summary>読解作文の援助で児童が変更されたイベント</summary>
-    Private Sub DotokuAyumi_SelectedChangedJido(prmJidoId As String)
-        ' Keeps the pupil list in step with the pupil chosen in the support window.
-        Me.lstJido.SelectedValue = prmJidoId
+    Private Sub DotokuAyumi_SelectedChangedJido(prmJidoId As Object) Handles _DotokuAyumi.SelectedChangedJido
+        ' Keeps the pupil list in step with the pupil chosen in the support window. The window's
+        ' ChangedJido returns at once for its own pupil, so the two lists do not call each other round.
+        Me.lstJido.SelectedValue = CStr(prmJidoId)
     End Sub
 End Class

@@ -102,7 +102,11 @@ Partial Public Class F_AyumiSeikatsuL
 #End Region
 
     Public Sub New()
+        ' _LoadFlag ("True:ロード時") keeps the radio-button handlers from saving and searching
+        ' while the designer sets the designed Checked states, before C_TCN is known.
+        _LoadFlag = True
         InitializeComponent()
+        _LoadFlag = False
     End Sub
 
 #Region "カスタムキー用プロパティ"

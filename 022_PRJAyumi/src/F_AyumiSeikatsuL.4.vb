@@ -79,7 +79,8 @@ Partial Public Class F_AyumiSeikatsuL
         ' S10 and S11 hold the saved screen settings. Any value other than "1" or "2" leaves the
         ' radio buttons in their designed state.
         _TC_PRINT_DEFAULT = G_TC.L_TC_PRINT_DEFAULT.FindData(Me.Name)
-        '観点の位置
+        '観点の位置 (set while _LoadFlag is on: the handler would otherwise save and search now)
+        _LoadFlag = True
         Select Case _TC_PRINT_DEFAULT.S10
                 Case "1"
                     rdbDisp1.Checked = True
@@ -101,6 +102,7 @@ Partial Public Class F_AyumiSeikatsuL
             Case "2"
                 rdbCursor2.Checked = True
         End Select
+        _LoadFlag = False
 
         strStar = String.Empty
         strGak = String.Empty

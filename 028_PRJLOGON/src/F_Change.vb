@@ -155,7 +155,7 @@ Public Class F_Change
     ''' テキストボックスに入力した値をチェックする
     ''' </summary>
     Private Sub txtPass1_Validating(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles txtPass1.Validating
-        Dim txt As ComEdit = CType(sender, ComEdit)
+        Dim txt As ComEditEx = CType(sender, ComEditEx)
         If String.IsNullOrEmpty(txt.Text) Then
             Return
         End If

@@ -14,6 +14,8 @@ Public Class F_Login
 #Region "変数"
 
     Private _LoadFlg As Boolean = False
+    '表示後の処理は一度だけ（Mono では OnShown の中の Me.Show で OnShown がもう一度呼ばれる）
+    Private _ShownFlg As Boolean = False
     Private L_TC_INFO As LIST_TC_INFO
 
 #End Region
@@ -207,6 +209,8 @@ Public Class F_Login
     Protected Overrides Sub OnShown(ByVal e As EventArgs)
 
         MyBase.OnShown(e)
+        If _ShownFlg Then Exit Sub
+        _ShownFlg = True
 
         If clsGlobal.G_Announce = 1 Then
             'アナウンス（バージョンアップ）

@@ -1,4 +1,4 @@
-Option Strict Off
+﻿Option Strict Off
 Option Explicit On
 
 Imports ComShare
@@ -181,8 +181,17 @@ Partial Public Class F_Menu
         GL.clsGlobal.G_Waiting.Show(Me)
         GL.clsGlobal.G_Waiting.Refresh()
 
-        Using f As New PRJ_GakusyuKiroku.F_GakusyuKiroku
-            f.MenuNo = clsCst.メニューNO.G学習の記録
+        ' 学習の記録は通知表の作成の一覧画面：通知表の作成と同じく先生・クラスの情報と通知表の要素を揃えて渡す
+        G_DB.Connect()
+        Dim tcn As New ComTeacher.TCN(clsCst.メニューNO.通知表の作成, G_DB, G_SY, G_TC, GL.clsGlobal.G_TeacherId, GL.clsGlobal.G_Nen, False, True)
+        Dim cl As New ComClass.CL(G_DB, G_SY, G_TC, tcn, GL.clsGlobal.G_TeacherId, GL.clsGlobal.G_ClassId, clsCst.メニューNO.通知表の作成)
+        G_DB.DisConnect(True)
+        PRJ_TsutiSakusei.mdlInterface.GetTsutiDatas(GL.clsGlobal.G_Nen, GL.clsGlobal.G_Gaki, G_SY, G_TC, tcn, cl)
+
+        Using f As New PRJ_Ayumi.F_AyumiL
+            f.C_TCN = tcn
+            f.C_CL = cl
+            f.ExecMode = PRJ_Ayumi.F_AyumiL.起動モード.通知表
             f.ShowDialog(Me)
         End Using
     End Sub

@@ -199,9 +199,9 @@ Partial Public Class F_SYUKEITAN
         xlApp.Quit()
 
         ' Released after Quit, sheet before book before application.
-        System.Runtime.InteropServices.Marshal.ReleaseComObject(xlSheet)
-        System.Runtime.InteropServices.Marshal.ReleaseComObject(xlBook)
-        System.Runtime.InteropServices.Marshal.ReleaseComObject(xlApp)
+        If System.Runtime.InteropServices.Marshal.IsComObject(xlSheet) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(xlSheet)
+        If System.Runtime.InteropServices.Marshal.IsComObject(xlBook) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(xlBook)
+        If System.Runtime.InteropServices.Marshal.IsComObject(xlApp) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(xlApp)
 
         ''メッセージの表示
         ComShare.MS.clsMsg.ShowMessage(Me, ComShare.MS.clsMsg.メッセージID.Msg16)
@@ -397,9 +397,9 @@ Partial Public Class F_SYUKEITAN
         xlFont.ColorIndex = intColor
         xlRange.ShrinkToFit = False
 
-        System.Runtime.InteropServices.Marshal.ReleaseComObject(xlFont)
-        System.Runtime.InteropServices.Marshal.ReleaseComObject(xlChars)
-        System.Runtime.InteropServices.Marshal.ReleaseComObject(xlRange)
+        If System.Runtime.InteropServices.Marshal.IsComObject(xlFont) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(xlFont)
+        If System.Runtime.InteropServices.Marshal.IsComObject(xlChars) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(xlChars)
+        If System.Runtime.InteropServices.Marshal.IsComObject(xlRange) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(xlRange)
     End Sub
 
 #End Region

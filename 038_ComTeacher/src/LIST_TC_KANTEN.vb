@@ -146,6 +146,9 @@ Namespace Global.ComTeacher
                     dic(Key).Haiten += DAT.Haiten
                     dic(Key).HyokaA += DAT.HyokaA
                     dic(Key).HyokaB += DAT.HyokaB
+                    dic(Key).HaitenEx += DAT.HaitenEx
+                    dic(Key).HyokaAEx += DAT.HyokaAEx
+                    dic(Key).HyokaBEx += DAT.HyokaBEx
                 Next
             Next
             Return dic.Values.ToList()

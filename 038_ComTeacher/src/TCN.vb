@@ -112,10 +112,14 @@ Namespace Global.ComTeacher
                 L_TC_KANTEN = New LIST_TC_KANTEN(prmDB, prmTeacherId, prmNen)
                 '重みを掛けた配点・基準（単元の重み OmomiRitsu で。LIST_JD_TEST の到達率・評価が使う）
                 For Each Kanten As TC_KANTEN In L_TC_KANTEN.LIST
-                    Dim OmomiRitsu As Integer = L_TC_TANGEN.FindData(Kanten.Gaki, Kanten.SubjectCd, Kanten.TangenCd).OmomiRitsu
+                    Dim Tangen As TC_TANGEN = L_TC_TANGEN.FindData(Kanten.Gaki, Kanten.SubjectCd, Kanten.TangenCd)
+                    Dim OmomiRitsu As Integer = Tangen.OmomiRitsu
                     Kanten.HaitenEx = CDec(ComShare.clsUtil.ToRoundDown(CInt(Kanten.Haiten * OmomiRitsu) / 100, 0))
                     Kanten.HyokaAEx = CDec(CInt(Kanten.HyokaA * OmomiRitsu) / 100)
                     Kanten.HyokaBEx = CDec(CInt(Kanten.HyokaB * OmomiRitsu) / 100)
+                    '単元の配点合計（集計表の単元別配点）
+                    Tangen.HaitenGoukei += CInt(Kanten.HaitenEx)
+                    Tangen.BaseHaitenGoukei += Kanten.Haiten
                 Next
                 L_TC_SAIYO = New LIST_TC_SAIYO(prmDB, prmTeacherId, prmNen)
                 L_TC_SAIYOKANTEN = New LIST_TC_SAIYOKANTEN(prmDB, prmTeacherId, prmNen)

@@ -98,6 +98,7 @@ Namespace Microsoft.Office.Interop.Excel
         Friend WB As XLWorkbook
         Private _fileName As String
         Private _source As System.IO.MemoryStream
+        Private ReadOnly _saved As New List(Of System.IO.MemoryStream)
 
         ''' <summary>
         ''' Text boxes and lines added to each sheet, written on save.
@@ -132,8 +133,13 @@ Namespace Microsoft.Office.Interop.Excel
         End Sub
 
         Private Sub SaveTo(ByVal strFileName As String)
+            ' The workbook reads the stream it was last saved to again on the next save (Save and
+            ' then SaveAs), so that stream stays open until Close; the shapes go into a copy.
+            Dim saved As New System.IO.MemoryStream()
+            WB.SaveAs(saved)
+            _saved.Add(saved)
             Using ms As New System.IO.MemoryStream()
-                WB.SaveAs(ms)
+                saved.WriteTo(ms)
                 Drawings.AddShapes(ms, ShapeLists)
                 System.IO.File.WriteAllBytes(strFileName, ms.ToArray())
             End Using
@@ -145,6 +151,9 @@ Namespace Microsoft.Office.Interop.Excel
             WB.Dispose()
             WB = Nothing
             _source.Dispose()
+            For Each ms As System.IO.MemoryStream In _saved
+                ms.Dispose()
+            Next
         End Sub
 
         ''' <summary>

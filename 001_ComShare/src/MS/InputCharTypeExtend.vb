@@ -1057,7 +1057,58 @@ Namespace CS
         ''' </summary>
         <System.Runtime.CompilerServices.Extension>
         Public Function ToID(e As [Enum]) As String
+            If TypeOf e Is clsCst.文例区分 Then Return BunreiID(DirectCast(e, clsCst.文例区分))
             Return Convert.ToInt32(e).ToString()
+        End Function
+
+        ''' <summary>
+        ''' The code of a 文例区分 as four digits "KKPP": KK the 文例 item (S_DBUNREI_KOMOKU.KomokuId,
+        ''' the C_文例_* numbers) and PP the point within it (S_DBUNREI_POINT.Point). Callers take
+        ''' Substring(0, 2) and Substring(2, 2) of it for ComJidoBunrei and ComBunreiAdd.
+        ''' </summary>
+        Private Function BunreiID(e As clsCst.文例区分) As String
+            Dim komoku As Integer
+            Dim point As Integer
+            Select Case e
+                Case clsCst.文例区分.総合所見, clsCst.文例区分.その他所見, clsCst.文例区分.特別支援
+                    komoku = clsCst.C_文例_総合所見 : point = 1
+                Case clsCst.文例区分.総合的な学習_学習活動, clsCst.文例区分.内容
+                    komoku = clsCst.C_文例_総合的な学習 : point = 1
+                Case clsCst.文例区分.総合的な学習_観点, clsCst.文例区分.観点, clsCst.文例区分.観点別評価
+                    komoku = clsCst.C_文例_総合的な学習 : point = 2
+                Case clsCst.文例区分.総合的な学習_評価, clsCst.文例区分.評価
+                    komoku = clsCst.C_文例_総合的な学習 : point = 3
+                Case clsCst.文例区分.外国語活動_慣れ親しみ, clsCst.文例区分.外国語活動, clsCst.文例区分.外国語活動_活動,
+                     clsCst.文例区分.学習し始めた自分で話すように外国語活動, clsCst.文例区分.言語_活動, clsCst.文例区分.語学_言語
+                    komoku = clsCst.C_文例_外国語活動 : point = 1
+                Case clsCst.文例区分.外国語活動_気付き, clsCst.文例区分.外国語活動_観点, clsCst.文例区分.外国語活動_総合観点,
+                     clsCst.文例区分.学習し始めた自分で話すように外国語活動関点, clsCst.文例区分.言語_観点, clsCst.文例区分.語学_着眼点
+                    komoku = clsCst.C_文例_外国語活動 : point = 2
+                Case clsCst.文例区分.外国語活動_所見, clsCst.文例区分.外国語活動_評価,
+                     clsCst.文例区分.学習し始めた自分で話すように外国語活動評価, clsCst.文例区分.言語_評価, clsCst.文例区分.語学_評価
+                    komoku = clsCst.C_文例_外国語活動 : point = 3
+                Case clsCst.文例区分.学習し始めたことインタビューしてまとめ発表, clsCst.文例区分.言語_所見, clsCst.文例区分.語学_指導所見
+                    komoku = clsCst.C_文例_外国語活動 : point = 4
+                Case clsCst.文例区分.外国語, clsCst.文例区分.外国語所見, clsCst.文例区分.外国語_所見_聞く, clsCst.文例区分.学習面
+                    komoku = clsCst.C_文例_外国語 : point = 1
+                Case clsCst.文例区分.外国語_所見_話す, clsCst.文例区分.到達目標観点別
+                    komoku = clsCst.C_文例_外国語 : point = 2
+                Case clsCst.文例区分.外国語_所見_読む, clsCst.文例区分.具体的状況_到達の程度_教師の支援_
+                    komoku = clsCst.C_文例_外国語 : point = 3
+                Case clsCst.文例区分.外国語_所見_書く
+                    komoku = clsCst.C_文例_外国語 : point = 4
+                Case clsCst.文例区分.道徳, clsCst.文例区分.読書
+                    komoku = clsCst.C_文例_道徳 : point = 1
+                Case clsCst.文例区分.学習所見
+                    komoku = clsCst.C_文例_学習所見 : point = 1
+                Case clsCst.文例区分.教科別所見
+                    komoku = clsCst.C_文例_教科別所見 : point = 1
+                Case clsCst.文例区分.交流級所見
+                    komoku = clsCst.C_文例_交流級所見 : point = 1
+                Case Else
+                    komoku = 0 : point = 0
+            End Select
+            Return komoku.ToString("00") & point.ToString("00")
         End Function
 
         ''' <summary>

@@ -528,3 +528,44 @@ INSERT INTO S_DOTOKU_KOUSEI (DotokuCd, Gakisei, Gaki, RenNo, KyozaiCd, Nendo) VA
  ('0301', 2, 2, 16, '030133', 2024),
  ('0301', 2, 2, 17, '030134', 2024),
  ('0301', 2, 2, 18, '030135', 2024);
+
+-- 文例集（通知表の所見などに貼り付ける例文）: 項目は clsCst.C_文例_* の番号、ポイントは項目の中の区分。
+-- 学年 1〜6 のどれにも同じ例文を置く（ComShare ToID(文例区分) が "項目2桁ポイント2桁" を返す）
+INSERT INTO S_DBUNREI_KOMOKU (KomokuId, KomokuNm) VALUES
+ (1, '総合所見'), (2, '総合的な学習の時間'), (3, '外国語活動'), (4, '外国語'),
+ (5, '道徳'), (6, '学習所見'), (7, '教科別所見'), (8, '交流級所見');
+
+WITH RECURSIVE nen(n) AS (SELECT 1 UNION ALL SELECT n + 1 FROM nen WHERE n < 6)
+INSERT INTO S_DBUNREI_NEN (KomokuId, NEN, HyoujiNm)
+SELECT k.KomokuId, nen.n, nen.n || '年' FROM S_DBUNREI_KOMOKU k, nen;
+
+WITH RECURSIVE nen(n) AS (SELECT 1 UNION ALL SELECT n + 1 FROM nen WHERE n < 6),
+ pt(KomokuId, Point, HyoujiNm) AS (VALUES
+  (1, 1, '所見'), (2, 1, '学習活動'), (2, 2, '観点'), (2, 3, '評価'),
+  (3, 1, '慣れ親しみ'), (3, 2, '気付き'), (3, 3, '所見'), (3, 4, 'その他'),
+  (4, 1, '聞くこと'), (4, 2, '話すこと'), (4, 3, '読むこと'), (4, 4, '書くこと'),
+  (5, 1, '所見'), (6, 1, '所見'), (7, 1, '所見'), (8, 1, '所見'))
+INSERT INTO S_DBUNREI_POINT (KomokuId, NEN, Point, HyoujiNm)
+SELECT pt.KomokuId, nen.n, pt.Point, pt.HyoujiNm FROM pt, nen;
+
+WITH RECURSIVE nen(n) AS (SELECT 1 UNION ALL SELECT n + 1 FROM nen WHERE n < 6),
+ br(KomokuId, Point, Id, Bunrei) AS (VALUES
+  (1, 1, 1, '何事にも進んで取り組み、最後までやりとげることができました。'),
+  (1, 1, 2, '友達の話をよく聞き、誰とでも仲良く協力して活動することができました。'),
+  (2, 1, 1, '地域の様子について調べ、分かったことを分かりやすくまとめました。'),
+  (2, 2, 1, '課題を見付け、解決の方法を考えることができました。'),
+  (2, 3, 1, '調べたことを友達に伝えようと、工夫して発表しました。'),
+  (3, 1, 1, '英語の歌やゲームに進んで参加し、英語の音声に親しみました。'),
+  (3, 2, 1, '日本語と英語の音声の違いに気付くことができました。'),
+  (3, 3, 1, '友達と英語であいさつをし、自分の好きなものを伝えました。'),
+  (3, 4, 1, '外国の文化に興味をもち、進んで質問していました。'),
+  (4, 1, 1, '英語を聞いて、話の大切なところを聞き取ることができました。'),
+  (4, 2, 1, '自分のことについて、英語で相手に伝えることができました。'),
+  (4, 3, 1, '簡単な語句や文を、絵を手がかりに読むことができました。'),
+  (4, 4, 1, '例文を参考に、自分のことを英語で書くことができました。'),
+  (5, 1, 1, '登場人物の気持ちを考え、自分のこととして振り返ることができました。'),
+  (6, 1, 1, '学習に意欲的に取り組み、学んだことを生活に生かそうとしていました。'),
+  (7, 1, 1, '計算の仕方を考え、筋道を立てて説明することができました。'),
+  (8, 1, 1, '交流学級の友達と一緒に、楽しく活動することができました。'))
+INSERT INTO S_DBUNREI (KomokuId, NEN, Point, Bunrei, Id)
+SELECT br.KomokuId, nen.n, br.Point, br.Bunrei, br.Id FROM br, nen;

@@ -1,0 +1,397 @@
+Imports System.IO
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports ComLib.DB
+Imports Xunit
+
+''' <summary>
+''' 得点の集計と分析（テスト得点集計表 観点別 F_SYUKEIKAN・単元別 F_SYUKEITAN、評価一覧表 F_HYOKAICHIRAN、
+''' 成績診断シート 観点別 F_CHARTSINDAN・観点別単元別 F_SINDAN）を、出荷する SQL から作った年度データベースに
+''' 単元別入力（F_Tokuten）で得点を入れて、画面のコードを通して確かめる。
+''' 3年1組（担任 1001）の算数 1学期：単元 0301（知技 50・思判表 50）と 0302（知技 40・思判表 60）、児童 3 人。
+''' 小野は 0301 が 40/35・0302 が 30/50、佐藤は 0301 が 20/15・0302 は欠、鈴木は 0301 が 50/50・0302 が 40/60。
+''' </summary>
+Public Class AnalysisTests
+    Implements IDisposable
+
+    Private ReadOnly _Dir As String = Path.Combine(Path.GetTempPath(), "AnalysisTests_" & Guid.NewGuid().ToString("N"))
+    Private ReadOnly _DBFile As String = Path.Combine(_Dir, "2024data.db")
+    Private ReadOnly _FixFile As String = Path.Combine(_Dir, "2024fixdata.db")
+
+    Private Shared ReadOnly 知技 As Integer = ComShare.clsUtil.GetKanten(11, 0)
+    Private Shared ReadOnly 思判表 As Integer = ComShare.clsUtil.GetKanten(12, 0)
+
+    Public Sub New()
+        Directory.CreateDirectory(_Dir)
+        ComShare.GL.clsGlobal.G_Nendo = 2024
+        ComShare.GL.clsGlobal.G_TeacherId = "1001"
+        ComShare.GL.clsGlobal.G_ClassId = "1001C01"
+        ComShare.GL.clsGlobal.G_Nen = 3
+        ComShare.GL.clsGlobal.G_Gaki = 1
+        ComShare.GL.clsGlobal.G_SubjectCd = 3
+        ComShare.GL.clsGlobal.G_ShowMessage = False
+        ComShare.GL.clsGlobal.G_Waiting = New Form
+        ComShare.GL.Path.P_CURRENTDB = _DBFile
+        ComShare.GL.Path.P_FixPass = _FixFile
+        ComShare.GL.Path.P_TemporaryPath = _Dir
+        ComShare.GL.Path.P_ExcelPass = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Excel")
+        AddHandler Application.ThreadException, AddressOf 例外
+        データベース()
+        得点入力("0301", {"40", "35"}, {"20", "15"}, {"50", "50"})
+        得点入力("0302", {"30", "50"}, {"欠", ""}, {"40", "60"})
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        RemoveHandler Application.ThreadException, AddressOf 例外
+        If ComDB.DBGlobal.G_DB IsNot Nothing Then ComDB.DBGlobal.G_DB.DisConnect(True)
+        ComShare.GL.clsGlobal.G_ShowMessage = True
+        Directory.Delete(_Dir, True)
+    End Sub
+
+#Region "準備"
+
+    ''' <summary>出荷する SQL（028_PRJLOGON/src/Data/＜名前＞）</summary>
+    Private Shared Function DataSql(ByVal prmName As String) As String
+        Dim dir As New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
+        While dir IsNot Nothing
+            Dim file As String = Path.Combine(dir.FullName, "028_PRJLOGON", "src", "Data", prmName)
+            If IO.File.Exists(file) Then Return IO.File.ReadAllText(file)
+            dir = dir.Parent
+        End While
+        Throw New FileNotFoundException(prmName)
+    End Function
+
+    ''' <summary>
+    ''' 先生・学級・児童 3 人・算数 1学期の単元 2 つのデータベースを作り、ログインと同じく G_DB・G_SY・G_TC を置く
+    ''' </summary>
+    Private Sub データベース()
+        Assert.True(clsDB.CreateDataBase(_FixFile))
+        Dim fix As New clsDB
+        fix.Connect(_FixFile, False)
+        fix.Execute(DataSql("fix.sql"), False)
+        fix.DisConnect(True)
+
+        Assert.True(clsDB.CreateDataBase(_DBFile))
+        Dim db As New clsDB
+        db.Connect(_DBFile, False)
+        db.Execute(DataSql("main.sql"), False)
+        db.ExecuteParams("INSERT INTO M_SENSEI (TeacherId, Nendo, TeacherNm, TeacherKbn, Gakisei) VALUES (?, ?, ?, ?, ?)", "1001", 2024, "山田", 0, 0)
+        db.ExecuteParams("INSERT INTO M_CLASS (Nendo, Nen, Kumi, ClassKbn, ClassId, TeacherId, ClassNo) VALUES (?, ?, ?, ?, ?, ?, ?)", 2024, 3, "1", 0, "1001C01", "1001", 1)
+        For Each p As Object() In {New Object() {"T010001", 1, "小野 さくら"}, New Object() {"T010002", 2, "佐藤 はると"}, New Object() {"T010003", 3, "鈴木 ゆい"}}
+            db.ExecuteParams("INSERT INTO D_JIDO (JidoId, Nendo, ClassId, Name, FName, Sex) VALUES (?, ?, ?, ?, ?, ?)", p(0), 2024, "1001C01", p(2), "", "1")
+            db.ExecuteParams("INSERT INTO D_JIDO_CLASS (ClassId, ClassIdJido, JidoId, MeiboNo, SyusekiNo) VALUES (?, ?, ?, ?, ?)", "1001C01", "1001C01", p(0), p(1), p(1))
+        Next
+        For Each t As Object() In {New Object() {"0301", "かけ算", 1, 50, 50}, New Object() {"0302", "わり算", 2, 40, 60}}
+            db.ExecuteParams("INSERT INTO M_TANGEN (TeacherId, Nendo, Nen, Gaki, SubjectCd, TangenCd, TangenNm, TangenKbn, Status, Gengo, Omomiritsu, HoryuFlg, JisakuFlg, TaidoFlg, Sort) VALUES ('1001', 2024, 3, 1, 3, ?, ?, 0, 0, 0, 100, 0, 0, 0, ?)", t(0), t(1), t(2))
+            ' Ａの基準は配点の 8 割、Ｂの基準は 5 割
+            db.ExecuteParams("INSERT INTO M_KANTEN (TeacherId, Nendo, Nen, Gaki, SubjectCd, TangenCd, TangenKbn, Nyujun, KantenCd, RyoikiCd, Haiten, HyokaA, HyokaB, HoryuFlg) VALUES ('1001', 2024, 3, 1, 3, ?, 0, 1, 11, 11, ?, ?, ?, 0)", t(0), t(3), t(3) * 8 \ 10, t(3) \ 2)
+            db.ExecuteParams("INSERT INTO M_KANTEN (TeacherId, Nendo, Nen, Gaki, SubjectCd, TangenCd, TangenKbn, Nyujun, KantenCd, RyoikiCd, Haiten, HyokaA, HyokaB, HoryuFlg) VALUES ('1001', 2024, 3, 1, 3, ?, 0, 2, 12, 12, ?, ?, ?, 0)", t(0), t(4), t(4) * 8 \ 10, t(4) \ 2)
+        Next
+        ' 受け持ちの教科（3年の算数）
+        db.ExecuteParams("INSERT INTO M_SENKA_TANTO (TeacherId, Nendo, Nen, Gaki, SubjectCd, KamokuId) VALUES ('1001', 2024, 3, 1, 3, 0)")
+        ' 算数 1学期のテスト（判断文のテスト T301）と、観点の診断文
+        db.ExecuteParams("INSERT INTO M_SAIYO (TeacherId, Nendo, Nen, Gaki, SubjectCd, TestCd, PHanFlg, VHanFlg, IchiritsuFlg) VALUES ('1001', 2024, 3, 1, 3, 'T301', 0, 0, 0)")
+        For Each d As Object() In {New Object() {11, "B", "知技Ｂの診断文"}, New Object() {11, "C", "知技Ｃの診断文"}, New Object() {12, "B", "思判表Ｂの診断文"}, New Object() {99, "B", "総評Ｂの診断文"}}
+            db.ExecuteParams("INSERT INTO M_SINDAN_KAN (TeacherId, Nendo, Nen, SubjectCd, TestCd, KantenCd, Hyoka, Sindanbun) VALUES ('1001', 2024, 3, 3, 'T301', ?, ?, ?)", d(0), d(1), d(2))
+        Next
+        db.DisConnect(True)
+
+        ComDB.DBGlobal.G_DB = New clsDB
+        ComDB.DBGlobal.G_DB.Connect(_DBFile, False)
+        ComDB.DBGlobal.G_SY = New TaldeLix.SY(ComDB.DBGlobal.G_DB)
+        ComDB.DBGlobal.G_TC = New ComTeacher.TC(ComDB.DBGlobal.G_DB, ComDB.DBGlobal.G_SY, "1001")
+        ComDB.DBGlobal.G_DB.DisConnect(True)
+    End Sub
+
+    ''' <summary>画面を出す</summary>
+    Private Shared Sub Show(ByVal prmForm As Form)
+        prmForm.Show()
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>画面の読み込みなどで起きた例外は、エラーの画面を出さずにテストへ投げる</summary>
+    Private Shared Sub 例外(ByVal sender As Object, ByVal e As Threading.ThreadExceptionEventArgs)
+        Throw New InvalidOperationException(e.Exception.ToString(), e.Exception)
+    End Sub
+
+    Private Shared Function Find(Of T As Control)(ByVal prmForm As Form, ByVal prmName As String) As T
+        Return CType(prmForm.Controls.Find(prmName, True)(0), T)
+    End Function
+
+    ''' <summary>単元別入力で単元の 3 人の得点（観点 2 つ）を入れて戻る（保存）</summary>
+    Private Shared Sub 得点入力(ByVal prmTangenCd As String, ByVal ParamArray prmTokuten As String()())
+        Dim move As MethodInfo = GetType(FarPoint.Win.Spread.FpSpread).GetMethod("MoveActiveCell", BindingFlags.Instance Or BindingFlags.NonPublic)
+        Using frm As New PRJ_Tokuten.F_Tokuten()
+            Show(frm)
+            Find(Of ComControl.ComClassicComboBox)(frm, "cmbTangenCd").SelectedValue = prmTangenCd
+            Application.DoEvents()
+            Dim fp As ComSpread.ComSpread = Find(Of ComSpread.ComSpread)(frm, "FpSpread1")
+            For j As Integer = 0 To prmTokuten.Length - 1
+                For k As Integer = 0 To 1
+                    If prmTokuten(j)(k) = String.Empty Then Continue For
+                    move.Invoke(fp, New Object() {2 + j, 2 + k})
+                    fp.ActiveSheet.Cells(2 + j, 2 + k).Text = prmTokuten(j)(k)
+                    move.Invoke(fp, New Object() {3 + j, 2 + k})
+                Next
+            Next
+            '戻る（保存）
+            Invoke(frm, "ProcExecute")
+        End Using
+    End Sub
+
+    ''' <summary>画面の Private の手続きを呼ぶ（印刷・Excel の中身を作る手続き）</summary>
+    Private Shared Function Invoke(ByVal prmForm As Object, ByVal prmName As String, ByVal ParamArray prmArgs As Object()) As Object
+        Dim t As Type = prmForm.GetType()
+        While t IsNot Nothing
+            For Each m As MethodInfo In t.GetMethods(BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.DeclaredOnly)
+                If m.Name = prmName AndAlso m.GetParameters().Length = prmArgs.Length Then Return m.Invoke(prmForm, prmArgs)
+            Next
+            t = t.BaseType
+        End While
+        Throw New MissingMethodException(prmName)
+    End Function
+
+    ''' <summary>シートの行の文字（列 prmFrom から）</summary>
+    Private Shared Function RowText(ByVal prmSheet As FarPoint.Win.Spread.SheetView, ByVal prmRow As Integer, ByVal prmFrom As Integer) As String()
+        Dim ret As New List(Of String)
+        For c As Integer = prmFrom To prmSheet.ColumnCount - 1
+            ret.Add(prmSheet.Cells(prmRow, c).Text)
+        Next
+        Return ret.ToArray()
+    End Function
+
+    ''' <summary>シートの行の文字（列 prmFrom から prmTo まで）</summary>
+    Private Shared Function Cells(ByVal prmSheet As FarPoint.Win.Spread.SheetView, ByVal prmRow As Integer, ByVal prmFrom As Integer, ByVal prmTo As Integer) As String()
+        Return RowText(prmSheet, prmRow, prmFrom).Take(prmTo - prmFrom + 1).ToArray()
+    End Function
+
+    ''' <summary>帳票を作って全ページの文字を返す</summary>
+    Private Shared Function PageTexts(ByVal prmReport As GrapeCity.ActiveReports.SectionReport) As List(Of String)
+        prmReport.Run()
+        Return prmReport.Document.Pages.SelectMany(Function(pg) pg.Items.OfType(Of GrapeCity.ActiveReports.Document.Section.PageText)()) _
+                                       .Select(Function(t) t.Text).ToList()
+    End Function
+
+    ''' <summary>Excel の雛形を写したブック（保存先を選んだときと同じ）</summary>
+    Private Function ExcelCopy(ByVal prmTemplate As String) As String
+        Dim file As String = Path.Combine(_Dir, "out_" & prmTemplate)
+        IO.File.Copy(Path.Combine(ComShare.GL.Path.P_ExcelPass, prmTemplate), file)
+        Return file
+    End Function
+
+    Private Shared Function ExcelCell(ByVal prmFile As String, ByVal prmAddress As String) As String
+        Using wb As New ClosedXML.Excel.XLWorkbook(prmFile)
+            Return wb.Worksheet(1).Cell(prmAddress).GetFormattedString()
+        End Using
+    End Function
+
+#End Region
+
+    ''' <summary>
+    ''' 観点別：学期の総計・到達率・評価と、観点ごとの単元の得点・観点合計・到達率・評価を出し（欠は「欠」で合計から除く）、
+    ''' 評価の列ごとにＡＢＣの人数と割合を数える。観点を選ぶとその到達率の順に並び、Excel には表示している行だけが写る。
+    ''' </summary>
+    <Fact>
+    Public Sub 観点別集計表は観点ごとの合計到達率評価とＡＢＣの人数を出しExcelに写す()
+        Using frm As New PRJ_SYUKEIKAN.F_SYUKEIKAN()
+            frm.MenuNo = ComShare.CS.clsCst.メニューNO._7_集計_観点別
+            Show(frm)
+            Dim sheet As FarPoint.Win.Spread.SheetView = Find(Of ComSpread.ComSpread)(frm, "FpSpread1").ActiveSheet
+
+            Assert.Equal({"総計", "Ａの基準点", "Ｂの基準点", "到達率", "総合評価", "かけ算", "わり算", "観点合計", "到達率", "観点評価"}, Cells(sheet, 1, 2, 11))
+            Assert.Equal("知識・技能", sheet.Cells(0, 7).Text)
+            Assert.Equal({"200", "", "", "", "", "50", "40", "90"}, Cells(sheet, 2, 2, 9))
+            ' 出席番号順：小野・佐藤（わり算は欠）・鈴木
+            Assert.Equal({"小野 さくら", "155", "160", "100", "77", "B", "40", "30", "70", "77", "B"}, Cells(sheet, 6, 1, 11))
+            Assert.Equal({"佐藤 はると", "35", "80", "50", "35", "C", "20", "欠", "20", "40", "C"}, Cells(sheet, 7, 1, 11))
+            Assert.Equal({"鈴木 ゆい", "200", "160", "100", "100", "A", "50", "40", "90", "100", "A"}, Cells(sheet, 8, 1, 11))
+            Assert.Equal({" 1人( 33%)", " 1人( 33%)", " 1人( 33%)"}, {sheet.Cells(10, 2).Text, sheet.Cells(11, 2).Text, sheet.Cells(12, 2).Text})
+
+            ' 観点の順（思考・判断・表現の到達率の高い順）：鈴木・小野・佐藤
+            Find(Of ComControl.ComClassicComboBox)(frm, "cmbKanten").SelectedIndex = 2
+            Assert.Equal({"鈴木 ゆい", "小野 さくら", "佐藤 はると"}, {sheet.Cells(6, 1).Text, sheet.Cells(7, 1).Text, sheet.Cells(8, 1).Text})
+
+            Dim file As String = ExcelCopy("テスト得点集計表【観点別】.xlsx")
+            Invoke(frm, "OutPutExcel", file)
+            ' 全国平均・学年平均の行（非表示）は除かれる：見出し 2～5 行、児童は 6 行から
+            Assert.Equal("鈴木 ゆい", ExcelCell(file, "B6"))
+            Assert.Equal("200", ExcelCell(file, "C6"))
+            Assert.Equal("C", ExcelCell(file, "L8"))
+            Assert.Equal(" 1人( 33%)", ExcelCell(file, "C9"))
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' 閉じると表示の設定（得点・評価、学年平均の表示など）を印刷の既定に保存する
+    ''' </summary>
+    <Fact>
+    Public Sub 観点別集計表は閉じると表示の設定を保存する()
+        Using frm As New PRJ_SYUKEIKAN.F_SYUKEIKAN()
+            frm.MenuNo = ComShare.CS.clsCst.メニューNO._7_集計_観点別
+            Show(frm)
+            Find(Of RadioButton)(frm, "rdbDispHyoka").Checked = True
+            Find(Of CheckBox)(frm, "chkGakunenAve").Checked = True
+            Invoke(frm, "OnCloseButton")
+        End Using
+        ComDB.DBGlobal.G_DB.Connect()
+        Dim tc As New ComTeacher.TC(ComDB.DBGlobal.G_DB, ComDB.DBGlobal.G_SY, "1001")
+        ComDB.DBGlobal.G_DB.DisConnect(True)
+        Dim pd As ComTeacher.TC_PRINT_DEFAULT = tc.L_TC_PRINT_DEFAULT.FindData("F_SYUKEIKAN")
+        Assert.Equal({"2", "1"}, {pd.S01, pd.S10})
+    End Sub
+
+    ''' <summary>
+    ''' 単元別：単元ごとに観点の得点・単元合計・到達率・評価を出す。単元を合算の列にまとめる（F_SETTEIFUKU で単元を
+    ''' まとまりに移して閉じる）と、まとめた名前の列に 2 単元の合計が出る。
+    ''' </summary>
+    <Fact>
+    Public Sub 単元別集計表は単元ごとの得点と合算した列を出す()
+        Using frm As New PRJ_SYUKEITAN.F_SYUKEITAN()
+            frm.MenuNo = ComShare.CS.clsCst.メニューNO._8_集計_単元別
+            Show(frm)
+            Dim sheet As FarPoint.Win.Spread.SheetView = Find(Of ComSpread.ComSpread)(frm, "FpSpread1").ActiveSheet
+            Assert.Equal({"かけ算", "", "", "", "", "わり算"}, Cells(sheet, 0, 7, 12))
+            Assert.Equal({"200", "", "", "", "", "100", "", "", "", "", "100"}, Cells(sheet, 1, 2, 12))
+            Assert.Equal({"小野 さくら", "155", "160", "100", "77", "B", "40", "35", "75", "75", "B", "30", "50", "80", "80", "A"}, Cells(sheet, 7, 1, 16))
+            Assert.Equal({"欠", "欠"}, Cells(sheet, 8, 12, 13))
+
+            ' 2 単元を 1 つ目のまとまり「かけ算とわり算」に移して閉じる（保存）
+            Using fuku As New PRJ_SYUKEITAN.F_SETTEIFUKU()
+                fuku.C_TCN = frm.C_TCN
+                Show(fuku)
+                Dim pool As ComSpread.ComSpread = Find(Of ComSpread.ComSpread)(fuku, "FpSpread0")
+                Dim t As Type = GetType(PRJ_SYUKEITAN.F_SETTEIFUKU)
+                t.GetField("_DragSpread", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(fuku, pool)
+                t.GetField("_Selection", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(fuku, New FarPoint.Win.Spread.Model.CellRange() {New FarPoint.Win.Spread.Model.CellRange(0, 0, pool.ActiveSheet.RowCount, 1)})
+                Invoke(fuku, "FpSpread_DragDrop", Find(Of ComSpread.ComSpread)(fuku, "FpSpread1"), Nothing)
+                Find(Of Control)(fuku, "edtName1").Text = "かけ算とわり算"
+                Invoke(fuku, "OnCloseButton")
+            End Using
+
+            Find(Of CheckBox)(frm, "chkGroup").Checked = True
+            Assert.Equal("かけ算とわり算", sheet.Cells(0, 7).Text)
+            Assert.Equal("200", sheet.Cells(1, 7).Text)
+            ' 小野：知識・技能 40+30、思考・判断・表現 35+50、合計 155
+            Assert.Equal({"70", "85", "155", "77", "B"}, Cells(sheet, 7, 7, 11))
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' 評価一覧表：教科・観点ごとに児童の評価（A/B/C）を並べ、印刷（上指定）のページと Excel にも出る
+    ''' </summary>
+    <Fact>
+    Public Sub 評価一覧表は教科観点ごとの児童の評価を出し印刷とExcelに写す()
+        Using frm As New PRJ_HyokaIchiran.F_HYOKAICHIRAN()
+            Show(frm)
+            Dim sheet As FarPoint.Win.Spread.SheetView = Find(Of ComSpread.ComSpread)(frm, "FpSpread1").ActiveSheet
+            Dim row As Integer = Enumerable.Range(0, sheet.RowCount).First(Function(r) sheet.Cells(r, 0).Text = "算数" AndAlso sheet.Cells(r, 1).Text = "知識・技能")
+            Assert.Equal({"B", "C", "A"}, Cells(sheet, row, 2, 4))
+            Assert.Equal({"B", "C", "A"}, Cells(sheet, row + 3, 2, 4))
+
+            Using rpt As New PRJ_HyokaIchiran.R_HyokaichiranU()
+                rpt.C_SY = ComDB.DBGlobal.G_SY
+                rpt.C_TC = ComDB.DBGlobal.G_TC
+                rpt.C_CL = frm.C_CL
+                rpt.DispMode = "2"
+                rpt.DataSource = Invoke(frm, "GetPrintDataU")
+                Dim texts As List(Of String) = PageTexts(rpt)
+                Assert.Contains("3 年 1 組 ", texts)
+                Assert.Equal(3, texts.FindAll(Function(x) x = "C").Count)
+            End Using
+
+            Dim file As String = ExcelCopy("テスト評価一覧表上.xlsx")
+            Invoke(frm, "OutPutExcelU", file)
+            Assert.Equal("佐藤 はると", ExcelCell(file, "E3"))
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' 成績診断シート（観点別）：児童の観点ごとの評価・到達率・学級平均と、評価に合う診断文を出し、
+    ''' 印刷（学期）のページと Excel（児童ごとのシート）にも同じ値と診断文が出る
+    ''' </summary>
+    <Fact>
+    Public Sub 観点別診断シートは児童の観点の到達率と診断文を出し印刷する()
+        Using frm As New PRJ_ChartSindan.F_CHARTSINDAN()
+            Show(frm)
+            Dim sheet As FarPoint.Win.Spread.SheetView = Find(Of ComSpread.ComSpread)(frm, "FpSpread1").ActiveSheet
+            Dim row As Integer = Enumerable.Range(0, sheet.RowCount).First(Function(r) sheet.Cells(r, 0).Text = "算数")
+            ' 小野：知識・技能 70/90、思考・判断・表現 85/110、総評 155/200
+            Assert.Equal({"知識・技能", "Ｂ", "77", "78"}, Cells(sheet, row + 1, 0, 3))
+            Assert.Equal("知技Ｂの診断文", sheet.Cells(row + 1, 5).Text)
+            Assert.Equal("総評Ｂの診断文", sheet.Cells(row + 4, 5).Text)
+
+            Using joken As New PRJ_ChartSindan.F_WHEREKAN1()
+                joken.C_TCN = frm.C_TCN
+                joken.C_CL = frm.C_CL
+                joken.JidoId = "T010001"
+                joken.Gaki = 1
+                joken.GakusyuMode = True
+                Show(joken)
+                Using rpt As New PRJ_ChartSindan.R_ChartGakki()
+                    rpt.PrintAverage = True
+                    rpt.DataSource = Invoke(frm, "GetGakkiPrintDataSet", joken)
+                    Dim texts As List(Of String) = PageTexts(rpt)
+                    Assert.Contains("3 年 1 組 1 番 小野 さくら", texts)
+                    Assert.Contains("知技Ｂの診断文", texts)
+                    Assert.Contains("77", texts)
+                End Using
+
+                Dim file As String = ExcelCopy("成績診断シート【観点別・学期】Ａ.xlsx")
+                Invoke(frm, "MakeExcelFile1", file, ComDB.DBGlobal.G_TC.L_TC_FNC.FindData("1001", 3), joken)
+                ' 児童ごとのシート（雛形は消える）、教科ごとのまとまりに観点の評価・到達率・平均・診断文
+                Using wb As New ClosedXML.Excel.XLWorkbook(file)
+                    Dim ws As ClosedXML.Excel.IXLWorksheet = wb.Worksheets.Single()
+                    Assert.Equal("1小野 さくら", ws.Name)
+                    Assert.Equal("算数", ws.Cell("A17").GetString())
+                    Assert.Equal({"知識・技能", "B", "77", "78"}, {"A19", "B19", "C19", "D19"}.Select(Function(a) ws.Cell(a).GetFormattedString()).ToArray())
+                    Assert.Equal("知技Ｂの診断文", ws.Cell("J19").GetString())
+                End Using
+            End Using
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' 成績診断シート（観点別単元別）：単元ごとに観点の評価・到達率・学級平均を出し、観点別の所見に診断文を出す。
+    ''' 印刷のページと Excel（児童ごとのシート）にも単元と観点の値と所見が出る。
+    ''' </summary>
+    <Fact>
+    Public Sub 観点別単元別診断シートは単元ごとの観点の評価と観点別の所見を出し印刷する()
+        Using frm As New PRJ_SINDAN.F_SINDAN()
+            Show(frm)
+            Dim sheet As FarPoint.Win.Spread.SheetView = Find(Of ComSpread.ComSpread)(frm, "FpSpread1").ActiveSheet
+            ' 小野：かけ算 40/50・35/50、わり算 30/40・50/60
+            Assert.Equal({"かけ算", "知識・技能", "A", "80", "73"}, Cells(sheet, 2, 0, 4))
+            Assert.Equal({"", "思考・判断・表現", "B", "70", "66"}, Cells(sheet, 3, 0, 4))
+            Assert.Equal({"わり算", "知識・技能", "B", "75", "87"}, Cells(sheet, 4, 0, 4))
+            Assert.Equal("知技Ｂの診断文", Find(Of Label)(frm, "lblYousu2").Text)
+
+            Using joken As New PRJ_SINDAN.F_WHERESIN()
+                joken.C_TCN = frm.C_TCN
+                joken.C_CL = frm.C_CL
+                joken.JidoId = "T010001"
+                joken.Gaki = 1
+                Show(joken)
+                Using rpt As New PRJ_SINDAN.R_GraphGakki()
+                    rpt.C_SY = ComDB.DBGlobal.G_SY
+                    rpt.PrintAverage = True
+                    rpt.DataSource = Invoke(frm, "GetPrintData", joken)
+                    Dim texts As List(Of String) = PageTexts(rpt)
+                    Assert.Contains("わり算", texts)
+                    Assert.Contains("80", texts)
+                    Assert.Contains("総評Ｂの診断文", texts)
+                End Using
+
+                Dim file As String = ExcelCopy("成績診断シート【観点別+単元別】_Graph_A.xlsx")
+                Invoke(frm, "MakeExcelFile2", file, ComDB.DBGlobal.G_TC.L_TC_FNC.FindData("1001", 3), joken, Invoke(frm, "GetPrintData", joken))
+                ' 児童ごとのシートに、単元・観点ごとの評価・到達率・平均と観点別の所見
+                Using wb As New ClosedXML.Excel.XLWorkbook(file)
+                    Dim ws As ClosedXML.Excel.IXLWorksheet = wb.Worksheets.Single()
+                    Assert.Equal("1小野 さくら", ws.Name)
+                    Assert.Equal({"かけ算", "知識・技能", "A", "80", "73"}, {"B4", "I4", "L4", "N4", "P4"}.Select(Function(a) ws.Cell(a).GetFormattedString()).ToArray())
+                    Assert.Equal({"【知技】", "知技Ｂの診断文"}, {ws.Cell("B18").GetString(), ws.Cell("D18").GetString()})
+                End Using
+            End Using
+        End Using
+    End Sub
+
+End Class

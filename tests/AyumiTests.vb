@@ -1,0 +1,397 @@
+Imports System.IO
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports ComLib.DB
+Imports Xunit
+
+''' <summary>
+''' 通知表の作成（PRJ_Ayumi.F_AyumiSeikatsu）と通知表の印刷・Excel（PRJ_TsutiSakusei）を、出荷する SQL から作った
+''' 年度データベースの担任・学級で、画面のコードを通して確かめる。
+''' </summary>
+Public Class AyumiTests
+    Implements IDisposable
+
+    Private ReadOnly _Dir As String = Path.Combine(Path.GetTempPath(), "AyumiTests_" & Guid.NewGuid().ToString("N"))
+    Private ReadOnly _DBFile As String = Path.Combine(_Dir, "2024data.db")
+    Private ReadOnly _FixFile As String = Path.Combine(_Dir, "2024fixdata.db")
+    Private ReadOnly _Watch As New Timer
+
+    Public Sub New()
+        Directory.CreateDirectory(_Dir)
+        ComShare.GL.clsGlobal.G_Nendo = 2024
+        ComShare.GL.clsGlobal.G_TeacherId = "T01"
+        ComShare.GL.clsGlobal.G_TeacherKbn = 0
+        ComShare.GL.clsGlobal.G_ClassId = "T01C001"
+        ComShare.GL.clsGlobal.G_Nen = 3
+        ComShare.GL.clsGlobal.G_Gaki = 1
+        ComShare.GL.clsGlobal.G_ShowMessage = False
+        ComShare.GL.clsGlobal.G_Waiting = New Form
+        ComShare.GL.Path.P_CURRENTDB = _DBFile
+        ComShare.GL.Path.P_FixPass = _FixFile
+        ComShare.GL.Path.P_LogPass = Path.Combine(_Dir, "ErrorLog.txt")
+        _Watch.Interval = 200
+        AddHandler _Watch.Tick, Sub() CloseMessageBoxes()
+        _Watch.Start()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        _Watch.Dispose()
+        If ComDB.DBGlobal.G_DB IsNot Nothing Then ComDB.DBGlobal.G_DB.DisConnect(True)
+        ComShare.GL.clsGlobal.G_ShowMessage = True
+        Directory.Delete(_Dir, True)
+    End Sub
+
+    Private Shared Sub CloseMessageBoxes()
+        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+            If f.GetType().Name = "MessageBoxForm" Then f.Close()
+        Next
+    End Sub
+
+    Private Function ErrorLog() As String
+        Dim file As String = ComShare.GL.Path.P_LogPass
+        Return If(IO.File.Exists(file), IO.File.ReadAllText(file), String.Empty)
+    End Function
+
+    Private Shared Function DataSql(ByVal prmName As String) As String
+        Dim dir As New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
+        While dir IsNot Nothing
+            Dim file As String = Path.Combine(dir.FullName, "028_PRJLOGON", "src", "Data", prmName)
+            If IO.File.Exists(file) Then Return IO.File.ReadAllText(file)
+            dir = dir.Parent
+        End While
+        Throw New FileNotFoundException(prmName)
+    End Function
+
+    ''' <summary>3年1組の担任 T01（三学期制）と児童 2 人のデータベースを作り、ログインと同じく G_DB・G_SY・G_TC を置く。</summary>
+    Private Sub ログイン()
+        Assert.True(clsDB.CreateDataBase(_FixFile))
+        Dim fix As New clsDB
+        fix.Connect(_FixFile, False)
+        fix.Execute(DataSql("fix.sql"), False)
+        fix.DisConnect(True)
+
+        Assert.True(clsDB.CreateDataBase(_DBFile))
+        Dim db As New clsDB
+        db.Connect(_DBFile, False)
+        db.Execute(DataSql("main.sql"), False)
+        db.ExecuteParams("INSERT INTO M_SENSEI (TeacherId, Nendo, TeacherNm, TeacherKbn, Gakisei) VALUES (?, ?, ?, ?, ?)", "T01", 2024, "山田", 0, 0)
+        db.ExecuteParams("INSERT INTO M_CLASS (Nendo, Nen, Kumi, ClassKbn, ClassId, TeacherId, ClassNo) VALUES (?, ?, ?, ?, ?, ?, ?)", 2024, 3, "1", 0, "T01C001", "T01", 1)
+        For Each p As Object() In {New Object() {"T010001", 1, "小野 さくら"}, New Object() {"T010002", 2, "佐藤 はると"}}
+            db.ExecuteParams("INSERT INTO D_JIDO (JidoId, Nendo, ClassId, Name, FName, Sex) VALUES (?, ?, ?, ?, ?, ?)", p(0), 2024, "T01C001", p(2), "", "1")
+            db.ExecuteParams("INSERT INTO D_JIDO_CLASS (ClassId, ClassIdJido, JidoId, MeiboNo, SyusekiNo) VALUES (?, ?, ?, ?, ?)", "T01C001", "T01C001", p(0), p(1), p(1))
+        Next
+        db.DisConnect(True)
+
+        ComDB.DBGlobal.G_DB = New clsDB
+        ComDB.DBGlobal.G_DB.Connect(_DBFile, False)
+        ComDB.DBGlobal.G_SY = New TaldeLix.SY(ComDB.DBGlobal.G_DB)
+        ComDB.DBGlobal.G_TC = New ComTeacher.TC(ComDB.DBGlobal.G_DB, ComDB.DBGlobal.G_SY, "T01")
+        ComDB.DBGlobal.G_DB.DisConnect(True)
+    End Sub
+
+    ''' <summary>
+    ''' 3年算数の1学期の単元 0301（知識・技能、思考・判断・表現：配点 50、A 40 点以上・B 25 点以上）と児童 1 の得点
+    ''' </summary>
+    Private Sub 単元テストの得点(ByVal prmTokuten1 As Integer, ByVal prmTokuten2 As Integer)
+        Dim db As New clsDB
+        db.Connect(_DBFile, False)
+        db.ExecuteParams("INSERT INTO M_TANGEN (TeacherId, Nendo, Nen, Gaki, SubjectCd, TangenCd, TangenNm, TangenKbn, Status, Gengo, Omomiritsu, HoryuFlg, JisakuFlg, TaidoFlg, Sort) VALUES ('T01', 2024, 3, 1, 3, '0301', 'かけ算', 0, 0, 0, 100, 0, 0, 0, 1)")
+        For Each k As Object() In {New Object() {1, 11, 11, prmTokuten1}, New Object() {2, 12, 12, prmTokuten2}}
+            db.ExecuteParams("INSERT INTO M_KANTEN (TeacherId, Nendo, Nen, Gaki, SubjectCd, TangenCd, TangenKbn, Nyujun, KantenCd, RyoikiCd, Haiten, HyokaA, HyokaB, HoryuFlg) VALUES ('T01', 2024, 3, 1, 3, '0301', 0, ?, ?, ?, 50, 40, 25, 0)", k(0), k(1), k(2))
+            db.ExecuteParams("INSERT INTO D_TOKUTEN (JidoId, Nendo, TangenCd, Syosetsu, Nyujun, KantenCd, RyoikiCd, SubjectCd, Tokuten, Ketsu) VALUES ('T010001', 2024, '0301', 0, ?, ?, ?, 3, ?, 0)", k(0), k(1), k(2), k(3))
+        Next
+        db.DisConnect(True)
+    End Sub
+
+    ''' <summary>開いた子画面を見つけて prmAction を行う（子画面はモーダルで開く）</summary>
+    Private Shared Sub OnDialog(Of T As Form)(ByVal prmAction As Action(Of T))
+        Dim tm As New Timer With {.Interval = 100}
+        AddHandler tm.Tick, Sub()
+                                Dim dlg As T = Application.OpenForms.OfType(Of T)().FirstOrDefault()
+                                If dlg Is Nothing OrElse Not dlg.Visible Then Exit Sub
+                                tm.Stop()
+                                tm.Dispose()
+                                prmAction(dlg)
+                            End Sub
+        tm.Start()
+    End Sub
+
+    ''' <summary>学習のようすの教科・観点の行</summary>
+    Private Shared Function GakRow(ByVal prmSpread As ComSpread.ComSpread, ByVal prmSubjectNm As String, ByVal prmKantenNm As String) As Integer
+        For r As Integer = 1 To prmSpread.ActiveSheet.RowCount - 1 Step 2
+            If prmSpread.ActiveSheet.Cells(r, 1).Text = prmSubjectNm AndAlso prmSpread.ActiveSheet.Cells(r, 2).Text = prmKantenNm Then Return r
+        Next
+        Return -1
+    End Function
+
+    Private Shared Function Find(Of T As Control)(ByVal prmForm As Form, ByVal prmName As String) As T
+        Return CType(prmForm.Controls.Find(prmName, True)(0), T)
+    End Function
+
+    ''' <summary>データベースの値（SQL の結果）</summary>
+    Private Function Rows(ByVal prmSql As String, ByVal ParamArray prmValues As Object()) As List(Of String)
+        Dim db As New clsDB
+        db.Connect(_DBFile, False)
+        Try
+            Using dt As DataTable = db.FillParams(prmSql, prmValues)
+                Return dt.Rows.Cast(Of DataRow)().Select(Function(r) String.Join("|", r.ItemArray.Select(Function(v) v.ToString()))).ToList()
+            End Using
+        Finally
+            db.DisConnect(True)
+        End Try
+    End Function
+
+    ''' <summary>ボタンを押す（利用者と同じく Click が起きる）</summary>
+    Private Shared Sub Click(ByVal prmButton As Control)
+        prmButton.FindForm().Activate()
+        prmButton.Select()
+        Application.DoEvents()
+        GetType(Control).GetMethod("OnMouseClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(prmButton, {New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)})
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>児童一覧で児童を選ぶ</summary>
+    Private Shared Sub SelectJido(ByVal prmForm As Form, ByVal prmJidoId As String)
+        Find(Of ComControl.ComListJido)(prmForm, "lstJido").SelectedValue = prmJidoId
+        Application.DoEvents()
+    End Sub
+
+    '学習のようす（FpSpreadGak）の評価の列と１つめの観点の行
+    Private Const COL_GAK_Hyoka As Integer = 6
+    Private Const ROW_GAK_Kanten1 As Integer = 1
+
+    ''' <summary>
+    ''' 通知表の作成：2人の児童の評価と総合所見を入れて閉じると保存され、開き直すと児童ごとに出る
+    ''' </summary>
+    <Fact>
+    Public Sub 通知表の作成は児童ごとの評価と所見を保存して開き直すと出す()
+        ログイン()
+        Using frm As New PRJ_Ayumi.F_AyumiSeikatsu()
+            frm.Show()
+            Application.DoEvents()
+            Assert.True(ErrorLog() = String.Empty, ErrorLog())
+            Assert.Equal(11, Find(Of TabControl)(frm, "TabControl1").TabPages.Count)
+
+            Dim gak As ComSpread.ComSpread = Find(Of ComSpread.ComSpread)(frm, "FpSpreadGak")
+            Assert.Equal("国語", gak.ActiveSheet.Cells(ROW_GAK_Kanten1, 1).Text)
+            gak.ActiveSheet.Cells(ROW_GAK_Kanten1, COL_GAK_Hyoka).Text = "A"
+            Find(Of TextBox)(frm, "txtSyoken1").Text = "よくがんばりました。"
+
+            SelectJido(frm, "T010002")
+            Assert.Equal("", gak.ActiveSheet.Cells(ROW_GAK_Kanten1, COL_GAK_Hyoka).Text)
+            gak.ActiveSheet.Cells(ROW_GAK_Kanten1, COL_GAK_Hyoka).Text = "B"
+            Find(Of TextBox)(frm, "txtSyoken1").Text = "進んで発表しました。"
+
+            Click(Find(Of Control)(frm, "btnClose"))
+            Assert.True(ErrorLog() = String.Empty, ErrorLog())
+        End Using
+
+        Assert.Equal({"T010001|1|A", "T010002|1|B"}, Rows("SELECT JidoId, SubjectCd, Hyoka FROM D_AYUMI_HYOKA WHERE Gaki = 1 AND KantenCd = 11 AND RyoikiCd = 0 ORDER BY JidoId").ToArray())
+        Assert.Equal({"T010001|よくがんばりました。", "T010002|進んで発表しました。"}, Rows("SELECT JidoId, Syoken FROM D_AYUMI_JIDO WHERE Gaki = 1 ORDER BY JidoId").ToArray())
+
+        Using frm As New PRJ_Ayumi.F_AyumiSeikatsu()
+            frm.Show()
+            Application.DoEvents()
+            Dim gak As ComSpread.ComSpread = Find(Of ComSpread.ComSpread)(frm, "FpSpreadGak")
+            Assert.Equal("A", gak.ActiveSheet.Cells(ROW_GAK_Kanten1, COL_GAK_Hyoka).Text)
+            Assert.Equal("よくがんばりました。", Find(Of TextBox)(frm, "txtSyoken1").Text)
+            SelectJido(frm, "T010002")
+            Assert.Equal("B", gak.ActiveSheet.Cells(ROW_GAK_Kanten1, COL_GAK_Hyoka).Text)
+            Assert.Equal("進んで発表しました。", Find(Of TextBox)(frm, "txtSyoken1").Text)
+            Click(Find(Of Control)(frm, "btnClose"))
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' 通知表の印刷：入れた評価・所見が児童のページに出る。Excel 出力：児童のシートのセルに入る
+    ''' </summary>
+    <Fact>
+    Public Sub 通知表の印刷とExcelは児童の評価と所見を出す()
+        ログイン()
+        Dim texts As New List(Of String)
+        Using frm As New PRJ_Ayumi.F_AyumiSeikatsu()
+            frm.Show()
+            Application.DoEvents()
+            Dim gak As ComSpread.ComSpread = Find(Of ComSpread.ComSpread)(frm, "FpSpreadGak")
+            gak.ActiveSheet.Cells(GakRow(gak, "国語", "知識・技能"), COL_GAK_Hyoka).Text = "A"
+            Find(Of TextBox)(frm, "txtSyoken1").Text = "よくがんばりました。"
+
+            OnDialog(Of ComReport.ComViewer)(Sub(viewer)
+                                                 For Each pg In viewer.Report.Document.Pages
+                                                     texts.Add(String.Join("/", pg.Items.OfType(Of GrapeCity.ActiveReports.Document.Section.PageText)().Select(Function(t) t.Text)))
+                                                 Next
+                                                 viewer.Close()
+                                             End Sub)
+            Click(Find(Of Control)(frm, "btnPrint"))
+            Assert.True(ErrorLog() = String.Empty, ErrorLog())
+            Click(Find(Of Control)(frm, "btnClose"))
+        End Using
+
+        ' 児童ごとに改ページ（児童の見出しはその児童の最初のページの先頭）
+        Assert.StartsWith("1学期　3年1組　1番　小野 さくら/", texts(0))
+        Dim p2 As Integer = texts.FindIndex(Function(t) t.StartsWith("1学期　3年1組　2番　佐藤 はると/"))
+        Assert.True(p2 > 0)
+        Dim jido1 As String = String.Join("/", texts.Take(p2))
+        Dim jido2 As String = String.Join("/", texts.Skip(p2))
+        Assert.Contains("学習のようす：国語/知識・技能/A", jido1)
+        Assert.Contains("総合所見】/よくがんばりました。", jido1)
+        Assert.DoesNotContain("よくがんばりました。", jido2)
+
+        Dim strFile As String = Path.Combine(_Dir, "通知表.xlsx")
+        Dim cl As ComClass.CL = PRJ_TsutiSakusei.mdlGlobals.G_Manager.P_CL
+        PRJ_TsutiSakusei.TsutiPrint.OutputTsutiExcel(strFile, 3, 1, cl.D_CL_INFO, PRJ_TsutiSakusei.TsutiPrint.GetPrintJido(cl.D_CL_INFO, cl.L_JD_BASE))
+        Using wb As New ClosedXML.Excel.XLWorkbook(strFile)
+            Dim ws As ClosedXML.Excel.IXLWorksheet = wb.Worksheet(1)
+            Assert.Equal("1_小野 さくら", ws.Name)
+            Dim cells As List(Of String) = ws.RowsUsed().Select(Function(r) r.Cell(1).GetString() & "/" & r.Cell(2).GetString() & "/" & r.Cell(3).GetString()).ToList()
+            Assert.Contains("学習のようす：国語/知識・技能/A", cells)
+            Assert.Contains("総合所見/【総合所見】/よくがんばりました。", cells)
+            Assert.Equal("2_佐藤 はると", wb.Worksheet(2).Name)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' 評価の貼り付け：テストの得点（A・B の基準点）から、表示中の児童の観点の評価が入る
+    ''' </summary>
+    <Fact>
+    Public Sub 評価の貼り付けはテストの得点から観点の評価を入れる()
+        ログイン()
+        単元テストの得点(45, 30)
+        Using frm As New PRJ_Ayumi.F_AyumiSeikatsu()
+            frm.Show()
+            Application.DoEvents()
+            Dim gak As ComSpread.ComSpread = Find(Of ComSpread.ComSpread)(frm, "FpSpreadGak")
+            Dim rowTech As Integer = GakRow(gak, "算数", "知識・技能")
+            Dim rowThink As Integer = GakRow(gak, "算数", "思考・判断・表現")
+            Assert.Equal("", gak.ActiveSheet.Cells(rowTech, COL_GAK_Hyoka).Text)
+
+            OnDialog(Of PRJ_Ayumi.F_AyumiPaste1)(Sub(dlg) Click(Find(Of Control)(dlg, "btnOK")))
+            Click(Find(Of Control)(frm, "btnPasteHyoka"))
+            Assert.True(ErrorLog() = String.Empty, ErrorLog())
+
+            Assert.Equal("A", gak.ActiveSheet.Cells(rowTech, COL_GAK_Hyoka).Text)
+            Assert.Equal("B", gak.ActiveSheet.Cells(rowThink, COL_GAK_Hyoka).Text)
+            SelectJido(frm, "T010002")
+            Assert.Equal("", gak.ActiveSheet.Cells(rowTech, COL_GAK_Hyoka).Text)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' 文字数の目安：所見を書くと、改行を数えない文字数と書式の目安（総合所見 200 文字）が出る
+    ''' </summary>
+    <Fact>
+    Public Sub 所見の文字数は改行を除いて目安と並べて出す()
+        ログイン()
+        Using frm As New PRJ_Ayumi.F_AyumiSeikatsu()
+            frm.Show()
+            Application.DoEvents()
+            Find(Of TextBox)(frm, "txtSyoken1").Text = "あいう" & vbCrLf & "えお"
+            Assert.Equal("5／ 200文字(目安)", Find(Of Label)(frm, "lblCounterSkn").Text)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' 評定の自動計算：評定の設定で自動計算と基準点（評定３は平均 2.5 点以上、評定２は 1.5 点以上）を決めると、
+    ''' 観点の評価（A=3 B=2 C=1）の平均から評定が入る
+    ''' </summary>
+    <Fact>
+    Public Sub 評定は観点の評価の平均と基準点から自動で入る()
+        ログイン()
+        Using frm As New PRJ_Ayumi.F_AyumiSeikatsu()
+            frm.Show()
+            Application.DoEvents()
+            Dim gak As ComSpread.ComSpread = Find(Of ComSpread.ComSpread)(frm, "FpSpreadGak")
+            gak.ActiveSheet.Cells(GakRow(gak, "国語", "知識・技能"), COL_GAK_Hyoka).Text = "A"
+            gak.ActiveSheet.Cells(GakRow(gak, "国語", "思考・判断・表現"), COL_GAK_Hyoka).Text = "A"
+            gak.ActiveSheet.Cells(GakRow(gak, "国語", "主体的に学習に取り組む態度"), COL_GAK_Hyoka).Text = "B"
+            gak.ActiveSheet.Cells(GakRow(gak, "算数", "知識・技能"), COL_GAK_Hyoka).Text = "B"
+            gak.ActiveSheet.Cells(GakRow(gak, "算数", "思考・判断・表現"), COL_GAK_Hyoka).Text = "C"
+            gak.ActiveSheet.Cells(GakRow(gak, "算数", "主体的に学習に取り組む態度"), COL_GAK_Hyoka).Text = "C"
+
+            OnDialog(Of PRJ_Ayumi.F_AyumiHyotei)(Sub(dlg)
+                                                   Find(Of RadioButton)(dlg, "rdbHyotei2").Checked = True
+                                                   Dim hyo As ComSpread.ComSpread = Find(Of ComSpread.ComSpread)(dlg, "FpSpreadHyo")
+                                                   For r As Integer = 1 To hyo.ActiveSheet.RowCount - 1
+                                                       hyo.ActiveSheet.Cells(r, 2).Text = "2.5"
+                                                       hyo.ActiveSheet.Cells(r, 1).Text = "1.5"
+                                                   Next
+                                                   Click(Find(Of Control)(dlg, "btnOK"))
+                                               End Sub)
+            Click(Find(Of Control)(frm, "btnFncHyotei"))
+            Assert.True(ErrorLog() = String.Empty, ErrorLog())
+
+            ' 国語 (3+3+2)/3 = 2.6 → 3、算数 (2+1+1)/3 = 1.3 → 1
+            Dim hyotei As ComSpread.ComSpread = Find(Of ComSpread.ComSpread)(frm, "FpSpreadHyo")
+            Dim grades As New Dictionary(Of String, String)
+            For c As Integer = 1 To hyotei.ActiveSheet.ColumnCount - 1
+                grades(hyotei.ActiveSheet.Cells(2, c).Text) = hyotei.ActiveSheet.Cells(3, c).Text
+            Next
+            Assert.Equal("3", grades("国語"))
+            Assert.Equal("1", grades("算数"))
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' クラスを変える前に、表示中のクラスの入力を保存する
+    ''' </summary>
+    <Fact>
+    Public Sub クラスを変えると前のクラスの入力を保存する()
+        ログイン()
+        Dim db As New clsDB
+        db.Connect(_DBFile, False)
+        db.ExecuteParams("INSERT INTO M_CLASS (Nendo, Nen, Kumi, ClassKbn, ClassId, TeacherId, ClassNo) VALUES (?, ?, ?, ?, ?, ?, ?)", 2024, 3, "2", 0, "T01C002", "T01", 2)
+        db.ExecuteParams("INSERT INTO D_JIDO (JidoId, Nendo, ClassId, Name, FName, Sex) VALUES (?, ?, ?, ?, ?, ?)", "T010003", 2024, "T01C002", "田中 みく", "", "2")
+        db.ExecuteParams("INSERT INTO D_JIDO_CLASS (ClassId, ClassIdJido, JidoId, MeiboNo, SyusekiNo) VALUES (?, ?, ?, ?, ?)", "T01C002", "T01C002", "T010003", 1, 1)
+        db.DisConnect(True)
+        ComDB.DBGlobal.G_DB.Connect()
+        ComDB.DBGlobal.G_TC = New ComTeacher.TC(ComDB.DBGlobal.G_DB, ComDB.DBGlobal.G_SY, "T01")
+        ComDB.DBGlobal.G_DB.DisConnect(True)
+
+        Using frm As New PRJ_Ayumi.F_AyumiSeikatsu()
+            frm.Show()
+            Application.DoEvents()
+            Find(Of TextBox)(frm, "txtSyoken1").Text = "友達に優しく接しました。"
+            ' 学級コンボで2組を選ぶ（利用者が一覧から選ぶときと同じく ItemSelected が起きる）
+            Dim cmb As ComControl.ComHimaClassCombo = Find(Of ComControl.ComHimaClassCombo)(frm, "cmbClass")
+            Dim flags As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic
+            GetType(ComControl.ComHimaCombobox).GetField("_DropDown", flags).SetValue(cmb, New ComControl.ComHimaDropDown With {.SelectedItem = 1})
+            GetType(ComControl.ComHimaCombobox).GetMethod("ItemSelected", flags).Invoke(cmb, New Object() {cmb, EventArgs.Empty})
+            Application.DoEvents()
+            Assert.Equal("T01C002", ComShare.GL.clsGlobal.G_ClassId)
+            Assert.True(ErrorLog() = String.Empty, ErrorLog())
+            Assert.Equal({"T010001|友達に優しく接しました。"}, Rows("SELECT JidoId, Syoken FROM D_AYUMI_JIDO WHERE Gaki = 1").ToArray())
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' 文例集：所見の「文例」で先生の文例（学習所見・3年）の一覧が開き、「貼り付け」で所見の欄に入る
+    ''' </summary>
+    <Fact>
+    Public Sub 文例集の貼り付けは所見の欄に文例を入れる()
+        ログイン()
+        Dim db As New clsDB
+        db.Connect(_DBFile, False)
+        db.ExecuteParams("INSERT INTO M_BUNREI (TeacherId, Nendo, KomokuId, NEN, Point, Id, Bunrei, Fix, InsertDate) VALUES ('T01', 2024, 6, 3, 1, 1, ?, 1, '20240401000000000')", "学習に意欲的に取り組みました。")
+        db.DisConnect(True)
+
+        Using frm As New PRJ_Ayumi.F_AyumiSeikatsu()
+            frm.Show()
+            Application.DoEvents()
+            Dim tab As TabControl = Find(Of TabControl)(frm, "TabControl1")
+            tab.SelectedTab = Find(Of TabPage)(frm, "tpgSkn")
+            Application.DoEvents()
+            Find(Of TextBox)(frm, "txtSyoken1").Text = String.Empty
+            Click(Find(Of Control)(frm, "btnBunrei"))
+            Dim dlg As ComDialog.ComJidoBunrei = Application.OpenForms.OfType(Of ComDialog.ComJidoBunrei)().Single()
+            Dim spr As FarPoint.Win.Spread.FpSpread = Find(Of FarPoint.Win.Spread.FpSpread)(dlg, "FpSpread1")
+            Assert.Equal("学習に意欲的に取り組みました。", spr.ActiveSheet.Cells(1, 0).Text)
+            '１つめの文例の「貼り付け」ボタン（2行目の右の列）
+            GetType(FarPoint.Win.Spread.FpSpread).GetMethod("OnButtonClicked", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(spr, {New FarPoint.Win.Spread.EditorNotifyEventArgs(Nothing, Nothing, 1, 1)})
+            Application.DoEvents()
+            Assert.Equal("学習に意欲的に取り組みました。", Find(Of TextBox)(frm, "txtSyoken1").Text)
+            Assert.True(ErrorLog() = String.Empty, ErrorLog())
+            dlg.Close()
+        End Using
+    End Sub
+
+End Class
