@@ -18,8 +18,8 @@ Public Class AnalysisTests
     Private ReadOnly _DBFile As String = Path.Combine(_Dir, "2024data.db")
     Private ReadOnly _FixFile As String = Path.Combine(_Dir, "2024fixdata.db")
 
-    Private Shared ReadOnly 知技 As Integer = ComShare.clsUtil.GetKanten(11, 0)
-    Private Shared ReadOnly 思判表 As Integer = ComShare.clsUtil.GetKanten(12, 0)
+    ''' <summary>画面が開いたダイアログ（メッセージ・ファイルの選択・子画面）を閉じる時計：テストが止まらないように</summary>
+    Private ReadOnly _Watch As New Timer With {.Interval = 100}
 
     Public Sub New()
         Directory.CreateDirectory(_Dir)
@@ -32,19 +32,26 @@ Public Class AnalysisTests
         ComShare.GL.clsGlobal.G_ShowMessage = False
         ComShare.GL.clsGlobal.G_Waiting = New Form
         ComShare.GL.Path.P_CURRENTDB = _DBFile
+        ComShare.GL.Path.P_ORIGINALDB = _DBFile
+        ComShare.GL.Path.P_DBPass = _DBFile
         ComShare.GL.Path.P_FixPass = _FixFile
         ComShare.GL.Path.P_TemporaryPath = _Dir
+        ComShare.GL.Path.P_LogPass = Path.Combine(_Dir, "ErrorLog.txt")
         ComShare.GL.Path.P_ExcelPass = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Excel")
         AddHandler Application.ThreadException, AddressOf 例外
+        AddHandler _Watch.Tick, AddressOf ダイアログを閉じる
+        _Watch.Start()
         データベース()
         得点入力("0301", {"40", "35"}, {"20", "15"}, {"50", "50"})
         得点入力("0302", {"30", "50"}, {"欠", ""}, {"40", "60"})
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
+        _Watch.Dispose()
         RemoveHandler Application.ThreadException, AddressOf 例外
         If ComDB.DBGlobal.G_DB IsNot Nothing Then ComDB.DBGlobal.G_DB.DisConnect(True)
         ComShare.GL.clsGlobal.G_ShowMessage = True
+        ComShare.GL.clsGlobal.G_Gaki = 1
         Directory.Delete(_Dir, True)
     End Sub
 
@@ -112,6 +119,13 @@ Public Class AnalysisTests
     ''' <summary>画面の読み込みなどで起きた例外は、エラーの画面を出さずにテストへ投げる</summary>
     Private Shared Sub 例外(ByVal sender As Object, ByVal e As Threading.ThreadExceptionEventArgs)
         Throw New InvalidOperationException(e.Exception.ToString(), e.Exception)
+    End Sub
+
+    ''' <summary>モーダルで開いたダイアログ（エラーのメッセージなど）は取り消して閉じる。エラーはログに残る。</summary>
+    Private Shared Sub ダイアログを閉じる(ByVal sender As Object, ByVal e As EventArgs)
+        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+            If f.Visible AndAlso f.Modal Then f.Close()
+        Next
     End Sub
 
     Private Shared Function Find(Of T As Control)(ByVal prmForm As Form, ByVal prmName As String) As T
@@ -351,6 +365,59 @@ Public Class AnalysisTests
     End Sub
 
     ''' <summary>
+    ''' 成績診断シート（観点別・年間）：年間を選ぶと年間の印刷（R_ChartNenkan）と Excel（年間の雛形）に児童の観点の値が出る
+    ''' </summary>
+    <Fact>
+    Public Sub 観点別診断シートは年間の印刷とExcelに観点の値を出す()
+        ComShare.GL.clsGlobal.G_Gaki = 9
+        Using frm As New PRJ_ChartSindan.F_CHARTSINDAN()
+            Show(frm)
+            Using joken As New PRJ_ChartSindan.F_WHEREKAN2()
+                joken.C_TCN = frm.C_TCN
+                joken.C_CL = frm.C_CL
+                joken.JidoId = "T010001"
+                joken.Gaki = 9
+                Show(joken)
+                Using rpt As New PRJ_ChartSindan.R_ChartNenkan()
+                    rpt.PrintAverage = True
+                    rpt.PrintJoken = joken
+                    rpt.DataSource = Invoke(frm, "GetNenkanPrintDataSet", joken)
+                    Dim texts As List(Of String) = PageTexts(rpt)
+                    Assert.Contains("3 年 1 組 1 番 小野 さくら", texts)
+                    ' 小野：知識・技能 70/90 の評価・到達率と学級平均
+                    Dim i As Integer = texts.IndexOf("知識・技能")
+                    Assert.Equal({"知識・技能", "B", "77", "78"}, texts.Skip(i).Take(4).ToArray())
+                End Using
+
+                Dim file As String = ExcelCopy("成績診断シート【観点別・年間】Ａ.xlsx")
+                Invoke(frm, "MakeExcelFile3", file, ComDB.DBGlobal.G_TC.L_TC_FNC.FindData("1001", 3), joken)
+                Using wb As New ClosedXML.Excel.XLWorkbook(file)
+                    Dim ws As ClosedXML.Excel.IXLWorksheet = wb.Worksheets.Single()
+                    Assert.Equal("1小野 さくら", ws.Name)
+                    Assert.Equal({"算数", "知識・技能", "B"}, {"A5", "B5", "C5"}.Select(Function(a) ws.Cell(a).GetString()).ToArray())
+                End Using
+            End Using
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' 成績診断シート（観点別）：児童の学期のメモは、入力欄を離れるとその児童・学期に付き、閉じると保存される
+    ''' </summary>
+    <Fact>
+    Public Sub 観点別診断シートは児童の学期のメモを閉じると保存する()
+        Using frm As New PRJ_ChartSindan.F_CHARTSINDAN()
+            Show(frm)
+            Find(Of Control)(frm, "txtMemo").Text = "九九をよく覚えた"
+            Invoke(frm, "txtMemo_Validating", Nothing, New System.ComponentModel.CancelEventArgs())
+            Invoke(frm, "OnCloseButton")
+        End Using
+        ComDB.DBGlobal.G_DB.Connect()
+        Dim dt As DataTable = ComDB.DBGlobal.G_DB.FillParams("SELECT JidoId, Gaki, ChartMemo FROM D_JIDO_INFO WHERE ChartMemo = ?", "九九をよく覚えた")
+        ComDB.DBGlobal.G_DB.DisConnect(True)
+        Assert.Equal({"T010001", "1"}, {dt.Rows.Cast(Of DataRow)().Single()("JidoId").ToString(), dt.Rows(0)("Gaki").ToString()})
+    End Sub
+
+    ''' <summary>
     ''' 成績診断シート（観点別単元別）：単元ごとに観点の評価・到達率・学級平均を出し、観点別の所見に診断文を出す。
     ''' 印刷のページと Excel（児童ごとのシート）にも単元と観点の値と所見が出る。
     ''' </summary>
@@ -391,6 +458,26 @@ Public Class AnalysisTests
                     Assert.Equal({"【知技】", "知技Ｂの診断文"}, {ws.Cell("B18").GetString(), ws.Cell("D18").GetString()})
                 End Using
             End Using
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' メニューの評価基準の設定（ComSetteiritsu を学級のデータを渡さずに開く）も学級の児童を読み、
+    ''' 観点の到達率（A 80%・B 50%）で分けた A・B・C の人数を出す
+    ''' </summary>
+    <Fact>
+    Public Sub メニューの評価基準の設定は学級の児童のＡＢＣの人数を出す()
+        ComDB.DBGlobal.G_DB.Connect()
+        For Each k As Integer In {11, 12}
+            ComDB.DBGlobal.G_DB.ExecuteParams("INSERT INTO M_SAIYO_KANTEN (TeacherId, Nendo, Nen, Gaki, SubjectCd, KantenCd, TestKbn, RitsuA, RitsuB, TestOmomi, HojoOmomi) VALUES ('1001', 2024, 3, 1, 3, ?, 1, 80, 50, 1, 0)", k)
+        Next
+        ComDB.DBGlobal.G_DB.DisConnect(True)
+
+        Using frm As New ComDialog.ComSetteiritsu()
+            Show(frm)
+            Dim sheet As FarPoint.Win.Spread.SheetView = Find(Of ComSpread.ComSpread)(frm, "sprTest").ActiveSheet
+            ' 知識・技能の 1学期：鈴木 100%（A）・小野 77%（B）・佐藤 40%（C）
+            Assert.Equal({"80", "1", "1", "1"}, {sheet.Cells(2, 2).Text, sheet.Cells(2, 3).Text, sheet.Cells(3, 3).Text, sheet.Cells(4, 3).Text})
         End Using
     End Sub
 

@@ -29,6 +29,10 @@ Public Class AyumiTests
         ComShare.GL.Path.P_CURRENTDB = _DBFile
         ComShare.GL.Path.P_FixPass = _FixFile
         ComShare.GL.Path.P_LogPass = Path.Combine(_Dir, "ErrorLog.txt")
+        ComShare.GL.Path.P_ORIGINALDB = _DBFile
+        ComShare.GL.Path.P_DBPass = _DBFile
+        ComShare.GL.Path.P_TemporaryPath = _Dir
+        ComShare.GL.Path.P_ExcelPass = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Excel")
         _Watch.Interval = 200
         AddHandler _Watch.Tick, Sub() CloseMessageBoxes()
         _Watch.Start()
@@ -273,6 +277,164 @@ Public Class AyumiTests
             Assert.Equal("B", gak.ActiveSheet.Cells(rowThink, COL_GAK_Hyoka).Text)
             SelectJido(frm, "T010002")
             Assert.Equal("", gak.ActiveSheet.Cells(rowTech, COL_GAK_Hyoka).Text)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' マウス用テンキー：評価の欄を選んでテンキーの「A」を押すと、その観点の評価に入る
+    ''' </summary>
+    <Fact>
+    Public Sub テンキーの評価は選んだ観点の評価の欄に入る()
+        ログイン()
+        Using frm As New PRJ_Ayumi.F_AyumiSeikatsu()
+            frm.Show()
+            Application.DoEvents()
+            Dim gak As ComSpread.ComSpread = Find(Of ComSpread.ComSpread)(frm, "FpSpreadGak")
+            Dim row As Integer = GakRow(gak, "国語", "思考・判断・表現")
+            ' 利用者がセルをクリックしたときと同じく、セルを選んで入力の状態にする
+            gak.Focus()
+            gak.CustomSetActiveCell(row, COL_GAK_Hyoka, True)
+            Application.DoEvents()
+            Click(Find(Of Control)(frm, "btnTenkey"))
+            Dim tenkey As PRJ_Ayumi.F_TenkeyGak = Application.OpenForms.OfType(Of PRJ_Ayumi.F_TenkeyGak)().Single()
+            Find(Of Button)(tenkey, "btnHyokaA").PerformClick()
+            Application.DoEvents()
+            Assert.Equal("A", gak.ActiveSheet.Cells(row, COL_GAK_Hyoka).Text)
+            Assert.True(ErrorLog() = String.Empty, ErrorLog())
+            tenkey.Close()
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' 一覧表入力：タブごとの「一覧表入力」でクラス全員の一覧の画面が開く
+    ''' </summary>
+    <Fact>
+    Public Sub 一覧表入力のボタンはタブのクラスの一覧の画面を開く()
+        ログイン()
+        Dim opened As New List(Of String)
+        Using frm As New PRJ_Ayumi.F_AyumiSeikatsu()
+            Dim tm As New Timer With {.Interval = 100}
+            AddHandler tm.Tick, Sub()
+                                    For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                        If f Is frm OrElse Not f.Visible OrElse {"F_ImagePreview", "MessageBoxForm"}.Contains(f.GetType().Name) Then Continue For
+                                        opened.Add(f.GetType().FullName)
+                                        f.Close()
+                                    Next
+                                End Sub
+            frm.Show()
+            Application.DoEvents()
+            tm.Start()
+            Dim tab As TabControl = Find(Of TabControl)(frm, "TabControl1")
+            For Each pair As String() In {New String() {"tpgGak", "btnAllInputGak"}, New String() {"tpgSei", "btnAllInputSei"},
+                                          New String() {"tpgSou", "btnAllInputSou"}, New String() {"tpgGai", "btnAllInputGai"},
+                                          New String() {"tpgSkn", "btnAllInputSkn"}, New String() {"tpgOth", "btnAllInputSin"}}
+                tab.SelectedTab = Find(Of TabPage)(frm, pair(0))
+                Application.DoEvents()
+                Click(Find(Of Control)(frm, pair(1)))
+            Next
+            tm.Dispose()
+            Assert.True(ErrorLog() = String.Empty, ErrorLog())
+        End Using
+        Assert.Equal({"PRJ_Ayumi.F_AyumiL", "PRJ_Ayumi.F_AyumiSeikatsuL", "PRJ_Sougou.F_SougouL", "PRJ_English.F_EnglishL",
+                      "PRJ_Ayumi.F_SyokenIchiran", "PRJ_JidouBody.F_Ikkatsu"}, opened.ToArray())
+    End Sub
+
+    ''' <summary>
+    ''' 所見一覧の Excel 出力：「所見一覧」の出力の設定で「所見」の「総合所見」を選び保存先を選ぶと、クラスの児童の所見がシートに入る
+    ''' </summary>
+    <Fact>
+    Public Sub 所見一覧のExcelは児童の所見を出す()
+        ログイン()
+        Dim strFile As String = Path.Combine(_Dir, "所見一覧.xlsx")
+        ' 保存先を選ぶ画面はデスクトップから始まる（Windows と同じく、無ければ作っておく。消すと次の画面が無いフォルダから始まる）
+        Directory.CreateDirectory(Environment.GetFolderPath(Environment.SpecialFolder.DesktopDirectory))
+        Dim db As New clsDB
+        db.Connect(_DBFile, False)
+        db.ExecuteParams("INSERT INTO D_AYUMI_JIDO (JidoId, Nendo, Gaki, Syoken) VALUES (?, 2024, 1, ?)", "T010002", "進んで発表しました。")
+        db.DisConnect(True)
+        Using frm As New PRJ_Ayumi.F_AyumiSeikatsu()
+            frm.Show()
+            Application.DoEvents()
+            Find(Of TabControl)(frm, "TabControl1").SelectedTab = Find(Of TabPage)(frm, "tpgSkn")
+            Application.DoEvents()
+            OnDialog(Of PRJ_Ayumi.F_SyokenExcel)(Sub(dlg)
+                                                   Dim tm As New Timer With {.Interval = 300}
+                                                   Dim pressed As Boolean = False
+                                                   AddHandler tm.Tick, Sub()
+                                                                           ' 保存先を選ぶ画面（SaveFileDialog）にファイル名を入れて保存を押す（閉じるまで）
+                                                                           Dim save As Form = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.Visible AndAlso f.GetType().FullName = "System.Windows.Forms.CommonDialog+DialogForm")
+                                                                           If save Is Nothing Then
+                                                                               If pressed Then tm.Dispose()
+                                                                               Exit Sub
+                                                                           End If
+                                                                           pressed = True
+                                                                           Dim fd As Object = save.GetType().GetField("owner", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(save)
+                                                                           Dim field As Func(Of String, Object) = Function(n) GetType(FileDialog).GetField(n, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(fd)
+                                                                           CType(field("fileNameComboBox"), ComboBox).Text = strFile
+                                                                           CType(field("openSaveButton"), Button).PerformClick()
+                                                                       End Sub
+                                                   tm.Start()
+                                                   Find(Of RadioButton)(dlg, "rdbType2").Checked = True
+                                                   Find(Of CheckBox)(dlg, "chkKomoku4").Checked = True
+                                                   Click(Find(Of Control)(dlg, "btnOK"))
+                                               End Sub)
+            Click(Find(Of Control)(frm, "btnSyoken"))
+            Assert.True(ErrorLog() = String.Empty, ErrorLog())
+        End Using
+        Using wb As New ClosedXML.Excel.XLWorkbook(strFile)
+            Dim texts As List(Of String) = wb.Worksheets.SelectMany(Function(ws) ws.CellsUsed()).Select(Function(c) c.GetString()).ToList()
+            Assert.Contains("進んで発表しました。", texts)
+            Assert.Contains(texts, Function(t) t.Contains("佐藤 はると"))
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' 月ごとの記録の貼り付け：出欠の「月ごとの記録を備考に貼り付け」で、表示中の児童の学期の月の備考が出欠の備考に入る
+    ''' </summary>
+    <Fact>
+    Public Sub 月ごとの記録は出欠の備考に月を付けて入る()
+        ログイン()
+        Dim db As New clsDB
+        db.Connect(_DBFile, False)
+        db.ExecuteParams("INSERT INTO D_JIDO_INFO_M (JidoId, Nendo, Month, Biko) VALUES (?, 2024, ?, ?)", "T010001", ComShare.clsUtil.GetMonthVal(5), "遠足の班長")
+        db.ExecuteParams("INSERT INTO D_JIDO_INFO_M (JidoId, Nendo, Month, Biko) VALUES (?, 2024, ?, ?)", "T010002", ComShare.clsUtil.GetMonthVal(5), "運動会の応援")
+        db.DisConnect(True)
+        Using frm As New PRJ_Ayumi.F_AyumiSeikatsu()
+            frm.Show()
+            Application.DoEvents()
+            Find(Of TabControl)(frm, "TabControl1").SelectedTab = Find(Of TabPage)(frm, "tpgSyu")
+            Application.DoEvents()
+            OnDialog(Of PRJ_Sido.F_PasteOption)(Sub(dlg) Click(Find(Of Control)(dlg, "btnOK")))
+            Click(Find(Of Control)(frm, "btnMonthPasteGaki"))
+            Assert.True(ErrorLog() = String.Empty, ErrorLog())
+            Assert.Equal("５月：遠足の班長", Find(Of TextBox)(frm, "txtBiko1").Text)
+            SelectJido(frm, "T010002")
+            Assert.Equal("", Find(Of TextBox)(frm, "txtBiko1").Text)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' 児童情報の貼り付け：総合の「児童情報の貼り付け」で、表示中の児童の総合的な学習の記録（学習活動）が通知表の欄に入る
+    ''' </summary>
+    <Fact>
+    Public Sub 児童情報の貼り付けは総合的な学習の記録を入れる()
+        ログイン()
+        Dim db As New clsDB
+        db.Connect(_DBFile, False)
+        db.ExecuteParams("INSERT INTO D_JIDO_INFO (JidoId, Nendo, Gaki, SGnaiyo) VALUES (?, 2024, 1, ?)", "T010001", "町の昔を調べた")
+        db.ExecuteParams("INSERT INTO D_JIDO_INFO (JidoId, Nendo, Gaki, SGnaiyo) VALUES (?, 2024, 1, ?)", "T010002", "川の生き物を調べた")
+        db.DisConnect(True)
+        Using frm As New PRJ_Ayumi.F_AyumiSeikatsu()
+            frm.Show()
+            Application.DoEvents()
+            Find(Of TabControl)(frm, "TabControl1").SelectedTab = Find(Of TabPage)(frm, "tpgSou")
+            Application.DoEvents()
+            OnDialog(Of PRJ_Ayumi.F_AyumiPaste2)(Sub(dlg) Click(Find(Of Control)(dlg, "btnOK")))
+            Click(Find(Of Control)(frm, "btnPasteJidoSou"))
+            Assert.True(ErrorLog() = String.Empty, ErrorLog())
+            Assert.Equal("町の昔を調べた", Find(Of TextBox)(frm, "txtSougou1").Text)
+            SelectJido(frm, "T010002")
+            Assert.Equal("", Find(Of TextBox)(frm, "txtSougou1").Text)
         End Using
     End Sub
 

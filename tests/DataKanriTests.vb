@@ -18,6 +18,7 @@ Public Class DataKanriTests
     Private ReadOnly _Dir As String = Path.Combine(Path.GetTempPath(), "DataKanriTests_" & Guid.NewGuid().ToString("N"))
     Private ReadOnly _DBFile As String = Path.Combine(_Dir, "2024data.db")
     Private ReadOnly _Watch As New Timer
+    Private ReadOnly _DesktopDir As String = Environment.GetEnvironmentVariable("XDG_DESKTOP_DIR")
 
     ''' <summary>開いたファイル選択画面に入れるファイル名</summary>
     Private _FileName As String = String.Empty
@@ -43,6 +44,8 @@ Public Class DataKanriTests
         ComShare.GL.Path.P_CURRENTDB = _DBFile
         ComShare.GL.Path.P_BackupPass = Path.Combine(_Dir, "Backup")
         ComShare.GL.Path.P_LogPass = Path.Combine(_Dir, "ErrorLog.txt")
+        'ファイルの選択画面が最初に開くデスクトップ（無いと開けない）はテストのフォルダにする
+        Environment.SetEnvironmentVariable("XDG_DESKTOP_DIR", _Dir)
         _Watch.Interval = 100
         AddHandler _Watch.Tick, AddressOf AnswerDialogs
         _Watch.Start()
@@ -52,6 +55,7 @@ Public Class DataKanriTests
         _Watch.Dispose()
         If ComDB.DBGlobal.G_DB IsNot Nothing Then ComDB.DBGlobal.G_DB.DisConnect(True)
         ComShare.GL.clsGlobal.G_ShowMessage = True
+        Environment.SetEnvironmentVariable("XDG_DESKTOP_DIR", _DesktopDir)
         Directory.Delete(_Dir, True)
     End Sub
 
@@ -181,12 +185,13 @@ Public Class DataKanriTests
 
     ''' <summary>
     ''' 全データの書き出し: 書き出したファイルは先生のクラスの児童と評価の行を持ち、
-    ''' 別のパソコン（先生だけの空の年度データベース）で読み込むと、同じ児童と評価がその先生の ID で入る
+    ''' 別のパソコン（先生だけの空の年度データベース）で読み込むと、同じ児童と評価と標準時数がその先生の ID で入る
     ''' </summary>
     <Fact>
     Public Sub 全データの書き出しはクラスの行を持ち空のデータベースに読み込める()
         NewDB(_DBFile, T1, "山田", 0, T1 & "01", "小野 さくら", "佐藤 はると")
         Execute(_DBFile, "INSERT INTO D_AYUMI_HYOKA (JidoId, Nendo, Gaki, SubjectCd, KantenCd, RyoikiCd, Hyoka, KakuteiFlg) VALUES (?, 2024, 1, 3, 11, 11, 'A', 0)", T1 & "0002")
+        Execute(_DBFile, "INSERT INTO M_JISUU (TeacherId, Nendo, ClassId, Nen, SubjectSeqNo, Default1) VALUES (?, 2024, ?, 3, 1, 32)", T1, T1 & "01")
         ログイン(T1, 0)
 
         Dim export As String = Path.Combine(_Dir, "書き出し.db")
@@ -209,6 +214,7 @@ Public Class DataKanriTests
         Assert.Equal({T9 & "01|3|1"}, Rows(_DBFile, "SELECT ClassId, Nen, Kumi FROM M_CLASS WHERE TeacherId = ?", T9).ToArray())
         Assert.Equal({T9 & "0001|小野 さくら", T9 & "0002|佐藤 はると"}, Rows(_DBFile, "SELECT JidoId, Name FROM D_JIDO ORDER BY JidoId").ToArray())
         Assert.Equal({T9 & "0002|A"}, Rows(_DBFile, "SELECT JidoId, Hyoka FROM D_AYUMI_HYOKA").ToArray())
+        Assert.Equal({T9 & "|" & T9 & "01|32"}, Rows(_DBFile, "SELECT TeacherId, ClassId, Default1 FROM M_JISUU").ToArray())
     End Sub
 
     ''' <summary>

@@ -133,6 +133,7 @@ Public Class LogonTests
         Public ReadOnly Seen As New List(Of String)
         Private ReadOnly _Actions As New Dictionary(Of String, Action(Of Form))
         Private ReadOnly _Done As New HashSet(Of Form)
+        Private _Ticks As Integer = 0
         Private WithEvents _Timer As New Timer With {.Interval = 200, .Enabled = True}
 
         Public Sub New(ByVal ParamArray prmActions As Object())
@@ -142,6 +143,15 @@ Public Class LogonTests
         End Sub
 
         Private Sub _Timer_Tick(sender As Object, e As EventArgs) Handles _Timer.Tick
+            ' 30 秒たっても終わらなければ、開いている画面をすべて閉じて打ち切る（テストが止まらないように）
+            _Ticks += 1
+            If _Ticks > 150 Then
+                Errors.Add("時間切れ")
+                For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray()
+                    f.Close()
+                Next
+                Return
+            End If
             For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray()
                 If f.GetType().Name = "MessageBoxForm" Then
                     Errors.Add(f.Text)

@@ -28,6 +28,9 @@ Public Class PowerupPrintTests
         ComShare.GL.clsGlobal.G_SubjectCd = 3
         ComShare.GL.clsGlobal.G_ShowMessage = False
         ComShare.GL.clsGlobal.G_Waiting = New Form
+        ComShare.GL.Path.P_LanDBFlg = False
+        ComShare.GL.Path.P_DBPass = _DBFile
+        ComShare.GL.Path.P_ORIGINALDB = _DBFile
         ComShare.GL.Path.P_CURRENTDB = _DBFile
         ComShare.GL.Path.P_FixPass = _FixFile
         ComShare.GL.Path.P_PdfPass = Path.Combine(_Dir, "PDF")

@@ -546,9 +546,10 @@ Partial Public Class CL
                     L_JD_TEST = New LIST_JD_TEST(_DB, Me, prmClassId)            'テスト
                     L_JD_TOKUTEN_HOJO = New LIST_JD_TOKUTEN_HOJO(_DB, Me, prmClassId)         '特定・補助
                     L_JD_TANGEN_KANTEN = New LIST_JD_TANGEN_KANTEN(_DB, Me)    '単元観点
-                ' 得点の集計と分析（テスト得点集計表・評価一覧表・成績診断シート）：テスト・補助簿・平均・診断・メモ
+                ' 得点の集計と分析（テスト得点集計表・評価一覧表・成績診断シート・評価基準の設定）：テスト・補助簿・平均・診断・メモ
                 Case メニューNO.テスト得点集計表_観点別.ToID, メニューNO.テスト得点集計表_単元別.ToID, メニューNO.評価一覧表.ToID, _
-                     メニューNO.成績診断シート_観点別.ToID, メニューNO.成績診断シート_単元別.ToID, メニューNO.成績診断シート_観点別単元別.ToID
+                     メニューNO.成績診断シート_観点別.ToID, メニューNO.成績診断シート_単元別.ToID, メニューNO.成績診断シート_観点別単元別.ToID, _
+                     メニューNO.評価基準の設定.ToID
                     L_JD_BASE = New LIST_JD_BASE(_DB, TC, prmClassId, True)     '基本
                     L_JD_INFO = New LIST_JD_INFO(_DB, prmClassId)                '個人情報（チャートのメモ）
                     L_JD_TEST = New LIST_JD_TEST(_DB, Me, prmClassId)           'テスト
@@ -564,8 +565,8 @@ Partial Public Class CL
                     L_JD_TEST = New LIST_JD_TEST(_DB, Me, prmClassId)            'テスト
                     L_JD_TANGEN_KANTEN = New LIST_JD_TANGEN_KANTEN(_DB, Me)    '単元観点
                     L_JD_TOKUTEN_HOJO = New LIST_JD_TOKUTEN_HOJO(_DB, Me, prmClassId)         '特定・補助
-                ' 単元テストの得点入力（単元別入力・集計表入力）
-                Case メニューNO.単元テスト_単元別入力.ToID, メニューNO.単元テスト_集計表入力.ToID
+                ' 単元テストの得点入力（単元別入力・集計表入力）と補助簿の一覧
+                Case メニューNO.単元テスト_単元別入力.ToID, メニューNO.単元テスト_集計表入力.ToID, メニューNO.補助簿入力.ToID
                     L_JD_BASE = New LIST_JD_BASE(_DB, TC, prmClassId, True)     '基本
                     L_JD_TEST = New LIST_JD_TEST(_DB, Me, prmClassId)            'テスト
                     L_JD_TOKUTEN_SYO = New LIST_JD_TOKUTEN_SYO(_DB, prmClassId)    '特定

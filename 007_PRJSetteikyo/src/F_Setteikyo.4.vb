@@ -180,6 +180,16 @@ Partial Public Class F_Setteikyo
             If chkPHan Is Nothing Then Continue For
 
             Dim rcTC_SAIYO As TC_SAIYO = C_TCN.L_TC_SAIYO.FindData(syGaki.Gaki, G_SubjectCd)
+            If String.IsNullOrEmpty(rcTC_SAIYO.TeacherId) Then
+                ' 新しい採用は評価基準・補助簿の設定と同じ既定（換算点 5・3・1、満点 100）で作る
+                rcTC_SAIYO.NyuryokuKbn = 0
+                rcTC_SAIYO.KanA = 5
+                rcTC_SAIYO.KanB = 3
+                rcTC_SAIYO.KanC = 1
+                rcTC_SAIYO.Manten = 100
+                rcTC_SAIYO.Omomi = 0
+                rcTC_SAIYO.HojoboGengo = 1
+            End If
             rcTC_SAIYO.TeacherId = G_TeacherId
             rcTC_SAIYO.Nen = G_Nen
             rcTC_SAIYO.Gaki = syGaki.Gaki
@@ -320,9 +330,7 @@ Partial Public Class F_Setteikyo
                 ' テストが変わったので学級の診断を消し、診断観を作り直す
                 SetTC_SINDAN_KAN()
                 If C_CL IsNot Nothing Then
-                    ' この画面の学級データは学級の情報だけなので、診断の消去に使う児童と単元の診断を読む
-                    C_CL.L_JD_BASE = New ComClass.LIST_JD_BASE(G_DB, G_TC, G_ClassId)
-                    C_CL.L_JD_SINDAN_TAN = New ComClass.LIST_JD_SINDAN_TAN(G_DB, G_ClassId)
+                    SetCL_SINDAN()
                     SetJD_SINDAN_TAN()
                     C_CL.L_JD_SINDAN_TAN.updateD_SINDAN_TAN()
                 End If
@@ -669,6 +677,14 @@ Partial Public Class F_Setteikyo
 
         If Not ProcExecute() Then Exit Sub
 
+        ' 読み込みは学級の単元の診断を消す
+        Try
+            G_DB.Connect()
+            SetCL_SINDAN()
+        Finally
+            G_DB.DisConnect(True)
+        End Try
+
         Using frmchild As New F_SetteiHozon
             frmchild.C_TCN = Me.C_TCN
             frmchild.C_CL = Me.C_CL
@@ -682,6 +698,14 @@ Partial Public Class F_Setteikyo
 
     End Sub
 #End Region
+
+    ''' <summary>
+    ''' この画面の学級データは学級の情報だけなので、診断の消去に使う児童と単元の診断を読む
+    ''' </summary>
+    Private Sub SetCL_SINDAN()
+        C_CL.L_JD_BASE = New ComClass.LIST_JD_BASE(G_DB, G_TC, G_ClassId)
+        C_CL.L_JD_SINDAN_TAN = New ComClass.LIST_JD_SINDAN_TAN(G_DB, G_ClassId)
+    End Sub
 
 #Region "スプレッド"
     Private Sub FpSpread1_CellClick(ByVal sender As Object, ByVal e As FarPoint.Win.Spread.CellClickEventArgs) Handles FpSpread1.CellClick

@@ -70,7 +70,7 @@ Public Class R_ChartGakki
             Me.Detail.Controls.Add(NewLabel("lblHyoka" & k, 1.6!, top, 0.4!, ROW_H, "Hyoka" & k, 12, TextAlignment.Center))
             Me.Detail.Controls.Add(NewLabel("lblTotatsu" & k, 2.0!, top, 0.5!, ROW_H, "Totatsu" & k, 9, TextAlignment.Right))
             Me.Detail.Controls.Add(NewLabel("lblAverage" & k, 2.5!, top, 0.5!, ROW_H, "Average" & k, 9, TextAlignment.Right))
-            Dim pic As New Picture With {.Name = "picGraph" & k, .Left = 3.0!, .Top = top, .Width = 1.8!, .Height = ROW_H, .SizeMode = SizeModes.Zoom}
+            Dim pic As New Picture With {.Name = "picGraph" & k, .Left = 3.0!, .Top = top, .Width = 1.8!, .Height = ROW_H, .SizeMode = SizeModes.Stretch}
             SetBorder(pic.Border)
             Me.Detail.Controls.Add(pic)
             Me.Detail.Controls.Add(NewLabel("lblGakusyu" & k, 4.8!, top, 2.67!, ROW_H, "Gakusyu" & k, 8, TextAlignment.Left))
@@ -105,7 +105,7 @@ Public Class R_ChartGakki
             Dim Totatsu As String = DirectCast(Me.Detail.Controls("lblTotatsu" & k), Label).Text
             If IsNumeric(Totatsu) Then
                 Dim bar As New ComChart.BarGraph
-                bar.Size = New Size(180, 40)
+                bar.Size = New Size(180, 55)     '枠（1.8 × 0.55 インチ）と同じ縦横比
                 bar.ReportMode = True
                 bar.Value = CInt(Totatsu)
                 Dim Average As String = DirectCast(Me.Detail.Controls("lblAverage" & k), Label).Text

@@ -185,7 +185,7 @@ Public Class ComHimaDropDown
         'CONTENTS           :
         '
         '*************************************************************************************
-        MyBase.Items.Add(New ToolStripMenuItem)
+        MyBase.Items.Add(New ToolStripMenuItem With {.AutoSize = False})
         SetSize()
         ' The down button starts visible only when the list overflows. The up button stays hidden
         ' until the first page-down.
@@ -286,7 +286,11 @@ Public Class ComHimaDropDown
             ' + 28 - 10 = 236.
             Height += 28 - Radius
         End If
+        ' Mono fits the strip around its items and ignores Size, so the item added in ShowDropDown
+        ' carries the size, less the room Mono adds around it.
+        MyBase.Items(0).Size = New Size(ListWidth, Height)
         Size = New Size(ListWidth, Height)
+        MyBase.Items(0).Size -= Size - New Size(ListWidth, Height)
         ' Recreated on every show and disposed in OnClosed.
         _Image = New Bitmap(Size.Width, Size.Height)
     End Sub

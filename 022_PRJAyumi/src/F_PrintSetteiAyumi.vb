@@ -76,6 +76,8 @@ Public Class F_PrintSetteiAyumi
         End If
 
         If ExecMode = 起動モード.印刷 AndAlso FpSpread IsNot Nothing Then
+            '印刷の拡大率（%）は呼び出し元の設定の S03（見出しの文字の大きさに使う）。決まっていなければ 100%
+            If _TC_PRINT_DEFAULT IsNot Nothing AndAlso String.IsNullOrEmpty(_TC_PRINT_DEFAULT.S03) Then _TC_PRINT_DEFAULT.S03 = "100"
             RaiseEvent RequestHeaderFooterString(Me, EventArgs.Empty)
 
             Dim info As New FarPoint.Win.Spread.PrintInfo
@@ -84,12 +86,16 @@ Public Class F_PrintSetteiAyumi
             info.Footer = FooterString
             info.Margin.Top = PrintTopMargin
             info.Preview = True
-            For Each ps As System.Drawing.Printing.PaperSize In New System.Drawing.Printing.PrinterSettings().PaperSizes
-                If ps.Kind = PaperKind Then
-                    info.PaperSize = ps
-                    Exit For
-                End If
-            Next
+            '用紙はプリンターの用紙から選ぶ（プリンターがなければ選べる用紙もない）
+            Dim printer As New System.Drawing.Printing.PrinterSettings
+            If printer.IsValid Then
+                For Each ps As System.Drawing.Printing.PaperSize In printer.PaperSizes
+                    If ps.Kind = PaperKind Then
+                        info.PaperSize = ps
+                        Exit For
+                    End If
+                Next
+            End If
             FpSpread.ActiveSheet.PrintInfo = info
             FpSpread.PrintSheet(FpSpread.ActiveSheet)
         End If

@@ -54,7 +54,10 @@ Partial Public Class F_SyokenIchiran
 
         FpSpread1_Sheet1.Cells(0, 0).Value = "番号"
         FpSpread1_Sheet1.Cells(0, 1).Value = "児童名"
-        Dim intCol As Integer = 2
+        '家庭情報の列は学期でない
+        If _ExecMode = 起動モード.家庭情報 Then Exit Sub
+        '学期の列（特別支援は評価項目の列の次から）
+        Dim intCol As Integer = If(_ExecMode = 起動モード.特別支援, SpreadCol2.HYOUKA1, SpreadCol.HYOUKA1)
         For Each sg As TaldeLix.SY_GAKI In G_SY.L_SY_GAKI.FindList(G_TC.D_TC_INFO.Gakisei)
             If intCol >= FpSpread1_Sheet1.ColumnCount Then Exit For
             If String.IsNullOrEmpty(FpSpread1_Sheet1.Cells(0, intCol).Text) Then
@@ -62,6 +65,13 @@ Partial Public Class F_SyokenIchiran
             End If
             intCol += 1
         Next
+        '学期表示の列は表示中の学期
+        If _ExecMode <> 起動モード.外国語活動 Then
+            Dim colNow As Integer = If(_ExecMode = 起動モード.特別支援, SpreadCol2.HYOUKA, SpreadCol.HYOUKA)
+            If colNow < FpSpread1_Sheet1.ColumnCount AndAlso String.IsNullOrEmpty(FpSpread1_Sheet1.Cells(0, colNow).Text) Then
+                FpSpread1_Sheet1.Cells(0, colNow).Value = G_SY.L_SY_GAKI.FindData(G_TC.D_TC_INFO.Gakisei, G_Gaki).NmGaki
+            End If
+        End If
 
     End Sub
 #End Region

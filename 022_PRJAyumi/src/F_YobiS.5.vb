@@ -31,6 +31,7 @@ Partial Public Class F_YobiS
         COL_Yobi10 = 11
         CLR_HeaderB = ComShare.CS.clsCst.Color_強調タイトルベース
         CLR_HeaderF = Color.Black
+        _ImagePreview = New PRJ_Preview.F_ImagePreview
 
         AddHandler FpSpread1.CustomEditingControlKeyDown, AddressOf FpSpread1_CustomEditingControlKeyDown
         AddHandler rdbCursor1.CheckedChanged, AddressOf rdbCursor1_CheckedChanged
@@ -94,9 +95,23 @@ Partial Public Class F_YobiS
     End Function
 
     Protected Overrides Function OnCloseButton() As Boolean
+        _ImagePreview.Hide()
         _Preview = chkImagePreview.Checked
         Return ProcExecute()
     End Function
+#End Region
+
+#Region "イベント(EnterCell)"
+    ''' <summary>
+    ''' 予備項目のセルに入ったらリアルタイムプレビュー
+    ''' </summary>
+    Private Sub FpSpread1_EnterCell(ByVal sender As Object, ByVal e As FarPoint.Win.Spread.EnterCellEventArgs) Handles FpSpread1.EnterCell
+        If e.Row > ROW_Title2 AndAlso e.Column >= COL_Yobi1 Then
+            RealPreview(FpSpread1, True)
+        Else
+            _ImagePreview.Hide()
+        End If
+    End Sub
 #End Region
 
 #Region "イベント(Clear)"
@@ -134,6 +149,12 @@ Partial Public Class F_YobiS
                 C_CL.L_JD_AYUMI_JIDO.updateD_AYUMI_JIDO()
                 C_TCN.L_TC_AYUMI_YOBI.updateM_AYUMI_YOBI()
                 G_DB.Commit()
+
+                '予備項目のプレビュー位置の記憶
+                _PreviewMove = _ImagePreview.PreviewMove
+                _PreviewX = _ImagePreview.Location.X
+                _PreviewY = _ImagePreview.Location.Y
+
                 Return True
             Catch oException As Exception
                 G_DB.RollBack()

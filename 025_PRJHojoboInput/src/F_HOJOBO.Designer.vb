@@ -17,8 +17,8 @@ Partial Class F_HOJOBO
 
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
-        Me.btnSheet1 = New ComControl.ComHimaButton()
-        Me.btnSheet2 = New ComControl.ComHimaButton()
+        Me.btnSheet1 = New ComControl.ComButton()
+        Me.btnSheet2 = New ComControl.ComButton()
         Me.pnlBottom.SuspendLayout()
         Me.SuspendLayout()
         '
@@ -37,6 +37,8 @@ Partial Class F_HOJOBO
         '
         'btnSheet1
         '
+        Me.btnSheet1.BackColor = System.Drawing.SystemColors.Control
+        Me.btnSheet1.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.btnSheet1.Font = New System.Drawing.Font("ＭＳ ゴシック", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.btnSheet1.Location = New System.Drawing.Point(75, 55)
         Me.btnSheet1.Name = "btnSheet1"
@@ -46,6 +48,8 @@ Partial Class F_HOJOBO
         '
         'btnSheet2
         '
+        Me.btnSheet2.BackColor = System.Drawing.SystemColors.Control
+        Me.btnSheet2.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.btnSheet2.Font = New System.Drawing.Font("ＭＳ ゴシック", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.btnSheet2.Location = New System.Drawing.Point(75, 100)
         Me.btnSheet2.Name = "btnSheet2"
@@ -70,6 +74,6 @@ Partial Class F_HOJOBO
         Me.ResumeLayout(False)
 
     End Sub
-    Friend WithEvents btnSheet1 As ComControl.ComHimaButton
-    Friend WithEvents btnSheet2 As ComControl.ComHimaButton
+    Friend WithEvents btnSheet1 As ComControl.ComButton
+    Friend WithEvents btnSheet2 As ComControl.ComButton
 End Class

@@ -13,6 +13,10 @@ Public Class F_HOJOBO
     ''' <summary>補助簿の既定の項目（固定DB）。一覧から開く補助簿の設定が使う。</summary>
     Private P_FX_KANTEN_HOJO As ComTangen.LIST_FX_KANTEN_HOJO = Nothing
 
+    ''' <summary>先生・学級のデータ（一覧の画面はサブ画面なので、ここで作って渡す）</summary>
+    Private C_TCN As ComTeacher.TCN = Nothing
+    Private C_CL As ComClass.CL = Nothing
+
     Public Sub New()
 
         ' この呼び出しは、Windows フォーム デザイナで必要です。
@@ -30,6 +34,14 @@ Public Class F_HOJOBO
             CL_DB.DisConnect(True)
         End Try
 
+        Try
+            G_DB.Connect()
+            C_TCN = New ComTeacher.TCN(MenuNo, G_DB, G_SY, G_TC, clsGlobal.G_TeacherId, clsGlobal.G_Nen, False, True)
+            C_CL = New ComClass.CL(G_DB, G_SY, G_TC, C_TCN, clsGlobal.G_TeacherId, clsGlobal.G_ClassId, MenuNo)
+        Finally
+            G_DB.DisConnect(True)
+        End Try
+
         ' 選ぶのはボタンで、OK はない
         btnOK.Visible = False
 
@@ -42,6 +54,8 @@ Public Class F_HOJOBO
         Me.Visible = False
         Using F As New F_HojoboSheet1
             F.P_FX_KANTEN_HOJO = Me.P_FX_KANTEN_HOJO
+            F.C_TCN = Me.C_TCN
+            F.C_CL = Me.C_CL
             F.MenuNo = Me.MenuNo
             F.SubMenuNo = Me.MenuNo
             F.ShowDialog(Me.Owner)
@@ -56,6 +70,8 @@ Public Class F_HOJOBO
         Me.Visible = False
         Using F As New F_HojoboSheet2
             F.P_FX_KANTEN_HOJO = Me.P_FX_KANTEN_HOJO
+            F.C_TCN = Me.C_TCN
+            F.C_CL = Me.C_CL
             F.MenuNo = Me.MenuNo
             F.SubMenuNo = Me.MenuNo
             F.ShowDialog(Me.Owner)

@@ -45,6 +45,8 @@ Namespace Global.ComTeacher
             Next
             Dim NewDAT As New TC_PRINT_DEFAULT
             NewDAT.Title = prmTitle
+            '検印の設定（Kenin・KeninSido）をまだ保存していなければ検印なし（検印数 "0"）
+            If prmTitle.StartsWith(ComShare.CS.clsCst.C_KeninKey) Then NewDAT.S01 = "0"
             Return NewDAT
         End Function
 

@@ -83,7 +83,7 @@ Public Module TsutiData
             If page.GAKUSYU.GakusyuYosu.HeaderKihon.HyoteiDankai > 0 Then
                 For Each hy As TC_GAKUSYU_HYOTEI In TCN.L_TC_GAKUSYU_HYOTEI.FindList(SyoshikiGaki)
                     If hy.HyojiFlg <> 1 OrElse hy.HyouteiFlg <> 1 Then Continue For
-                    ret.Add({C_欄_評定, hy.SubjectNm, CL.L_JD_AYUMI_HYOTEI.FindData(prmJidoId, prmGaki, hy.SubjectCd).Hyotei})
+                    ret.Add({C_欄_評定, hy.SubjectNm, NumText(CL.L_JD_AYUMI_HYOTEI.FindData(prmJidoId, prmGaki, hy.SubjectCd).Hyotei)})
                 Next
             End If
 
@@ -136,7 +136,7 @@ Public Module TsutiData
         ret.Add({C_欄_学習所見, page.GAKUSYU.GakusyuSyoken.TitleGak, ayumi.GSyoken})
         ret.Add({C_欄_道徳, page.SEIKATSU.Dotoku.Title, ayumi.DotokuSyoken})
         ret.Add({C_欄_交流, page.SEIKATSU.KoryuSyoken.Title, ayumi.KoryuSyoken})
-        ret.Add({C_欄_読書, page.SEIKATSU.DokusyoSatsusu.Title, ayumi.Dokusho})
+        ret.Add({C_欄_読書, page.SEIKATSU.DokusyoSatsusu.Title, NumText(ayumi.Dokusho)})
         ret.Add({C_欄_総合所見, page.SEIKATSU.SogoSyoken.Title, ayumi.Syoken})
 
         '予備項目（文章の 11～20。書いたものだけ）

@@ -38,7 +38,9 @@ Namespace AdvanceSoftware.ExcelCreator
                     If value Is Nothing OrElse TypeOf value Is DBNull Then
                         c.Value = String.Empty
                     ElseIf TypeOf value Is String Then
-                        c.SetValue(DirectCast(value, String))
+                        ' As in Excel, a leading apostrophe marks the rest as text and is not kept.
+                        Dim s As String = DirectCast(value, String)
+                        c.SetValue(If(s.StartsWith("'"), s.Substring(1), s))
                     ElseIf TypeOf value Is Char Then
                         c.SetValue(value.ToString())
                     Else

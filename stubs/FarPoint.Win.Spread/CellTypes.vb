@@ -88,14 +88,8 @@ Namespace FarPoint.Win.Spread.CellType
                 Select Case orientation
                     Case TextOrientation.TextTopDown, TextOrientation.TextTopDownRTL, TextOrientation.TextTopDownEastAsia,
                          TextOrientation.VerticalFarEast, TextOrientation.TextVertical, TextOrientation.TextVerticalLeft
-                        sf.FormatFlags = sf.FormatFlags Or StringFormatFlags.DirectionVertical
-                        If orientation <> TextOrientation.TextVerticalLeft AndAlso orientation <> TextOrientation.TextTopDown Then
-                            sf.FormatFlags = sf.FormatFlags Or StringFormatFlags.DirectionRightToLeft
-                        End If
-                        ' In vertical text the roles of the two alignments swap.
-                        Dim h As StringAlignment = sf.Alignment
-                        sf.Alignment = sf.LineAlignment
-                        sf.LineAlignment = h
+                        ' Mono paints nothing with StringFormatFlags.DirectionVertical: one character a line.
+                        text = String.Join(Of Char)(vbLf, text)
                 End Select
                 If Not wordWrap Then sf.FormatFlags = sf.FormatFlags Or StringFormatFlags.NoWrap
                 sf.Trimming = StringTrimming.None
@@ -155,6 +149,17 @@ Namespace FarPoint.Win.Spread.CellType
     <Serializable>
     Public Class RichTextCellType
         Inherits TextCellType
+
+        ''' <summary>An RTF value shows its plain text.</summary>
+        Friend Overrides Function Format(ByVal value As Object) As String
+            Dim text As String = MyBase.Format(value)
+            If Not text.StartsWith("{\rtf") Then Return text
+            Using rtb As New RichTextBox()
+                ' Mono's RichTextBox writes a character past 255 as \'hhhh, which it does not read back; \uN it does.
+                rtb.Rtf = System.Text.RegularExpressions.Regex.Replace(text, "\\'([0-9A-Fa-f]{4})", Function(m) "\u" & Convert.ToInt16(m.Groups(1).Value, 16) & "?")
+                Return rtb.Text
+            End Using
+        End Function
     End Class
 
     ''' <summary>Number cells: the value is a Double shown with DecimalPlaces digits.</summary>

@@ -1098,6 +1098,8 @@ Namespace FarPoint.Win.Spread
                         If _TextEditor Is Nothing Then
                             _TextEditor = New GeneralEditor()
                             _TextEditor.Owner = Me
+                            ' The open editor stands for the grid: a form's ActiveControl.Name is the grid's name while a cell is edited.
+                            _TextEditor.Name = Name
                             _TextEditor.Visible = False
                             AddHandler _TextEditor.TextChanged, AddressOf TextEditor_TextChanged
                             Controls.Add(_TextEditor)

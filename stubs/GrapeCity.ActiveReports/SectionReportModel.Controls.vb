@@ -345,8 +345,9 @@ Namespace GrapeCity.ActiveReports.SectionReportModel
             Dim r As New RectangleF(ox + Left, oy + Top, Width, h)
             If HasColor(BackColor) Then items.Add(New PageRect With {.Bounds = r, .FillColor = BackColor})
             If Image IsNot Nothing Then
-                Dim w As Single = Image.Width / Image.HorizontalResolution
-                Dim ih As Single = Image.Height / Image.VerticalResolution
+                ' A new bitmap has 0 dpi on Mono: it counts as 96 dpi then.
+                Dim w As Single = Image.Width / If(Image.HorizontalResolution > 0, Image.HorizontalResolution, 96.0F)
+                Dim ih As Single = Image.Height / If(Image.VerticalResolution > 0, Image.VerticalResolution, 96.0F)
                 Select Case SizeMode
                     Case SizeModes.Stretch
                         w = r.Width : ih = r.Height

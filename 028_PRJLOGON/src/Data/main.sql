@@ -866,8 +866,7 @@ CREATE TABLE [M_JISUU] (
   [Tuki11] DOUBLE,
   [Tuki12] DOUBLE,
   [Nendo] INTEGER,
-  [ClassId] TEXT,
-  [JidoId] TEXT
+  [ClassId] TEXT
 );
 CREATE TABLE [M_JISUU_JIDO] (
   [Default1] DOUBLE,
