@@ -75,6 +75,13 @@ Public Class F_PrintSetteiAyumi
             Orientation = FarPoint.Win.Spread.PrintOrientation.Portrait
         End If
 
+        '検印の数（呼び出し元が印刷・Excel の検印欄に使う）が決まっていなければ検印なし
+        Dim kenin As ComTeacher.TC_PRINT_DEFAULT = ComDB.DBGlobal.G_TC.L_TC_PRINT_DEFAULT.FindData(If(PrintMode = 印刷モード.指導要録, "KeninSido", "Kenin"))
+        If String.IsNullOrEmpty(kenin.S01) Then
+            kenin.S01 = "0"
+            ComDB.DBGlobal.G_TC.L_TC_PRINT_DEFAULT.SetData(kenin)
+        End If
+
         If ExecMode = 起動モード.印刷 AndAlso FpSpread IsNot Nothing Then
             '印刷の拡大率（%）は呼び出し元の設定の S03（見出しの文字の大きさに使う）。決まっていなければ 100%
             If _TC_PRINT_DEFAULT IsNot Nothing AndAlso String.IsNullOrEmpty(_TC_PRINT_DEFAULT.S03) Then _TC_PRINT_DEFAULT.S03 = "100"

@@ -14,7 +14,13 @@ Public Class SidoWordChangedDto
         For Each pair As String() In New String()() {New String() {"していました", "していた"}, New String() {"しています", "している"}, _
                                                       New String() {"できました", "できた"}, New String() {"できます", "できる"}, _
                                                       New String() {"でした", "であった"}, New String() {"ました", "た"}, _
-                                                      New String() {"ています", "ている"}, New String() {"です", "である"}}
+                                                      New String() {"ています", "ている"}, New String() {"ていました", "ていた"}, _
+                                                      New String() {"てみました", "てみた"}, New String() {"てきました", "てきた"}, _
+                                                      New String() {"行きました", "行った"}, New String() {"りました", "った"}, _
+                                                      New String() {"ちました", "った"}, New String() {"いました", "った"}, _
+                                                      New String() {"みました", "んだ"}, New String() {"びました", "んだ"}, _
+                                                      New String() {"きました", "いた"}, New String() {"ぎました", "いだ"}, _
+                                                      New String() {"です", "である"}}
             dto.WordList.Add(New KeyValuePair(Of String, String)(pair(0), pair(1)))
         Next
         Return dto

@@ -1,0 +1,422 @@
+Imports System.IO
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports ComLib.DB
+Imports Xunit
+
+''' <summary>
+''' 通知表・指導要録の一覧画面（PRJ_Ayumi.F_AyumiL 学習の記録、F_AyumiSeikatsuL 生活の記録、F_SyokenIchiran 所見一覧、
+''' F_YobiS 予備項目）を、出荷する SQL から作った年度データベースの担任・学級で、画面のコードを通して確かめる。
+''' </summary>
+Public Class AyumiListTests
+    Implements IDisposable
+
+    Private ReadOnly _Dir As String = Path.Combine(Path.GetTempPath(), "AyumiListTests_" & Guid.NewGuid().ToString("N"))
+    Private ReadOnly _DBFile As String = Path.Combine(_Dir, "2024data.db")
+    Private ReadOnly _FixFile As String = Path.Combine(_Dir, "2024fixdata.db")
+    Private ReadOnly _Watch As New Timer
+    ''' <summary>開いた子画面（ダイアログ）を操作する手順（順に使う）</summary>
+    Private ReadOnly _Dialogs As New Queue(Of Action(Of Form))
+    Private ReadOnly _Answered As New List(Of Form)
+    Private ReadOnly _Errors As New List(Of String)
+    ''' <summary>ファイルの保存先に答えるファイル名（順に使う）</summary>
+    Private ReadOnly _Files As New Queue(Of String)
+    ''' <summary>答えた子画面（開いた順）</summary>
+    Private ReadOnly _Seen As New List(Of String)
+
+    Public Sub New()
+        Directory.CreateDirectory(_Dir)
+        ComShare.GL.clsGlobal.G_Nendo = 2024
+        ComShare.GL.clsGlobal.G_TeacherId = "T01"
+        ComShare.GL.clsGlobal.G_TeacherKbn = 0
+        ComShare.GL.clsGlobal.G_ClassId = "T01C001"
+        ComShare.GL.clsGlobal.G_Nen = 3
+        ComShare.GL.clsGlobal.G_Gaki = 1
+        ComShare.GL.clsGlobal.G_ShowMessage = False
+        ComShare.GL.clsGlobal.G_Waiting = New Form
+        ComShare.GL.Path.P_CURRENTDB = _DBFile
+        ComShare.GL.Path.P_FixPass = _FixFile
+        ComShare.GL.Path.P_ExcelPass = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Excel")
+        ComShare.GL.Path.P_TemporaryPath = _Dir
+        ComShare.GL.Path.P_LogPass = Path.Combine(_Dir, "ErrorLog.txt")
+        _Watch.Interval = 100
+        AddHandler _Watch.Tick, Sub() AnswerDialogs()
+        _Watch.Start()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        _Watch.Dispose()
+        If ComDB.DBGlobal.G_DB IsNot Nothing Then ComDB.DBGlobal.G_DB.DisConnect(True)
+        ComShare.GL.clsGlobal.G_ShowMessage = True
+        Directory.Delete(_Dir, True)
+    End Sub
+
+    ''' <summary>
+    ''' 画面が開いたダイアログに利用者として答える：メッセージは閉じ、そのほかの子画面には _Dialogs の手順を行う。
+    ''' </summary>
+    Private Sub AnswerDialogs()
+        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+            If _Answered.Contains(f) OrElse Not f.Visible OrElse Not f.Modal Then Continue For
+            If f.GetType().Name = "MessageBoxForm" Then
+                f.Close()
+            ElseIf f.GetType().FullName = "System.Windows.Forms.CommonDialog+DialogForm" Then
+                'ファイルの保存先には _Files のファイルを選ぶ
+                _Answered.Add(f)
+                Dim dlg As Object = f.GetType().GetField("owner", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f)
+                Dim field As Func(Of String, Object) = Function(n) GetType(FileDialog).GetField(n, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(dlg)
+                If _Files.Count > 0 Then
+                    CType(field("fileNameComboBox"), ComboBox).Text = _Files.Dequeue()
+                    f.BeginInvoke(New Action(AddressOf CType(field("openSaveButton"), Button).PerformClick))
+                Else
+                    f.BeginInvoke(New Action(AddressOf CType(field("cancelButton"), Button).PerformClick))
+                End If
+            ElseIf _Dialogs.Count > 0 Then
+                _Answered.Add(f)
+                _Seen.Add(f.GetType().Name)
+                Dim act As Action(Of Form) = _Dialogs.Dequeue()
+                ' 手順の失敗は _Errors に残して子画面を閉じる（テストが止まらないよう）
+                f.BeginInvoke(New Action(Sub()
+                                             Try
+                                                 act(f)
+                                             Catch ex As Exception
+                                                 _Errors.Add(ex.ToString())
+                                                 f.Close()
+                                             End Try
+                                         End Sub))
+            End If
+        Next
+    End Sub
+
+    Private Function ErrorLog() As String
+        Dim file As String = ComShare.GL.Path.P_LogPass
+        Return If(IO.File.Exists(file), IO.File.ReadAllText(file), String.Empty)
+    End Function
+
+    Private Shared Function DataSql(ByVal prmName As String) As String
+        Dim dir As New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
+        While dir IsNot Nothing
+            Dim file As String = Path.Combine(dir.FullName, "028_PRJLOGON", "src", "Data", prmName)
+            If IO.File.Exists(file) Then Return IO.File.ReadAllText(file)
+            dir = dir.Parent
+        End While
+        Throw New FileNotFoundException(prmName)
+    End Function
+
+    ''' <summary>3年1組の担任 T01（三学期制）と児童 2 人のデータベースを作り、ログインと同じく G_DB・G_SY・G_TC を置く。</summary>
+    Private Sub ログイン()
+        Assert.True(clsDB.CreateDataBase(_FixFile))
+        Dim fix As New clsDB
+        fix.Connect(_FixFile, False)
+        fix.Execute(DataSql("fix.sql"), False)
+        fix.DisConnect(True)
+
+        Assert.True(clsDB.CreateDataBase(_DBFile))
+        Dim db As New clsDB
+        db.Connect(_DBFile, False)
+        db.Execute(DataSql("main.sql"), False)
+        db.ExecuteParams("INSERT INTO M_SENSEI (TeacherId, Nendo, TeacherNm, TeacherKbn, Gakisei) VALUES (?, ?, ?, ?, ?)", "T01", 2024, "山田", 0, 0)
+        db.ExecuteParams("INSERT INTO M_CLASS (Nendo, Nen, Kumi, ClassKbn, ClassId, TeacherId, ClassNo) VALUES (?, ?, ?, ?, ?, ?, ?)", 2024, 3, "1", 0, "T01C001", "T01", 1)
+        For Each p As Object() In {New Object() {"T010001", 1, "小野 さくら"}, New Object() {"T010002", 2, "佐藤 はると"}}
+            db.ExecuteParams("INSERT INTO D_JIDO (JidoId, Nendo, ClassId, Name, FName, Sex) VALUES (?, ?, ?, ?, ?, ?)", p(0), 2024, "T01C001", p(2), "", "1")
+            db.ExecuteParams("INSERT INTO D_JIDO_CLASS (ClassId, ClassIdJido, JidoId, MeiboNo, SyusekiNo) VALUES (?, ?, ?, ?, ?)", "T01C001", "T01C001", p(0), p(1), p(1))
+        Next
+        db.DisConnect(True)
+
+        ComDB.DBGlobal.G_DB = New clsDB
+        ComDB.DBGlobal.G_DB.Connect(_DBFile, False)
+        ComDB.DBGlobal.G_SY = New TaldeLix.SY(ComDB.DBGlobal.G_DB)
+        ComDB.DBGlobal.G_TC = New ComTeacher.TC(ComDB.DBGlobal.G_DB, ComDB.DBGlobal.G_SY, "T01")
+        ComDB.DBGlobal.G_DB.DisConnect(True)
+    End Sub
+
+    Private Shared Function Find(Of T As Control)(ByVal prmForm As Form, ByVal prmName As String) As T
+        Return CType(prmForm.Controls.Find(prmName, True)(0), T)
+    End Function
+
+    ''' <summary>データベースの値（SQL の結果）</summary>
+    Private Function Rows(ByVal prmSql As String, ByVal ParamArray prmValues As Object()) As List(Of String)
+        Dim db As New clsDB
+        db.Connect(_DBFile, False)
+        Try
+            Using dt As DataTable = db.FillParams(prmSql, prmValues)
+                Return dt.Rows.Cast(Of DataRow)().Select(Function(r) String.Join("|", r.ItemArray.Select(Function(v) v.ToString()))).ToList()
+            End Using
+        Finally
+            db.DisConnect(True)
+        End Try
+    End Function
+
+    ''' <summary>ボタンを押す（利用者と同じく Click が起きる）</summary>
+    Private Shared Sub Click(ByVal prmButton As Control)
+        prmButton.FindForm().Activate()
+        prmButton.Select()
+        Application.DoEvents()
+        GetType(Control).GetMethod("OnMouseClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(prmButton, {New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)})
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>メニューの機能を行う（F_Menu の Private メソッド）</summary>
+    Private Shared Sub Menu(ByVal prmName As String)
+        Using m As New PRJ_LOGON.F_Menu
+            GetType(PRJ_LOGON.F_Menu).GetMethod(prmName, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(m, Nothing)
+        End Using
+    End Sub
+
+    ''' <summary>セルに打ち込んで次のセルへ移る（利用者と同じく LeaveCell が起きる）</summary>
+    Private Shared Sub Input(ByVal prmSpread As ComSpread.ComSpread, ByVal prmRow As Integer, ByVal prmCol As Integer, ByVal prmText As String)
+        Dim move As MethodInfo = GetType(FarPoint.Win.Spread.FpSpread).GetMethod("MoveActiveCell", BindingFlags.Instance Or BindingFlags.NonPublic)
+        move.Invoke(prmSpread, New Object() {prmRow, prmCol})
+        prmSpread.ActiveSheet.Cells(prmRow, prmCol).Text = prmText
+        move.Invoke(prmSpread, New Object() {prmRow, prmCol + 1})
+    End Sub
+
+    ''' <summary>キーを押す（編集中は編集コントロールの KeyDown）</summary>
+    Private Shared Sub Key(ByVal prmSpread As ComSpread.ComSpread, ByVal prmKey As Keys)
+        Dim target As Control = If(prmSpread.EditMode, prmSpread.EditingControl, CType(prmSpread, Control))
+        GetType(Control).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(target, New Object() {New KeyEventArgs(prmKey)})
+        Application.DoEvents()
+    End Sub
+
+    '学習の記録（観点が上側）の児童の行と国語の列
+    Private Const ROW_L_Jido1 As Integer = 3
+    Private Const COL_L_Kokugo1 As Integer = 3
+    Private Const COL_L_KokugoHyotei As Integer = 6
+
+    ''' <summary>
+    ''' 学習の記録（メニュー）：クラス全員の評価・評定を一覧に入れ、印刷しても入れたまま、閉じると児童ごとに保存される
+    ''' </summary>
+    <Fact>
+    Public Sub 学習の記録の一覧は全員の評価を入れて印刷し閉じると保存する()
+        ログイン()
+        _Dialogs.Enqueue(Sub(frm)
+                             Dim gak As ComSpread.ComSpread = Find(Of ComSpread.ComSpread)(frm, "FpSpreadGak")
+                             Assert.Equal("知識・技能", gak.ActiveSheet.Cells(ROW_L_Jido1 - 1, COL_L_Kokugo1).Text)
+                             Assert.Equal("小野 さくら", gak.ActiveSheet.Cells(ROW_L_Jido1, 1).Text)
+                             Input(gak, ROW_L_Jido1, COL_L_Kokugo1, "A")
+                             Input(gak, ROW_L_Jido1 + 1, COL_L_Kokugo1, "B")
+                             Input(gak, ROW_L_Jido1, COL_L_KokugoHyotei, "3")
+                             '印刷の設定を OK で印刷し、一覧は入れた評価のまま表示し直す
+                             Click(Find(Of Control)(frm, "btnPrint"))
+                             Assert.Equal("A", gak.ActiveSheet.Cells(ROW_L_Jido1, COL_L_Kokugo1).Text)
+                             Click(Find(Of Control)(frm, "btnClose"))
+                         End Sub)
+        _Dialogs.Enqueue(Sub(dlg) Click(Find(Of Control)(dlg, "btnOK")))
+        Menu("学習の記録")
+        Assert.True(_Errors.Count = 0, String.Join(vbLf, _Seen) & vbLf & String.Join(vbLf, _Errors))
+        Assert.Equal({"F_AyumiL", "F_PrintSetteiAyumi"}, _Seen.ToArray())
+        Assert.True(ErrorLog() = String.Empty, ErrorLog())
+        Assert.Equal({"T010001|A", "T010002|B"}, Rows("SELECT JidoId, Hyoka FROM D_AYUMI_HYOKA WHERE Gaki = 1 AND SubjectCd = 1 AND KantenCd = 11 AND Hyoka <> '' ORDER BY JidoId").ToArray())
+        Assert.Equal({"T010001|3"}, Rows("SELECT JidoId, Hyotei FROM D_AYUMI_HYOTEI WHERE Gaki = 1 AND SubjectCd = 1 AND Hyotei <> '' ORDER BY JidoId").ToArray())
+    End Sub
+
+    ''' <summary>
+    ''' 学習の記録の一括入力：教科（算数）と評価（B）を選ぶと、全員の算数の観点に B が入り、閉じると保存される
+    ''' </summary>
+    <Fact>
+    Public Sub 学習の記録の一括入力は選んだ教科の全員の観点に評価を入れる()
+        ログイン()
+        _Dialogs.Enqueue(Sub(frm)
+                             Click(Find(Of Control)(frm, "btnAllInput"))
+                             Click(Find(Of Control)(frm, "btnClose"))
+                         End Sub)
+        _Dialogs.Enqueue(Sub(dlg)
+                             Dim cmb As ComControl.ComClassicComboBox = Find(Of ComControl.ComClassicComboBox)(dlg, "cmbSubjectCd")
+                             cmb.SelectedItem = cmb.Items.Cast(Of TaldeLix.SY_SUBJECT)().First(Function(x) x.SubjectCd = 3)
+                             Find(Of ComControl.ComClassicComboBox)(dlg, "cmbHyoka").SelectedValue = "B"
+                             Click(Find(Of Control)(dlg, "btnOK"))
+                         End Sub)
+        Menu("学習の記録")
+        Assert.True(_Errors.Count = 0, String.Join(vbLf, _Seen) & vbLf & String.Join(vbLf, _Errors))
+        Assert.Equal({"F_AyumiL", "F_AyumiInputAll"}, _Seen.ToArray())
+        Assert.Equal({"T010001|B|B|B", "T010002|B|B|B"}, Rows("SELECT JidoId, group_concat(Hyoka, '|') FROM (SELECT * FROM D_AYUMI_HYOKA WHERE Gaki = 1 AND SubjectCd = 3 ORDER BY KantenCd) GROUP BY JidoId ORDER BY JidoId").ToArray())
+        Assert.Empty(Rows("SELECT JidoId FROM D_AYUMI_HYOKA WHERE SubjectCd <> 3 AND Hyoka <> ''"))
+    End Sub
+
+    ''' <summary>
+    ''' 学習の記録の Excel 出力：出力の設定を OK で、保存先のブックに児童と入れた評価が書かれる
+    ''' </summary>
+    <Fact>
+    Public Sub 学習の記録のExcel出力は児童と評価をブックに書く()
+        ログイン()
+        Dim strFile As String = Path.Combine(_Dir, "学習のようす.xlsx")
+        _Dialogs.Enqueue(Sub(frm)
+                             Dim gak As ComSpread.ComSpread = Find(Of ComSpread.ComSpread)(frm, "FpSpreadGak")
+                             Input(gak, ROW_L_Jido1, COL_L_Kokugo1, "A")
+                             Click(Find(Of Control)(frm, "btnExcel"))
+                             Click(Find(Of Control)(frm, "btnClose"))
+                         End Sub)
+        _Dialogs.Enqueue(Sub(dlg) Click(Find(Of Control)(dlg, "btnOK")))
+        _Files.Enqueue(strFile)
+        Menu("学習の記録")
+        Assert.True(_Errors.Count = 0, String.Join(vbLf, _Seen) & vbLf & String.Join(vbLf, _Errors))
+        Assert.True(ErrorLog() = String.Empty, ErrorLog())
+        Using wb As New ClosedXML.Excel.XLWorkbook(strFile)
+            Dim cells As List(Of String) = wb.Worksheet(1).CellsUsed().Select(Function(c) c.GetString()).ToList()
+            Assert.Contains("小野 さくら", cells)
+            Assert.Contains("国語", cells)
+            Assert.Contains("A", cells)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' 予備項目（通知表の作成の「一覧表入力」）：記号キーで全員の予備項目を入れて閉じると、児童ごとに保存される
+    ''' </summary>
+    <Fact>
+    Public Sub 予備項目の一覧は記号キーで入れて閉じると保存する()
+        ログイン()
+        _Dialogs.Enqueue(Sub(dlg)
+                             Dim spr As ComSpread.ComSpread = Find(Of ComSpread.ComSpread)(dlg, "FpSpread1")
+                             Assert.Equal("小野 さくら", spr.ActiveSheet.Cells(2, 1).Text)
+                             Find(Of TextBox)(dlg, "txtKIGOC").Text = "◎"
+                             '児童1の予備項目1で C キー（記号）、児童2の予備項目2は打ち込み
+                             Dim move As MethodInfo = GetType(FarPoint.Win.Spread.FpSpread).GetMethod("MoveActiveCell", BindingFlags.Instance Or BindingFlags.NonPublic)
+                             move.Invoke(spr, New Object() {2, 2})
+                             spr.Focus()
+                             Key(spr, Keys.C)
+                             Input(spr, 3, 3, "○")
+                             Click(Find(Of Control)(dlg, "btnClose"))
+                         End Sub)
+        Using frm As New PRJ_Ayumi.F_AyumiSeikatsu()
+            frm.Show()
+            Application.DoEvents()
+            '予備項目のタブで使う項目を選んでから「一覧表入力」
+            Find(Of CheckBox)(frm, "chkYobi1").Checked = True
+            Click(Find(Of Control)(frm, "btnAllInputYobS"))
+            Assert.Empty(_Errors)
+            Assert.True(ErrorLog() = String.Empty, ErrorLog())
+        End Using
+        Assert.Equal({"T010001|◎|", "T010002||○"}, Rows("SELECT JidoId, Yobi1, Yobi2 FROM D_AYUMI_JIDO WHERE Gaki = 1 ORDER BY JidoId").ToArray())
+        Assert.Equal({"◎"}, Rows("SELECT KigoC FROM M_AYUMI_YOBI WHERE TeacherId = 'T01' AND Nen = 3").ToArray())
+    End Sub
+
+    '所見一覧の今の学期の所見の列
+    Private Const COL_S_Hyoka As Integer = 5
+
+    ''' <summary>
+    ''' 所見一覧（通知表の作成の総合所見「一覧表入力」）：全員の所見を入れると印刷の一覧表と Excel のブックに出て、閉じると児童ごとに保存される
+    ''' </summary>
+    <Fact>
+    Public Sub 所見一覧は全員の所見を入れて印刷とExcelに出し閉じると保存する()
+        ログイン()
+        _Dialogs.Enqueue(Sub(dlg)
+                             Dim spr As ComSpread.ComSpread = Find(Of ComSpread.ComSpread)(dlg, "FpSpread1")
+                             '学期表示：今の学期の所見の列（SpreadCol.HYOUKA）
+                             Assert.True(spr.ActiveSheet.Columns(COL_S_Hyoka).Visible)
+                             Assert.Equal("1学期", spr.ActiveSheet.Cells(0, COL_S_Hyoka).Text)
+                             Assert.Equal("小野 さくら", spr.ActiveSheet.Cells(1, 1).Text)
+                             Input(spr, 1, COL_S_Hyoka, "よくがんばりました。")
+                             Input(spr, 2, COL_S_Hyoka, "進んで発表しました。")
+                             Click(Find(Of Control)(dlg, "btnPrint"))
+                             Click(Find(Of Control)(dlg, "btnExcel"))
+                             Click(Find(Of Control)(dlg, "btnClose"))
+                         End Sub)
+        '印刷：検印の数を決めると、一覧表の表示（ComViewer）に児童ごとの所見が出る
+        _Dialogs.Enqueue(Sub(kenin) Click(Find(Of Control)(kenin, "btnOK")))
+        Dim texts As New List(Of String)
+        _Dialogs.Enqueue(Sub(viewer)
+                             For Each pg In CType(viewer, ComReport.ComViewer).Report.Document.Pages
+                                 texts.AddRange(pg.Items.OfType(Of GrapeCity.ActiveReports.Document.Section.PageText)().Select(Function(t) t.Text))
+                             Next
+                             viewer.Close()
+                         End Sub)
+        'Excel：出力の設定（検印）を OK で、保存先のブックに児童ごとの所見が書かれる
+        Dim strFile As String = Path.Combine(_Dir, "所見.xlsx")
+        _Dialogs.Enqueue(Sub(kenin) Click(Find(Of Control)(kenin, "btnOK")))
+        _Files.Enqueue(strFile)
+        Using frm As New PRJ_Ayumi.F_AyumiSeikatsu()
+            frm.Show()
+            Application.DoEvents()
+            Click(Find(Of Control)(frm, "btnAllInputSkn"))
+            Assert.True(_Errors.Count = 0, String.Join(vbLf, _Seen) & vbLf & String.Join(vbLf, _Errors))
+            Assert.True(ErrorLog() = String.Empty, ErrorLog())
+        End Using
+        Assert.Equal({"T010001|よくがんばりました。", "T010002|進んで発表しました。"}, Rows("SELECT JidoId, Syoken FROM D_AYUMI_JIDO WHERE Gaki = 1 ORDER BY JidoId").ToArray())
+        Assert.Contains("よくがんばりました。", texts)
+        Assert.Contains("進んで発表しました。", texts)
+        Using wb As New ClosedXML.Excel.XLWorkbook(strFile)
+            Dim cells As List(Of String) = wb.Worksheet(1).CellsUsed().Select(Function(c) c.GetString()).ToList()
+            Assert.Contains("よくがんばりました。", cells)
+            Assert.Contains("進んで発表しました。", cells)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' 所見一覧の語尾の変換：全児童を です・ます調 → である調 にすると、2人の所見の文ごとの語尾が変わって保存される
+    ''' </summary>
+    <Fact>
+    Public Sub 所見一覧の語尾の変換は全児童の所見の文末を変える()
+        ログイン()
+        Dim db As New clsDB
+        db.Connect(_DBFile, False)
+        db.ExecuteParams("INSERT INTO D_AYUMI_JIDO (JidoId, Nendo, Gaki, Syoken) VALUES (?, 2024, 1, ?)", "T010001", "よく発表していました。計算ができます。")
+        db.ExecuteParams("INSERT INTO D_AYUMI_JIDO (JidoId, Nendo, Gaki, Syoken) VALUES (?, 2024, 1, ?)", "T010002", "進んで発表しています。")
+        db.DisConnect(True)
+        _Dialogs.Enqueue(Sub(dlg)
+                             Click(Find(Of Control)(dlg, "btnWordChanged"))
+                             Dim spr As ComSpread.ComSpread = Find(Of ComSpread.ComSpread)(dlg, "FpSpread1")
+                             Assert.Equal("よく発表していた。計算ができる。", spr.ActiveSheet.Cells(1, COL_S_Hyoka).Text)
+                             Click(Find(Of Control)(dlg, "btnClose"))
+                         End Sub)
+        _Dialogs.Enqueue(Sub(settei)
+                             Find(Of RadioButton)(settei, "rdbJido2").Checked = True
+                             Find(Of RadioButton)(settei, "rdbWord1").Checked = True
+                             Click(Find(Of Control)(settei, "btnOK"))
+                         End Sub)
+        Using frm As New PRJ_Ayumi.F_AyumiSeikatsu()
+            frm.Show()
+            Application.DoEvents()
+            Click(Find(Of Control)(frm, "btnAllInputSkn"))
+            Assert.True(_Errors.Count = 0, String.Join(vbLf, _Seen) & vbLf & String.Join(vbLf, _Errors))
+            Assert.True(ErrorLog() = String.Empty, ErrorLog())
+        End Using
+        Assert.Equal({"F_SyokenIchiran", "F_EndWordChangedSettei"}, _Seen.ToArray())
+        Assert.Equal({"T010001|よく発表していた。計算ができる。", "T010002|進んで発表している。"}, Rows("SELECT JidoId, Syoken FROM D_AYUMI_JIDO WHERE Gaki = 1 ORDER BY JidoId").ToArray())
+    End Sub
+
+    ''' <summary>
+    ''' 生活の記録（通知表の作成の「一覧表入力」）：Z・X キーで記号（◎・○）が入って A・B として数えられ、印刷・Excel に出て、閉じると児童ごとに保存される
+    ''' </summary>
+    <Fact>
+    Public Sub 生活の記録の一覧は記号キーの評価を数えて印刷とExcelに出し閉じると保存する()
+        ログイン()
+        _Dialogs.Enqueue(Sub(dlg)
+                             Dim gak As ComSpread.ComSpread = Find(Of ComSpread.ComSpread)(dlg, "FpSpreadGak")
+                             Assert.Equal("あいさつや返事がしっかりできる", gak.ActiveSheet.Cells(1, 3).Text)
+                             Dim move As MethodInfo = GetType(FarPoint.Win.Spread.FpSpread).GetMethod("MoveActiveCell", BindingFlags.Instance Or BindingFlags.NonPublic)
+                             gak.Focus()
+                             move.Invoke(gak, New Object() {3, 3})
+                             Key(gak, Keys.Z)
+                             move.Invoke(gak, New Object() {4, 3})
+                             Key(gak, Keys.X)
+                             move.Invoke(gak, New Object() {3, 4})
+                             Assert.Equal("◎", gak.ActiveSheet.Cells(3, 3).Text)
+                             Assert.Equal("○", gak.ActiveSheet.Cells(4, 3).Text)
+                             '項目ごとの ◎・○ の数（フッター）
+                             Assert.Equal("1", gak.ActiveSheet.Cells(5, 3).Text)
+                             Assert.Equal("1", gak.ActiveSheet.Cells(6, 3).Text)
+                             Click(Find(Of Control)(dlg, "btnPrint"))
+                             Click(Find(Of Control)(dlg, "btnExcel"))
+                             Click(Find(Of Control)(dlg, "btnClose"))
+                         End Sub)
+        '印刷・Excel の設定を OK で、Excel は保存先のブックに児童と記号が書かれる
+        _Dialogs.Enqueue(Sub(settei) Click(Find(Of Control)(settei, "btnOK")))
+        _Dialogs.Enqueue(Sub(settei) Click(Find(Of Control)(settei, "btnOK")))
+        Dim strFile As String = Path.Combine(_Dir, "学校生活のようす.xlsx")
+        _Files.Enqueue(strFile)
+        Using frm As New PRJ_Ayumi.F_AyumiSeikatsu()
+            frm.Show()
+            Application.DoEvents()
+            Click(Find(Of Control)(frm, "btnAllInputSei"))
+            Assert.True(_Errors.Count = 0, String.Join(vbLf, _Seen) & vbLf & String.Join(vbLf, _Errors))
+            Assert.True(ErrorLog() = String.Empty, ErrorLog())
+        End Using
+        Assert.Equal({"T010001|1|A", "T010002|1|B"}, Rows("SELECT JidoId, RenNo, Hyoka FROM D_AYUMI_SEIKATSU WHERE Gaki = 1 AND Hyoka <> '' ORDER BY JidoId").ToArray())
+        Using wb As New ClosedXML.Excel.XLWorkbook(strFile)
+            Dim cells As List(Of String) = wb.Worksheet(1).CellsUsed().Select(Function(c) c.GetString()).ToList()
+            Assert.Contains("佐藤 はると", cells)
+            Assert.Contains("◎", cells)
+            Assert.Contains("○", cells)
+        End Using
+    End Sub
+
+End Class

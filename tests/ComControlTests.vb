@@ -1,0 +1,47 @@
+Imports System.Drawing
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports Xunit
+
+''' <summary>
+''' ComHimaCombobox（学期・教科などの選択）: クリックで開く一覧は表示行数分の高さで出て、
+''' 一覧の行を選ぶとその行が選択になり SelectedIndexChanged が起きる（画面はこれで読み直す）。
+''' </summary>
+Public Class ComControlTests
+
+    <Fact>
+    Public Sub 開いた一覧は表示行数分の高さで選んだ行が選択になる()
+        Using frm As New Form()
+            Dim cmb As New ComControl.ComHimaCombobox With {.Size = New Size(200, 36)}
+            For i As Integer = 1 To 15
+                cmb.Items.Add(i & "学期")
+            Next
+            cmb.SelectedIndex = 0
+            Dim changed As New List(Of Integer)
+            AddHandler cmb.SelectedIndexChanged, Sub(s, e) changed.Add(cmb.SelectedIndex)
+            frm.Controls.Add(cmb)
+            frm.Show()
+            Application.DoEvents()
+
+            マウス(cmb, "OnMouseDown", 50, 10)
+            Dim list As ComControl.ComHimaDropDown = DirectCast(GetType(ComControl.ComHimaCombobox).GetField("_DropDown", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(cmb), ComControl.ComHimaDropDown)
+            Dim rowHeight As Integer = CInt(Math.Ceiling(cmb.Font.GetHeight)) + 4
+            Assert.True(list.Visible)
+            Assert.Equal(cmb.ClientSize.Width, list.Width)
+            Assert.True(list.Height >= 10 * rowHeight, "一覧の高さ " & list.Height)
+
+            ' 4行目（1行 = 文字の高さ + 上下の枠 2 + 行間 2）の中ほどで離す
+            マウス(list, "OnMouseMove", 50, 3 * (rowHeight + 2) + rowHeight \ 2)
+            マウス(list, "OnMouseUp", 50, 3 * (rowHeight + 2) + rowHeight \ 2)
+            Application.DoEvents()
+
+            Assert.Equal({3}, changed.ToArray())
+            Assert.Equal("4学期", cmb.Text)
+        End Using
+    End Sub
+
+    Private Shared Sub マウス(ByVal target As Control, ByVal method As String, ByVal x As Integer, ByVal y As Integer)
+        target.GetType().GetMethod(method, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(target, New Object() {New MouseEventArgs(MouseButtons.Left, 1, x, y, 0)})
+    End Sub
+
+End Class

@@ -1,0 +1,668 @@
+﻿Imports System.IO
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports ComLib.DB
+Imports Xunit
+
+''' <summary>
+''' テストの設定（007 F_Setteikyo）、補助簿（025）、道徳の設定（015 F_SetteiDotoku）を、出荷する SQL から作った
+''' 年度データベースの先生で、画面のコードを通して確かめる。
+''' </summary>
+Public Class SetteiTests
+    Implements IDisposable
+
+    Private ReadOnly _Dir As String = Path.Combine(Path.GetTempPath(), "SetteiTests_" & Guid.NewGuid().ToString("N"))
+    Private ReadOnly _DBFile As String = Path.Combine(_Dir, "2024data.db")
+    Private ReadOnly _FixFile As String = Path.Combine(_Dir, "2024fixdata.db")
+
+    ' テストの設定の列（デザイナーのシート）
+    Private Const ROW_Data1 As Integer = 2
+    Private Const COL_TangenNm As Integer = 2
+    Private Const COL_Haiten1 As Integer = 4
+    Private Const COL_HyokaA1 As Integer = 5
+    Private Const COL_OmomiRitsu As Integer = 23
+    Private Const COL_GakiRowFlg As Integer = 36
+
+    Private ReadOnly _Watch As New Timer
+    ''' <summary>メッセージに「はい」と答えるか（いいえなら閉じる）</summary>
+    Private _Yes As Boolean = True
+    ''' <summary>開いた子画面（ダイアログ）を操作する手順（順に使う）</summary>
+    Private ReadOnly _Dialogs As New Queue(Of Action(Of Form))
+    Private ReadOnly _Answered As New List(Of Form)
+    ''' <summary>ファイルの選択に答えるファイル名（順に使う）</summary>
+    Private ReadOnly _Files As New Queue(Of String)
+    ''' <summary>子画面の手順の中で起きた例外</summary>
+    Private ReadOnly _DialogErrors As New List(Of String)
+    Private ReadOnly _DesktopDir As String
+
+    Public Sub New()
+        Directory.CreateDirectory(_Dir)
+        ComShare.GL.clsGlobal.G_Nendo = 2024
+        ComShare.GL.clsGlobal.G_TeacherId = "T01"
+        ComShare.GL.clsGlobal.G_TeacherKbn = 0
+        ComShare.GL.clsGlobal.G_ClassId = "T01C01"
+        ComShare.GL.clsGlobal.G_Nen = 3
+        ComShare.GL.clsGlobal.G_Gaki = 1
+        ComShare.GL.clsGlobal.G_SubjectCd = 3
+        ComShare.GL.clsGlobal.G_ShowMessage = True
+        ComShare.GL.clsGlobal.G_Waiting = New Form
+        ComShare.GL.Path.P_CURRENTDB = _DBFile
+        ComShare.GL.Path.P_FixPass = _FixFile
+        ComShare.GL.Path.P_ORIGINALDB = _DBFile
+        ComShare.GL.Path.P_LogPass = Path.Combine(_Dir, "ErrorLog.txt")
+        ComShare.GL.Path.P_ExcelPass = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Excel")
+        ComShare.GL.Path.P_TemporaryPath = _Dir
+        ' ファイルの選択はデスクトップから始まる（無いと Mono のダイアログが警告を出す）ので、一時フォルダにする
+        _DesktopDir = Environment.GetEnvironmentVariable("XDG_DESKTOP_DIR")
+        Environment.SetEnvironmentVariable("XDG_DESKTOP_DIR", _Dir)
+        _Watch.Interval = 100
+        AddHandler _Watch.Tick, Sub() AnswerDialogs()
+        _Watch.Start()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        _Watch.Dispose()
+        Environment.SetEnvironmentVariable("XDG_DESKTOP_DIR", _DesktopDir)
+        If ComDB.DBGlobal.G_DB IsNot Nothing Then ComDB.DBGlobal.G_DB.DisConnect(True)
+        Directory.Delete(_Dir, True)
+    End Sub
+
+    ''' <summary>メッセージには _Yes で答え、ほかの子画面には _Dialogs の手順を行う。</summary>
+    Private Sub AnswerDialogs()
+        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+            If _Answered.Contains(f) OrElse Not f.Visible OrElse Not f.Modal Then Continue For
+            If f.GetType().Name = "MessageBoxForm" Then
+                _Answered.Add(f)
+                Dim yes As Button = f.Controls.OfType(Of Button)().FirstOrDefault(Function(b) b.DialogResult = DialogResult.Yes OrElse b.DialogResult = DialogResult.OK OrElse b.Text = "Yes" OrElse b.Text = "OK")
+                If _Yes AndAlso yes IsNot Nothing Then
+                    f.BeginInvoke(New Action(AddressOf yes.PerformClick))
+                Else
+                    f.Close()
+                End If
+            ElseIf f.GetType().FullName = "System.Windows.Forms.CommonDialog+DialogForm" Then
+                _Answered.Add(f)
+                Dim dlg As Object = f.GetType().GetField("owner", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f)
+                Dim field As Func(Of String, Object) = Function(n) GetType(FileDialog).GetField(n, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(dlg)
+                If _Files.Count > 0 Then
+                    CType(field("fileNameComboBox"), ComboBox).Text = _Files.Dequeue()
+                    f.BeginInvoke(New Action(AddressOf CType(field("openSaveButton"), Button).PerformClick))
+                Else
+                    f.BeginInvoke(New Action(AddressOf CType(field("cancelButton"), Button).PerformClick))
+                End If
+            ElseIf _Dialogs.Count > 0 Then
+                _Answered.Add(f)
+                Dim act As Action(Of Form) = _Dialogs.Dequeue()
+                f.BeginInvoke(New Action(Sub()
+                                             Try
+                                                 act(f)
+                                             Catch ex As Exception
+                                                 ' 子画面の中の例外は BeginInvoke に飲まれるので、記録して閉じる
+                                                 _DialogErrors.Add(ex.ToString())
+                                                 f.Close()
+                                             End Try
+                                         End Sub))
+            End If
+        Next
+    End Sub
+
+    Private Function ErrorLog() As String
+        Dim file As String = ComShare.GL.Path.P_LogPass
+        Return If(IO.File.Exists(file), IO.File.ReadAllText(file), String.Empty) & String.Join(vbCrLf, _DialogErrors)
+    End Function
+
+    Private Shared Function DataSql(ByVal prmName As String) As String
+        Dim dir As New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
+        While dir IsNot Nothing
+            Dim file As String = Path.Combine(dir.FullName, "028_PRJLOGON", "src", "Data", prmName)
+            If IO.File.Exists(file) Then Return IO.File.ReadAllText(file)
+            dir = dir.Parent
+        End While
+        Throw New FileNotFoundException(prmName)
+    End Function
+
+    ''' <summary>
+    ''' 3年1組の担任 prmTeacherId（三学期制）と児童 2 人のデータベースを作り（無ければ）、ログインと同じく G_DB・G_SY・G_TC を置く。
+    ''' </summary>
+    Private Sub ログイン(Optional ByVal prmTeacherId As String = "T01")
+        If Not IO.File.Exists(_FixFile) Then
+            Assert.True(clsDB.CreateDataBase(_FixFile))
+            Dim fix As New clsDB
+            fix.Connect(_FixFile, False)
+            fix.Execute(DataSql("fix.sql"), False)
+            fix.DisConnect(True)
+
+            Assert.True(clsDB.CreateDataBase(_DBFile))
+            Dim db As New clsDB
+            db.Connect(_DBFile, False)
+            db.Execute(DataSql("main.sql"), False)
+            db.DisConnect(True)
+        End If
+        Dim cn As New clsDB
+        cn.Connect(_DBFile, False)
+        If cn.FillParams("SELECT TeacherId FROM M_SENSEI WHERE TeacherId = ?", prmTeacherId).Rows.Count = 0 Then
+            Dim classId As String = prmTeacherId & "C01"
+            cn.ExecuteParams("INSERT INTO M_SENSEI (TeacherId, Nendo, TeacherNm, TeacherKbn, Gakisei) VALUES (?, ?, ?, ?, ?)", prmTeacherId, 2024, "山田", 0, 0)
+            cn.ExecuteParams("INSERT INTO M_CLASS (Nendo, Nen, Kumi, ClassKbn, ClassId, TeacherId, ClassNo) VALUES (?, ?, ?, ?, ?, ?, ?)", 2024, 3, "1", 0, classId, prmTeacherId, 1)
+            For Each p As Object() In {New Object() {prmTeacherId & "0001", 1, "小野 さくら"}, New Object() {prmTeacherId & "0002", 2, "佐藤 はると"}}
+                cn.ExecuteParams("INSERT INTO D_JIDO (JidoId, Nendo, ClassId, Name, FName, Sex) VALUES (?, ?, ?, ?, ?, ?)", p(0), 2024, classId, p(2), "", "1")
+                cn.ExecuteParams("INSERT INTO D_JIDO_CLASS (ClassId, ClassIdJido, JidoId, MeiboNo, SyusekiNo) VALUES (?, ?, ?, ?, ?)", classId, classId, p(0), p(1), p(1))
+            Next
+        End If
+        cn.DisConnect(True)
+
+        ComShare.GL.clsGlobal.G_TeacherId = prmTeacherId
+        ComShare.GL.clsGlobal.G_ClassId = prmTeacherId & "C01"
+        ComDB.DBGlobal.G_DB = New clsDB
+        ComDB.DBGlobal.G_DB.Connect(_DBFile, False)
+        ComDB.DBGlobal.G_SY = New TaldeLix.SY(ComDB.DBGlobal.G_DB)
+        ComDB.DBGlobal.G_TC = New ComTeacher.TC(ComDB.DBGlobal.G_DB, ComDB.DBGlobal.G_SY, prmTeacherId)
+        ComDB.DBGlobal.G_DB.DisConnect(True)
+    End Sub
+
+    Private Function Rows(ByVal prmSql As String, ByVal ParamArray prmValues As Object()) As String()
+        Dim db As New clsDB
+        db.Connect(_DBFile, False)
+        Try
+            Using dt As DataTable = db.FillParams(prmSql, prmValues)
+                Return dt.Rows.Cast(Of DataRow)().Select(Function(r) String.Join("|", r.ItemArray.Select(Function(v) v.ToString()))).ToArray()
+            End Using
+        Finally
+            db.DisConnect(True)
+        End Try
+    End Function
+
+    Private Shared Function Find(Of T As Control)(ByVal prmForm As Form, ByVal prmName As String) As T
+        Return CType(prmForm.Controls.Find(prmName, True)(0), T)
+    End Function
+
+    Private Shared Sub ClickButton(ByVal prmForm As Form, ByVal prmName As String)
+        Dim btn As Control = Find(Of Control)(prmForm, prmName)
+        prmForm.Activate()
+        btn.Select()
+        Application.DoEvents()
+        If TypeOf btn Is Button Then
+            CType(btn, Button).PerformClick()
+        Else
+            GetType(Control).GetMethod("OnMouseClick", BindingFlags.Instance Or BindingFlags.NonPublic) _
+                .Invoke(btn, New Object() {New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0)})
+        End If
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>行を選ぶ（右クリックと同じく行全体）</summary>
+    Private Shared Sub SelectRow(ByVal prmSpread As ComSpread.ComSpread, ByVal prmRow As Integer)
+        prmSpread.ActiveSheet.SetActiveCell(prmRow, COL_TangenNm)
+        prmSpread.ActiveSheet.AddSelection(prmRow, 0, prmRow, prmSpread.ActiveSheet.ColumnCount - 1)
+    End Sub
+
+    ''' <summary>画面の単元の行（学期行は「学期:名前」）</summary>
+    Private Shared Function GridRows(ByVal prmSpread As ComSpread.ComSpread) As String()
+        Dim lst As New List(Of String)
+        For r As Integer = ROW_Data1 To prmSpread.ActiveSheet.RowCount - 1
+            Dim nm As String = prmSpread.ActiveSheet.Cells(r, COL_TangenNm).Text
+            If String.IsNullOrEmpty(nm) Then Continue For
+            lst.Add(If(prmSpread.ActiveSheet.Cells(r, COL_GakiRowFlg).Text = "1", "学期:", "") & nm)
+        Next
+        Return lst.ToArray()
+    End Function
+
+    ''' <summary>テストの設定を開き、算数の発行者・学期制・テストの次に教科書（東書 01）を選ぶ。</summary>
+    Private Function テストの設定を開いて教科書を選ぶ() As PRJ_Setteikyo.F_Setteikyo
+        ComShare.GL.clsGlobal.G_SubjectCd = 3
+        Dim frm As New PRJ_Setteikyo.F_Setteikyo()
+        frm.Show()
+        Application.DoEvents()
+        Find(Of ComControl.ComClassicComboBox)(frm, "cmbJunkyoCd").SelectedValue = "01"
+        Application.DoEvents()
+        Assert.True(ErrorLog() = String.Empty, ErrorLog())
+        Return frm
+    End Function
+
+    ''' <summary>
+    ''' テストの設定：教科書を選ぶとテストの単元が学期ごとに並び、閉じると採用・単元・観点が保存され、開き直すと保存した設定が出る
+    ''' </summary>
+    <Fact>
+    Public Sub テストの設定は選んだ教科書の単元を保存し開き直すと保存した設定を出す()
+        ログイン()
+        Using frm As PRJ_Setteikyo.F_Setteikyo = テストの設定を開いて教科書を選ぶ()
+            Dim fp As ComSpread.ComSpread = Find(Of ComSpread.ComSpread)(frm, "FpSpread1")
+            Assert.Equal({"かけ算", "時こくと時間のもとめ方", "わり算", "たし算とひき算の筆算", "学期:▲1学期",
+                          "あまりのあるわり算", "大きい数のしくみ", "円と球", "学期:▲2学期",
+                          "小数", "分数", "三角形と角", "学期:▲3学期"}, GridRows(fp))
+            ClickButton(frm, "btnClose")
+            Assert.True(ErrorLog() = String.Empty, ErrorLog())
+        End Using
+
+        Assert.Equal({"1|01303010101", "2|01303010201", "3|01303010301"},
+                     Rows("SELECT Gaki, TestCd FROM M_SAIYO WHERE TeacherId = 'T01' AND SubjectCd = 3 ORDER BY Gaki"))
+        Assert.Equal({"1|3030101|かけ算|1", "1|3030104|たし算とひき算の筆算|4", "2|3030105|あまりのあるわり算|1", "3|3030110|三角形と角|3"},
+                     Rows("SELECT Gaki, TangenCd, TangenNm, Sort FROM M_TANGEN WHERE TeacherId = 'T01' AND TangenCd IN ('3030101', '3030104', '3030105', '3030110') ORDER BY TangenCd"))
+        Assert.Equal({"1|11|11|50", "2|12|12|50"},
+                     Rows("SELECT Nyujun, KantenCd, RyoikiCd, Haiten FROM M_KANTEN WHERE TeacherId = 'T01' AND TangenCd = '3030101' ORDER BY Nyujun"))
+
+        ログイン()
+        Using frm As New PRJ_Setteikyo.F_Setteikyo()
+            frm.Show()
+            Application.DoEvents()
+            Assert.True(ErrorLog() = String.Empty, ErrorLog())
+            Assert.Equal("01", CStr(Find(Of ComControl.ComClassicComboBox)(frm, "cmbJunkyoCd").SelectedValue))
+            Dim fp As ComSpread.ComSpread = Find(Of ComSpread.ComSpread)(frm, "FpSpread1")
+            Assert.Equal(13, GridRows(fp).Length)
+            Assert.Equal("かけ算", fp.ActiveSheet.Cells(ROW_Data1, COL_TangenNm).Text)
+            Assert.Equal("50", fp.ActiveSheet.Cells(ROW_Data1, COL_Haiten1).Text)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' テストの重み：プレテストの重みをチェックして率を入れると、プレテストの単元の重みがその率になり、採用と単元に保存される
+    ''' </summary>
+    <Fact>
+    Public Sub プレテストの重みはプレテストの単元の重みになり保存される()
+        ログイン()
+        ' 1学期のテストにプレテストがあり、「わり算」がプレテストの単元（区分 P）
+        Dim fix As New clsDB
+        fix.Connect(_FixFile, False)
+        fix.ExecuteParams("UPDATE S_TEST SET PTestFlg = 1 WHERE TestCd = ?", "01303010101")
+        fix.ExecuteParams("UPDATE S_TANGEN SET TangenKbn = ? WHERE TangenCd = ?", CInt(ComShare.CS.clsCst.単元区分.P), "3030103")
+        fix.DisConnect(True)
+
+        Using frm As PRJ_Setteikyo.F_Setteikyo = テストの設定を開いて教科書を選ぶ()
+            Dim chk As ComControl.ComCheckBox = Find(Of ComControl.ComCheckBox)(frm, "chkPOmomiFlg")
+            Assert.True(chk.Visible)
+            Find(Of ComControl.ComNumber)(frm, "txtPOmomiRitsu").Value = 80
+            chk.Checked = True
+            Application.DoEvents()
+            Dim fp As ComSpread.ComSpread = Find(Of ComSpread.ComSpread)(frm, "FpSpread1")
+            Assert.Equal({"100", "100", "80"}, {fp.ActiveSheet.Cells(ROW_Data1, COL_OmomiRitsu).Text, fp.ActiveSheet.Cells(ROW_Data1 + 1, COL_OmomiRitsu).Text, fp.ActiveSheet.Cells(ROW_Data1 + 2, COL_OmomiRitsu).Text})
+            ClickButton(frm, "btnClose")
+            Assert.True(ErrorLog() = String.Empty, ErrorLog())
+        End Using
+
+        Assert.Equal({"1|1|80"}, Rows("SELECT Gaki, POmomiFlg, POmomiRitsu FROM M_SAIYO WHERE TeacherId = 'T01' AND SubjectCd = 3 AND Gaki = 1"))
+        Assert.Equal({"3030102|100", "3030103|80"}, Rows("SELECT TangenCd, Omomiritsu FROM M_TANGEN WHERE TeacherId = 'T01' AND TangenCd IN ('3030102', '3030103') ORDER BY TangenCd"))
+    End Sub
+
+    ''' <summary>
+    ''' 単元の一覧の編集：新しい単元を挿入して名前と観点・配点を入れ、下へ動かして学期行を越えると、次の学期の自作単元として保存される
+    ''' </summary>
+    <Fact>
+    Public Sub 挿入した自作単元は動かした先の学期の単元として保存される()
+        ログイン()
+        Using frm As PRJ_Setteikyo.F_Setteikyo = テストの設定を開いて教科書を選ぶ()
+            Dim fp As ComSpread.ComSpread = Find(Of ComSpread.ComSpread)(frm, "FpSpread1")
+            ' 1学期の最後の単元（たし算とひき算の筆算）の上に入れる
+            SelectRow(fp, ROW_Data1 + 3)
+            CType(frm.GetType().GetField("_tsmTInsert", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(frm), ToolStripMenuItem).PerformClick()
+            Assert.True(ErrorLog() = String.Empty, ErrorLog())
+            fp.ActiveSheet.Cells(ROW_Data1 + 3, COL_TangenNm).Text = "かさ"
+            fp.ActiveSheet.Cells(ROW_Data1 + 3, COL_TangenNm + 1).Value = ComShare.clsUtil.GetKanten(11, 11).ToString()
+            fp.ActiveSheet.Cells(ROW_Data1 + 3, COL_Haiten1).Text = "30"
+            fp.ActiveSheet.Cells(ROW_Data1 + 3, COL_HyokaA1).Text = "24"
+            ' 2 回下へ：「たし算とひき算の筆算」と1学期の学期行を越えて2学期の最初へ
+            For i As Integer = 1 To 2
+                SelectRow(fp, ROW_Data1 + 2 + i)
+                ClickButton(frm, "btnDown")
+            Next
+            Assert.Equal({"かけ算", "時こくと時間のもとめ方", "わり算", "たし算とひき算の筆算", "学期:▲1学期", "かさ", "あまりのあるわり算"}, GridRows(fp).Take(7).ToArray())
+            ClickButton(frm, "btnClose")
+            Assert.True(ErrorLog() = String.Empty, ErrorLog())
+        End Using
+
+        Assert.Equal({"2|かさ|1|1", "2|あまりのあるわり算|0|2"},
+                     Rows("SELECT Gaki, TangenNm, JisakuFlg, Sort FROM M_TANGEN WHERE TeacherId = 'T01' AND Gaki = 2 AND Sort <= 2 ORDER BY Sort"))
+        Assert.Equal({"2|11|11|30|24"},
+                     Rows("SELECT K.Gaki, K.KantenCd, K.RyoikiCd, K.Haiten, K.HyokaA FROM M_KANTEN K JOIN M_TANGEN T ON T.TeacherId = K.TeacherId AND T.TangenCd = K.TangenCd WHERE T.TeacherId = 'T01' AND T.TangenNm = 'かさ'"))
+    End Sub
+
+    ''' <summary>
+    ''' 設定の書き出し・読み込み：テストの設定を .db に書き出し、設定のない先生に読み込むと同じ採用と単元になる
+    ''' </summary>
+    <Fact>
+    Public Sub テストの設定を書き出して別の先生に読み込むと同じ設定になる()
+        ログイン()
+        Using frm As PRJ_Setteikyo.F_Setteikyo = テストの設定を開いて教科書を選ぶ()
+            ClickButton(frm, "btnClose")
+        End Using
+
+        Dim file As String = Path.Combine(_Dir, "export.db")
+        ログイン()
+        Using frm As New PRJ_Setteikyo.F_Setteikyo()
+            frm.Show()
+            Application.DoEvents()
+            _Files.Enqueue(file)
+            _Dialogs.Enqueue(Sub(f)
+                                 Find(Of RadioButton)(f, "rdbWrite").Checked = True
+                                 ClickButton(f, "btnOK")
+                             End Sub)
+            ClickButton(frm, "btnFncRW")
+            Assert.True(ErrorLog() = String.Empty, ErrorLog())
+        End Using
+        Assert.True(IO.File.Exists(file))
+
+        ログイン("T02")
+        Using frm As New PRJ_Setteikyo.F_Setteikyo()
+            frm.Show()
+            Application.DoEvents()
+            _Files.Enqueue(file)
+            _Dialogs.Enqueue(Sub(f)
+                                 Find(Of RadioButton)(f, "rdbRead").Checked = True
+                                 ClickButton(f, "btnOK")
+                             End Sub)
+            ClickButton(frm, "btnFncRW")
+            Assert.True(ErrorLog() = String.Empty, ErrorLog())
+            Dim fp As ComSpread.ComSpread = Find(Of ComSpread.ComSpread)(frm, "FpSpread1")
+            Assert.Equal(13, GridRows(fp).Length)
+        End Using
+
+        Assert.Equal(Rows("SELECT Gaki, SubjectCd, TestCd FROM M_SAIYO WHERE TeacherId = 'T01' ORDER BY SubjectCd, Gaki"),
+                     Rows("SELECT Gaki, SubjectCd, TestCd FROM M_SAIYO WHERE TeacherId = 'T02' ORDER BY SubjectCd, Gaki"))
+        Assert.Equal(Rows("SELECT Gaki, TangenCd, TangenNm, Sort FROM M_TANGEN WHERE TeacherId = 'T01' ORDER BY TangenCd"),
+                     Rows("SELECT Gaki, TangenCd, TangenNm, Sort FROM M_TANGEN WHERE TeacherId = 'T02' ORDER BY TangenCd"))
+        Assert.Equal(10, Rows("SELECT TangenCd FROM M_TANGEN WHERE TeacherId = 'T02'").Length)
+    End Sub
+
+    ''' <summary>テストの設定を済ませ、かけ算（3030101）の観点 11 に補助簿の項目「ノート」と 2 人の記録（A と B）を置く</summary>
+    Private Sub 補助簿の記録を置く()
+        ログイン()
+        Using frm As PRJ_Setteikyo.F_Setteikyo = テストの設定を開いて教科書を選ぶ()
+            ClickButton(frm, "btnClose")
+        End Using
+        Dim db As New clsDB
+        db.Connect(_DBFile, False)
+        db.ExecuteParams("INSERT INTO M_TANGEN_HOJO (TeacherId, Nendo, Nen, SubjectCd, TangenCd, RenNo, KantenCd, RyoikiCd, KantenNm, Komoku, UseTest, Sort, Gengo) VALUES (?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?)",
+                         "T01", 2024, 3, 3, "3030101", 2, 11, 11, "", "ノート", 0, 2, 0)
+        For Each p As Object() In {New Object() {"T010001", "A"}, New Object() {"T010002", "B"}}
+            db.ExecuteParams("INSERT INTO D_TOKUTEN_HOJO (JidoId, Nendo, SubjectCd, TangenCd, KantenCd, RyoikiCd, RenNo, Hyoka, Tokuten) VALUES (?, ?, ?, ?, ?, ?, ?, ?, ?)",
+                             p(0), 2024, 3, "3030101", 11, 11, 2, p(1), DBNull.Value)
+        Next
+        db.DisConnect(True)
+        ログイン()
+    End Sub
+
+    ''' <summary>シートの児童の行（名前と、見出し行 prmHeaderRow が prmKomoku の列の値）</summary>
+    Private Shared Function SheetRows(ByVal prmSheet As FarPoint.Win.Spread.SheetView, ByVal prmHeaderRow As Integer, ByVal prmKomoku As String, ByVal prmFirstRow As Integer) As String()
+        Dim col As Integer = Enumerable.Range(0, prmSheet.ColumnCount).First(Function(c) prmSheet.Cells(prmHeaderRow, c).Text = prmKomoku)
+        Dim lst As New List(Of String)
+        For r As Integer = prmFirstRow To prmSheet.RowCount - 1
+            If String.IsNullOrEmpty(prmSheet.Cells(r, 1).Text) Then Continue For
+            lst.Add(prmSheet.Cells(r, 1).Text & ":" & prmSheet.Cells(r, col).Text)
+        Next
+        Return lst.ToArray()
+    End Function
+
+    ''' <summary>
+    ''' 補助簿入力：メニューと同じく補助簿を開き、観点別の一覧を選ぶと、児童ごとに補助簿の項目の記録が出る
+    ''' </summary>
+    <Fact>
+    Public Sub 補助簿の観点別一覧は児童ごとに項目の記録を出す()
+        補助簿の記録を置く()
+        Dim shown As String() = Nothing
+        Using frm As New PRJ_HojoboInput.F_HOJOBO
+            frm.MenuNo = ComShare.CS.clsCst.メニューNO._3_補助簿
+            frm.Show()
+            Application.DoEvents()
+            _Dialogs.Enqueue(Sub(f)
+                                 Dim fp As ComSpread.ComSpread = Find(Of ComSpread.ComSpread)(f, "FpSpread1")
+                                 shown = SheetRows(fp.ActiveSheet, 2, "ノート", 4)
+                                 ClickButton(f, "btnClose")
+                             End Sub)
+            ClickButton(frm, "btnSheet1")
+            Assert.True(ErrorLog() = String.Empty, ErrorLog())
+        End Using
+        Assert.Equal({"小野 さくら:A", "佐藤 はると:B"}, shown)
+    End Sub
+
+    ''' <summary>
+    ''' 補助簿一覧【単元別】の Excel 出力：単元別の一覧を開いて Excel を押すと、ブックに児童ごとの項目の記録が書かれる
+    ''' </summary>
+    <Fact>
+    Public Sub 補助簿の単元別一覧はExcelに児童ごとの記録を書き出す()
+        補助簿の記録を置く()
+        Dim file As String = Path.Combine(_Dir, "hojobo.xlsx")
+        Using frm As New PRJ_HojoboInput.F_HOJOBO
+            frm.MenuNo = ComShare.CS.clsCst.メニューNO._3_補助簿
+            frm.Show()
+            Application.DoEvents()
+            _Files.Enqueue(file)
+            _Dialogs.Enqueue(Sub(f)
+                                 ClickButton(f, "btnExcel")
+                                 ClickButton(f, "btnClose")
+                             End Sub)
+            ClickButton(frm, "btnSheet2")
+            Assert.True(ErrorLog() = String.Empty, ErrorLog())
+        End Using
+        Using wb As New ClosedXML.Excel.XLWorkbook(file)
+            Dim ws As ClosedXML.Excel.IXLWorksheet = wb.Worksheet(1)
+            Dim col As Integer = Enumerable.Range(3, 40).First(Function(c) ws.Cell(4, c).GetString() = "ノート")
+            Assert.Equal({"小野 さくら:A", "佐藤 はると:B"}, {6, 7}.Select(Function(r) ws.Cell(r, 2).GetString() & ":" & ws.Cell(r, col).GetString()).ToArray())
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' 補助簿の設定：一覧から設定を開き、A・B・C の素点とテスト・補助簿の重みを変えて閉じると、採用と採用観点に保存される
+    ''' </summary>
+    <Fact>
+    Public Sub 補助簿の設定は素点と重みを採用に保存する()
+        補助簿の記録を置く()
+        Using frm As New PRJ_HojoboInput.F_HOJOBO
+            frm.MenuNo = ComShare.CS.clsCst.メニューNO._3_補助簿
+            frm.Show()
+            Application.DoEvents()
+            _Dialogs.Enqueue(Sub(f)
+                                 ClickButton(f, "btnSetteiHojobo")
+                                 ClickButton(f, "btnClose")
+                             End Sub)
+            _Dialogs.Enqueue(Sub(f)
+                                 Assert.Equal(5, CInt(Find(Of ComControl.ComNumber)(f, "numA").Value))
+                                 Find(Of ComControl.ComNumber)(f, "numA").Value = 6
+                                 Find(Of ComControl.ComNumber)(f, "numB").Value = 4
+                                 Find(Of ComControl.ComNumber)(f, "txtTest1").Value = 2
+                                 Find(Of ComControl.ComNumber)(f, "txtHojo1").Value = 1
+                                 ClickButton(f, "btnClose")
+                             End Sub)
+            ClickButton(frm, "btnSheet1")
+            Assert.True(ErrorLog() = String.Empty, ErrorLog())
+        End Using
+        Assert.Equal({"1|6|4|1|100"}, Rows("SELECT Gaki, KanA, KanB, KanC, Manten FROM M_SAIYO WHERE TeacherId = 'T01' AND SubjectCd = 3 AND Gaki = 1"))
+        Assert.Equal({"11|2|1"}, Rows("SELECT KantenCd, TestOmomi, HojoOmomi FROM M_SAIYO_KANTEN WHERE TeacherId = 'T01' AND SubjectCd = 3 AND Gaki = 1 AND TestKbn = 2 AND KantenCd = 11"))
+    End Sub
+
+    ''' <summary>
+    ''' 道徳の設定：教科書と学期制を選ぶと、固定DBの年間の教材が学期ごとの並びで先生の教材として保存され、一覧に出る
+    ''' </summary>
+    <Fact>
+    Public Sub 道徳の設定は選んだ教科書と学期制の教材を学期ごとに保存する()
+        ログイン()
+        Using frm As New PRJ_SetteiDotoku.F_SetteiDotoku
+            frm.Show()
+            Application.DoEvents()
+            Find(Of ComboBox)(frm, "cmbMakerCd").SelectedIndex = 0
+            Find(Of ComboBox)(frm, "cmbGakisei").SelectedIndex = 0
+            Application.DoEvents()
+            Assert.True(ErrorLog() = String.Empty, ErrorLog())
+            Dim fp As ComSpread.ComSpread = Find(Of ComSpread.ComSpread)(frm, "FpSpread1")
+            Assert.Equal("第1回", fp.ActiveSheet.Cells(2, 2).Text)
+            ClickButton(frm, "btnClose")
+            Assert.True(ErrorLog() = String.Empty, ErrorLog())
+        End Using
+        Assert.Equal({"1|1|第1回", "1|2|第2回", "3|9|第35回"},
+                     Rows("SELECT Gaki, SortNo, KyozaiNm FROM M_DOTOKU_TANGEN WHERE TeacherId = 'T01' AND KyozaiCd IN ('030101', '030102', '030135') ORDER BY KyozaiCd"))
+        Assert.Equal({"0301|3"}, Rows("SELECT DotokuCd, GakiSei FROM M_DOTOKU_SAIYO WHERE TeacherId = 'T01'"))
+    End Sub
+
+    ''' <summary>
+    ''' 補助簿の設定の前学期の引き継ぎ：2学期の設定で「前学期を貼り付け」を押して閉じると、1学期のテストと補助簿の重みが2学期に保存される
+    ''' </summary>
+    <Fact>
+    Public Sub 補助簿の設定は前学期の重みを引き継ぐ()
+        補助簿の記録を置く()
+        Dim db As New clsDB
+        db.Connect(_DBFile, False)
+        db.ExecuteParams("INSERT INTO M_SAIYO_KANTEN (TeacherId, Nendo, Nen, Gaki, SubjectCd, KantenCd, TestKbn, RitsuA, RitsuB, TestOmomi, HojoOmomi) VALUES ('T01', 2024, 3, 1, 3, 11, 2, 80, 50, 3, 1.5)")
+        db.DisConnect(True)
+        ログイン()
+        ComShare.GL.clsGlobal.G_Gaki = 2
+        Using frm As New PRJ_HojoboInput.F_HOJOBO
+            frm.MenuNo = ComShare.CS.clsCst.メニューNO._3_補助簿
+            frm.Show()
+            Application.DoEvents()
+            _Dialogs.Enqueue(Sub(f)
+                                 ClickButton(f, "btnSetteiHojobo")
+                                 ClickButton(f, "btnClose")
+                             End Sub)
+            _Dialogs.Enqueue(Sub(f)
+                                 ClickButton(f, "btnZengaki")
+                                 Assert.Equal("1.5", Find(Of ComControl.ComNumber)(f, "txtHojo1").Text)
+                                 ClickButton(f, "btnClose")
+                             End Sub)
+            ClickButton(frm, "btnSheet1")
+            Assert.True(ErrorLog() = String.Empty, ErrorLog())
+        End Using
+        Assert.Equal({"2|3|1.5"}, Rows("SELECT Gaki, TestOmomi, HojoOmomi FROM M_SAIYO_KANTEN WHERE TeacherId = 'T01' AND SubjectCd = 3 AND Gaki = 2 AND TestKbn = 2 AND KantenCd = 11"))
+    End Sub
+
+    ''' <summary>補助簿を開き、観点別の一覧から補助簿の設定、そこから設定の書き出し・読み込みを開いて prmHozon を行う</summary>
+    Private Sub 補助簿の設定の書き出し読み込み(ByVal prmHozon As Action(Of Form))
+        Using frm As New PRJ_HojoboInput.F_HOJOBO
+            frm.MenuNo = ComShare.CS.clsCst.メニューNO._3_補助簿
+            frm.Show()
+            Application.DoEvents()
+            _Dialogs.Enqueue(Sub(f)
+                                 ClickButton(f, "btnSetteiHojobo")
+                                 ClickButton(f, "btnClose")
+                             End Sub)
+            _Dialogs.Enqueue(Sub(f)
+                                 ClickButton(f, "btnReadWrite")
+                                 ClickButton(f, "btnClose")
+                             End Sub)
+            _Dialogs.Enqueue(prmHozon)
+            ClickButton(frm, "btnSheet1")
+            Assert.True(ErrorLog() = String.Empty, ErrorLog())
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' 補助簿の設定の書き出し・読み込み：設定を .db に書き出し、テストの設定だけの別の先生に読み込むと同じ素点（A・B・C の点）になる
+    ''' </summary>
+    <Fact>
+    Public Sub 補助簿の設定を書き出して別の先生に読み込むと同じ素点になる()
+        補助簿の記録を置く()
+        Dim db As New clsDB
+        db.Connect(_DBFile, False)
+        db.ExecuteParams("UPDATE M_SAIYO SET KanA = ?, KanB = ? WHERE TeacherId = 'T01' AND SubjectCd = 3 AND Gaki = 1", 7, 4)
+        db.DisConnect(True)
+        ログイン()
+        Dim file As String = Path.Combine(_Dir, "hojobo.db")
+        _Files.Enqueue(file)
+        補助簿の設定の書き出し読み込み(Sub(f)
+                                 Find(Of RadioButton)(f, "rdbWrite").Checked = True
+                                 ClickButton(f, "btnOK")
+                             End Sub)
+        Assert.True(IO.File.Exists(file))
+
+        ログイン("T02")
+        Using frm As PRJ_Setteikyo.F_Setteikyo = テストの設定を開いて教科書を選ぶ()
+            ClickButton(frm, "btnClose")
+        End Using
+        ログイン("T02")
+        _Files.Enqueue(file)
+        補助簿の設定の書き出し読み込み(Sub(f)
+                                 Find(Of RadioButton)(f, "rdbRead").Checked = True
+                                 For Each chk As String In {"chkHyokakomoku", "chkHyokakijun", "chkOmomi", "chkSoten"}
+                                     Find(Of CheckBox)(f, chk).Checked = True
+                                 Next
+                                 ClickButton(f, "btnOK")
+                             End Sub)
+        Assert.Equal({"1|7|4"}, Rows("SELECT Gaki, KanA, KanB FROM M_SAIYO WHERE TeacherId = 'T02' AND SubjectCd = 3 AND Gaki = 1"))
+    End Sub
+
+    ''' <summary>
+    ''' 補助簿の A・B・C：単元の「補助簿」の列は項目の記号を素点にした合計を基準（素点 A × 率）で判定し、設定で B・C の素点を上げると判定が上がる
+    ''' </summary>
+    <Fact>
+    Public Sub 補助簿の判定は設定した素点と基準の率で決まる()
+        補助簿の記録を置く()
+        Dim db As New clsDB
+        db.Connect(_DBFile, False)
+        ' 観点 11 の基準は A が 80%・B が 50%。項目「発表」を足し、記録は 1 人目 A・C、2 人目 B・C
+        db.ExecuteParams("INSERT INTO M_SAIYO_KANTEN (TeacherId, Nendo, Nen, Gaki, SubjectCd, KantenCd, TestKbn, RitsuA, RitsuB, TestOmomi, HojoOmomi) VALUES ('T01', 2024, 3, 1, 3, 11, 2, 80, 50, 1, 0.5)")
+        db.ExecuteParams("INSERT INTO M_TANGEN_HOJO (TeacherId, Nendo, Nen, SubjectCd, TangenCd, RenNo, KantenCd, RyoikiCd, KantenNm, Komoku, UseTest, Sort, Gengo) VALUES ('T01', 2024, 3, 3, '3030101', 3, 11, 11, '', '発表', 0, 3, 0)")
+        For Each p As Object() In {New Object() {"T010001", "C"}, New Object() {"T010002", "C"}}
+            db.ExecuteParams("INSERT INTO D_TOKUTEN_HOJO (JidoId, Nendo, SubjectCd, TangenCd, KantenCd, RyoikiCd, RenNo, Hyoka, Tokuten) VALUES (?, 2024, 3, '3030101', 11, 11, 3, ?, NULL)", p(0), p(1))
+        Next
+        db.DisConnect(True)
+        ログイン()
+        Dim before As String() = Nothing
+        Dim after As String() = Nothing
+        Using frm As New PRJ_HojoboInput.F_HOJOBO
+            frm.MenuNo = ComShare.CS.clsCst.メニューNO._3_補助簿
+            frm.Show()
+            Application.DoEvents()
+            _Dialogs.Enqueue(Sub(f)
+                                 Dim fp As ComSpread.ComSpread = Find(Of ComSpread.ComSpread)(f, "FpSpread1")
+                                 before = SheetRows(fp.ActiveSheet, 2, "補助簿", 4)
+                                 ClickButton(f, "btnSetteiHojobo")
+                                 after = SheetRows(fp.ActiveSheet, 2, "補助簿", 4)
+                                 ClickButton(f, "btnClose")
+                             End Sub)
+            _Dialogs.Enqueue(Sub(f)
+                                 Find(Of ComControl.ComNumber)(f, "numB").Value = 4
+                                 Find(Of ComControl.ComNumber)(f, "numC").Value = 3
+                                 ClickButton(f, "btnClose")
+                             End Sub)
+            ClickButton(frm, "btnSheet1")
+            Assert.True(ErrorLog() = String.Empty, ErrorLog())
+        End Using
+        ' 5+1=6 点は B（A は 8 点・B は 5 点から）、3+1=4 点は C。素点を B 4・C 3 にすると 8 点で A、7 点で B
+        Assert.Equal({"小野 さくら:B", "佐藤 はると:C"}, before)
+        Assert.Equal({"小野 さくら:A", "佐藤 はると:B"}, after)
+    End Sub
+
+    ''' <summary>道徳の設定を開き、教科書（どうとく 3年）と三学期制を選ぶ</summary>
+    Private Function 道徳の設定を開いて教科書を選ぶ() As PRJ_SetteiDotoku.F_SetteiDotoku
+        Dim frm As New PRJ_SetteiDotoku.F_SetteiDotoku
+        frm.Show()
+        Application.DoEvents()
+        Find(Of ComboBox)(frm, "cmbMakerCd").SelectedIndex = 0
+        Find(Of ComboBox)(frm, "cmbGakisei").SelectedIndex = 0
+        Application.DoEvents()
+        Assert.True(ErrorLog() = String.Empty, ErrorLog())
+        Return frm
+    End Function
+
+    ''' <summary>
+    ''' 道徳の基本観点：観点の画面で観点を入れて OK を押すと、観点と、教材ごとのねらい（初めは観点名）が保存される
+    ''' </summary>
+    <Fact>
+    Public Sub 道徳の基本観点は観点と教材ごとのねらいを保存する()
+        ログイン()
+        Using frm As PRJ_SetteiDotoku.F_SetteiDotoku = 道徳の設定を開いて教科書を選ぶ()
+            _Dialogs.Enqueue(Sub(f)
+                                 Find(Of Control)(f, "txtKanten1").Text = "思いやり"
+                                 ClickButton(f, "btnOK")
+                             End Sub)
+            ClickButton(frm, "btnKanten")
+            Assert.True(ErrorLog() = String.Empty, ErrorLog())
+        End Using
+        Assert.Equal({"1|思いやり|1"}, Rows("SELECT RenNo, KantenNm, SortNo FROM M_DOTOKU_KANTEN WHERE TeacherId = 'T01'"))
+        Assert.Equal({"35|思いやり"}, Rows("SELECT COUNT(*), MIN(Nerai) FROM M_DOTOKU_KANTEN_NERAI WHERE TeacherId = 'T01' AND RenNo = 1"))
+    End Sub
+
+    ''' <summary>
+    ''' 道徳の教材の並べ替え：教材を選んで下へ動かして閉じると、学期の中の並び（SortNo）が入れ替わって保存される
+    ''' </summary>
+    <Fact>
+    Public Sub 道徳の教材を下へ動かすと並びが入れ替わって保存される()
+        ログイン()
+        Using frm As PRJ_SetteiDotoku.F_SetteiDotoku = 道徳の設定を開いて教科書を選ぶ()
+            Dim fp As ComSpread.ComSpread = Find(Of ComSpread.ComSpread)(frm, "FpSpread1")
+            SelectRow(fp, 2)
+            ClickButton(frm, "btnDown")
+            Assert.Equal({"第2回", "第1回"}, {fp.ActiveSheet.Cells(2, 2).Text, fp.ActiveSheet.Cells(3, 2).Text})
+            ClickButton(frm, "btnClose")
+            Assert.True(ErrorLog() = String.Empty, ErrorLog())
+        End Using
+        Assert.Equal({"030101|1|2", "030102|1|1"}, Rows("SELECT KyozaiCd, Gaki, SortNo FROM M_DOTOKU_TANGEN WHERE TeacherId = 'T01' AND KyozaiCd IN ('030101', '030102') ORDER BY KyozaiCd"))
+    End Sub
+
+End Class
