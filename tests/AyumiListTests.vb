@@ -374,7 +374,7 @@ Public Class AyumiListTests
     End Sub
 
     ''' <summary>
-    ''' 生活の記録（通知表の作成の「一覧表入力」）：Z・X キーで記号（◎・○）が入って A・B として数えられ、印刷・Excel に出て、閉じると児童ごとに保存される
+    ''' 生活の記録（メニューの 特活出欠行動の記録）：Z・X キーで記号（◎・○）が入って A・B として数えられ、印刷・Excel に出て、閉じると児童ごとに保存される
     ''' </summary>
     <Fact>
     Public Sub 生活の記録の一覧は記号キーの評価を数えて印刷とExcelに出し閉じると保存する()
@@ -403,13 +403,9 @@ Public Class AyumiListTests
         _Dialogs.Enqueue(Sub(settei) Click(Find(Of Control)(settei, "btnOK")))
         Dim strFile As String = Path.Combine(_Dir, "学校生活のようす.xlsx")
         _Files.Enqueue(strFile)
-        Using frm As New PRJ_Ayumi.F_AyumiSeikatsu()
-            frm.Show()
-            Application.DoEvents()
-            Click(Find(Of Control)(frm, "btnAllInputSei"))
-            Assert.True(_Errors.Count = 0, String.Join(vbLf, _Seen) & vbLf & String.Join(vbLf, _Errors))
-            Assert.True(ErrorLog() = String.Empty, ErrorLog())
-        End Using
+        Menu("特活出欠行動の記録")
+        Assert.True(_Errors.Count = 0, String.Join(vbLf, _Seen) & vbLf & String.Join(vbLf, _Errors))
+        Assert.True(ErrorLog() = String.Empty, ErrorLog())
         Assert.Equal({"T010001|1|A", "T010002|1|B"}, Rows("SELECT JidoId, RenNo, Hyoka FROM D_AYUMI_SEIKATSU WHERE Gaki = 1 AND Hyoka <> '' ORDER BY JidoId").ToArray())
         Using wb As New ClosedXML.Excel.XLWorkbook(strFile)
             Dim cells As List(Of String) = wb.Worksheet(1).CellsUsed().Select(Function(c) c.GetString()).ToList()

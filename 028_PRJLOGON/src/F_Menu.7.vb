@@ -214,7 +214,16 @@ Partial Public Class F_Menu
         GL.clsGlobal.G_Waiting.Show(Me)
         GL.clsGlobal.G_Waiting.Refresh()
 
+        ' 学習の記録と同じく先生・クラスの情報と通知表の要素を揃えて渡す
+        G_DB.Connect()
+        Dim tcn As New ComTeacher.TCN(clsCst.メニューNO.通知表の作成, G_DB, G_SY, G_TC, GL.clsGlobal.G_TeacherId, GL.clsGlobal.G_Nen, False, True)
+        Dim cl As New ComClass.CL(G_DB, G_SY, G_TC, tcn, GL.clsGlobal.G_TeacherId, GL.clsGlobal.G_ClassId, clsCst.メニューNO.通知表の作成)
+        G_DB.DisConnect(True)
+        PRJ_TsutiSakusei.mdlInterface.GetTsutiDatas(GL.clsGlobal.G_Nen, GL.clsGlobal.G_Gaki, G_SY, G_TC, tcn, cl)
+
         Using f As New PRJ_Ayumi.F_AyumiSeikatsuL
+            f.C_TCN = tcn
+            f.C_CL = cl
             f.ShowDialog(Me)
         End Using
     End Sub
