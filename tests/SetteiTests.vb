@@ -665,4 +665,46 @@ Public Class SetteiTests
         Assert.Equal({"030101|1|2", "030102|1|1"}, Rows("SELECT KyozaiCd, Gaki, SortNo FROM M_DOTOKU_TANGEN WHERE TeacherId = 'T01' AND KyozaiCd IN ('030101', '030102') ORDER BY KyozaiCd"))
     End Sub
 
+    ''' <summary>
+    ''' 道徳の設定の書き出し・読み込み：先生の道徳の設定（採用・教材・基本観点）を .db に書き出し、別の先生に読み込むと同じ設定が年度付きで保存される
+    ''' </summary>
+    <Fact>
+    Public Sub 道徳の設定を書き出して別の先生に読み込むと同じ設定になる()
+        ログイン()
+        Dim file As String = Path.Combine(_Dir, "dotoku.db")
+        Using frm As PRJ_SetteiDotoku.F_SetteiDotoku = 道徳の設定を開いて教科書を選ぶ()
+            _Dialogs.Enqueue(Sub(f)
+                                 Find(Of Control)(f, "txtKanten1").Text = "思いやり"
+                                 ClickButton(f, "btnOK")
+                             End Sub)
+            ClickButton(frm, "btnKanten")
+            _Files.Enqueue(file)
+            _Dialogs.Enqueue(Sub(f)
+                                 Find(Of RadioButton)(f, "rdbWrite").Checked = True
+                                 ClickButton(f, "btnOK")
+                             End Sub)
+            ClickButton(frm, "btnFncRW")
+            Assert.True(ErrorLog() = String.Empty, ErrorLog())
+        End Using
+        Assert.True(IO.File.Exists(file))
+
+        ログイン("T02")
+        Using frm As New PRJ_SetteiDotoku.F_SetteiDotoku
+            frm.Show()
+            Application.DoEvents()
+            _Files.Enqueue(file)
+            _Dialogs.Enqueue(Sub(f)
+                                 Find(Of RadioButton)(f, "rdbRead").Checked = True
+                                 ClickButton(f, "btnOK")
+                             End Sub)
+            ClickButton(frm, "btnFncRW")
+            Assert.True(ErrorLog() = String.Empty, ErrorLog())
+        End Using
+        Assert.Equal({"2024|0301|3"}, Rows("SELECT Nendo, DotokuCd, GakiSei FROM M_DOTOKU_SAIYO WHERE TeacherId = 'T02'"))
+        Assert.Equal({"2024|1|1|第1回", "2024|2|1|第13回"},
+                     Rows("SELECT Nendo, Gaki, SortNo, KyozaiNm FROM M_DOTOKU_TANGEN WHERE TeacherId = 'T02' AND KyozaiCd IN ('030101', '030113') ORDER BY KyozaiCd"))
+        Assert.Equal({"2024|思いやり"}, Rows("SELECT Nendo, KantenNm FROM M_DOTOKU_KANTEN WHERE TeacherId = 'T02'"))
+        Assert.Equal({"35"}, Rows("SELECT COUNT(*) FROM M_DOTOKU_KANTEN_NERAI WHERE TeacherId = 'T02' AND Nendo = 2024"))
+    End Sub
+
 End Class

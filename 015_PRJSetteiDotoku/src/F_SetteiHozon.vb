@@ -335,16 +335,16 @@ Public Class F_SetteiHozon
             Dim LTangen As LIST_TC_DOTOKU_SAIYO = New LIST_TC_DOTOKU_SAIYO(ImportDB, _
                                                                         CopyTgtTcId, _
                                                                         GL.clsGlobal.G_Nen, _
-                                                                        CopyTgtNen)
+                                                                        0)
             Dim LSindan As LIST_TC_DOTOKU_TANGEN = New LIST_TC_DOTOKU_TANGEN(ImportDB, _
                                                                         CopyTgtTcId, _
-                                                                        CopyTgtNen)
+                                                                        GL.clsGlobal.G_Nen)
             Dim LKanten As LIST_TC_DOTOKU_KANTEN = New LIST_TC_DOTOKU_KANTEN(ImportDB, _
                                                                         CopyTgtTcId, _
-                                                                        CopyTgtNen)
+                                                                        GL.clsGlobal.G_Nen)
             Dim LKantenNerai As LIST_TC_DOTOKU_KANTEN_NERAI = New LIST_TC_DOTOKU_KANTEN_NERAI(ImportDB, _
                                                                         CopyTgtTcId, _
-                                                                        CopyTgtNen)
+                                                                        GL.clsGlobal.G_Nen)
 
             '別のDBから取り込む場合は、取り込み元の教師番号（TeacherId）に変更する
             Dim dTdSaiyo As TC_DOTOKU_SAIYO = Me.C_TCN.L_TC_DOTOKU_SAIYO.FindData()

@@ -6,6 +6,8 @@ Namespace Global.ComTeacher
     Public Class TC_DOTOKU_KANTEN
         '先生ID
         Public Property TeacherId As String = String.Empty
+        '年度
+        Public Property Nendo As Integer = ComShare.GL.clsGlobal.G_Nendo
         '学年
         Public Property Nen As Integer = -1
         '連番
@@ -20,7 +22,7 @@ Namespace Global.ComTeacher
         Public Property DelFlg As Integer = -1
 
         ''' <summary>M_DOTOKU_KANTEN の列</summary>
-        Friend Shared ReadOnly 列 As String() = {"TeacherId", "Nen", "RenNo", "SortNo", "KantenNm"}
+        Friend Shared ReadOnly 列 As String() = {"TeacherId", "Nendo", "Nen", "RenNo", "SortNo", "KantenNm"}
     End Class
 
 End Namespace

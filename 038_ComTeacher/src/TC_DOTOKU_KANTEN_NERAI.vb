@@ -12,6 +12,8 @@ Namespace Global.ComTeacher
 
         '先生ID
         Public Property TeacherId As String = String.Empty
+        '年度
+        Public Property Nendo As Integer = ComShare.GL.clsGlobal.G_Nendo
         '学年
         Public Property Nen As Integer = -1
         '道徳コード（教科書）
@@ -28,7 +30,7 @@ Namespace Global.ComTeacher
         Public Property DelFlg As Integer = -1
 
         ''' <summary>M_DOTOKU_KANTEN_NERAI の列</summary>
-        Friend Shared ReadOnly 列 As String() = {"TeacherId", "Nen", "DotokuCd", "KyozaiCd", "RenNo", "Nerai"}
+        Friend Shared ReadOnly 列 As String() = {"TeacherId", "Nendo", "Nen", "DotokuCd", "KyozaiCd", "RenNo", "Nerai"}
     End Class
 
 End Namespace

@@ -6,6 +6,8 @@ Namespace Global.ComTeacher
     Public Class TC_DOTOKU_SAIYO
         '先生ID
         Public Property TeacherId As String = String.Empty
+        '年度
+        Public Property Nendo As Integer = ComShare.GL.clsGlobal.G_Nendo
         '学年
         Public Property Nen As Integer = -1
         '道徳コード（教科書）
@@ -20,7 +22,7 @@ Namespace Global.ComTeacher
         Public Property DelFlg As Integer = -1
 
         ''' <summary>M_DOTOKU_SAIYO の列</summary>
-        Friend Shared ReadOnly 列 As String() = {"TeacherId", "Nen", "DotokuCd", "MakerCd", "GakiSei"}
+        Friend Shared ReadOnly 列 As String() = {"TeacherId", "Nendo", "Nen", "DotokuCd", "MakerCd", "GakiSei"}
     End Class
 
 End Namespace

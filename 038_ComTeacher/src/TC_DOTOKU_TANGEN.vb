@@ -7,6 +7,8 @@ Namespace Global.ComTeacher
     Public Class TC_DOTOKU_TANGEN
         '先生ID
         Public Property TeacherId As String = String.Empty
+        '年度
+        Public Property Nendo As Integer = ComShare.GL.clsGlobal.G_Nendo
         '学年
         Public Property Nen As Integer = -1
         '道徳コード（教科書）
@@ -37,7 +39,7 @@ Namespace Global.ComTeacher
         Public Property DelFlg As Integer = -1
 
         ''' <summary>M_DOTOKU_TANGEN の列</summary>
-        Friend Shared ReadOnly 列 As String() = {"TeacherId", "Nen", "DotokuCd", "KyozaiCd", "KyozaiNm", "Gaki", "SortNo", _
+        Friend Shared ReadOnly 列 As String() = {"TeacherId", "Nendo", "Nen", "DotokuCd", "KyozaiCd", "KyozaiNm", "Gaki", "SortNo", _
                                                  "OriginalGaki", "OriginalSortNo", "ShitenCd", "ShitenNm", "NaiyoCd", "NaiyoNm", _
                                                  "Nerai", "JisakuFlg", "HoryuFlg"}
     End Class
