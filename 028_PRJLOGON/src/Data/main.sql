@@ -1873,3 +1873,13 @@ INSERT INTO S_SYUUAN_JUNKYO_SORT (Nen, SubjectCd, Sort, JunkyoCd) VALUES
 -- テストの発行者
 INSERT INTO S_MAKER (MakerCd, MakerNm, NoUse, Sort) VALUES
  ('01', '光文書院', 0, 1);
+
+-- グラフの色：観点ごと（知技・思判表・態度）と合計（99）の棒の色
+INSERT INTO S_GRAPH_COLOR (SubjectCd, KantenCd, RyoikiCd, Kubun, R, G, B)
+SELECT SubjectCd, KantenCd, 0, 0,
+       CASE KantenCd WHEN 11 THEN 79 WHEN 12 THEN 247 ELSE 155 END,
+       CASE KantenCd WHEN 11 THEN 129 WHEN 12 THEN 150 ELSE 187 END,
+       CASE KantenCd WHEN 11 THEN 189 WHEN 12 THEN 70 ELSE 89 END
+FROM S_KANTEN WHERE RyoikiCd = 0;
+INSERT INTO S_GRAPH_COLOR (SubjectCd, KantenCd, RyoikiCd, Kubun, R, G, B)
+SELECT SubjectCd, 99, 0, 0, 128, 128, 128 FROM S_SUBJECT;
