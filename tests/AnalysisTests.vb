@@ -57,17 +57,6 @@ Public Class AnalysisTests
 
 #Region "準備"
 
-    ''' <summary>出荷する SQL（028_PRJLOGON/src/Data/＜名前＞）</summary>
-    Private Shared Function DataSql(ByVal prmName As String) As String
-        Dim dir As New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
-        While dir IsNot Nothing
-            Dim file As String = Path.Combine(dir.FullName, "028_PRJLOGON", "src", "Data", prmName)
-            If IO.File.Exists(file) Then Return IO.File.ReadAllText(file)
-            dir = dir.Parent
-        End While
-        Throw New FileNotFoundException(prmName)
-    End Function
-
     ''' <summary>
     ''' 先生・学級・児童 3 人・算数 1学期の単元 2 つのデータベースを作り、ログインと同じく G_DB・G_SY・G_TC を置く
     ''' </summary>
@@ -127,10 +116,6 @@ Public Class AnalysisTests
             If f.Visible AndAlso f.Modal Then f.Close()
         Next
     End Sub
-
-    Private Shared Function Find(Of T As Control)(ByVal prmForm As Form, ByVal prmName As String) As T
-        Return CType(prmForm.Controls.Find(prmName, True)(0), T)
-    End Function
 
     ''' <summary>単元別入力で単元の 3 人の得点（観点 2 つ）を入れて戻る（保存）</summary>
     Private Shared Sub 得点入力(ByVal prmTangenCd As String, ByVal ParamArray prmTokuten As String()())

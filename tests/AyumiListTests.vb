@@ -62,14 +62,7 @@ Public Class AyumiListTests
             ElseIf f.GetType().FullName = "System.Windows.Forms.CommonDialog+DialogForm" Then
                 'ファイルの保存先には _Files のファイルを選ぶ
                 _Answered.Add(f)
-                Dim dlg As Object = f.GetType().GetField("owner", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f)
-                Dim field As Func(Of String, Object) = Function(n) GetType(FileDialog).GetField(n, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(dlg)
-                If _Files.Count > 0 Then
-                    CType(field("fileNameComboBox"), ComboBox).Text = _Files.Dequeue()
-                    f.BeginInvoke(New Action(AddressOf CType(field("openSaveButton"), Button).PerformClick))
-                Else
-                    f.BeginInvoke(New Action(AddressOf CType(field("cancelButton"), Button).PerformClick))
-                End If
+                AnswerFileDialog(f, _Files)
             ElseIf _Dialogs.Count > 0 Then
                 _Answered.Add(f)
                 _Seen.Add(f.GetType().Name)
@@ -86,21 +79,6 @@ Public Class AyumiListTests
             End If
         Next
     End Sub
-
-    Private Function ErrorLog() As String
-        Dim file As String = ComShare.GL.Path.P_LogPass
-        Return If(IO.File.Exists(file), IO.File.ReadAllText(file), String.Empty)
-    End Function
-
-    Private Shared Function DataSql(ByVal prmName As String) As String
-        Dim dir As New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
-        While dir IsNot Nothing
-            Dim file As String = Path.Combine(dir.FullName, "028_PRJLOGON", "src", "Data", prmName)
-            If IO.File.Exists(file) Then Return IO.File.ReadAllText(file)
-            dir = dir.Parent
-        End While
-        Throw New FileNotFoundException(prmName)
-    End Function
 
     ''' <summary>3年1組の担任 T01（三学期制）と児童 2 人のデータベースを作り、ログインと同じく G_DB・G_SY・G_TC を置く。</summary>
     Private Sub ログイン()
@@ -129,52 +107,11 @@ Public Class AyumiListTests
         ComDB.DBGlobal.G_DB.DisConnect(True)
     End Sub
 
-    Private Shared Function Find(Of T As Control)(ByVal prmForm As Form, ByVal prmName As String) As T
-        Return CType(prmForm.Controls.Find(prmName, True)(0), T)
-    End Function
-
-    ''' <summary>データベースの値（SQL の結果）</summary>
-    Private Function Rows(ByVal prmSql As String, ByVal ParamArray prmValues As Object()) As List(Of String)
-        Dim db As New clsDB
-        db.Connect(_DBFile, False)
-        Try
-            Using dt As DataTable = db.FillParams(prmSql, prmValues)
-                Return dt.Rows.Cast(Of DataRow)().Select(Function(r) String.Join("|", r.ItemArray.Select(Function(v) v.ToString()))).ToList()
-            End Using
-        Finally
-            db.DisConnect(True)
-        End Try
-    End Function
-
-    ''' <summary>ボタンを押す（利用者と同じく Click が起きる）</summary>
-    Private Shared Sub Click(ByVal prmButton As Control)
-        prmButton.FindForm().Activate()
-        prmButton.Select()
-        Application.DoEvents()
-        GetType(Control).GetMethod("OnMouseClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(prmButton, {New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)})
-        Application.DoEvents()
-    End Sub
-
     ''' <summary>メニューの機能を行う（F_Menu の Private メソッド）</summary>
     Private Shared Sub Menu(ByVal prmName As String)
         Using m As New PRJ_LOGON.F_Menu
             GetType(PRJ_LOGON.F_Menu).GetMethod(prmName, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(m, Nothing)
         End Using
-    End Sub
-
-    ''' <summary>セルに打ち込んで次のセルへ移る（利用者と同じく LeaveCell が起きる）</summary>
-    Private Shared Sub Input(ByVal prmSpread As ComSpread.ComSpread, ByVal prmRow As Integer, ByVal prmCol As Integer, ByVal prmText As String)
-        Dim move As MethodInfo = GetType(FarPoint.Win.Spread.FpSpread).GetMethod("MoveActiveCell", BindingFlags.Instance Or BindingFlags.NonPublic)
-        move.Invoke(prmSpread, New Object() {prmRow, prmCol})
-        prmSpread.ActiveSheet.Cells(prmRow, prmCol).Text = prmText
-        move.Invoke(prmSpread, New Object() {prmRow, prmCol + 1})
-    End Sub
-
-    ''' <summary>キーを押す（編集中は編集コントロールの KeyDown）</summary>
-    Private Shared Sub Key(ByVal prmSpread As ComSpread.ComSpread, ByVal prmKey As Keys)
-        Dim target As Control = If(prmSpread.EditMode, prmSpread.EditingControl, CType(prmSpread, Control))
-        GetType(Control).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(target, New Object() {New KeyEventArgs(prmKey)})
-        Application.DoEvents()
     End Sub
 
     '学習の記録（観点が上側）の児童の行と国語の列
@@ -205,8 +142,8 @@ Public Class AyumiListTests
         Assert.True(_Errors.Count = 0, String.Join(vbLf, _Seen) & vbLf & String.Join(vbLf, _Errors))
         Assert.Equal({"F_AyumiL", "F_PrintSetteiAyumi"}, _Seen.ToArray())
         Assert.True(ErrorLog() = String.Empty, ErrorLog())
-        Assert.Equal({"T010001|A", "T010002|B"}, Rows("SELECT JidoId, Hyoka FROM D_AYUMI_HYOKA WHERE Gaki = 1 AND SubjectCd = 1 AND KantenCd = 11 AND Hyoka <> '' ORDER BY JidoId").ToArray())
-        Assert.Equal({"T010001|3"}, Rows("SELECT JidoId, Hyotei FROM D_AYUMI_HYOTEI WHERE Gaki = 1 AND SubjectCd = 1 AND Hyotei <> '' ORDER BY JidoId").ToArray())
+        Assert.Equal({"T010001|A", "T010002|B"}, Rows(_DBFile, "SELECT JidoId, Hyoka FROM D_AYUMI_HYOKA WHERE Gaki = 1 AND SubjectCd = 1 AND KantenCd = 11 AND Hyoka <> '' ORDER BY JidoId").ToArray())
+        Assert.Equal({"T010001|3"}, Rows(_DBFile, "SELECT JidoId, Hyotei FROM D_AYUMI_HYOTEI WHERE Gaki = 1 AND SubjectCd = 1 AND Hyotei <> '' ORDER BY JidoId").ToArray())
     End Sub
 
     ''' <summary>
@@ -228,8 +165,8 @@ Public Class AyumiListTests
         Menu("学習の記録")
         Assert.True(_Errors.Count = 0, String.Join(vbLf, _Seen) & vbLf & String.Join(vbLf, _Errors))
         Assert.Equal({"F_AyumiL", "F_AyumiInputAll"}, _Seen.ToArray())
-        Assert.Equal({"T010001|B|B|B", "T010002|B|B|B"}, Rows("SELECT JidoId, group_concat(Hyoka, '|') FROM (SELECT * FROM D_AYUMI_HYOKA WHERE Gaki = 1 AND SubjectCd = 3 ORDER BY KantenCd) GROUP BY JidoId ORDER BY JidoId").ToArray())
-        Assert.Empty(Rows("SELECT JidoId FROM D_AYUMI_HYOKA WHERE SubjectCd <> 3 AND Hyoka <> ''"))
+        Assert.Equal({"T010001|B|B|B", "T010002|B|B|B"}, Rows(_DBFile, "SELECT JidoId, group_concat(Hyoka, '|') FROM (SELECT * FROM D_AYUMI_HYOKA WHERE Gaki = 1 AND SubjectCd = 3 ORDER BY KantenCd) GROUP BY JidoId ORDER BY JidoId").ToArray())
+        Assert.Empty(Rows(_DBFile, "SELECT JidoId FROM D_AYUMI_HYOKA WHERE SubjectCd <> 3 AND Hyoka <> ''"))
     End Sub
 
     ''' <summary>
@@ -272,7 +209,7 @@ Public Class AyumiListTests
                              Dim move As MethodInfo = GetType(FarPoint.Win.Spread.FpSpread).GetMethod("MoveActiveCell", BindingFlags.Instance Or BindingFlags.NonPublic)
                              move.Invoke(spr, New Object() {2, 2})
                              spr.Focus()
-                             Key(spr, Keys.C)
+                             キー(spr, Keys.C)
                              Input(spr, 3, 3, "○")
                              Click(Find(Of Control)(dlg, "btnClose"))
                          End Sub)
@@ -285,8 +222,8 @@ Public Class AyumiListTests
             Assert.Empty(_Errors)
             Assert.True(ErrorLog() = String.Empty, ErrorLog())
         End Using
-        Assert.Equal({"T010001|◎|", "T010002||○"}, Rows("SELECT JidoId, Yobi1, Yobi2 FROM D_AYUMI_JIDO WHERE Gaki = 1 ORDER BY JidoId").ToArray())
-        Assert.Equal({"◎"}, Rows("SELECT KigoC FROM M_AYUMI_YOBI WHERE TeacherId = 'T01' AND Nen = 3").ToArray())
+        Assert.Equal({"T010001|◎|", "T010002||○"}, Rows(_DBFile, "SELECT JidoId, Yobi1, Yobi2 FROM D_AYUMI_JIDO WHERE Gaki = 1 ORDER BY JidoId").ToArray())
+        Assert.Equal({"◎"}, Rows(_DBFile, "SELECT KigoC FROM M_AYUMI_YOBI WHERE TeacherId = 'T01' AND Nen = 3").ToArray())
     End Sub
 
     '所見一覧の今の学期の所見の列
@@ -330,7 +267,7 @@ Public Class AyumiListTests
             Assert.True(_Errors.Count = 0, String.Join(vbLf, _Seen) & vbLf & String.Join(vbLf, _Errors))
             Assert.True(ErrorLog() = String.Empty, ErrorLog())
         End Using
-        Assert.Equal({"T010001|よくがんばりました。", "T010002|進んで発表しました。"}, Rows("SELECT JidoId, Syoken FROM D_AYUMI_JIDO WHERE Gaki = 1 ORDER BY JidoId").ToArray())
+        Assert.Equal({"T010001|よくがんばりました。", "T010002|進んで発表しました。"}, Rows(_DBFile, "SELECT JidoId, Syoken FROM D_AYUMI_JIDO WHERE Gaki = 1 ORDER BY JidoId").ToArray())
         Assert.Contains("よくがんばりました。", texts)
         Assert.Contains("進んで発表しました。", texts)
         Using wb As New ClosedXML.Excel.XLWorkbook(strFile)
@@ -370,7 +307,7 @@ Public Class AyumiListTests
             Assert.True(ErrorLog() = String.Empty, ErrorLog())
         End Using
         Assert.Equal({"F_SyokenIchiran", "F_EndWordChangedSettei"}, _Seen.ToArray())
-        Assert.Equal({"T010001|よく発表していた。計算ができる。", "T010002|進んで発表している。"}, Rows("SELECT JidoId, Syoken FROM D_AYUMI_JIDO WHERE Gaki = 1 ORDER BY JidoId").ToArray())
+        Assert.Equal({"T010001|よく発表していた。計算ができる。", "T010002|進んで発表している。"}, Rows(_DBFile, "SELECT JidoId, Syoken FROM D_AYUMI_JIDO WHERE Gaki = 1 ORDER BY JidoId").ToArray())
     End Sub
 
     ''' <summary>
@@ -385,9 +322,9 @@ Public Class AyumiListTests
                              Dim move As MethodInfo = GetType(FarPoint.Win.Spread.FpSpread).GetMethod("MoveActiveCell", BindingFlags.Instance Or BindingFlags.NonPublic)
                              gak.Focus()
                              move.Invoke(gak, New Object() {3, 3})
-                             Key(gak, Keys.Z)
+                             キー(gak, Keys.Z)
                              move.Invoke(gak, New Object() {4, 3})
-                             Key(gak, Keys.X)
+                             キー(gak, Keys.X)
                              move.Invoke(gak, New Object() {3, 4})
                              Assert.Equal("◎", gak.ActiveSheet.Cells(3, 3).Text)
                              Assert.Equal("○", gak.ActiveSheet.Cells(4, 3).Text)
@@ -406,7 +343,7 @@ Public Class AyumiListTests
         Menu("特活出欠行動の記録")
         Assert.True(_Errors.Count = 0, String.Join(vbLf, _Seen) & vbLf & String.Join(vbLf, _Errors))
         Assert.True(ErrorLog() = String.Empty, ErrorLog())
-        Assert.Equal({"T010001|1|A", "T010002|1|B"}, Rows("SELECT JidoId, RenNo, Hyoka FROM D_AYUMI_SEIKATSU WHERE Gaki = 1 AND Hyoka <> '' ORDER BY JidoId").ToArray())
+        Assert.Equal({"T010001|1|A", "T010002|1|B"}, Rows(_DBFile, "SELECT JidoId, RenNo, Hyoka FROM D_AYUMI_SEIKATSU WHERE Gaki = 1 AND Hyoka <> '' ORDER BY JidoId").ToArray())
         Using wb As New ClosedXML.Excel.XLWorkbook(strFile)
             Dim cells As List(Of String) = wb.Worksheet(1).CellsUsed().Select(Function(c) c.GetString()).ToList()
             Assert.Contains("佐藤 はると", cells)

@@ -51,21 +51,6 @@ Public Class AyumiTests
         Next
     End Sub
 
-    Private Function ErrorLog() As String
-        Dim file As String = ComShare.GL.Path.P_LogPass
-        Return If(IO.File.Exists(file), IO.File.ReadAllText(file), String.Empty)
-    End Function
-
-    Private Shared Function DataSql(ByVal prmName As String) As String
-        Dim dir As New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
-        While dir IsNot Nothing
-            Dim file As String = Path.Combine(dir.FullName, "028_PRJLOGON", "src", "Data", prmName)
-            If IO.File.Exists(file) Then Return IO.File.ReadAllText(file)
-            dir = dir.Parent
-        End While
-        Throw New FileNotFoundException(prmName)
-    End Function
-
     ''' <summary>3年1組の担任 T01（三学期制）と児童 2 人のデータベースを作り、ログインと同じく G_DB・G_SY・G_TC を置く。</summary>
     Private Sub ログイン()
         Assert.True(clsDB.CreateDataBase(_FixFile))
@@ -128,32 +113,6 @@ Public Class AyumiTests
         Return -1
     End Function
 
-    Private Shared Function Find(Of T As Control)(ByVal prmForm As Form, ByVal prmName As String) As T
-        Return CType(prmForm.Controls.Find(prmName, True)(0), T)
-    End Function
-
-    ''' <summary>データベースの値（SQL の結果）</summary>
-    Private Function Rows(ByVal prmSql As String, ByVal ParamArray prmValues As Object()) As List(Of String)
-        Dim db As New clsDB
-        db.Connect(_DBFile, False)
-        Try
-            Using dt As DataTable = db.FillParams(prmSql, prmValues)
-                Return dt.Rows.Cast(Of DataRow)().Select(Function(r) String.Join("|", r.ItemArray.Select(Function(v) v.ToString()))).ToList()
-            End Using
-        Finally
-            db.DisConnect(True)
-        End Try
-    End Function
-
-    ''' <summary>ボタンを押す（利用者と同じく Click が起きる）</summary>
-    Private Shared Sub Click(ByVal prmButton As Control)
-        prmButton.FindForm().Activate()
-        prmButton.Select()
-        Application.DoEvents()
-        GetType(Control).GetMethod("OnMouseClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(prmButton, {New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)})
-        Application.DoEvents()
-    End Sub
-
     ''' <summary>児童一覧で児童を選ぶ</summary>
     Private Shared Sub SelectJido(ByVal prmForm As Form, ByVal prmJidoId As String)
         Find(Of ComControl.ComListJido)(prmForm, "lstJido").SelectedValue = prmJidoId
@@ -190,8 +149,8 @@ Public Class AyumiTests
             Assert.True(ErrorLog() = String.Empty, ErrorLog())
         End Using
 
-        Assert.Equal({"T010001|1|A", "T010002|1|B"}, Rows("SELECT JidoId, SubjectCd, Hyoka FROM D_AYUMI_HYOKA WHERE Gaki = 1 AND KantenCd = 11 AND RyoikiCd = 0 ORDER BY JidoId").ToArray())
-        Assert.Equal({"T010001|よくがんばりました。", "T010002|進んで発表しました。"}, Rows("SELECT JidoId, Syoken FROM D_AYUMI_JIDO WHERE Gaki = 1 ORDER BY JidoId").ToArray())
+        Assert.Equal({"T010001|1|A", "T010002|1|B"}, Rows(_DBFile, "SELECT JidoId, SubjectCd, Hyoka FROM D_AYUMI_HYOKA WHERE Gaki = 1 AND KantenCd = 11 AND RyoikiCd = 0 ORDER BY JidoId").ToArray())
+        Assert.Equal({"T010001|よくがんばりました。", "T010002|進んで発表しました。"}, Rows(_DBFile, "SELECT JidoId, Syoken FROM D_AYUMI_JIDO WHERE Gaki = 1 ORDER BY JidoId").ToArray())
 
         Using frm As New PRJ_Ayumi.F_AyumiSeikatsu()
             frm.Show()
@@ -521,7 +480,7 @@ Public Class AyumiTests
             Application.DoEvents()
             Assert.Equal("T01C002", ComShare.GL.clsGlobal.G_ClassId)
             Assert.True(ErrorLog() = String.Empty, ErrorLog())
-            Assert.Equal({"T010001|友達に優しく接しました。"}, Rows("SELECT JidoId, Syoken FROM D_AYUMI_JIDO WHERE Gaki = 1").ToArray())
+            Assert.Equal({"T010001|友達に優しく接しました。"}, Rows(_DBFile, "SELECT JidoId, Syoken FROM D_AYUMI_JIDO WHERE Gaki = 1").ToArray())
         End Using
     End Sub
 

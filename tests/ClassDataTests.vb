@@ -35,17 +35,6 @@ Public Class ClassDataTests
         Directory.Delete(_Dir, True)
     End Sub
 
-    ''' <summary>出荷する SQL（028_PRJLOGON/src/Data/＜名前＞）</summary>
-    Private Shared Function DataSql(ByVal prmName As String) As String
-        Dim dir As New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
-        While dir IsNot Nothing
-            Dim file As String = Path.Combine(dir.FullName, "028_PRJLOGON", "src", "Data", prmName)
-            If IO.File.Exists(file) Then Return IO.File.ReadAllText(file)
-            dir = dir.Parent
-        End While
-        Throw New FileNotFoundException(prmName)
-    End Function
-
     ''' <summary>SQL から作ったデータベース（切断して返す）に、続けて SQL を流す</summary>
     Private Shared Sub NewDB(ByVal prmFile As String, ByVal prmSql As String, ByVal ParamArray prmRows As Object()())
         Assert.True(clsDB.CreateDataBase(prmFile))
@@ -90,20 +79,6 @@ Public Class ClassDataTests
         End Try
     End Function
 
-    ''' <summary>画面のボタンを左クリックする（ComHimaButton は MouseClick から Click を出す）</summary>
-    Private Shared Sub Click(ByVal btn As Control)
-        ' マウスの押下と同じく先にボタンを選んでから（前のコントロールの検証が済む）クリックする
-        btn.FindForm().Activate()
-        btn.Select()
-        Application.DoEvents()
-        GetType(Control).GetMethod("OnMouseClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(btn, {New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)})
-        Application.DoEvents()
-    End Sub
-
-    Private Shared Function Find(Of T As Control)(ByVal frm As Form, ByVal prmName As String) As T
-        Return CType(frm.Controls.Find(prmName, True)(0), T)
-    End Function
-
     ''' <summary>児童名簿（クラス情報の変更）を開く</summary>
     Private Shared Function OpenMeibo() As PRJ_ClassJido.F_CLASS_JIDO
         Dim frm As New PRJ_ClassJido.F_CLASS_JIDO
@@ -145,26 +120,6 @@ Public Class ClassDataTests
             Assert.Equal("佐藤 はると", sheet.Cells(2, 2).Text)
             Assert.Equal("男", sheet.Cells(2, 4).Text)
             Assert.Equal(String.Empty, sheet.Cells(3, 2).Text)
-        End Using
-    End Sub
-
-    ''' <summary>
-    ''' prmAction の間、ShowDialog で開いた画面が出るたびに prmAnswer に渡す（prmAnswer が閉じる）。
-    ''' </summary>
-    Private Shared Sub WithDialogs(ByVal prmAction As Action, ByVal prmAnswer As Action(Of Form))
-        Dim done As New List(Of Form)
-        Using tmr As New Timer With {.Interval = 100}
-            AddHandler tmr.Tick, Sub()
-                                     For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                                         If f.Visible AndAlso f.Modal AndAlso Not done.Contains(f) Then
-                                             done.Add(f)
-                                             prmAnswer(f)
-                                         End If
-                                     Next
-                                 End Sub
-            tmr.Start()
-            prmAction()
-            tmr.Stop()
         End Using
     End Sub
 

@@ -30,17 +30,6 @@ Public Class ComDialogTests
         Directory.Delete(_Dir, True)
     End Sub
 
-    ''' <summary>出荷する SQL（028_PRJLOGON/src/Data/main.sql）</summary>
-    Private Shared Function MainSql() As String
-        Dim dir As New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
-        While dir IsNot Nothing
-            Dim file As String = Path.Combine(dir.FullName, "028_PRJLOGON", "src", "Data", "main.sql")
-            If IO.File.Exists(file) Then Return IO.File.ReadAllText(file)
-            dir = dir.Parent
-        End While
-        Throw New FileNotFoundException("main.sql")
-    End Function
-
     ''' <summary>
     ''' 3年1組の担任 T01（三学期制）と児童 2 人、算数の観点別の到達率（各学期・学年とも 知技 A80・B60、思判表 A70・B50）の
     ''' データベースを作り、ログインと同じく G_DB・G_SY・G_TC を置く。
@@ -49,7 +38,7 @@ Public Class ComDialogTests
         Assert.True(clsDB.CreateDataBase(_DBFile))
         Dim db As New clsDB
         db.Connect(_DBFile, False)
-        db.Execute(MainSql(), False)
+        db.Execute(DataSql("main.sql"), False)
         db.ExecuteParams("INSERT INTO M_SENSEI (TeacherId, Nendo, TeacherNm, TeacherKbn, Gakisei) VALUES (?, ?, ?, ?, ?)", "T01", 2024, "山田", 0, 0)
         db.ExecuteParams("INSERT INTO M_CLASS (Nendo, Nen, Kumi, ClassKbn, ClassId, TeacherId, ClassNo) VALUES (?, ?, ?, ?, ?, ?, ?)", 2024, 3, "1", 0, "T01C01", "T01", 1)
         For Each p As Object() In {New Object() {"T010001", 1, "小野 さくら"}, New Object() {"T010002", 2, "佐藤 はると"}}
@@ -198,16 +187,6 @@ Public Class ComDialogTests
             キー(spr, CType(Keys.D0 + AscW(ch) - AscW("0"c), Keys), ch)
         Next
         キー(spr, Keys.Enter)
-    End Sub
-
-    Private Shared Sub キー(ByVal spr As ComSpread.ComSpread, ByVal key As Keys, Optional ByVal ch As Char = Nothing)
-        Dim target As Control = If(spr.EditMode, spr.EditingControl, CType(spr, Control))
-        Dim e As New KeyEventArgs(key)
-        GetType(Control).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(target, New Object() {e})
-        If ch <> Nothing AndAlso Not e.SuppressKeyPress Then
-            GetType(Control).GetMethod("OnKeyPress", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(spr, New Object() {New KeyPressEventArgs(ch)})
-        End If
-        Application.DoEvents()
     End Sub
 
     ''' <summary>画面のボタンを左クリックする（画像ボタンは MouseClick で Click を起こす）</summary>

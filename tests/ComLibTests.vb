@@ -30,17 +30,6 @@ Public Class ComLibTests
         Return db
     End Function
 
-    ''' <summary>出荷する年度データベースの SQL（028_PRJLOGON/src/Data/main.sql）</summary>
-    Private Shared Function MainSql() As String
-        Dim dir As New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
-        While dir IsNot Nothing
-            Dim file As String = Path.Combine(dir.FullName, "028_PRJLOGON", "src", "Data", "main.sql")
-            If IO.File.Exists(file) Then Return IO.File.ReadAllText(file)
-            dir = dir.Parent
-        End While
-        Throw New FileNotFoundException("main.sql")
-    End Function
-
     <Fact>
     Public Sub RolledBackDeleteLeavesTheRow()
         Dim db As clsDB = NewDB("a.db")
@@ -158,7 +147,7 @@ Public Class ComLibTests
         Dim db As New clsDB
         db.Connect(file, False)
         Try
-            db.Execute(MainSql(), False)
+            db.Execute(DataSql("main.sql"), False)
             Using dt As DataTable = db.Fill("SELECT * FROM S_AUTHENTICATION")
                 Assert.Equal(1, dt.Rows.Count)
             End Using

@@ -98,18 +98,4 @@ Public Class ComSpreadTests
         Application.DoEvents()
         Return spread
     End Function
-
-    ''' <summary>
-    ''' キーを押す: KeyDown はフォーカスのあるコントロール（編集中は編集コントロール）へ、文字は
-    ''' グリッドの KeyPress へ渡す（グリッドが編集コントロールに打ち込む）。
-    ''' </summary>
-    Private Shared Sub キー(ByVal spread As ComSpread.ComSpread, ByVal key As Keys, Optional ByVal ch As Char = Nothing)
-        Dim target As Control = If(spread.EditMode, spread.EditingControl, CType(spread, Control))
-        Dim e As New KeyEventArgs(key)
-        GetType(Control).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(target, New Object() {e})
-        If ch <> Nothing AndAlso Not e.SuppressKeyPress Then
-            GetType(Control).GetMethod("OnKeyPress", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(spread, New Object() {New KeyPressEventArgs(ch)})
-        End If
-        Application.DoEvents()
-    End Sub
 End Class

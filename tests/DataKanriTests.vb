@@ -64,14 +64,11 @@ Public Class DataKanriTests
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
             If Not f.Visible Then Continue For
             If f.GetType().Name = "DialogForm" Then
-                Dim dlg As Object = f.GetType().GetField("owner", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f)
-                Dim t As Type = GetType(FileDialog)
-                CType(t.GetField("fileNameComboBox", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(dlg), ComboBox).Text = _FileName
-                t.GetMethod("OnClickOpenSaveButton", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(dlg, {Nothing, EventArgs.Empty})
+                SaveFileAs(f, _FileName)
             ElseIf TypeOf f Is PRJ_DataKanri.F_Password Then
                 Find(Of ComControl.ComHimaEdit)(f, "txtPassword").TextValue = _Password
-                Click(Find(Of Control)(f, "btnOK"))
-                If f.Visible Then Click(Find(Of Control)(f, "btnClose"))
+                PressButton(Find(Of Control)(f, "btnOK"))
+                If f.Visible Then PressButton(Find(Of Control)(f, "btnClose"))
             ElseIf TypeOf f Is PRJ_DataKanri.F_Progress Then
                 'ウィンドウマネージャの無い Xvfb では開いた画面がアクティブにならないので、アクティブになったことにする
                 Dim frm As Form = f
@@ -80,21 +77,11 @@ Public Class DataKanriTests
                 _Watch.Start()
             ElseIf TypeOf f Is PRJ_DataKanri.F_JidoMatch AndAlso f.Modal Then
                 '児童名の確認: _Swap なら 1 行目の専科側の児童を［↓］で 2 行目と入れ替えてから OK
-                If _Swap Then Click(Find(Of Control)(f, "btnDown"))
-                Click(Find(Of Control)(f, "btnOK"))
+                If _Swap Then PressButton(Find(Of Control)(f, "btnDown"))
+                PressButton(Find(Of Control)(f, "btnOK"))
             End If
         Next
     End Sub
-
-    Private Shared Function DataSql(ByVal prmName As String) As String
-        Dim dir As New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
-        While dir IsNot Nothing
-            Dim file As String = Path.Combine(dir.FullName, "028_PRJLOGON", "src", "Data", prmName)
-            If IO.File.Exists(file) Then Return IO.File.ReadAllText(file)
-            dir = dir.Parent
-        End While
-        Throw New FileNotFoundException(prmName)
-    End Function
 
     ''' <summary>出荷する SQL から年度データベースを作り、先生・学級・児童（名簿順）の行を入れる</summary>
     Private Shared Sub NewDB(ByVal prmFile As String, ByVal prmTeacherId As String, ByVal prmTeacherNm As String, ByVal prmTeacherKbn As Integer,
@@ -136,19 +123,6 @@ Public Class DataKanriTests
         ComDB.DBGlobal.G_DB.DisConnect(True)
     End Sub
 
-    ''' <summary>データベースの値（SQL の結果を | でつないだ行）</summary>
-    Private Shared Function Rows(ByVal prmFile As String, ByVal prmSql As String, ByVal ParamArray prmValues As Object()) As List(Of String)
-        Dim db As New clsDB
-        db.Connect(prmFile, False)
-        Try
-            Using dt As DataTable = db.FillParams(prmSql, prmValues)
-                Return dt.Rows.Cast(Of DataRow)().Select(Function(r) String.Join("|", r.ItemArray.Select(Function(v) v.ToString()))).ToList()
-            End Using
-        Finally
-            db.DisConnect(True)
-        End Try
-    End Function
-
     Private Shared Sub Execute(ByVal prmFile As String, ByVal prmSql As String, ByVal ParamArray prmValues As Object())
         Dim db As New clsDB
         db.Connect(prmFile, False)
@@ -156,30 +130,12 @@ Public Class DataKanriTests
         db.DisConnect(True)
     End Sub
 
-    Private Shared Function Find(Of T As Control)(ByVal prmForm As Form, ByVal prmName As String) As T
-        Return CType(prmForm.Controls.Find(prmName, True)(0), T)
-    End Function
-
-    ''' <summary>ボタンを押す（利用者と同じく Click が起きる）</summary>
-    Private Shared Sub Click(ByVal prmButton As Control)
-        prmButton.FindForm().Activate()
-        prmButton.Select()
-        Application.DoEvents()
-        If TypeOf prmButton Is Button Then
-            DirectCast(prmButton, Button).PerformClick()
-            Application.DoEvents()
-            Return
-        End If
-        GetType(Control).GetMethod("OnMouseClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(prmButton, {New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)})
-        Application.DoEvents()
-    End Sub
-
     ''' <summary>子画面を開いて［実行］を押す</summary>
     Private Shared Sub RunDialog(ByVal prmForm As Form)
         Using prmForm
             prmForm.Show()
             Application.DoEvents()
-            Click(Find(Of Control)(prmForm, "btnOK"))
+            PressButton(Find(Of Control)(prmForm, "btnOK"))
         End Using
     End Sub
 
@@ -237,7 +193,7 @@ Public Class DataKanriTests
             Application.DoEvents()
             Find(Of RadioButton)(frm, "rdbSenkaData").Checked = True
             Find(Of Control)(frm, "txtPassword").Text = prmPassword
-            Click(Find(Of Control)(frm, "btnOK"))
+            PressButton(Find(Of Control)(frm, "btnOK"))
         End Using
         Return export
     End Function
@@ -256,7 +212,7 @@ Public Class DataKanriTests
             frm.Show()
             Application.DoEvents()
             Find(Of RadioButton)(frm, "rdbData3").Checked = True
-            Click(Find(Of Control)(frm, "btnOK"))
+            PressButton(Find(Of Control)(frm, "btnOK"))
         End Using
     End Sub
 
@@ -318,7 +274,7 @@ Public Class DataKanriTests
             frm.Show()
             Application.DoEvents()
             Find(Of ListBox)(frm, "lstData").SelectedIndex = 0
-            Click(Find(Of Control)(frm, "btnOK"))
+            PressButton(Find(Of Control)(frm, "btnOK"))
         End Using
 
         Assert.Equal({T1 & "0001|小野 さくら", T1 & "0002|佐藤 はると"}, Rows(_DBFile, "SELECT JidoId, Name FROM D_JIDO ORDER BY JidoId").ToArray())
@@ -350,8 +306,8 @@ Public Class DataKanriTests
             Application.DoEvents()
             Dim sheet As FarPoint.Win.Spread.SheetView = Find(Of FarPoint.Win.Spread.FpSpread)(frm, "FpSpread1").ActiveSheet
             Assert.Equal("？", sheet.Cells(2, 4).Text)
-            Click(Find(Of Control)(frm, "btnDown"))
-            Click(Find(Of Control)(frm, "btnOK"))
+            PressButton(Find(Of Control)(frm, "btnDown"))
+            PressButton(Find(Of Control)(frm, "btnOK"))
 
             Assert.Equal({"S1>H2", "S2>H1"}, frm.P_JidoMap.Keys.Cast(Of String)().OrderBy(Function(k) k).Select(Function(k) k & ">" & CStr(frm.P_JidoMap(k))).ToArray())
         End Using
@@ -376,7 +332,7 @@ Public Class DataKanriTests
             Assert.Equal("3年1組", sheet.Cells(2, 1).Text)
             sheet.Cells(2, 2).Value = True
             sheet.Cells(2, 3).Value = "abcd"
-            Click(Find(Of Control)(frm, "btnOK"))
+            PressButton(Find(Of Control)(frm, "btnOK"))
         End Using
         Assert.Equal({"1|abcd"}, Rows(_DBFile, "SELECT PublicFlg, PassWord FROM M_CLASS WHERE TeacherId = ?", T2).ToArray())
 
@@ -386,7 +342,7 @@ Public Class DataKanriTests
             frm.Show()
             Application.DoEvents()
             Find(Of RadioButton)(frm, "rdbData4").Checked = True
-            Click(Find(Of Control)(frm, "btnOK"))
+            PressButton(Find(Of Control)(frm, "btnOK"))
         End Using
 
         '名簿の番号どうしのまま OK にすると、専科の 2 番の評価は担任の 2 番に入り、専科が未入力の 1 番の理科はクリアされる

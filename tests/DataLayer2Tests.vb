@@ -19,27 +19,6 @@ Public Class DataLayer2Tests
         Directory.Delete(_Dir, True)
     End Sub
 
-    ''' <summary>出荷する SQL（028_PRJLOGON/src/Data/＜名前＞）</summary>
-    Private Shared Function DataSql(ByVal prmName As String) As String
-        Dim dir As New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
-        While dir IsNot Nothing
-            Dim file As String = Path.Combine(dir.FullName, "028_PRJLOGON", "src", "Data", prmName)
-            If IO.File.Exists(file) Then Return IO.File.ReadAllText(file)
-            dir = dir.Parent
-        End While
-        Throw New FileNotFoundException(prmName)
-    End Function
-
-    ''' <summary>SQL から作った新しいデータベース（接続したまま返す）</summary>
-    Private Function NewDB(ByVal prmFile As String, ByVal prmSql As String) As clsDB
-        Dim file As String = Path.Combine(_Dir, prmFile)
-        Assert.True(clsDB.CreateDataBase(file))
-        Dim db As New clsDB
-        db.Connect(file, False)
-        db.Execute(DataSql(prmSql), False)
-        Return db
-    End Function
-
     Private Shared Sub AddPupil(ByVal db As clsDB, ByVal prmJidoId As String, ByVal prmMeiboNo As Integer, ByVal prmName As String)
         db.ExecuteParams("INSERT INTO D_JIDO (JidoId, Nendo, ClassId, Name, FName, Sex) VALUES (?, ?, ?, ?, ?, ?)", prmJidoId, 2024, "T01C01", prmName, "", "1")
         db.ExecuteParams("INSERT INTO D_JIDO_CLASS (ClassId, ClassIdJido, JidoId, MeiboNo, SyusekiNo) VALUES (?, ?, ?, ?, ?)", "T01C01", "T01C01", prmJidoId, prmMeiboNo, prmMeiboNo)
@@ -48,7 +27,7 @@ Public Class DataLayer2Tests
     ''' <summary>名簿：読み込み、名前の変更と児童の追加を保存し、読み直すと残っている（新しい児童は先生ID＋連番）</summary>
     <Fact>
     Public Sub PupilListLoadsAndSaves()
-        Dim db As clsDB = NewDB("data.db", "main.sql")
+        Dim db As clsDB = NewDB(_Dir, "data.db", "main.sql")
         Try
             db.ExecuteParams("INSERT INTO M_CLASS (Nendo, Nen, Kumi, ClassKbn, ClassId, TeacherId, ClassNo) VALUES (?, ?, ?, ?, ?, ?, ?)", 2024, 3, "1", 0, "T01C01", "T01", 1)
             AddPupil(db, "T010002", 2, "佐藤 はると")
@@ -84,7 +63,7 @@ Public Class DataLayer2Tests
     ''' <summary>全校管理：前年度のファイルの学級成績を、そのファイルの採用割合（A・B の境）で評価する</summary>
     <Fact>
     Public Sub ClassResultsOfThePreviousYearFileAreGradedByItsThresholds()
-        Dim db As clsDB = NewDB("2023Management.db", "mgmt.sql")
+        Dim db As clsDB = NewDB(_Dir, "2023Management.db", "mgmt.sql")
         Try
             Dim kanten As Integer = ComShare.clsUtil.GetKanten(11, 0)
             db.ExecuteParams("INSERT INTO M_SAIYO_KANTEN (Nendo, Nen, Gaki, SubjectCd, KantenCd, RitsuA, RitsuB) VALUES (?, ?, ?, ?, ?, ?, ?)", 2023, 3, 1, 3, 11, 90, 70)

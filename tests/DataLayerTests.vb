@@ -20,30 +20,9 @@ Public Class DataLayerTests
         Directory.Delete(_Dir, True)
     End Sub
 
-    ''' <summary>出荷する SQL（028_PRJLOGON/src/Data/＜名前＞）</summary>
-    Private Shared Function DataSql(ByVal prmName As String) As String
-        Dim dir As New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
-        While dir IsNot Nothing
-            Dim file As String = Path.Combine(dir.FullName, "028_PRJLOGON", "src", "Data", prmName)
-            If IO.File.Exists(file) Then Return IO.File.ReadAllText(file)
-            dir = dir.Parent
-        End While
-        Throw New FileNotFoundException(prmName)
-    End Function
-
-    ''' <summary>SQL から作った新しいデータベース（接続したまま返す）</summary>
-    Private Function NewDB(ByVal prmFile As String, ByVal prmSql As String) As clsDB
-        Dim file As String = Path.Combine(_Dir, prmFile)
-        Assert.True(clsDB.CreateDataBase(file))
-        Dim db As New clsDB
-        db.Connect(file, False)
-        db.Execute(DataSql(prmSql), False)
-        Return db
-    End Function
-
     <Fact>
     Public Sub SystemMastersLoadAndFindByCode()
-        Dim db As clsDB = NewDB("data.db", "main.sql")
+        Dim db As clsDB = NewDB(_Dir, "data.db", "main.sql")
         Try
             Dim sy As New TaldeLix.SY(db)
             Assert.Equal("算数", sy.L_SY_SUBJECT.FindData(3).SubjectNm)
@@ -57,7 +36,7 @@ Public Class DataLayerTests
 
     <Fact>
     Public Sub MachineKeepsTheLastTeacher()
-        Dim db As clsDB = NewDB("data.db", "main.sql")
+        Dim db As clsDB = NewDB(_Dir, "data.db", "main.sql")
         Try
             ' 初めてのマシンは新しい行を足す
             Dim mac As TaldeLix.SY_MACHINE = New TaldeLix.LIST_SY_MACHINE(db).FindData("PC-01")
@@ -81,7 +60,7 @@ Public Class DataLayerTests
 
     <Fact>
     Public Sub LoginListsSplitTeachersByKind()
-        Dim db As clsDB = NewDB("data.db", "main.sql")
+        Dim db As clsDB = NewDB(_Dir, "data.db", "main.sql")
         Try
             Dim sql As String = "INSERT INTO M_SENSEI (TeacherId, Nendo, TeacherNm, TeacherKbn) VALUES (?, 2024, ?, ?)"
             db.ExecuteParams(sql, "T01", "山田", 0)
@@ -112,7 +91,7 @@ Public Class DataLayerTests
 
     <Fact>
     Public Sub TextbookUnitsOfAGradeLoadFromTheFixedDB()
-        Dim fix As clsDB = NewDB("fixdata.db", "fix.sql")
+        Dim fix As clsDB = NewDB(_Dir, "fixdata.db", "fix.sql")
         Try
             fix.Execute("INSERT INTO S_TEST (TestCd, Nen, Nendo, Gaki, SubjectCd) VALUES ('01403010101', 4, 2024, 1, 3)", False)
             fix.Execute("INSERT INTO S_PAGE (Nendo, TestCd, RenNo, TangenCd) VALUES (2024, '01403010101', 1, '4030101')", False)
@@ -130,14 +109,14 @@ Public Class DataLayerTests
 
     <Fact>
     Public Sub UnitDiagnosesFollowTheTeachersUnits()
-        Dim main As clsDB = NewDB("data.db", "main.sql")
+        Dim main As clsDB = NewDB(_Dir, "data.db", "main.sql")
         Dim sql As String = "INSERT INTO M_TANGEN (TeacherId, Nendo, Nen, Gaki, SubjectCd, TangenCd) VALUES (?, ?, ?, 1, ?, ?)"
         main.ExecuteParams(sql, "T01", 2024, 3, 3, "3030103")
         main.ExecuteParams(sql, "T02", 2024, 3, 3, "3030104")
         main.ExecuteParams(sql, "T01", 2024, 3, 6, "3060101")
         main.DisConnect(True)
 
-        Dim fix As clsDB = NewDB("fixdata.db", "fix.sql")
+        Dim fix As clsDB = NewDB(_Dir, "fixdata.db", "fix.sql")
         Try
             sql = "INSERT INTO S_SINDAN_TAN_ID (SindanId, Nendo, TangenCd, Hyoka, TaidoFlg) VALUES (?, 2024, ?, ?, 0)"
             fix.ExecuteParams(sql, "S1", "3030103", "A")

@@ -57,10 +57,7 @@ Public Class JisuIchiranTests
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
             If Not f.Visible Then Continue For
             If f.GetType().Name = "DialogForm" Then
-                Dim dlg As Object = f.GetType().GetField("owner", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f)
-                Dim t As Type = GetType(FileDialog)
-                CType(t.GetField("fileNameComboBox", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(dlg), ComboBox).Text = _ExcelFile
-                t.GetMethod("OnClickOpenSaveButton", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(dlg, {Nothing, EventArgs.Empty})
+                SaveFileAs(f, _ExcelFile)
             ElseIf Not f.Modal Then
                 Continue For
             ElseIf TypeOf f Is PRJ_JisuIchiran.F_WHERE Then
@@ -70,28 +67,6 @@ Public Class JisuIchiranTests
                 f.Close()
             End If
         Next
-    End Sub
-
-    Private Shared Function DataSql(ByVal prmName As String) As String
-        Dim dir As New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
-        While dir IsNot Nothing
-            Dim file As String = Path.Combine(dir.FullName, "028_PRJLOGON", "src", "Data", prmName)
-            If IO.File.Exists(file) Then Return IO.File.ReadAllText(file)
-            dir = dir.Parent
-        End While
-        Throw New FileNotFoundException(prmName)
-    End Function
-
-    Private Shared Function Find(Of T As Control)(ByVal prmForm As Control, ByVal prmName As String) As T
-        Return CType(prmForm.Controls.Find(prmName, True)(0), T)
-    End Function
-
-    Private Shared Sub Click(ByVal prmButton As Control)
-        prmButton.FindForm().Activate()
-        prmButton.Select()
-        Application.DoEvents()
-        GetType(Control).GetMethod("OnMouseClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(prmButton, {New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)})
-        Application.DoEvents()
     End Sub
 
     ''' <summary>

@@ -51,17 +51,6 @@ Public Class LogonTests
         End Get
     End Property
 
-    ''' <summary>出荷する SQL（028_PRJLOGON/src/Data/＜名前＞）</summary>
-    Private Shared Function DataSql(ByVal prmName As String) As String
-        Dim dir As New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
-        While dir IsNot Nothing
-            Dim file As String = Path.Combine(dir.FullName, "028_PRJLOGON", "src", "Data", prmName)
-            If IO.File.Exists(file) Then Return IO.File.ReadAllText(file)
-            dir = dir.Parent
-        End While
-        Throw New FileNotFoundException(prmName)
-    End Function
-
     ''' <summary>SQL からデータベースを作る。prmTeacher に先生の行（ID・名前・区分・パスワード・秘密の質問・答え）があれば、3年1組の担任にする。</summary>
     Private Shared Sub MakeDB(ByVal prmFile As String, ByVal prmSql As String, ParamArray prmTeacher As Object())
         Assert.True(clsDB.CreateDataBase(prmFile))

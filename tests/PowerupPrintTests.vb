@@ -58,39 +58,11 @@ Public Class PowerupPrintTests
                 For r As Integer = sheet.FrozenRowCount To sheet.RowCount - 1
                     sheet.Cells(r, 1).Tag = "1"
                 Next
-                Click(Find(Of Control)(f, "btnOK"))
+                PressButton(Find(Of Control)(f, "btnOK"))
             ElseIf TypeOf f Is PRJ_PowerupPrint.F_PowerupPrintWhere Then
-                Click(Find(Of Control)(f, "btnOK"))
+                PressButton(Find(Of Control)(f, "btnOK"))
             End If
         Next
-    End Sub
-
-    Private Shared Function DataSql(ByVal prmName As String) As String
-        Dim dir As New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
-        While dir IsNot Nothing
-            Dim file As String = Path.Combine(dir.FullName, "028_PRJLOGON", "src", "Data", prmName)
-            If IO.File.Exists(file) Then Return IO.File.ReadAllText(file)
-            dir = dir.Parent
-        End While
-        Throw New FileNotFoundException(prmName)
-    End Function
-
-    Private Shared Function Find(Of T As Control)(ByVal prmForm As Form, ByVal prmName As String) As T
-        Return CType(prmForm.Controls.Find(prmName, True)(0), T)
-    End Function
-
-    ''' <summary>ボタンを押す（利用者と同じく Click が起きる）</summary>
-    Private Shared Sub Click(ByVal prmButton As Control)
-        prmButton.FindForm().Activate()
-        prmButton.Select()
-        Application.DoEvents()
-        If TypeOf prmButton Is Button Then
-            DirectCast(prmButton, Button).PerformClick()
-            Application.DoEvents()
-            Return
-        End If
-        GetType(Control).GetMethod("OnMouseClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(prmButton, {New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)})
-        Application.DoEvents()
     End Sub
 
     ''' <summary>
@@ -196,12 +168,12 @@ Public Class PowerupPrintTests
             Assert.Equal("かけ算のふくしゅう", sheet.Cells(3, 4).Text)
             Assert.Equal("かけ算のふくしゅう", sheet.Cells(4, 4).Text)
 
-            Click(Find(Of Control)(frm, "btnAllSentaku"))
+            PressButton(Find(Of Control)(frm, "btnAllSentaku"))
             Assert.Equal({"1", "1"}, {sheet.Cells(3, 1).Tag, sheet.Cells(4, 1).Tag})
 
             'できた PDF は既定のアプリで開く（この環境には PDF を開くアプリが無いので、開けないことは問わない）
             Try
-                Click(Find(Of Control)(frm, "btnPrint"))
+                PressButton(Find(Of Control)(frm, "btnPrint"))
             Catch ex As TargetInvocationException When TypeOf ex.InnerException Is System.ComponentModel.Win32Exception
             End Try
         End Using

@@ -43,17 +43,6 @@ Public Class RecordsTests
 
 #Region "準備"
 
-    ''' <summary>出荷する SQL（028_PRJLOGON/src/Data/main.sql）</summary>
-    Private Shared Function MainSql() As String
-        Dim dir As New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
-        While dir IsNot Nothing
-            Dim file As String = Path.Combine(dir.FullName, "028_PRJLOGON", "src", "Data", "main.sql")
-            If IO.File.Exists(file) Then Return IO.File.ReadAllText(file)
-            dir = dir.Parent
-        End While
-        Throw New FileNotFoundException("main.sql")
-    End Function
-
     ''' <summary>
     ''' 3年1組の担任 T01（三学期制）と児童 2 人（男・女）のデータベースを作り、ログインと同じく G_DB・G_SY・G_TC を置く
     ''' </summary>
@@ -61,7 +50,7 @@ Public Class RecordsTests
         Assert.True(clsDB.CreateDataBase(_DBFile))
         Dim db As New clsDB
         db.Connect(_DBFile, False)
-        db.Execute(MainSql(), False)
+        db.Execute(DataSql("main.sql"), False)
         db.ExecuteParams("INSERT INTO M_SENSEI (TeacherId, Nendo, TeacherNm, TeacherKbn, Gakisei, NiniHanei, Security) VALUES (?, ?, ?, ?, ?, ?, ?)", "T01", 2024, "山田", 0, 0, 0, 0)
         db.ExecuteParams("INSERT INTO M_CLASS (Nendo, Nen, Kumi, ClassKbn, ClassId, TeacherId, ClassNo) VALUES (?, ?, ?, ?, ?, ?, ?)", 2024, 3, "1", 0, "T01C01", "T01", 1)
         For Each p As Object() In {New Object() {"T010001", 1, "佐藤 はると", "1"}, New Object() {"T010002", 2, "小野 さくら", "2"}}
@@ -112,19 +101,6 @@ Public Class RecordsTests
         End Try
     End Function
 
-    ''' <summary>画面のボタンを左クリックする（ComHimaButton は MouseClick から Click を出す）</summary>
-    Private Shared Sub Click(ByVal btn As Control)
-        btn.FindForm().Activate()
-        btn.Select()
-        Application.DoEvents()
-        GetType(Control).GetMethod("OnMouseClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(btn, {New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)})
-        Application.DoEvents()
-    End Sub
-
-    Private Shared Function Find(Of T As Control)(ByVal frm As Control, ByVal prmName As String) As T
-        Return CType(frm.Controls.Find(prmName, True)(0), T)
-    End Function
-
     ''' <summary>画面のコントロール（名前で）</summary>
     Private Shared Function C(ByVal frm As Control, ByVal prmName As String) As Control
         Return Find(Of Control)(frm, prmName)
@@ -144,26 +120,6 @@ Public Class RecordsTests
     Private Shared Function GetField(ByVal obj As Object, ByVal prmName As String) As Object
         Return obj.GetType().GetField(prmName, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(obj)
     End Function
-
-    ''' <summary>
-    ''' prmAction の間、ShowDialog で開いた画面が出るたびに prmAnswer に渡す（prmAnswer が閉じる）。
-    ''' </summary>
-    Private Shared Sub WithDialogs(ByVal prmAction As Action, ByVal prmAnswer As Action(Of Form))
-        Dim done As New List(Of Form)
-        Using tmr As New Timer With {.Interval = 100}
-            AddHandler tmr.Tick, Sub()
-                                     For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                                         If f.Visible AndAlso f.Modal AndAlso Not done.Contains(f) Then
-                                             done.Add(f)
-                                             prmAnswer(f)
-                                         End If
-                                     Next
-                                 End Sub
-            tmr.Start()
-            prmAction()
-            tmr.Stop()
-        End Using
-    End Sub
 
     ''' <summary>保存先を選ぶ画面（SaveFileDialog）で prmFile を入れて保存を押す</summary>
     Private Shared Sub SaveAs(ByVal dlg As Form, ByVal prmFile As String)

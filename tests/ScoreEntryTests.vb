@@ -59,14 +59,7 @@ Public Class ScoreEntryTests
                 f.Close()
             ElseIf f.GetType().FullName = "System.Windows.Forms.CommonDialog+DialogForm" Then
                 _Answered.Add(f)
-                Dim dlg As Object = f.GetType().GetField("owner", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f)
-                Dim field As Func(Of String, Object) = Function(n) GetType(FileDialog).GetField(n, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(dlg)
-                If _Files.Count > 0 Then
-                    CType(field("fileNameComboBox"), ComboBox).Text = _Files.Dequeue()
-                    f.BeginInvoke(New Action(AddressOf CType(field("openSaveButton"), Button).PerformClick))
-                Else
-                    f.BeginInvoke(New Action(AddressOf CType(field("cancelButton"), Button).PerformClick))
-                End If
+                AnswerFileDialog(f, _Files)
             ElseIf _Dialogs.Count > 0 Then
                 _Answered.Add(f)
                 Dim act As Action(Of Form) = _Dialogs.Dequeue()
@@ -76,29 +69,12 @@ Public Class ScoreEntryTests
         Next
     End Sub
 
-    ''' <summary>画面のエラーのログ（無ければ空）</summary>
-    Private Function ErrorLog() As String
-        Dim file As String = ComShare.GL.Path.P_LogPass
-        Return If(IO.File.Exists(file), IO.File.ReadAllText(file), String.Empty)
-    End Function
-
     Public Sub Dispose() Implements IDisposable.Dispose
         _Watch.Dispose()
         If ComDB.DBGlobal.G_DB IsNot Nothing Then ComDB.DBGlobal.G_DB.DisConnect(True)
         ComShare.GL.clsGlobal.G_ShowMessage = True
         Directory.Delete(_Dir, True)
     End Sub
-
-    ''' <summary>出荷する SQL（028_PRJLOGON/src/Data/＜名前＞）</summary>
-    Private Shared Function DataSql(ByVal prmName As String) As String
-        Dim dir As New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
-        While dir IsNot Nothing
-            Dim file As String = Path.Combine(dir.FullName, "028_PRJLOGON", "src", "Data", prmName)
-            If IO.File.Exists(file) Then Return IO.File.ReadAllText(file)
-            dir = dir.Parent
-        End While
-        Throw New FileNotFoundException(prmName)
-    End Function
 
     ''' <summary>
     ''' 3年1組の担任 T01（三学期制）と児童 2 人、1学期の単元 prmTangenCd（観点ごとの配点）のデータベースを作り、
@@ -138,48 +114,6 @@ Public Class ScoreEntryTests
         ComDB.DBGlobal.G_DB.DisConnect(True)
     End Sub
 
-    ''' <summary>データベースの値（SQL の結果）</summary>
-    Private Function Rows(ByVal prmSql As String, ByVal ParamArray prmValues As Object()) As List(Of String)
-        Dim db As New clsDB
-        db.Connect(_DBFile, False)
-        Try
-            Using dt As DataTable = db.FillParams(prmSql, prmValues)
-                Return dt.Rows.Cast(Of DataRow)().Select(Function(r) String.Join("|", r.ItemArray.Select(Function(v) v.ToString()))).ToList()
-            End Using
-        Finally
-            db.DisConnect(True)
-        End Try
-    End Function
-
-    Private Shared Function Find(Of T As Control)(ByVal prmForm As Form, ByVal prmName As String) As T
-        Return CType(prmForm.Controls.Find(prmName, True)(0), T)
-    End Function
-
-    ''' <summary>ボタンを左クリックする（利用者と同じく OnMouseClick から）</summary>
-    Private Shared Sub ClickButton(ByVal prmForm As Form, ByVal prmName As String)
-        Dim btn As Control = Find(Of Control)(prmForm, prmName)
-        ' マウスの押下と同じく先にボタンを選んでから（前のコントロールの検証が済む）クリックする
-        prmForm.Activate()
-        btn.Select()
-        Application.DoEvents()
-        If TypeOf btn Is Button Then
-            CType(btn, Button).PerformClick()
-            Application.DoEvents()
-            Return
-        End If
-        GetType(Control).GetMethod("OnMouseClick", BindingFlags.Instance Or BindingFlags.NonPublic) _
-            .Invoke(btn, New Object() {New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0)})
-        Application.DoEvents()
-    End Sub
-
-    ''' <summary>セルに打ち込んで次のセルへ移る（利用者と同じく LeaveCell が起きる）</summary>
-    Private Shared Sub Input(ByVal prmSpread As ComSpread.ComSpread, ByVal prmRow As Integer, ByVal prmCol As Integer, ByVal prmText As String)
-        Dim move As MethodInfo = GetType(FarPoint.Win.Spread.FpSpread).GetMethod("MoveActiveCell", BindingFlags.Instance Or BindingFlags.NonPublic)
-        move.Invoke(prmSpread, New Object() {prmRow, prmCol})
-        prmSpread.ActiveSheet.Cells(prmRow, prmCol).Text = prmText
-        move.Invoke(prmSpread, New Object() {prmRow, prmCol + 1})
-    End Sub
-
     ''' <summary>
     ''' 単元別入力：2人の得点（1人は欠）を入れると合計とクラス平均が欠の児童を除いて出て、戻ると D_TOKUTEN に保存される
     ''' </summary>
@@ -217,7 +151,7 @@ Public Class ScoreEntryTests
         End Using
 
         Assert.Equal({"T010001|11|40|0", "T010001|12|35|0", "T010002|11|-1|1", "T010002|12|-1|1"},
-                     Rows("SELECT JidoId, KantenCd, Tokuten, Ketsu FROM D_TOKUTEN WHERE TangenCd = ? ORDER BY JidoId, Nyujun", "0301").ToArray())
+                     Rows(_DBFile, "SELECT JidoId, KantenCd, Tokuten, Ketsu FROM D_TOKUTEN WHERE TangenCd = ? ORDER BY JidoId, Nyujun", "0301").ToArray())
     End Sub
 
     ''' <summary>
@@ -245,7 +179,7 @@ Public Class ScoreEntryTests
         End Using
 
         Assert.Equal({"T010001|50", "T010001|40", "T010002|50", "T010002|40"},
-                     Rows("SELECT JidoId, Tokuten FROM D_TOKUTEN WHERE TangenCd = ? ORDER BY JidoId, Nyujun", "0301").ToArray())
+                     Rows(_DBFile, "SELECT JidoId, Tokuten FROM D_TOKUTEN WHERE TangenCd = ? ORDER BY JidoId, Nyujun", "0301").ToArray())
     End Sub
 
     ''' <summary>
@@ -339,7 +273,7 @@ Public Class ScoreEntryTests
         End Using
 
         Assert.Equal({"T010001|11|40|0", "T010001|12|35|0", "T010002|11|-1|1", "T010002|12|-1|1"},
-                     Rows("SELECT JidoId, KantenCd, Tokuten, Ketsu FROM D_TOKUTEN WHERE TangenCd = ? ORDER BY JidoId, Nyujun", "0301").ToArray())
+                     Rows(_DBFile, "SELECT JidoId, KantenCd, Tokuten, Ketsu FROM D_TOKUTEN WHERE TangenCd = ? ORDER BY JidoId, Nyujun", "0301").ToArray())
     End Sub
 
     ''' <summary>
@@ -385,9 +319,9 @@ Public Class ScoreEntryTests
         End Using
 
         Assert.Equal({"1|25|○", "2|20|△", "3|25|○", "4|10|△"},
-                     Rows("SELECT RenNo, Tokuten, Hyoka FROM D_TOKUTEN_SYO WHERE JidoId = ? ORDER BY RenNo", "T010001").ToArray())
+                     Rows(_DBFile, "SELECT RenNo, Tokuten, Hyoka FROM D_TOKUTEN_SYO WHERE JidoId = ? ORDER BY RenNo", "T010001").ToArray())
         Assert.Equal({"0|11|45", "0|12|35", "1|11|45", "1|12|35"},
-                     Rows("SELECT Syosetsu, KantenCd, Tokuten FROM D_TOKUTEN WHERE JidoId = ? ORDER BY Syosetsu, KantenCd", "T010001").ToArray())
+                     Rows(_DBFile, "SELECT Syosetsu, KantenCd, Tokuten FROM D_TOKUTEN WHERE JidoId = ? ORDER BY Syosetsu, KantenCd", "T010001").ToArray())
     End Sub
 
     ''' <summary>1人目 40・35、2人目 欠 の得点（単元 0301）</summary>
@@ -493,7 +427,7 @@ Public Class ScoreEntryTests
         Assert.Empty(Excel持出読込(True, file))
 
         Assert.Equal({"T010001|11|45|0", "T010001|12|35|0", "T010002|11|20|0", "T010002|12|30|0"},
-                     Rows("SELECT JidoId, KantenCd, Tokuten, Ketsu FROM D_TOKUTEN WHERE TangenCd = ? ORDER BY JidoId, Nyujun", "0301").ToArray())
+                     Rows(_DBFile, "SELECT JidoId, KantenCd, Tokuten, Ketsu FROM D_TOKUTEN WHERE TangenCd = ? ORDER BY JidoId, Nyujun", "0301").ToArray())
     End Sub
 
     ''' <summary>
@@ -512,7 +446,7 @@ Public Class ScoreEntryTests
 
         Assert.Equal({"算数|D12|０以上配点以下の整数を入力してください。", "算数|E12|０以上配点以下の整数を入力してください。"}, errors.ToArray())
         Assert.Equal({"T010001|11|40|0", "T010001|12|35|0"},
-                     Rows("SELECT JidoId, KantenCd, Tokuten, Ketsu FROM D_TOKUTEN WHERE JidoId = ? ORDER BY Nyujun", "T010001").ToArray())
+                     Rows(_DBFile, "SELECT JidoId, KantenCd, Tokuten, Ketsu FROM D_TOKUTEN WHERE JidoId = ? ORDER BY Nyujun", "T010001").ToArray())
     End Sub
 
     ''' <summary>
@@ -544,7 +478,7 @@ Public Class ScoreEntryTests
         End Using
 
         Assert.Equal({"11|11|23", "11|14|8", "11|15|15", "12|12|30"},
-                     Rows("SELECT KantenCd, RyoikiCd, Tokuten FROM D_TOKUTEN WHERE JidoId = ? ORDER BY KantenCd, RyoikiCd", "T010001").ToArray())
+                     Rows(_DBFile, "SELECT KantenCd, RyoikiCd, Tokuten FROM D_TOKUTEN WHERE JidoId = ? ORDER BY KantenCd, RyoikiCd", "T010001").ToArray())
     End Sub
 
 End Class

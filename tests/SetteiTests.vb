@@ -81,14 +81,7 @@ Public Class SetteiTests
                 End If
             ElseIf f.GetType().FullName = "System.Windows.Forms.CommonDialog+DialogForm" Then
                 _Answered.Add(f)
-                Dim dlg As Object = f.GetType().GetField("owner", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f)
-                Dim field As Func(Of String, Object) = Function(n) GetType(FileDialog).GetField(n, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(dlg)
-                If _Files.Count > 0 Then
-                    CType(field("fileNameComboBox"), ComboBox).Text = _Files.Dequeue()
-                    f.BeginInvoke(New Action(AddressOf CType(field("openSaveButton"), Button).PerformClick))
-                Else
-                    f.BeginInvoke(New Action(AddressOf CType(field("cancelButton"), Button).PerformClick))
-                End If
+                AnswerFileDialog(f, _Files)
             ElseIf _Dialogs.Count > 0 Then
                 _Answered.Add(f)
                 Dim act As Action(Of Form) = _Dialogs.Dequeue()
@@ -106,18 +99,7 @@ Public Class SetteiTests
     End Sub
 
     Private Function ErrorLog() As String
-        Dim file As String = ComShare.GL.Path.P_LogPass
-        Return If(IO.File.Exists(file), IO.File.ReadAllText(file), String.Empty) & String.Join(vbCrLf, _DialogErrors)
-    End Function
-
-    Private Shared Function DataSql(ByVal prmName As String) As String
-        Dim dir As New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
-        While dir IsNot Nothing
-            Dim file As String = Path.Combine(dir.FullName, "028_PRJLOGON", "src", "Data", prmName)
-            If IO.File.Exists(file) Then Return IO.File.ReadAllText(file)
-            dir = dir.Parent
-        End While
-        Throw New FileNotFoundException(prmName)
+        Return TestSupport.ErrorLog() & String.Join(vbCrLf, _DialogErrors)
     End Function
 
     ''' <summary>
@@ -157,36 +139,6 @@ Public Class SetteiTests
         ComDB.DBGlobal.G_SY = New TaldeLix.SY(ComDB.DBGlobal.G_DB)
         ComDB.DBGlobal.G_TC = New ComTeacher.TC(ComDB.DBGlobal.G_DB, ComDB.DBGlobal.G_SY, prmTeacherId)
         ComDB.DBGlobal.G_DB.DisConnect(True)
-    End Sub
-
-    Private Function Rows(ByVal prmSql As String, ByVal ParamArray prmValues As Object()) As String()
-        Dim db As New clsDB
-        db.Connect(_DBFile, False)
-        Try
-            Using dt As DataTable = db.FillParams(prmSql, prmValues)
-                Return dt.Rows.Cast(Of DataRow)().Select(Function(r) String.Join("|", r.ItemArray.Select(Function(v) v.ToString()))).ToArray()
-            End Using
-        Finally
-            db.DisConnect(True)
-        End Try
-    End Function
-
-    Private Shared Function Find(Of T As Control)(ByVal prmForm As Form, ByVal prmName As String) As T
-        Return CType(prmForm.Controls.Find(prmName, True)(0), T)
-    End Function
-
-    Private Shared Sub ClickButton(ByVal prmForm As Form, ByVal prmName As String)
-        Dim btn As Control = Find(Of Control)(prmForm, prmName)
-        prmForm.Activate()
-        btn.Select()
-        Application.DoEvents()
-        If TypeOf btn Is Button Then
-            CType(btn, Button).PerformClick()
-        Else
-            GetType(Control).GetMethod("OnMouseClick", BindingFlags.Instance Or BindingFlags.NonPublic) _
-                .Invoke(btn, New Object() {New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0)})
-        End If
-        Application.DoEvents()
     End Sub
 
     ''' <summary>行を選ぶ（右クリックと同じく行全体）</summary>
@@ -234,11 +186,11 @@ Public Class SetteiTests
         End Using
 
         Assert.Equal({"1|01303010101", "2|01303010201", "3|01303010301"},
-                     Rows("SELECT Gaki, TestCd FROM M_SAIYO WHERE TeacherId = 'T01' AND SubjectCd = 3 ORDER BY Gaki"))
+                     Rows(_DBFile, "SELECT Gaki, TestCd FROM M_SAIYO WHERE TeacherId = 'T01' AND SubjectCd = 3 ORDER BY Gaki").ToArray())
         Assert.Equal({"1|3030101|かけ算|1", "1|3030104|たし算とひき算の筆算|4", "2|3030105|あまりのあるわり算|1", "3|3030110|三角形と角|3"},
-                     Rows("SELECT Gaki, TangenCd, TangenNm, Sort FROM M_TANGEN WHERE TeacherId = 'T01' AND TangenCd IN ('3030101', '3030104', '3030105', '3030110') ORDER BY TangenCd"))
+                     Rows(_DBFile, "SELECT Gaki, TangenCd, TangenNm, Sort FROM M_TANGEN WHERE TeacherId = 'T01' AND TangenCd IN ('3030101', '3030104', '3030105', '3030110') ORDER BY TangenCd").ToArray())
         Assert.Equal({"1|11|11|50", "2|12|12|50"},
-                     Rows("SELECT Nyujun, KantenCd, RyoikiCd, Haiten FROM M_KANTEN WHERE TeacherId = 'T01' AND TangenCd = '3030101' ORDER BY Nyujun"))
+                     Rows(_DBFile, "SELECT Nyujun, KantenCd, RyoikiCd, Haiten FROM M_KANTEN WHERE TeacherId = 'T01' AND TangenCd = '3030101' ORDER BY Nyujun").ToArray())
 
         ログイン()
         Using frm As New PRJ_Setteikyo.F_Setteikyo()
@@ -278,8 +230,8 @@ Public Class SetteiTests
             Assert.True(ErrorLog() = String.Empty, ErrorLog())
         End Using
 
-        Assert.Equal({"1|1|80"}, Rows("SELECT Gaki, POmomiFlg, POmomiRitsu FROM M_SAIYO WHERE TeacherId = 'T01' AND SubjectCd = 3 AND Gaki = 1"))
-        Assert.Equal({"3030102|100", "3030103|80"}, Rows("SELECT TangenCd, Omomiritsu FROM M_TANGEN WHERE TeacherId = 'T01' AND TangenCd IN ('3030102', '3030103') ORDER BY TangenCd"))
+        Assert.Equal({"1|1|80"}, Rows(_DBFile, "SELECT Gaki, POmomiFlg, POmomiRitsu FROM M_SAIYO WHERE TeacherId = 'T01' AND SubjectCd = 3 AND Gaki = 1").ToArray())
+        Assert.Equal({"3030102|100", "3030103|80"}, Rows(_DBFile, "SELECT TangenCd, Omomiritsu FROM M_TANGEN WHERE TeacherId = 'T01' AND TangenCd IN ('3030102', '3030103') ORDER BY TangenCd").ToArray())
     End Sub
 
     ''' <summary>
@@ -309,9 +261,9 @@ Public Class SetteiTests
         End Using
 
         Assert.Equal({"2|かさ|1|1", "2|あまりのあるわり算|0|2"},
-                     Rows("SELECT Gaki, TangenNm, JisakuFlg, Sort FROM M_TANGEN WHERE TeacherId = 'T01' AND Gaki = 2 AND Sort <= 2 ORDER BY Sort"))
+                     Rows(_DBFile, "SELECT Gaki, TangenNm, JisakuFlg, Sort FROM M_TANGEN WHERE TeacherId = 'T01' AND Gaki = 2 AND Sort <= 2 ORDER BY Sort").ToArray())
         Assert.Equal({"2|11|11|30|24"},
-                     Rows("SELECT K.Gaki, K.KantenCd, K.RyoikiCd, K.Haiten, K.HyokaA FROM M_KANTEN K JOIN M_TANGEN T ON T.TeacherId = K.TeacherId AND T.TangenCd = K.TangenCd WHERE T.TeacherId = 'T01' AND T.TangenNm = 'かさ'"))
+                     Rows(_DBFile, "SELECT K.Gaki, K.KantenCd, K.RyoikiCd, K.Haiten, K.HyokaA FROM M_KANTEN K JOIN M_TANGEN T ON T.TeacherId = K.TeacherId AND T.TangenCd = K.TangenCd WHERE T.TeacherId = 'T01' AND T.TangenNm = 'かさ'").ToArray())
     End Sub
 
     ''' <summary>
@@ -354,11 +306,11 @@ Public Class SetteiTests
             Assert.Equal(13, GridRows(fp).Length)
         End Using
 
-        Assert.Equal(Rows("SELECT Gaki, SubjectCd, TestCd FROM M_SAIYO WHERE TeacherId = 'T01' ORDER BY SubjectCd, Gaki"),
-                     Rows("SELECT Gaki, SubjectCd, TestCd FROM M_SAIYO WHERE TeacherId = 'T02' ORDER BY SubjectCd, Gaki"))
-        Assert.Equal(Rows("SELECT Gaki, TangenCd, TangenNm, Sort FROM M_TANGEN WHERE TeacherId = 'T01' ORDER BY TangenCd"),
-                     Rows("SELECT Gaki, TangenCd, TangenNm, Sort FROM M_TANGEN WHERE TeacherId = 'T02' ORDER BY TangenCd"))
-        Assert.Equal(10, Rows("SELECT TangenCd FROM M_TANGEN WHERE TeacherId = 'T02'").Length)
+        Assert.Equal(Rows(_DBFile, "SELECT Gaki, SubjectCd, TestCd FROM M_SAIYO WHERE TeacherId = 'T01' ORDER BY SubjectCd, Gaki").ToArray(),
+                     Rows(_DBFile, "SELECT Gaki, SubjectCd, TestCd FROM M_SAIYO WHERE TeacherId = 'T02' ORDER BY SubjectCd, Gaki").ToArray())
+        Assert.Equal(Rows(_DBFile, "SELECT Gaki, TangenCd, TangenNm, Sort FROM M_TANGEN WHERE TeacherId = 'T01' ORDER BY TangenCd").ToArray(),
+                     Rows(_DBFile, "SELECT Gaki, TangenCd, TangenNm, Sort FROM M_TANGEN WHERE TeacherId = 'T02' ORDER BY TangenCd").ToArray())
+        Assert.Equal(10, Rows(_DBFile, "SELECT TangenCd FROM M_TANGEN WHERE TeacherId = 'T02'").ToArray().Length)
     End Sub
 
     ''' <summary>テストの設定を済ませ、かけ算（3030101）の観点 11 に補助簿の項目「ノート」と 2 人の記録（A と B）を置く</summary>
@@ -463,8 +415,8 @@ Public Class SetteiTests
             ClickButton(frm, "btnSheet1")
             Assert.True(ErrorLog() = String.Empty, ErrorLog())
         End Using
-        Assert.Equal({"1|6|4|1|100"}, Rows("SELECT Gaki, KanA, KanB, KanC, Manten FROM M_SAIYO WHERE TeacherId = 'T01' AND SubjectCd = 3 AND Gaki = 1"))
-        Assert.Equal({"11|2|1"}, Rows("SELECT KantenCd, TestOmomi, HojoOmomi FROM M_SAIYO_KANTEN WHERE TeacherId = 'T01' AND SubjectCd = 3 AND Gaki = 1 AND TestKbn = 2 AND KantenCd = 11"))
+        Assert.Equal({"1|6|4|1|100"}, Rows(_DBFile, "SELECT Gaki, KanA, KanB, KanC, Manten FROM M_SAIYO WHERE TeacherId = 'T01' AND SubjectCd = 3 AND Gaki = 1").ToArray())
+        Assert.Equal({"11|2|1"}, Rows(_DBFile, "SELECT KantenCd, TestOmomi, HojoOmomi FROM M_SAIYO_KANTEN WHERE TeacherId = 'T01' AND SubjectCd = 3 AND Gaki = 1 AND TestKbn = 2 AND KantenCd = 11").ToArray())
     End Sub
 
     ''' <summary>
@@ -486,8 +438,8 @@ Public Class SetteiTests
             Assert.True(ErrorLog() = String.Empty, ErrorLog())
         End Using
         Assert.Equal({"1|1|第1回", "1|2|第2回", "3|9|第35回"},
-                     Rows("SELECT Gaki, SortNo, KyozaiNm FROM M_DOTOKU_TANGEN WHERE TeacherId = 'T01' AND KyozaiCd IN ('030101', '030102', '030135') ORDER BY KyozaiCd"))
-        Assert.Equal({"0301|3"}, Rows("SELECT DotokuCd, GakiSei FROM M_DOTOKU_SAIYO WHERE TeacherId = 'T01'"))
+                     Rows(_DBFile, "SELECT Gaki, SortNo, KyozaiNm FROM M_DOTOKU_TANGEN WHERE TeacherId = 'T01' AND KyozaiCd IN ('030101', '030102', '030135') ORDER BY KyozaiCd").ToArray())
+        Assert.Equal({"0301|3"}, Rows(_DBFile, "SELECT DotokuCd, GakiSei FROM M_DOTOKU_SAIYO WHERE TeacherId = 'T01'").ToArray())
     End Sub
 
     ''' <summary>
@@ -518,7 +470,7 @@ Public Class SetteiTests
             ClickButton(frm, "btnSheet1")
             Assert.True(ErrorLog() = String.Empty, ErrorLog())
         End Using
-        Assert.Equal({"2|3|1.5"}, Rows("SELECT Gaki, TestOmomi, HojoOmomi FROM M_SAIYO_KANTEN WHERE TeacherId = 'T01' AND SubjectCd = 3 AND Gaki = 2 AND TestKbn = 2 AND KantenCd = 11"))
+        Assert.Equal({"2|3|1.5"}, Rows(_DBFile, "SELECT Gaki, TestOmomi, HojoOmomi FROM M_SAIYO_KANTEN WHERE TeacherId = 'T01' AND SubjectCd = 3 AND Gaki = 2 AND TestKbn = 2 AND KantenCd = 11").ToArray())
     End Sub
 
     ''' <summary>補助簿を開き、観点別の一覧から補助簿の設定、そこから設定の書き出し・読み込みを開いて prmHozon を行う</summary>
@@ -573,7 +525,7 @@ Public Class SetteiTests
                                  Next
                                  ClickButton(f, "btnOK")
                              End Sub)
-        Assert.Equal({"1|7|4"}, Rows("SELECT Gaki, KanA, KanB FROM M_SAIYO WHERE TeacherId = 'T02' AND SubjectCd = 3 AND Gaki = 1"))
+        Assert.Equal({"1|7|4"}, Rows(_DBFile, "SELECT Gaki, KanA, KanB FROM M_SAIYO WHERE TeacherId = 'T02' AND SubjectCd = 3 AND Gaki = 1").ToArray())
     End Sub
 
     ''' <summary>
@@ -644,8 +596,8 @@ Public Class SetteiTests
             ClickButton(frm, "btnKanten")
             Assert.True(ErrorLog() = String.Empty, ErrorLog())
         End Using
-        Assert.Equal({"1|思いやり|1"}, Rows("SELECT RenNo, KantenNm, SortNo FROM M_DOTOKU_KANTEN WHERE TeacherId = 'T01'"))
-        Assert.Equal({"35|思いやり"}, Rows("SELECT COUNT(*), MIN(Nerai) FROM M_DOTOKU_KANTEN_NERAI WHERE TeacherId = 'T01' AND RenNo = 1"))
+        Assert.Equal({"1|思いやり|1"}, Rows(_DBFile, "SELECT RenNo, KantenNm, SortNo FROM M_DOTOKU_KANTEN WHERE TeacherId = 'T01'").ToArray())
+        Assert.Equal({"35|思いやり"}, Rows(_DBFile, "SELECT COUNT(*), MIN(Nerai) FROM M_DOTOKU_KANTEN_NERAI WHERE TeacherId = 'T01' AND RenNo = 1").ToArray())
     End Sub
 
     ''' <summary>
@@ -662,7 +614,7 @@ Public Class SetteiTests
             ClickButton(frm, "btnClose")
             Assert.True(ErrorLog() = String.Empty, ErrorLog())
         End Using
-        Assert.Equal({"030101|1|2", "030102|1|1"}, Rows("SELECT KyozaiCd, Gaki, SortNo FROM M_DOTOKU_TANGEN WHERE TeacherId = 'T01' AND KyozaiCd IN ('030101', '030102') ORDER BY KyozaiCd"))
+        Assert.Equal({"030101|1|2", "030102|1|1"}, Rows(_DBFile, "SELECT KyozaiCd, Gaki, SortNo FROM M_DOTOKU_TANGEN WHERE TeacherId = 'T01' AND KyozaiCd IN ('030101', '030102') ORDER BY KyozaiCd").ToArray())
     End Sub
 
     ''' <summary>
@@ -700,11 +652,11 @@ Public Class SetteiTests
             ClickButton(frm, "btnFncRW")
             Assert.True(ErrorLog() = String.Empty, ErrorLog())
         End Using
-        Assert.Equal({"2024|0301|3"}, Rows("SELECT Nendo, DotokuCd, GakiSei FROM M_DOTOKU_SAIYO WHERE TeacherId = 'T02'"))
+        Assert.Equal({"2024|0301|3"}, Rows(_DBFile, "SELECT Nendo, DotokuCd, GakiSei FROM M_DOTOKU_SAIYO WHERE TeacherId = 'T02'").ToArray())
         Assert.Equal({"2024|1|1|第1回", "2024|2|1|第13回"},
-                     Rows("SELECT Nendo, Gaki, SortNo, KyozaiNm FROM M_DOTOKU_TANGEN WHERE TeacherId = 'T02' AND KyozaiCd IN ('030101', '030113') ORDER BY KyozaiCd"))
-        Assert.Equal({"2024|思いやり"}, Rows("SELECT Nendo, KantenNm FROM M_DOTOKU_KANTEN WHERE TeacherId = 'T02'"))
-        Assert.Equal({"35"}, Rows("SELECT COUNT(*) FROM M_DOTOKU_KANTEN_NERAI WHERE TeacherId = 'T02' AND Nendo = 2024"))
+                     Rows(_DBFile, "SELECT Nendo, Gaki, SortNo, KyozaiNm FROM M_DOTOKU_TANGEN WHERE TeacherId = 'T02' AND KyozaiCd IN ('030101', '030113') ORDER BY KyozaiCd").ToArray())
+        Assert.Equal({"2024|思いやり"}, Rows(_DBFile, "SELECT Nendo, KantenNm FROM M_DOTOKU_KANTEN WHERE TeacherId = 'T02'").ToArray())
+        Assert.Equal({"35"}, Rows(_DBFile, "SELECT COUNT(*) FROM M_DOTOKU_KANTEN_NERAI WHERE TeacherId = 'T02' AND Nendo = 2024").ToArray())
     End Sub
 
 End Class

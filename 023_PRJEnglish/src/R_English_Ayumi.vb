@@ -35,9 +35,7 @@ Public Class R_English_Ayumi
         'ページヘッダー（帳票名・検印欄）
         Dim header As New PageHeader With {.Height = 1.3!}
         header.Controls.Add(New Label With {.Text = "外国語活動の記録", .Left = 0, .Top = 0, .Width = 4.0!, .Height = 0.3!, .Font = New Font("MS UI Gothic", 14.0!, FontStyle.Bold)})
-        For i As Integer = 1 To 5
-            header.Controls.Add(New Label With {.Name = "lblKenin" & i.ToString, .Left = 7.3! - CSng(i) * 0.7!, .Top = 0.6!, .Width = 0.7!, .Height = 0.65!, .Alignment = GrapeCity.ActiveReports.Document.Section.TextAlignment.Center})
-        Next
+        ComReport.KeninRpt.AddKenin(header)
         Me.Sections.Add(header)
 
         'クラス・学期・出力日と列見出し（最初の児童の値）、明細（１人１行）
@@ -65,16 +63,7 @@ Public Class R_English_Ayumi
     ''' </summary>
     Private Sub R_English_Ayumi_ReportStart(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.ReportStart
         Dim header As Section = Me.Sections.OfType(Of PageHeader)().First()
-        Dim titles As String() = {SetKenin1, SetKenin2, SetKenin3, SetKenin4, SetKenin5}
-        For i As Integer = 1 To 5
-            Dim lbl As Label = CType(header.Controls("lblKenin" & i.ToString), Label)
-            lbl.Visible = (i <= KeninSu)
-            lbl.Text = titles(i - 1)
-            lbl.Border.LeftStyle = GrapeCity.ActiveReports.SectionReportModel.BorderLineStyle.Solid
-            lbl.Border.RightStyle = GrapeCity.ActiveReports.SectionReportModel.BorderLineStyle.Solid
-            lbl.Border.TopStyle = GrapeCity.ActiveReports.SectionReportModel.BorderLineStyle.Solid
-            lbl.Border.BottomStyle = GrapeCity.ActiveReports.SectionReportModel.BorderLineStyle.Solid
-        Next
+        ComReport.KeninRpt.SetKenin(header, KeninSu, SetKenin1, SetKenin2, SetKenin3, SetKenin4, SetKenin5)
         Dim colHeader As Section = Me.Sections.OfType(Of GroupHeader)().First()
         CType(colHeader.Controls("lblTGaku"), Label).Text = TGaku
         CType(colHeader.Controls("lblTKan"), Label).Text = TKan
