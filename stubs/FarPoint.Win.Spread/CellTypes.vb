@@ -217,7 +217,6 @@ Namespace FarPoint.Win.Spread.CellType
 
         Public Property Caption As String = String.Empty
         Public Property BackgroundImage As Picture
-        Public Property ThreeState As Boolean
 
         Friend Overrides ReadOnly Property Editor As EditorKind
             Get
@@ -286,7 +285,6 @@ Namespace FarPoint.Win.Spread.CellType
         Public Property EditorValue As EditorValue = EditorValue.String
         Public Property ListWidth As Integer = -1
         Public Property Editable As Boolean
-        Public Property MaxDrop As Integer = 8
 
         Friend Overrides ReadOnly Property Editor As EditorKind
             Get

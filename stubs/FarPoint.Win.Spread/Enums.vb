@@ -118,7 +118,6 @@ Namespace FarPoint.Win.Spread
     Public Enum SelectionStyles
         None = 0
         SelectionColors = 1
-        SelectionRenderer = 2
         Both = 3
     End Enum
 

@@ -113,13 +113,9 @@ Namespace FarPoint.Win.Spread
         Inherits EventArgs
 
         Public Sub New(ByVal columnViewportIndex As Integer, ByVal oldLeft As Integer, ByVal newLeft As Integer)
-            Me.ColumnViewportIndex = columnViewportIndex
-            Me.OldLeft = oldLeft
             Me.NewLeft = newLeft
         End Sub
 
-        Public ReadOnly Property ColumnViewportIndex As Integer
-        Public ReadOnly Property OldLeft As Integer
         Public ReadOnly Property NewLeft As Integer
     End Class
 
@@ -128,17 +124,11 @@ Namespace FarPoint.Win.Spread
 
         Public Sub New(ByVal view As SpreadView, ByVal anchorRow As Integer, ByVal anchorColumn As Integer, ByVal currentRow As Integer, ByVal currentColumn As Integer)
             Me.View = view
-            Me.AnchorRow = anchorRow
-            Me.AnchorColumn = anchorColumn
             Me.CurrentRow = currentRow
-            Me.CurrentColumn = currentColumn
         End Sub
 
         Public ReadOnly Property View As SpreadView
-        Public ReadOnly Property AnchorRow As Integer
-        Public ReadOnly Property AnchorColumn As Integer
         Public ReadOnly Property CurrentRow As Integer
-        Public ReadOnly Property CurrentColumn As Integer
         Public Property Cancel As Boolean
     End Class
 
@@ -193,12 +183,10 @@ Namespace FarPoint.Win.Spread
 
         Public Sub New(ByVal graphics As Graphics, ByVal sheetRectangle As Rectangle, ByVal pageNumber As Integer)
             Me.Graphics = graphics
-            Me.SheetRectangle = sheetRectangle
             Me.PageNumber = pageNumber
         End Sub
 
         Public ReadOnly Property Graphics As Graphics
-        Public ReadOnly Property SheetRectangle As Rectangle
         Public ReadOnly Property PageNumber As Integer
     End Class
 

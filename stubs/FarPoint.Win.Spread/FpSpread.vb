@@ -76,7 +76,6 @@ Namespace FarPoint.Win.Spread
 
 #Region "Events"
         Public Event CellClick As CellClickEventHandler
-        Public Event CellDoubleClick As CellClickEventHandler
         Public Event Change As ChangeEventHandler
         Public Event EditChange As EditorNotifyEventHandler
         Public Event EditModeOn As EventHandler
@@ -84,8 +83,6 @@ Namespace FarPoint.Win.Spread
         Public Event EnterCell As EnterCellEventHandler
         Public Event LeaveCell As LeaveCellEventHandler
         Public Event ButtonClicked As EditorNotifyEventHandler
-        Public Event ComboCloseUp As EditorNotifyEventHandler
-        Public Event ComboSelChange As EditorNotifyEventHandler
         Public Event SelectionChanged As SelectionChangedEventHandler
         Public Event SelectionChanging As SelectionChangingEventHandler
         Public Event TopChange As TopChangeEventHandler
@@ -98,10 +95,6 @@ Namespace FarPoint.Win.Spread
 
         Protected Overridable Sub OnCellClick(ByVal e As CellClickEventArgs)
             RaiseEvent CellClick(Me, e)
-        End Sub
-
-        Protected Overridable Sub OnCellDoubleClick(ByVal e As CellClickEventArgs)
-            RaiseEvent CellDoubleClick(Me, e)
         End Sub
 
         Protected Overridable Sub OnChange(ByVal e As ChangeEventArgs)
@@ -130,14 +123,6 @@ Namespace FarPoint.Win.Spread
 
         Protected Overridable Sub OnButtonClicked(ByVal e As EditorNotifyEventArgs)
             RaiseEvent ButtonClicked(Me, e)
-        End Sub
-
-        Protected Overridable Sub OnComboCloseUp(ByVal e As EditorNotifyEventArgs)
-            RaiseEvent ComboCloseUp(Me, e)
-        End Sub
-
-        Protected Overridable Sub OnComboSelChange(ByVal e As EditorNotifyEventArgs)
-            RaiseEvent ComboSelChange(Me, e)
         End Sub
 
         Protected Overridable Sub OnSelectionChanged(ByVal e As SelectionChangedEventArgs)
@@ -194,7 +179,6 @@ Namespace FarPoint.Win.Spread
         Public Property TabStripPolicy As TabStripPolicy
         Public Property TabStripRatio As Double = 0.5R
         Public Property VisualStyles As VisualStyles
-        Public Property ButtonDrawMode As Integer
         Public ReadOnly Property TabStrip As New TabStrip()
 
         Private _EditModePermanent As Boolean
@@ -650,10 +634,6 @@ Namespace FarPoint.Win.Spread
             Return GetViewportLeftColumn(columnViewportIndex)
         End Function
 
-        Public Function GetViewportRightColumn(ByVal columnViewportIndex As Integer) As Integer
-            Return CurrentLayout().RightColumn()
-        End Function
-
         Public Sub SetViewportTopRow(ByVal rowViewportIndex As Integer, ByVal row As Integer)
             SetTop(ActiveSheet, row)
         End Sub
@@ -705,15 +685,6 @@ Namespace FarPoint.Win.Spread
 
         Public Sub ShowRow(ByVal rowViewportIndex As Integer, ByVal row As Integer, ByVal verticalPosition As VerticalPosition)
             ShowRowAt(ActiveSheet, row, verticalPosition)
-        End Sub
-
-        Public Sub ShowColumn(ByVal columnViewportIndex As Integer, ByVal column As Integer, ByVal horizontalPosition As HorizontalPosition)
-            ShowColumnAt(ActiveSheet, column, horizontalPosition)
-        End Sub
-
-        Public Sub ShowCell(ByVal rowViewportIndex As Integer, ByVal columnViewportIndex As Integer, ByVal row As Integer, ByVal column As Integer, ByVal verticalPosition As VerticalPosition, ByVal horizontalPosition As HorizontalPosition)
-            ShowRowAt(ActiveSheet, row, verticalPosition)
-            ShowColumnAt(ActiveSheet, column, horizontalPosition)
         End Sub
 
         Private Sub ShowRowAt(ByVal sheet As SheetView, ByVal row As Integer, ByVal pos As VerticalPosition)
@@ -1063,14 +1034,6 @@ Namespace FarPoint.Win.Spread
             StartEditing(False, selectAll)
         End Sub
 
-        Public Sub StopCellEditing()
-            StopEditing()
-        End Sub
-
-        Public Sub CancelCellEditing()
-            CancelEditing()
-        End Sub
-
         ''' <summary>Opens the editor of the active cell. typing: the editor starts empty for the key just pressed.</summary>
         Friend Function StartEditing(ByVal typing As Boolean, ByVal selectAll As Boolean) As Boolean
             If _Sheets.Count = 0 Then Return False
@@ -1137,7 +1100,6 @@ Namespace FarPoint.Win.Spread
                             _ComboEditor.Owner = Me
                             _ComboEditor.Visible = False
                             AddHandler _ComboEditor.SelectedIndexChanged, AddressOf ComboEditor_SelectedIndexChanged
-                            AddHandler _ComboEditor.DropDownClosed, AddressOf ComboEditor_DropDownClosed
                             Controls.Add(_ComboEditor)
                         End If
                         Dim cbt As ComboBoxCellType = TryCast(ct, ComboBoxCellType)
@@ -1280,13 +1242,7 @@ Namespace FarPoint.Win.Spread
             Dim d As CellData = _EditSheet.GetCell(_EditRow, _EditCol)
             d.Value = If(cbt Is Nothing, _ComboEditor.Text, cbt.ValueOfIndex(_ComboEditor.SelectedIndex))
             _EditSheet.Changed()
-            OnComboSelChange(New EditorNotifyEventArgs(_View, _ComboEditor, _EditRow, _EditCol))
             OnEditChange(New EditorNotifyEventArgs(_View, _ComboEditor, _EditRow, _EditCol))
-        End Sub
-
-        Private Sub ComboEditor_DropDownClosed(ByVal sender As Object, ByVal e As EventArgs)
-            If Not _Editing OrElse _Editor IsNot _ComboEditor Then Exit Sub
-            OnComboCloseUp(New EditorNotifyEventArgs(_View, _ComboEditor, _EditRow, _EditCol))
         End Sub
 
         Private Sub CheckEditor_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs)
@@ -1865,9 +1821,7 @@ Namespace FarPoint.Win.Spread
                         r = span.Row
                         c = span.Column
                     End If
-                    Dim args As New CellClickEventArgs(_View, r, c, e.X, e.Y, e.Button, False, False)
-                    OnCellDoubleClick(args)
-                    If Not args.Cancel AndAlso r = sheet.ActiveRowIndex AndAlso c = sheet.ActiveColumnIndex Then
+                    If r = sheet.ActiveRowIndex AndAlso c = sheet.ActiveColumnIndex Then
                         Dim kind As EditorKind = sheet.EditorOf(r, c)
                         If kind = EditorKind.Text OrElse kind = EditorKind.Combo Then StartEditing(False, False)
                     End If

@@ -137,15 +137,11 @@ Namespace FarPoint.Win.Spread
         Public Sub New(ByVal type As GridLineType, ByVal color As Color, ByVal highlightColor As Color, ByVal shadowColor As Color, ByVal width As Integer)
             Me.Type = type
             Me.Color = color
-            Me.HighlightColor = highlightColor
-            Me.ShadowColor = shadowColor
             Me.Width = width
         End Sub
 
         Public ReadOnly Property Type As GridLineType
         Public ReadOnly Property Color As Color
-        Public ReadOnly Property HighlightColor As Color
-        Public ReadOnly Property ShadowColor As Color
         Public ReadOnly Property Width As Integer
     End Class
 

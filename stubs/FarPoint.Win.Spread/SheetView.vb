@@ -209,7 +209,6 @@ Namespace FarPoint.Win.Spread
             SelectionBackColor = Color.Empty
             LockBackColor = Color.Empty
             HorizontalGridLine = Nothing
-            VerticalGridLine = Nothing
             PrintInfo = New PrintInfo()
             Changed()
         End Sub
@@ -314,7 +313,6 @@ Namespace FarPoint.Win.Spread
         Public Property SelectionBackColor As Color
         Public Property LockBackColor As Color
         Public Property HorizontalGridLine As GridLine
-        Public Property VerticalGridLine As GridLine
         Public Property PrintInfo As PrintInfo
         Public Property Protect As Boolean = True
 
@@ -514,12 +512,6 @@ Namespace FarPoint.Win.Spread
             Return _Selections(index)
         End Function
 
-        Public ReadOnly Property SelectionCount As Integer
-            Get
-                Return _Selections.Count
-            End Get
-        End Property
-
         Public Sub AddSelection(ByVal row As Integer, ByVal column As Integer, ByVal rowCount As Integer, ByVal columnCount As Integer)
             _Selections.Add(New CellRange(row, column, rowCount, columnCount))
             If _Parent IsNot Nothing Then _Parent.RaiseSelectionChanged(Me)
@@ -550,11 +542,6 @@ Namespace FarPoint.Win.Spread
 
         Public Sub AddSpanCell(ByVal row As Integer, ByVal column As Integer, ByVal rowCount As Integer, ByVal columnCount As Integer)
             SetSpan(row, column, rowCount, columnCount)
-        End Sub
-
-        Public Sub RemoveSpanCell(ByVal row As Integer, ByVal column As Integer)
-            _Spans.RemoveAll(Function(s) s.Row = row AndAlso s.Column = column)
-            Changed()
         End Sub
 
         Friend Function SpanAt(ByVal row As Integer, ByVal column As Integer) As CellRange
@@ -686,21 +673,10 @@ Namespace FarPoint.Win.Spread
             Changed()
         End Sub
 
-        Public Sub AddRows(ByVal row As Integer, ByVal count As Integer)
-            InsertRows(row, count)
-        End Sub
-
         Public Sub RemoveRows(ByVal row As Integer, ByVal count As Integer)
             DeleteRows(row, count)
         End Sub
 
-        Public Sub AddColumns(ByVal column As Integer, ByVal count As Integer)
-            InsertColumns(column, count)
-        End Sub
-
-        Public Sub RemoveColumns(ByVal column As Integer, ByVal count As Integer)
-            DeleteColumns(column, count)
-        End Sub
 #End Region
 
 #Region "Values"
@@ -738,16 +714,6 @@ Namespace FarPoint.Win.Spread
         Public Sub SetText(ByVal row As Integer, ByVal column As Integer, ByVal value As String)
             GetCell(row, column).Value = ParseText(row, column, value)
             ValueChanged(row, column)
-        End Sub
-
-        Public Function GetTag(ByVal row As Integer, ByVal column As Integer) As Object
-            Dim d As CellData = PeekCell(row, column)
-            If d Is Nothing Then Return Nothing
-            Return d.Tag
-        End Function
-
-        Public Sub SetTag(ByVal row As Integer, ByVal column As Integer, ByVal value As Object)
-            GetCell(row, column).Tag = value
         End Sub
 
         Public Function GetCellType(ByVal row As Integer, ByVal column As Integer) As ICellType
@@ -935,18 +901,10 @@ Namespace FarPoint.Win.Spread
             Changed()
         End Sub
 
-        Public Function GetColumnWidth(ByVal column As Integer) As Integer
-            Return CInt(_Cols.Size(column))
-        End Function
-
         Public Sub SetRowHeight(ByVal row As Integer, ByVal height As Integer)
             _Rows.GetData(row).Size = height
             Changed()
         End Sub
-
-        Public Function GetRowHeight(ByVal row As Integer) As Integer
-            Return CInt(_Rows.Size(row))
-        End Function
 
         ''' <summary>The width that shows the widest text of the column (and its header label).</summary>
         Public Function GetPreferredColumnWidth(ByVal column As Integer) As Single
@@ -965,10 +923,6 @@ Namespace FarPoint.Win.Spread
 
         Public Sub SetColumnPageBreak(ByVal column As Integer, ByVal value As Boolean)
             _Cols.GetData(column).PageBreak = value
-        End Sub
-
-        Public Sub SetRowPageBreak(ByVal row As Integer, ByVal value As Boolean)
-            _Rows.GetData(row).PageBreak = value
         End Sub
 
         Friend Function ColumnLabel(ByVal column As Integer) As String
@@ -1001,13 +955,11 @@ Namespace FarPoint.Win.Spread
                 Data = New DefaultSheetDataModel(sheet)
                 Style = New DefaultSheetStyleModel(sheet)
                 RowAxis = New DefaultSheetAxisModel(sheet, True)
-                ColumnAxis = New DefaultSheetAxisModel(sheet, False)
             End Sub
 
             Public ReadOnly Property Data As DefaultSheetDataModel
             Public ReadOnly Property Style As DefaultSheetStyleModel
             Public ReadOnly Property RowAxis As DefaultSheetAxisModel
-            Public ReadOnly Property ColumnAxis As DefaultSheetAxisModel
         End Class
     End Class
 
@@ -1430,10 +1382,6 @@ Namespace FarPoint.Win.Spread
                 ForEach(Sub(d) d.Font = value)
             End Set
         End Property
-
-        Public Sub ResetFont()
-            ForEach(Sub(d) d.Font = Nothing)
-        End Sub
 
         Public Property HorizontalAlignment As CellHorizontalAlignment
             Get

@@ -106,12 +106,9 @@ Namespace FarPoint.Win
     ''' <summary>Direction of the text in a cell. The last five names are the ones this program also uses.</summary>
     Public Enum TextOrientation
         TextHorizontal = 0
-        TextHorizontalFlipped = 1
         TextVertical = 2
-        TextVerticalFlipped = 3
         TextTopDown = 4
         TextTopDownRTL = 5
-        TextRotateCustom = 6
         Horizontal = 0
         Auto = 7
         TextTopDownEastAsia = 8
@@ -133,8 +130,6 @@ Namespace FarPoint.Win
     Public Enum RenderStyle
         Normal = 0
         Stretch = 1
-        Tile = 2
-        StretchAndScale = 3
     End Enum
 
     ''' <summary>An image with the way it is drawn.</summary>

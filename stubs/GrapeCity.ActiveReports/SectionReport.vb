@@ -40,18 +40,8 @@ Namespace GrapeCity.ActiveReports
     Public Class SectionReport
         Inherits System.ComponentModel.Component
 
-        Public Class FetchEventArgs
-            Inherits EventArgs
-            Public Property EOF As Boolean
-        End Class
-
-        Public Delegate Sub FetchEventHandler(ByVal sender As Object, ByVal eArgs As FetchEventArgs)
-
         Public Event ReportStart As EventHandler
         Public Event DataInitialize As EventHandler
-        Public Event FetchData As FetchEventHandler
-        Public Event PageStart As EventHandler
-        Public Event PageEnd As EventHandler
         Public Event ReportEnd As EventHandler
 
         Public Property DataSource As Object
@@ -66,8 +56,6 @@ Namespace GrapeCity.ActiveReports
         Private _Y As Single
         Private _PageHasBody As Boolean
         Private _BreakPending As Boolean
-        ' A sub report is laid out as one long body: no pages, headers or footers of pages.
-        Private _BodyOnly As Boolean
 
         Public Sub Run()
             Run(False)
@@ -75,17 +63,8 @@ Namespace GrapeCity.ActiveReports
 
         Public Sub Run(ByVal syncDocument As Boolean)
             Document.Pages.Clear()
-            _BodyOnly = False
             RunCore()
         End Sub
-
-        ''' <summary>Lays out the report as one body for a SubReport; returns its items and height.</summary>
-        Friend Function RunBody(ByRef height As Single) As List(Of PageItem)
-            _BodyOnly = True
-            RunCore()
-            height = _Y
-            Return _Page.Items
-        End Function
 
         Private Sub RunCore()
             RaiseEvent ReportStart(Me, EventArgs.Empty)
@@ -104,15 +83,9 @@ Namespace GrapeCity.ActiveReports
             Dim hasRecord As Boolean = False
 
             Do
-                ' Bound: one record per row, unless FetchData ends it. Unbound: FetchData fills
-                ' the fields and says EOF = False while there are records.
-                Dim e As New FetchEventArgs With {.EOF = rows Is Nothing}
-                If rows IsNot Nothing Then
-                    If index >= rows.Count Then Exit Do
-                    SetFields(rows(index))
-                End If
-                RaiseEvent FetchData(Me, e)
-                If e.EOF Then Exit Do
+                ' One record per row.
+                If rows Is Nothing OrElse index >= rows.Count Then Exit Do
+                SetFields(rows(index))
                 index += 1
 
                 ' The first group whose key changed closes the inner groups and opens again.
@@ -209,8 +182,7 @@ Namespace GrapeCity.ActiveReports
         End Function
 
         Private Sub DrawSection(ByVal sec As Section, ByVal y As Single)
-            sec.OnBeforePrint()
-            Dim x As Single = If(_BodyOnly, 0, PageSettings.Margins.Left)
+            Dim x As Single = PageSettings.Margins.Left
             For Each c As ARControl In sec.Controls.ToList()
                 If c.Visible Then c.Render(_Page.Items, x, y, c.LaidOutHeight)
             Next
@@ -229,7 +201,7 @@ Namespace GrapeCity.ActiveReports
             If (sec.NewPage = NewPage.Before OrElse sec.NewPage = NewPage.BeforeAfter) AndAlso _PageHasBody Then NextPage()
 
             Dim h As Single = MeasureSection(sec)
-            If _PageHasBody AndAlso Not _BodyOnly AndAlso _Y + h > BodyBottom() Then NextPage()
+            If _PageHasBody AndAlso _Y + h > BodyBottom() Then NextPage()
             DrawSection(sec, _Y)
             _Y += h
             _PageHasBody = True
@@ -255,17 +227,10 @@ Namespace GrapeCity.ActiveReports
         Private Sub StartPage()
             _PageHasBody = False
             _BreakPending = False
-            If _BodyOnly Then
-                _Page = New Page
-                _Y = 0
-                Return
-            End If
-
             Dim size As SizeF = PaperSize()
             _Page = New Page With {.Width = size.Width, .Height = size.Height}
             Document.Pages.Add(_Page)
             _Y = PageSettings.Margins.Top
-            RaiseEvent PageStart(Me, EventArgs.Empty)
 
             Dim header As PageHeader = FindSection(Of PageHeader)()
             If header Is Nothing Then Return
@@ -278,7 +243,6 @@ Namespace GrapeCity.ActiveReports
         End Sub
 
         Private Sub EndPage()
-            If _BodyOnly Then Return
             Dim footer As PageFooter = FindSection(Of PageFooter)()
             If footer IsNot Nothing Then
                 BindControls(footer)
@@ -288,11 +252,9 @@ Namespace GrapeCity.ActiveReports
                     DrawSection(footer, _Page.Height - PageSettings.Margins.Bottom - footer.Height)
                 End If
             End If
-            RaiseEvent PageEnd(Me, EventArgs.Empty)
         End Sub
 
         Private Sub NextPage()
-            If _BodyOnly Then Return
             EndPage()
             StartPage()
         End Sub

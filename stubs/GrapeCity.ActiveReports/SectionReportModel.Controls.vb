@@ -40,7 +40,6 @@ Namespace GrapeCity.ActiveReports.SectionReportModel
     Public Enum ShapeType
         Rectangle
         Ellipse
-        RoundRect
     End Enum
 
     Public Enum PictureAlignment
@@ -360,34 +359,6 @@ Namespace GrapeCity.ActiveReports.SectionReportModel
                 items.Add(New PageImage With {.Image = Image, .Bounds = dest, .ClipBounds = r})
             End If
             RenderBorder(items, r)
-        End Sub
-    End Class
-
-    ''' <summary>Prints the body of another report (its data, headers and details) in its box.</summary>
-    Public Class SubReport
-        Inherits ARControl
-
-        Private _Body As List(Of PageItem)
-        Private _BodyHeight As Single
-
-        Public Property Report As SectionReport
-
-        Friend Overrides Function LayoutBottom() As Single
-            _Body = Nothing
-            If Report Is Nothing Then Return Top + Height
-            _Body = Report.RunBody(_BodyHeight)
-            Return Top + Math.Max(Height, _BodyHeight)
-        End Function
-
-        Friend Overrides Sub Render(ByVal items As List(Of PageItem), ByVal ox As Single, ByVal oy As Single, ByVal h As Single)
-            If _Body IsNot Nothing Then
-                For Each item As PageItem In _Body
-                    item.Offset(ox + Left, oy + Top)
-                    items.Add(item)
-                Next
-                _Body = Nothing
-            End If
-            RenderBorder(items, New RectangleF(ox + Left, oy + Top, Width, h))
         End Sub
     End Class
 

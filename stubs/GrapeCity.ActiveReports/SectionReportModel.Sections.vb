@@ -13,8 +13,7 @@ Namespace GrapeCity.ActiveReports.SectionReportModel
     End Enum
 
     ''' <summary>
-    ''' A band of the report. Format is raised after the bound controls got the current record,
-    ''' BeforePrint just before it is drawn.
+    ''' A band of the report. Format is raised after the bound controls got the current record.
     ''' </summary>
     Public MustInherit Class Section
         Public Property Name As String = String.Empty
@@ -25,14 +24,9 @@ Namespace GrapeCity.ActiveReports.SectionReportModel
         Public ReadOnly Property Controls As New ControlCollection
 
         Public Event Format As EventHandler
-        Public Event BeforePrint As EventHandler
 
         Friend Sub OnFormat()
             RaiseEvent Format(Me, EventArgs.Empty)
-        End Sub
-
-        Friend Sub OnBeforePrint()
-            RaiseEvent BeforePrint(Me, EventArgs.Empty)
         End Sub
     End Class
 
