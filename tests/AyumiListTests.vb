@@ -23,6 +23,8 @@ Public Class AyumiListTests
     Private ReadOnly _Files As New Queue(Of String)
     ''' <summary>答えた子画面（開いた順）</summary>
     Private ReadOnly _Seen As New List(Of String)
+    ''' <summary>閉じたメッセージの文</summary>
+    Private ReadOnly _Messages As New List(Of String)
 
     Public Sub New()
         Directory.CreateDirectory(_Dir)
@@ -58,6 +60,7 @@ Public Class AyumiListTests
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
             If _Answered.Contains(f) OrElse Not f.Visible OrElse Not f.Modal Then Continue For
             If f.GetType().Name = "MessageBoxForm" Then
+                _Messages.Add(CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))
                 f.Close()
             ElseIf f.GetType().FullName = "System.Windows.Forms.CommonDialog+DialogForm" Then
                 'ファイルの保存先には _Files のファイルを選ぶ
@@ -132,8 +135,10 @@ Public Class AyumiListTests
                              Input(gak, ROW_L_Jido1, COL_L_Kokugo1, "A")
                              Input(gak, ROW_L_Jido1 + 1, COL_L_Kokugo1, "B")
                              Input(gak, ROW_L_Jido1, COL_L_KokugoHyotei, "3")
-                             '印刷の設定を OK で印刷し、一覧は入れた評価のまま表示し直す
+                             '印刷の設定を OK で印刷し（プリンターがなければプリンタドライバのメッセージで止まる）、一覧は入れた評価のまま表示し直す
+                             ComShare.GL.clsGlobal.G_ShowMessage = True
                              Click(Find(Of Control)(frm, "btnPrint"))
+                             ComShare.GL.clsGlobal.G_ShowMessage = False
                              Assert.Equal("A", gak.ActiveSheet.Cells(ROW_L_Jido1, COL_L_Kokugo1).Text)
                              Click(Find(Of Control)(frm, "btnClose"))
                          End Sub)
@@ -141,6 +146,7 @@ Public Class AyumiListTests
         Menu("学習の記録")
         Assert.True(_Errors.Count = 0, String.Join(vbLf, _Seen) & vbLf & String.Join(vbLf, _Errors))
         Assert.Equal({"F_AyumiL", "F_PrintSetteiAyumi"}, _Seen.ToArray())
+        Assert.Equal({"プリンタドライバがインストールされていません。"}, _Messages.Distinct().ToArray())
         Assert.True(ErrorLog() = String.Empty, ErrorLog())
         Assert.Equal({"T010001|A", "T010002|B"}, Rows(_DBFile, "SELECT JidoId, Hyoka FROM D_AYUMI_HYOKA WHERE Gaki = 1 AND SubjectCd = 1 AND KantenCd = 11 AND Hyoka <> '' ORDER BY JidoId").ToArray())
         Assert.Equal({"T010001|3"}, Rows(_DBFile, "SELECT JidoId, Hyotei FROM D_AYUMI_HYOTEI WHERE Gaki = 1 AND SubjectCd = 1 AND Hyotei <> '' ORDER BY JidoId").ToArray())

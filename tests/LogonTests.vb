@@ -176,7 +176,7 @@ Public Class LogonTests
             Assert.Empty(w.Errors)
         End Using
 
-        Assert.Equal("ひまわり先生2024 3年1組-山田先生", menuTitle)
+        Assert.Equal(ComShare.CS.clsCst.C_Title & "2024 3年1組-山田先生", menuTitle)
         ' ログアウトで、表示中の予定の種類と学級が保存される
         Assert.Equal("1", Scalar("SELECT S01 FROM M_PRINT_DEFAULT WHERE TeacherId = ? AND Title = 'MainMenu'", "T01"))
         Assert.Equal("T01C001", Scalar("SELECT NowClassId FROM M_SENSEI WHERE TeacherId = ?", "T01"))
@@ -275,6 +275,28 @@ Public Class LogonTests
             Assert.Empty(w.Errors)
             Assert.Equal({"F_Login", "F_Menu", "F_CLASS_JIDO"}, w.Seen.ToArray())
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub 初回のお知らせはOKで設定ファイルに残り次の起動では出ない()
+        ' お知らせの選択はプログラムのフォルダの設定ファイル（SystemInfo.xml）に残る
+        Dim strSetting As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, ComShare.clsUtil.C_SettingFile)
+        Try
+            File.Delete(strSetting)
+            ' F_Login と同じく、初回のお知らせとして出して OK を押す
+            Using w As New 見張り("F_VersionUp", New Action(Of Form)(Sub(f) 押す(Ctl(f, "btnOK"))))
+                Using frm As New PRJ_LOGON.F_VersionUp With {.P_初回確認 = True}
+                    frm.ShowDialog()
+                End Using
+                Assert.Empty(w.Errors)
+            End Using
+            ' 次の起動（mdlLogin.Main）は設定ファイルを読み直し、FirstAnnounce が 0 のときだけお知らせを出す
+            ComShare.clsUtil.SetSystemInfo()
+            Assert.Equal(1, ComShare.GL.clsGlobal.G_FirstAnnounce)
+            Assert.Equal(1, ComShare.GL.clsGlobal.G_Announce)
+        Finally
+            File.Delete(strSetting)
+        End Try
     End Sub
 
     <Fact>

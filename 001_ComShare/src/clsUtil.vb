@@ -790,7 +790,7 @@ Public Module clsUtil
     End Function
 
     ''' <summary>
-    ''' 前年度のひまわり先生のファイルを選ばせる。"Data" は年度データベース（{年度}data.db）、
+    ''' 前年度のこのプログラムのファイルを選ばせる。"Data" は年度データベース（{年度}data.db）、
     ''' "Management" は管理データベース。キャンセルなら空。
     ''' </summary>
     Public Function SelectHimawari(ByVal prmForm As Form, ByVal prmKind As String) As String

@@ -11,7 +11,7 @@ Public Class F_PowerupInstall
     End Property
 
     ''' <summary>
-    ''' [OK]でひまわりROMからプリントをインストールする
+    ''' [OK]でROMからプリントをインストールする
     ''' </summary>
     Protected Overrides Function OnOkButton() As Boolean
         _Installed = True

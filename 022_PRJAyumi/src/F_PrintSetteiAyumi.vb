@@ -60,6 +60,12 @@ Public Class F_PrintSetteiAyumi
     End Sub
 
     Protected Overrides Function OnOkButton() As Boolean
+        'プリンタが見つからなければ、ComPrintSettei と同じくメッセージを出してキャンセル扱いとする
+        If ExecMode = 起動モード.印刷 AndAlso Not New System.Drawing.Printing.PrinterSettings().IsValid Then
+            ComShare.MS.clsMsg.ShowMessage(Me, ComShare.MS.clsMsg.メッセージID.Info00038)
+            DialogResult = DialogResult.Cancel
+            Return True
+        End If
 
         Select Case True
             Case rdbA3.Checked

@@ -34,7 +34,7 @@ Partial Class F_EndSplash
         Me.lblTitle.Name = "lblTitle"
         Me.lblTitle.Size = New System.Drawing.Size(396, 50)
         Me.lblTitle.TabIndex = 0
-        Me.lblTitle.Text = "ひまわり先生"
+        Me.lblTitle.Text = ComShare.CS.clsCst.C_Title
         Me.lblTitle.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
         'lblMessage
@@ -59,7 +59,7 @@ Partial Class F_EndSplash
         Me.Name = "F_EndSplash"
         Me.ShowInTaskbar = False
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
-        Me.Text = "ひまわり先生"
+        Me.Text = ComShare.CS.clsCst.C_Title
         Me.ResumeLayout(False)
 
     End Sub

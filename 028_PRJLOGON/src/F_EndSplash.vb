@@ -4,7 +4,7 @@ Imports ComShare.GL
 Public Class F_EndSplash
 
     Private Sub F_EndSplash_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        lblTitle.Text = "ひまわり先生" & clsGlobal.G_Nendo.ToString
+        lblTitle.Text = ComShare.CS.clsCst.C_Title & clsGlobal.G_Nendo.ToString
     End Sub
 
 End Class

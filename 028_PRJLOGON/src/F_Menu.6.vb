@@ -293,7 +293,7 @@ Partial Public Class F_Menu
 
     '*****************************************************************************
     '*
-    '*　機能      :ひまわり君の吹き出し（今日の S_COMMENT のうち、今の時間に当たるものから一つ）
+    '*　機能      :メニューの吹き出し（今日の S_COMMENT のうち、今の時間に当たるものから一つ）
     '*　処理概要  :時間の 99 はいつでも
     '*    
     '******************************************************************************
@@ -337,23 +337,13 @@ Partial Public Class F_Menu
     '*    
     '******************************************************************************
     Private Sub ShowZenkoTejun()
-        If btnMenu1.Checked Then
-            _ZenkoTejunList.SetContents("全校管理データ作成", "各先生のデータから、全校の成績管理に使うデータを作成します。",
-                                        "「管理データの作成」で、今年度の全校の成績データを作成します。",
-                                        "前年度のデータがあるときは、「前年度データ取り込み」で取り込みます。",
-                                        "「評価基準設定」で、全校の評価基準を設定します。")
-        ElseIf btnMenu5.Checked Then
-            _ZenkoTejunList.SetContents("年間指導計画", "全校の年間指導計画と行事予定を作成します。",
-                                        "「行事予定表」で、全校の行事予定を入力します。",
-                                        "「年間指導計画作成」で、学年ごとの年間指導計画を作成します。")
-        ElseIf btnMenu6.Checked Then
-            _ZenkoTejunList.SetContents("週案", "全校の週案の設定をします。",
-                                        "「全校週案」で、学年ごとの時間割と時数を設定します。",
-                                        "設定を公開すると、各先生の週案に反映されます。")
+        ' The procedure texts are not in this code (GL.Path.P_ZenkoTejun1～6 are never set): the 成績
+        ' tabs show the title and header the designer gives 成績管理, the other tabs none, and no steps.
+        Static title As String = lblTejun1.Text, header As String = lblTejun2.Text
+        If btnMenu1.Checked OrElse btnMenu5.Checked OrElse btnMenu6.Checked Then
+            _ZenkoTejunList.SetContents(String.Empty, String.Empty)
         Else
-            _ZenkoTejunList.SetContents("成績管理", lblTejun2.Text,
-                                        "「全校管理データ作成」で、全校の成績データを作成してから使います。",
-                                        "個人別・クラス別・学年別のメニューから、見たい一覧表やシートを選びます。")
+            _ZenkoTejunList.SetContents(title, header)
         End If
 
         btnPrevTejun.Visible = _ZenkoTejunList.CheckPrevButton()
@@ -370,9 +360,9 @@ Partial Public Class F_Menu
         Dim ClsName As String = GetClassName(G_DB, G_TC.D_TC_INFO, G_SY, True)
 
         If Not String.IsNullOrEmpty(ClsName) Then
-            Me.Text = "ひまわり先生" & G_Nendo.ToString & " " & ClsName & "-" & G_TC.D_TC_INFO.TeacherNm & "先生"
+            Me.Text = C_Title & G_Nendo.ToString & " " & ClsName & "-" & G_TC.D_TC_INFO.TeacherNm & "先生"
         Else
-            Me.Text = "ひまわり先生" & G_Nendo.ToString & " " & G_TC.D_TC_INFO.TeacherNm & "先生"
+            Me.Text = C_Title & G_Nendo.ToString & " " & G_TC.D_TC_INFO.TeacherNm & "先生"
         End If
     End Sub
 

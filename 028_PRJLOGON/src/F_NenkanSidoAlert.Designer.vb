@@ -46,7 +46,7 @@ Partial Class F_NenkanSidoAlert
         Me.Label1.Name = "Label1"
         Me.Label1.Size = New System.Drawing.Size(540, 110)
         Me.Label1.TabIndex = 2
-        Me.Label1.Text = "このひまわり先生は【年間指導計画版】です。" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "年間指導計画の作成などの機能が利用できます。" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "テストの得点入力や成績処理などの機能は、この版では利用できません。"
+        Me.Label1.Text = "この版は【年間指導計画版】です。"
         '
         'chkAnnounce
         '

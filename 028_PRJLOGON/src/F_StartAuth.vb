@@ -1,6 +1,6 @@
 Imports ComShare.GL
 
-''' <summary>起動パスワードの確認（ひまわり先生の設定の「起動パスワード設定」で設定したもの）</summary>
+''' <summary>起動パスワードの確認（このプログラムの設定の「起動パスワード設定」で設定したもの）</summary>
 Public Class F_StartAuth
 
 #Region "イベント"

@@ -56,6 +56,11 @@ Public Class F_VersionUp
         End If
     End Sub
 
+    ''' <summary>OK keeps the choice as [閉じる] does.</summary>
+    Protected Overrides Function OnOkButton() As Boolean
+        Return OnCloseButton()
+    End Function
+
     Protected Overrides Function OnCloseButton() As Boolean
 
         If Me.chkAnnounce.Checked = True Then

@@ -1,4 +1,4 @@
--- ひまわり先生 教科書・テストの固定データベース（{Nendo}fixdata.db）
+-- このプログラムの教科書・テストの固定データベース（{Nendo}fixdata.db）
 -- 読み取り専用。ビルド時に sqlite3 でこのファイルから作る（PRJLOGON.vbproj の MakeDataBases）。
 
 CREATE TABLE [S_CHIRYO] (

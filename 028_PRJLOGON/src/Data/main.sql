@@ -1,4 +1,4 @@
--- ひまわり先生 年度データベース（{Nendo}data.db）
+-- このプログラムの年度データベース（{Nendo}data.db）
 -- ビルド時に sqlite3 でこのファイルから作る（PRJLOGON.vbproj の MakeDataBases）。
 -- 日付は yyyyMMdd の文字列（TEXT）、フラグは 0/1 の INTEGER。
 -- 主キーはコードが宣言しているもの（F_Login の 2024 年度対応で確かめる 3 表）だけ持つ。
@@ -1835,7 +1835,7 @@ INSERT INTO S_KANTEN (SubjectCd, KantenCd, RyoikiCd, KantenNm, KantenRkNm, Kante
  (14, 11, 11, '知識・技能', '知技', '知識・技能'),
  (14, 12, 12, '思考・判断・表現', '思判表', '思考・判断・表現');
 
--- ひまわり君の吹き出し（Year 9999・Month 99・Day 99・Hour 99 はいつでも）
+-- メニューの吹き出し（Year 9999・Month 99・Day 99・Hour 99 はいつでも）
 INSERT INTO S_COMMENT (Year, Month, Day1, Day2, Hour1, Hour2, Comment1, Comment2) VALUES
  (9999, 99, 99, 99, 0, 11, 'おはようございます！', '今日も一日よろしくお願いします。'),
  (9999, 99, 99, 99, 12, 23, 'おつかれさまです！', '今日の予定は確認しましたか？'),

@@ -1,4 +1,4 @@
--- ひまわり先生 全校管理データベースのひな形（GL.Path.P_TemplatePass）
+-- このプログラムの全校管理データベースのひな形（GL.Path.P_TemplatePass）
 -- 全校管理を始めるときにこのファイルがコピーされる（mdlZennenTorikomi.CreateManagementData）。
 
 CREATE TABLE [D_CLASS_KANTEN] (
