@@ -222,7 +222,7 @@ Public Class REP_KAMOKU
         Dim dec As Decimal = 0
 
         ' A month listed twice in lstMonth is summed twice.
-        For Each Month In lstMonth
+        For Each Month As Integer In lstMonth
             dec += TangenJisuu(Month)
         Next
 

@@ -191,7 +191,7 @@ Public Class REP_MONTH
 		' Column 1 holds the month text across rows intRow1 to intRow2.
 		xls.SetMonthText(intRow1, intRow2, 1, Me.MONTH)
 		For intRow As Integer = intRow1 To intRow2
-			xls.Height(intRow) = sngHeight
+			xls.RowHeight(intRow) = sngHeight
 		Next
 
 		'罫線

@@ -669,4 +669,40 @@ Public Class ReportUnility
         Next
     End Sub
 
+    ''' <summary>
+    ''' Text written downwards: one character to a line, for the narrow subject column.
+    ''' </summary>
+    Public Shared Function TateString(strText As String) As String
+        Return String.Join(vbCrLf, strText.Select(Function(c) c.ToString()))
+    End Function
+
+    ''' <summary>
+    ''' An intWidth x intHeight picture of the colours from left to right: blended into each other when
+    ''' blnGradation is set, else in equal bands. One colour fills the whole picture.
+    ''' </summary>
+    Public Shared Function PrintColorImage(intWidth As Integer, intHeight As Integer, blnGradation As Boolean, cols As List(Of Color)) As Image
+        Dim bmp As New Bitmap(Math.Max(intWidth, 1), Math.Max(intHeight, 1))
+        Using g As Graphics = Graphics.FromImage(bmp)
+            Dim rc As New Rectangle(0, 0, bmp.Width, bmp.Height)
+            If blnGradation AndAlso cols.Count > 1 Then
+                Using br As New Drawing2D.LinearGradientBrush(rc, cols(0), cols(cols.Count - 1), Drawing2D.LinearGradientMode.Horizontal)
+                    Dim blend As New Drawing2D.ColorBlend(cols.Count)
+                    blend.Colors = cols.ToArray()
+                    blend.Positions = Enumerable.Range(0, cols.Count).Select(Function(i) CSng(i / (cols.Count - 1))).ToArray()
+                    br.InterpolationColors = blend
+                    g.FillRectangle(br, rc)
+                End Using
+            Else
+                For i As Integer = 0 To cols.Count - 1
+                    Dim x1 As Integer = rc.Width * i \ cols.Count
+                    Dim x2 As Integer = rc.Width * (i + 1) \ cols.Count
+                    Using br As New SolidBrush(cols(i))
+                        g.FillRectangle(br, x1, 0, x2 - x1, rc.Height)
+                    End Using
+                Next
+            End If
+        End Using
+        Return bmp
+    End Function
+
 End Class

@@ -25,6 +25,7 @@ Namespace AdvanceSoftware.ExcelCreator
         ThickBorder = 5
         [Double] = 6
         ダブル線 = 6
+        下二重 = 6
         Hair = 7
         xlHair = 7
         Style02 = 7
