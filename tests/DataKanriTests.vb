@@ -174,6 +174,43 @@ Public Class DataKanriTests
     End Sub
 
     ''' <summary>
+    ''' 先生の登録（F_SENSEI・F_CLASS）で作った先生が全データを書き出し、同じ年度データベースに読み込み直しても、
+    ''' 学級の行は先生の今のクラス（次のログインで開くクラス）の ID のまま
+    ''' </summary>
+    <Fact>
+    Public Sub 登録した先生の全データを読み込み直しても今のクラスが残る()
+        ComShare.GL.Path.P_FixPass = Path.Combine(_Dir, "2024fixdata.db")
+        TestSupport.NewDB(_Dir, "2024fixdata.db", "fix.sql").DisConnect(True)
+        ComDB.DBGlobal.G_DB = TestSupport.NewDB(_Dir, "2024data.db", "main.sql")
+        ComDB.DBGlobal.G_SY = New TaldeLix.SY(ComDB.DBGlobal.G_DB)
+        ComDB.DBGlobal.G_DB.DisConnect(True)
+        Dim teacherId As String = Nothing
+        WithDialogs(Sub()
+                        Using frm As New PRJ_ClassSensei.F_SENSEI
+                            frm.ShowDialog()
+                            teacherId = frm.P_TC_INFO.TeacherId
+                        End Using
+                    End Sub,
+                    Sub(f) f.BeginInvoke(New MethodInvoker(
+                        Sub()
+                            If TypeOf f Is PRJ_ClassSensei.F_SENSEI Then
+                                Find(Of Control)(f, "txtTeacherNm").Text = "山田"
+                            Else
+                                Find(Of RadioButton)(f, "rdbGakisei1").Checked = True
+                                Find(Of ComControl.ComClassicComboBox)(f, "cmbNen").SelectedValue = "3"
+                                Find(Of Control)(f, "txtKumi").Text = "1"
+                            End If
+                            PressButton(Find(Of Control)(f, "btnOK"))
+                        End Sub)))
+        ログイン(teacherId, 0)
+        _FileName = Path.Combine(_Dir, "書き出し.db")
+        RunDialog(New PRJ_DataKanri.F_Write)
+        RunDialog(New PRJ_DataKanri.F_Read)
+
+        Assert.Equal(Rows(_DBFile, "SELECT NowClassId FROM M_SENSEI"), Rows(_DBFile, "SELECT ClassId FROM M_CLASS WHERE Nen = 3 AND Kumi = '1'"))
+    End Sub
+
+    ''' <summary>
     ''' 専科の先生 T2（鈴木、3年1組の理科）が自分のパソコンで 3年1組の評価を入れ、クラスの専科データを
     ''' パスワード付きで書き出す。児童は担任と同じ 2 人で、名簿の順は逆。
     ''' </summary>

@@ -37,8 +37,9 @@ Public Class F_SENSEI
         End If
 
         Dim D_TC_INFO As New ComTeacher.TC_INFO
-        ' 先生IDは数字（固定DBの診断文を引くときに数値として比べる）
-        D_TC_INFO.TeacherId = Now.ToString("yyyyMMddHHmmss")
+        ' 先生IDは16桁の数字（固定DBの診断文を引くときに数値として比べる。学級・児童のIDはこれに続き、
+        ' データの読み込みは先頭16文字を先生IDとして読み替える）
+        D_TC_INFO.TeacherId = Now.ToString("yyyyMMddHHmmssff")
         D_TC_INFO.TeacherNm = txtTeacherNm.Text.Trim
         If rdbTeacherKbn1.Checked Then
             D_TC_INFO.TeacherKbn = CInt(InputCharTypeExtend.ToID(clsCst.先生区分.専科))
