@@ -49,7 +49,7 @@ Public Class PowerupPrintTests
         Directory.Delete(_Dir, True)
     End Sub
 
-    ''' <summary>一括選択ではおすすめのプリントを全部選んで OK、印刷の設定は児童用のまま OK</summary>
+    ''' <summary>一括選択ではおすすめのプリントを全部選んで OK、印刷の設定は児童用のまま OK、インストールの確かめは OK</summary>
     Private Sub AnswerDialogs()
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
             If Not f.Visible OrElse Not f.Modal Then Continue For
@@ -59,7 +59,7 @@ Public Class PowerupPrintTests
                     sheet.Cells(r, 1).Tag = "1"
                 Next
                 PressButton(Find(Of Control)(f, "btnOK"))
-            ElseIf TypeOf f Is PRJ_PowerupPrint.F_PowerupPrintWhere Then
+            ElseIf TypeOf f Is PRJ_PowerupPrint.F_PowerupPrintWhere OrElse TypeOf f Is PRJ_PowerupPrint.F_PowerupInstall Then
                 PressButton(Find(Of Control)(f, "btnOK"))
             End If
         Next
@@ -139,6 +139,16 @@ Public Class PowerupPrintTests
         Environment.SetEnvironmentVariable("windir", Path.Combine(_Dir, "Windows"))
     End Sub
 
+    ''' <summary>
+    ''' ［印刷］を押す。できた PDF は既定のアプリで開く（この環境には PDF を開くアプリが無いので、開けないことは問わない）
+    ''' </summary>
+    Private Shared Sub 印刷する(ByVal prmForm As Form)
+        Try
+            PressButton(Find(Of Control)(prmForm, "btnPrint"))
+        Catch ex As TargetInvocationException When TypeOf ex.InnerException Is System.ComponentModel.Win32Exception
+        End Try
+    End Sub
+
     ''' <summary>ページの内容（PDF の描画命令）の文字を見せる命令（BT～ET）</summary>
     Private Shared Function TextBlocks(ByVal prmReader As iTextSharp.text.pdf.PdfReader, ByVal prmPage As Integer) As List(Of String)
         Dim content As String = Text.Encoding.GetEncoding("ISO-8859-1").GetString(prmReader.GetPageContent(prmPage))
@@ -152,7 +162,7 @@ Public Class PowerupPrintTests
     <Fact>
     Public Sub 選んだ児童のプリントをつなぎ各ページに児童の名前を入れる()
         ログイン()
-        Dim folder As String = Path.Combine(ComShare.GL.Path.P_PdfPass, "3Nen", ComDB.DBGlobal.G_SY.L_SY_SUBJECT.FindData(3).SubjectNm)
+        Dim folder As String = Path.Combine(ComShare.GL.Path.P_PdfPass, "3NEN", ComDB.DBGlobal.G_SY.L_SY_SUBJECT.FindData(3).SubjectNm)
         Directory.CreateDirectory(folder)
         MakePdf(Path.Combine(folder, "K0301.pdf"), "Worksheet front", "Worksheet back")
         MakePdf(Path.Combine(folder, "K0301T.pdf"), "Answers")
@@ -171,11 +181,7 @@ Public Class PowerupPrintTests
             PressButton(Find(Of Control)(frm, "btnAllSentaku"))
             Assert.Equal({"1", "1"}, {sheet.Cells(3, 1).Tag, sheet.Cells(4, 1).Tag})
 
-            'できた PDF は既定のアプリで開く（この環境には PDF を開くアプリが無いので、開けないことは問わない）
-            Try
-                PressButton(Find(Of Control)(frm, "btnPrint"))
-            Catch ex As TargetInvocationException When TypeOf ex.InnerException Is System.ComponentModel.Win32Exception
-            End Try
+            印刷する(frm)
         End Using
 
         Dim pdf As String = Directory.GetFiles(ComShare.GL.Path.P_TemporaryPath, "*.PDF").Single()
@@ -195,6 +201,48 @@ Public Class PowerupPrintTests
             Assert.Equal(stamps(0), stamps(1))
             Assert.Equal(stamps(2), stamps(3))
             Assert.NotEqual(stamps(0), stamps(2))
+        Finally
+            reader.Close()
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' メニューからのはじめての起動: DVD-ROM の代わりのフォルダ（ビルドがプログラムの横に写す PowerupROM）から
+    ''' プリントをインストールすると、出荷する固定データの単元（3年国語 1学期の 2 単元）が単元の一覧に出て、
+    ''' 内容別に選んだ単元のプリントをつないだ PDF ができる
+    ''' </summary>
+    <Fact>
+    Public Sub DVDROMの代わりのフォルダからインストールした単元のプリントをつなぐ()
+        ログイン()
+        Dim db As New clsDB
+        db.Connect(_DBFile, False)
+        For Each t As Object() In {New Object() {"3010201", "きつつきの商売", 1}, New Object() {"3010202", "こまを楽しむ", 2}}
+            db.ExecuteParams("INSERT INTO M_TANGEN (TeacherId, Nendo, Nen, Gaki, SubjectCd, TangenCd, TangenNm, TangenKbn, Status, Gengo, Omomiritsu, HoryuFlg, JisakuFlg, TaidoFlg, Sort) VALUES ('T01', 2024, 3, 1, 1, ?, ?, 0, 0, 0, 100, 0, 0, 0, ?)", t)
+        Next
+        db.DisConnect(True)
+        ComShare.GL.clsGlobal.G_SubjectCd = 1
+        ComShare.GL.Path.P_RomPass = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "PowerupROM")
+
+        Using frm As New PRJ_PowerupPrint.F_PowerupPrint
+            Assert.True(frm.InstallPrint(ComDB.DBGlobal.G_SY))
+            frm.Show()
+            Application.DoEvents()
+            Find(Of RadioButton)(frm, "rdbPrint2").Checked = True
+            Dim cmbTangen As ComboBox = Find(Of ComboBox)(frm, "cmbTangen")
+            Assert.Equal({"3010201", "3010202"}, cmbTangen.Items.Cast(Of ComTeacher.TC_TANGEN)().Select(Function(t) t.TangenCd).ToArray())
+            cmbTangen.SelectedIndex = 0
+            Application.DoEvents()
+            Dim sheet As FarPoint.Win.Spread.SheetView = Find(Of FarPoint.Win.Spread.FpSpread)(frm, "FpSpread2").ActiveSheet
+            Assert.Equal({"STEP1", "きつつきの商売のふくしゅう"}, {sheet.Cells(3, 2).Text, sheet.Cells(4, 2).Text})
+            sheet.Cells(3, 1).Tag = "1"
+            sheet.Cells(4, 1).Tag = "1"
+            印刷する(frm)
+        End Using
+
+        Dim reader As New iTextSharp.text.pdf.PdfReader(Directory.GetFiles(ComShare.GL.Path.P_TemporaryPath, "*.PDF").Single())
+        Try
+            Assert.Equal(2, reader.NumberOfPages)
+            Assert.All({1, 2}, Sub(p) Assert.Contains(TextBlocks(reader, p), Function(b) b.Contains("unit 3010201")))
         Finally
             reader.Close()
         End Try

@@ -282,6 +282,8 @@ Namespace GL
         Public P_IconPass As String = String.Empty
 
         Public P_PdfPass As String = String.Empty
+        ''' <summary>パワーアッププリントの DVD-ROM の代わりのフォルダ（インストール元）</summary>
+        Public P_RomPass As String = String.Empty
 
         ' ローカル作成用
         Public P_BackupPass As String = String.Empty

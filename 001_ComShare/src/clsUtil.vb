@@ -149,6 +149,8 @@ Public Module clsUtil
         P_LogPass = System.IO.Path.Combine(DataDir, "Log", "ErrorLog.txt")
         P_ExcelPass = System.IO.Path.Combine(BaseDir, "Excel")
         P_PdfPass = System.IO.Path.Combine(BaseDir, "PDF")
+        ' パワーアッププリントの DVD-ROM の代わりのフォルダ。あればドライブを探さずここからインストールする
+        P_RomPass = ToFullPath(GetSetting(C_PathInfo, "RomPass", System.IO.Path.Combine(BaseDir, "PowerupROM")))
         P_TemporaryPath = System.IO.Path.Combine(DataDir, "Temp")
 
         ' プログラム側のフォルダはなければ作る

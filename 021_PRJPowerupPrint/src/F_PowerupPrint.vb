@@ -896,7 +896,7 @@ Public Class F_PowerupPrint
     ''' </summary>
     Private Function GetFolder() As String
 
-        Dim dir As String = Path.Combine(P_PdfPass, G_Nen.ToString & "Nen")
+        Dim dir As String = Path.Combine(P_PdfPass, G_Nen.ToString & "NEN")
         Dim s As SY_SUBJECT = G_SY.L_SY_SUBJECT.FindData(G_SubjectCd)
         dir = Path.Combine(dir, s.SubjectNm)
 
@@ -918,9 +918,11 @@ Public Class F_PowerupPrint
         End Using
 
         Dim cd As DriveInfo = Nothing
+        'DVD-ROM の代わりのフォルダ（P_RomPass）があれば、ドライブを探さずそこをルートにする
+        Dim root As String = P_RomPass
 
         'USBメモリが差し込まれるのを待つ
-        Do While True
+        Do While Not Directory.Exists(root)
             Dim flg As Boolean = False
             ' The scan stops at the first CD-ROM drive from A to Z; later CD-ROM drives are not
             ' examined.
@@ -958,6 +960,7 @@ Public Class F_PowerupPrint
                     Return False
                 End If
             Else
+                root = cd.Name
                 Exit Do
             End If
         Loop
@@ -976,15 +979,14 @@ Public Class F_PowerupPrint
             Dim lst As List(Of SY_FOLDER) = prmSY.L_SY_FOLDER.FindList(G_Nen, nSj)
             Dim str As String = String.Empty
 
-            ' "NEN" here and "Nen" in GetFolder name the same folder because Windows paths are not
-            ' case-sensitive. The two builders must stay in step or installed files will not be
-            ' found.
+            ' "NEN" here and in GetFolder name the same folder, also where paths are case-sensitive.
+            ' The two builders must stay in step or installed files will not be found.
             Dim sDst1 As String = Path.Combine(P_PdfPass, G_Nen.ToString & "NEN\" & s.SubjectNm)
 
             For Each f As SY_FOLDER In lst
                 ' Only the parent directory of f.Folder is used, joined to the drive root, so
                 ' every PDF and PNG in that directory is copied.
-                Dim s1 As String = Path.Combine(cd.Name, Path.GetDirectoryName(f.Folder))
+                Dim s1 As String = Path.Combine(root, Path.GetDirectoryName(f.Folder))
                 Dim s2 As String = Path.Combine(s1, "*.PDF")
                 Dim s3 As String = Path.Combine(s1, "*.PNG")
 
@@ -1018,8 +1020,8 @@ Public Class F_PowerupPrint
             Try
                 ret = SHFileOperation(fileOpStruct)
             Catch ex As DllNotFoundException
-                'shell32 の無い環境（Windows 以外）ではコピーできない
-                ret = -1
+                'shell32 の無い環境（Windows 以外）では同じコピーをここで行う
+                ret = CopyFiles(str, sDst1)
             End Try
             If ret <> 0 Then
                 If Not String.IsNullOrEmpty(SubjectName) Then
@@ -1051,6 +1053,25 @@ Public Class F_PowerupPrint
     ''' fields of SHFILEOPSTRUCT.
     ''' </summary>
     Private Declare Function SHFileOperation Lib "shell32.dll" (ByRef lpFileOp As SHFILEOPSTRUCT) As Integer
+
+    ''' <summary>
+    ''' shell32 の無い環境での SHFileOperation（FO_COPY、確認なし・フォルダを作る）の代わり。
+    ''' prmFrom の null 区切りの「フォルダ\*.PDF」などに合うファイル（拡張子の大文字・小文字は問わない）を
+    ''' prmTo へ上書きコピーする。戻り値は 0:成功、1:コピー元のフォルダが無い
+    ''' </summary>
+    Private Shared Function CopyFiles(ByVal prmFrom As String, ByVal prmTo As String) As Integer
+        For Each pattern As String In prmFrom.Split(New Char() {vbNullChar}, StringSplitOptions.RemoveEmptyEntries)
+            Dim dir As String = Path.GetDirectoryName(pattern)
+            If Not Directory.Exists(dir) Then Return 1
+            Directory.CreateDirectory(prmTo)
+            For Each f As String In Directory.GetFiles(dir)
+                If String.Equals(Path.GetExtension(f), Path.GetExtension(pattern), StringComparison.OrdinalIgnoreCase) Then
+                    File.Copy(f, Path.Combine(prmTo, Path.GetFileName(f)), True)
+                End If
+            Next
+        Next
+        Return 0
+    End Function
 
 #End Region
 End Class

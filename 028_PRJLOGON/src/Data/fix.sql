@@ -367,6 +367,16 @@ INSERT INTO S_KANTEN (Nendo, TangenCd, Nyujun, KantenCd, RyoikiCd, Haiten, Hyoka
  (2024, '3030110', 1, 11, 11, 50, 40, 25, 82),
  (2024, '3030110', 2, 12, 12, 50, 40, 25, 76);
 
+-- パワーアッププリント（3年 国語 1学期の 2 単元）: PDF は DVD-ROM（の代わりの stubs/PowerupROM）からインストールする。
+-- S_CHIRYO は観点の評価（Hyoka: 観点の評価をつないだもの、SHyoka: 総合評価）ごとのおすすめプリント、S_PDF は単元のプリント
+INSERT INTO S_CHIRYO (TangenCd, SHyoka, Hyoka, ChiryoNm, Pdf1, Pdf2, Comment) VALUES
+ ('3010201', 'C', 'CC', 'きつつきの商売のふくしゅう', 'P3010201.pdf', '', '場面の様子と登場人物の行動をたしかめます。'),
+ ('3010202', 'C', 'CC', 'こまを楽しむのふくしゅう', 'P3010202.pdf', '', '段落の中心となる文をたしかめます。');
+
+INSERT INTO S_PDF (Nendo, TangenCd, MondaiKbn, Pdf1, Pdf2) VALUES
+ (2024, '3010201', 1, 'P3010201.pdf', ''),
+ (2024, '3010202', 1, 'P3010202.pdf', '');
+
 -- 週案の教科書単元（DefaultGaki3: 三学期制の学期、DefaultGaki2: 二学期制の学期）
 INSERT INTO S_DEFAULT_KYOUKASHO_TANGEN (KyokashoTangenCd, TangenNm, Nen, SubjectCd, JunkyoCd, DefaultGaki3, DefaultGaki2, DefaultSort, DefaultJisuu, Nendo) VALUES
  ('243010201', 'きつつきの商売', 3, 1, '02', 1, 1, 1, 8, 2024),

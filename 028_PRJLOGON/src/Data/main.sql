@@ -1874,6 +1874,10 @@ INSERT INTO S_SYUUAN_JUNKYO_SORT (Nen, SubjectCd, Sort, JunkyoCd) VALUES
 INSERT INTO S_MAKER (MakerCd, MakerNm, NoUse, Sort) VALUES
  ('01', '光文書院', 0, 1);
 
+-- パワーアッププリントの DVD-ROM のフォルダ（学年・教科ごと。インストールはこのフォルダの PDF・PNG を写す）
+INSERT INTO S_FOLDER (Nen, SubjectCd, JunkyoCd, MondaiKbn, Folder) VALUES
+ (3, 1, '02', 1, 'POWERUP\3NEN\KOKUGO\');
+
 -- グラフの色：観点ごと（知技・思判表・態度）と合計（99）の棒の色
 INSERT INTO S_GRAPH_COLOR (SubjectCd, KantenCd, RyoikiCd, Kubun, R, G, B)
 SELECT SubjectCd, KantenCd, 0, 0,
