@@ -276,6 +276,21 @@ Public Class AnalysisTests
     End Sub
 
     ''' <summary>
+    ''' 閉じるボタンは左端から右端までクリックを受ける（画面の文字が設計どおりの大きさで、右上のクラス名の枠が
+    ''' 重ならない）
+    ''' </summary>
+    <Fact>
+    Public Sub 単元別集計表の閉じるはボタン全体でクリックを受ける()
+        Using frm As New PRJ_SYUKEITAN.F_SYUKEITAN()
+            frm.MenuNo = ComShare.CS.clsCst.メニューNO._8_集計_単元別
+            Show(frm)
+            For Each x As Integer In {5, frm.btnClose.Width \ 2, frm.btnClose.Width - 5}
+                Assert.Same(frm.btnClose, ControlAt(frm.btnClose, New Drawing.Point(x, frm.btnClose.Height \ 2)))
+            Next
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' 評価一覧表：教科・観点ごとに児童の評価（A/B/C）を並べ、印刷（上指定）のページと Excel にも出る
     ''' </summary>
     <Fact>

@@ -174,6 +174,25 @@ Public Class ClassDataTests
         Assert.Equal({"佐藤 はると", "小野 さくら"}, SavedNames("T01C01"))
     End Sub
 
+    ''' <summary>
+    ''' 右の列と名簿の読み込みのボタンは、どれもその場所でクリックを受ける（画像の無いボタンが重ならない）。
+    ''' 自動ふりがなの場所のクリックは、クラス編成ではなく自動ふりがなを切り替える。
+    ''' </summary>
+    <Fact>
+    Public Sub 名簿の画面のボタンはどれもその場所でクリックを受ける()
+        ログイン()
+
+        Using frm As PRJ_ClassJido.F_CLASS_JIDO = OpenMeibo()
+            For Each name As String In {"btnClassHen", "btnFName", "btnUp", "btnDown", "btnManagement1", "btnSansyo", "cmbMeibo", "btnRead"}
+                Dim ctl As Control = Find(Of Control)(frm, name)
+                Assert.Same(ctl, ControlAt(ctl, New Drawing.Point(ctl.Width \ 2, ctl.Height \ 2)))
+            Next
+            Dim btnFName As ComControl.ComHimaButton = Find(Of ComControl.ComHimaButton)(frm, "btnFName")
+            Click(ControlAt(btnFName, New Drawing.Point(btnFName.Width \ 2, btnFName.Height \ 2)))
+            Assert.Equal("B_自動ふりがなON", btnFName.ImageName)
+        End Using
+    End Sub
+
     ''' <summary>名前をすべて消した名簿（児童のいないクラス）は登録せず、画面を閉じない</summary>
     <Fact>
     Public Sub 名前をすべて消した名簿は登録しない()

@@ -61,6 +61,17 @@ Friend Module TestSupport
         Application.DoEvents()
     End Sub
 
+    ''' <summary>画面のその点（prmControl の中の座標）でマウスのクリックを受ける、いちばん上の見えているコントロール</summary>
+    Friend Function ControlAt(ByVal prmControl As Control, ByVal prmPoint As Drawing.Point) As Control
+        Dim hit As Control = prmControl.FindForm()
+        Dim pt As Drawing.Point = prmControl.PointToScreen(prmPoint)
+        Do
+            Dim child As Control = hit.GetChildAtPoint(hit.PointToClient(pt), GetChildAtPointSkip.Invisible)
+            If child Is Nothing Then Return hit
+            hit = child
+        Loop
+    End Function
+
     ''' <summary>ボタンを押す（利用者と同じく Click が起きる）</summary>
     Friend Sub PressButton(ByVal prmButton As Control)
         prmButton.FindForm().Activate()

@@ -351,10 +351,10 @@ Partial Class F_CLASS_JIDO
         '
         Me.btnSansyo.BackColor = System.Drawing.Color.Transparent
         Me.btnSansyo.CausesValidation = False
+        Me.btnSansyo.Size = New System.Drawing.Size(90, 33)
         Me.btnSansyo.ImageName = "B_参照"
         Me.btnSansyo.Location = New System.Drawing.Point(6, 64)
         Me.btnSansyo.Name = "btnSansyo"
-        Me.btnSansyo.Size = New System.Drawing.Size(90, 33)
         Me.btnSansyo.TabIndex = 2
         '
         'cmbMeibo
@@ -369,10 +369,10 @@ Partial Class F_CLASS_JIDO
         '
         Me.btnRead.BackColor = System.Drawing.Color.Transparent
         Me.btnRead.CausesValidation = False
+        Me.btnRead.Size = New System.Drawing.Size(90, 33)
         Me.btnRead.ImageName = "B_呼込"
         Me.btnRead.Location = New System.Drawing.Point(202, 99)
         Me.btnRead.Name = "btnRead"
-        Me.btnRead.Size = New System.Drawing.Size(90, 33)
         Me.btnRead.TabIndex = 4
         '
         'tabSido
@@ -389,10 +389,10 @@ Partial Class F_CLASS_JIDO
         '
         Me.btnReadSido.BackColor = System.Drawing.Color.Transparent
         Me.btnReadSido.CausesValidation = False
+        Me.btnReadSido.Size = New System.Drawing.Size(185, 33)
         Me.btnReadSido.ImageName = "B_要録読込"
         Me.btnReadSido.Location = New System.Drawing.Point(6, 10)
         Me.btnReadSido.Name = "btnReadSido"
-        Me.btnReadSido.Size = New System.Drawing.Size(185, 33)
         Me.btnReadSido.TabIndex = 0
         '
         'lnlYoroku
@@ -440,10 +440,10 @@ Partial Class F_CLASS_JIDO
         '
         Me.btnClassHen.BackColor = System.Drawing.Color.Transparent
         Me.btnClassHen.CausesValidation = False
+        Me.btnClassHen.Size = New System.Drawing.Size(185, 33)
         Me.btnClassHen.ImageName = "B_クラス編成"
         Me.btnClassHen.Location = New System.Drawing.Point(14, 10)
         Me.btnClassHen.Name = "btnClassHen"
-        Me.btnClassHen.Size = New System.Drawing.Size(185, 33)
         Me.btnClassHen.TabIndex = 0
         '
         'btnFName
@@ -460,40 +460,40 @@ Partial Class F_CLASS_JIDO
         '
         Me.btnUp.BackColor = System.Drawing.Color.Transparent
         Me.btnUp.CausesValidation = False
+        Me.btnUp.Size = New System.Drawing.Size(90, 33)
         Me.btnUp.ImageName = "B_上へ"
         Me.btnUp.Location = New System.Drawing.Point(14, 96)
         Me.btnUp.Name = "btnUp"
-        Me.btnUp.Size = New System.Drawing.Size(90, 33)
         Me.btnUp.TabIndex = 2
         '
         'btnDown
         '
         Me.btnDown.BackColor = System.Drawing.Color.Transparent
         Me.btnDown.CausesValidation = False
+        Me.btnDown.Size = New System.Drawing.Size(90, 33)
         Me.btnDown.ImageName = "B_下へ"
         Me.btnDown.Location = New System.Drawing.Point(109, 96)
         Me.btnDown.Name = "btnDown"
-        Me.btnDown.Size = New System.Drawing.Size(90, 33)
         Me.btnDown.TabIndex = 3
         '
         'btnClear
         '
         Me.btnClear.BackColor = System.Drawing.Color.Transparent
         Me.btnClear.CausesValidation = False
+        Me.btnClear.Size = New System.Drawing.Size(185, 33)
         Me.btnClear.ImageName = "B_空行クリア"
         Me.btnClear.Location = New System.Drawing.Point(14, 139)
         Me.btnClear.Name = "btnClear"
-        Me.btnClear.Size = New System.Drawing.Size(185, 33)
         Me.btnClear.TabIndex = 4
         '
         'btnManagement1
         '
         Me.btnManagement1.BackColor = System.Drawing.Color.Transparent
         Me.btnManagement1.CausesValidation = False
+        Me.btnManagement1.Size = New System.Drawing.Size(185, 33)
         Me.btnManagement1.ImageName = "B_全校管理番号"
         Me.btnManagement1.Location = New System.Drawing.Point(14, 182)
         Me.btnManagement1.Name = "btnManagement1"
-        Me.btnManagement1.Size = New System.Drawing.Size(185, 33)
         Me.btnManagement1.TabIndex = 5
         '
         'F_CLASS_JIDO
