@@ -33,6 +33,8 @@ Public Class SetteiTests
     Private ReadOnly _Files As New Queue(Of String)
     ''' <summary>子画面の手順の中で起きた例外</summary>
     Private ReadOnly _DialogErrors As New List(Of String)
+    ''' <summary>出たメッセージの文言</summary>
+    Private ReadOnly _Messages As New List(Of String)
     Private ReadOnly _DesktopDir As String
 
     Public Sub New()
@@ -73,6 +75,7 @@ Public Class SetteiTests
             If _Answered.Contains(f) OrElse Not f.Visible OrElse Not f.Modal Then Continue For
             If f.GetType().Name = "MessageBoxForm" Then
                 _Answered.Add(f)
+                _Messages.Add(CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))
                 Dim yes As Button = f.Controls.OfType(Of Button)().FirstOrDefault(Function(b) b.DialogResult = DialogResult.Yes OrElse b.DialogResult = DialogResult.OK OrElse b.Text = "Yes" OrElse b.Text = "OK")
                 If _Yes AndAlso yes IsNot Nothing Then
                     f.BeginInvoke(New Action(AddressOf yes.PerformClick))
@@ -267,6 +270,17 @@ Public Class SetteiTests
     End Sub
 
     ''' <summary>
+    ''' テストの設定の補助簿の項目：閉じると、学期の最初の単元を含むどの単元にもテストの態度評価・発言・ノートの項目が置かれ、単元のない項目はできない
+    ''' </summary>
+    <Fact>
+    Public Sub テストの設定は単元ごとに補助簿の既定の項目を置く()
+        テストの設定を済ませる()
+        Assert.Equal({"1|テストの態度評価", "2|発言", "3|ノート"},
+                     Rows(_DBFile, "SELECT RenNo, Komoku FROM M_TANGEN_HOJO WHERE TeacherId = 'T01' AND TangenCd = '3030101' ORDER BY RenNo").ToArray())
+        Assert.Equal({"10|30|0"}, Rows(_DBFile, "SELECT COUNT(DISTINCT TangenCd), COUNT(*), SUM(TangenCd = '') FROM M_TANGEN_HOJO WHERE TeacherId = 'T01'").ToArray())
+    End Sub
+
+    ''' <summary>
     ''' 設定の書き出し・読み込み：テストの設定を .db に書き出し、設定のない先生に読み込むと同じ採用と単元になる
     ''' </summary>
     <Fact>
@@ -313,19 +327,25 @@ Public Class SetteiTests
         Assert.Equal(10, Rows(_DBFile, "SELECT TangenCd FROM M_TANGEN WHERE TeacherId = 'T02'").ToArray().Length)
     End Sub
 
-    ''' <summary>テストの設定を済ませ、かけ算（3030101）の観点 11 に補助簿の項目「ノート」と 2 人の記録（A と B）を置く</summary>
-    Private Sub 補助簿の記録を置く()
+    ''' <summary>テストの設定（算数の教科書）を開いて閉じ、ログインし直す</summary>
+    Private Sub テストの設定を済ませる()
         ログイン()
         Using frm As PRJ_Setteikyo.F_Setteikyo = テストの設定を開いて教科書を選ぶ()
             ClickButton(frm, "btnClose")
         End Using
+        ログイン()
+    End Sub
+
+    ''' <summary>テストの設定を済ませ、かけ算（3030101）の観点 11 に補助簿の項目「ノート」と 2 人の記録（A と B）を置く</summary>
+    Private Sub 補助簿の記録を置く()
+        テストの設定を済ませる()
         Dim db As New clsDB
         db.Connect(_DBFile, False)
         db.ExecuteParams("INSERT INTO M_TANGEN_HOJO (TeacherId, Nendo, Nen, SubjectCd, TangenCd, RenNo, KantenCd, RyoikiCd, KantenNm, Komoku, UseTest, Sort, Gengo) VALUES (?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?)",
-                         "T01", 2024, 3, 3, "3030101", 2, 11, 11, "", "ノート", 0, 2, 0)
+                         "T01", 2024, 3, 3, "3030101", 4, 11, 11, "", "ノート", 0, 4, 0)
         For Each p As Object() In {New Object() {"T010001", "A"}, New Object() {"T010002", "B"}}
             db.ExecuteParams("INSERT INTO D_TOKUTEN_HOJO (JidoId, Nendo, SubjectCd, TangenCd, KantenCd, RyoikiCd, RenNo, Hyoka, Tokuten) VALUES (?, ?, ?, ?, ?, ?, ?, ?, ?)",
-                             p(0), 2024, 3, "3030101", 11, 11, 2, p(1), DBNull.Value)
+                             p(0), 2024, 3, "3030101", 11, 11, 4, p(1), DBNull.Value)
         Next
         db.DisConnect(True)
         ログイン()
@@ -538,9 +558,9 @@ Public Class SetteiTests
         db.Connect(_DBFile, False)
         ' 観点 11 の基準は A が 80%・B が 50%。項目「発表」を足し、記録は 1 人目 A・C、2 人目 B・C
         db.ExecuteParams("INSERT INTO M_SAIYO_KANTEN (TeacherId, Nendo, Nen, Gaki, SubjectCd, KantenCd, TestKbn, RitsuA, RitsuB, TestOmomi, HojoOmomi) VALUES ('T01', 2024, 3, 1, 3, 11, 2, 80, 50, 1, 0.5)")
-        db.ExecuteParams("INSERT INTO M_TANGEN_HOJO (TeacherId, Nendo, Nen, SubjectCd, TangenCd, RenNo, KantenCd, RyoikiCd, KantenNm, Komoku, UseTest, Sort, Gengo) VALUES ('T01', 2024, 3, 3, '3030101', 3, 11, 11, '', '発表', 0, 3, 0)")
+        db.ExecuteParams("INSERT INTO M_TANGEN_HOJO (TeacherId, Nendo, Nen, SubjectCd, TangenCd, RenNo, KantenCd, RyoikiCd, KantenNm, Komoku, UseTest, Sort, Gengo) VALUES ('T01', 2024, 3, 3, '3030101', 5, 11, 11, '', '発表', 0, 5, 0)")
         For Each p As Object() In {New Object() {"T010001", "C"}, New Object() {"T010002", "C"}}
-            db.ExecuteParams("INSERT INTO D_TOKUTEN_HOJO (JidoId, Nendo, SubjectCd, TangenCd, KantenCd, RyoikiCd, RenNo, Hyoka, Tokuten) VALUES (?, 2024, 3, '3030101', 11, 11, 3, ?, NULL)", p(0), p(1))
+            db.ExecuteParams("INSERT INTO D_TOKUTEN_HOJO (JidoId, Nendo, SubjectCd, TangenCd, KantenCd, RyoikiCd, RenNo, Hyoka, Tokuten) VALUES (?, 2024, 3, '3030101', 11, 11, 5, ?, NULL)", p(0), p(1))
         Next
         db.DisConnect(True)
         ログイン()
@@ -568,6 +588,129 @@ Public Class SetteiTests
         ' 5+1=6 点は B（A は 8 点・B は 5 点から）、3+1=4 点は C。素点を B 4・C 3 にすると 8 点で A、7 点で B
         Assert.Equal({"小野 さくら:B", "佐藤 はると:C"}, before)
         Assert.Equal({"小野 さくら:A", "佐藤 はると:B"}, after)
+    End Sub
+
+    ''' <summary>メニューと同じく補助簿入力を開く（1学期・算数の最初の単元「かけ算」の項目が出る）</summary>
+    Private Function 補助簿入力を開く() As PRJ_HojoboInput.F_HOJOBO
+        Dim frm As New PRJ_HojoboInput.F_HOJOBO
+        frm.MenuNo = ComShare.CS.clsCst.メニューNO._3_補助簿
+        frm.Show()
+        Application.DoEvents()
+        Assert.True(ErrorLog() = String.Empty, ErrorLog())
+        Return frm
+    End Function
+
+    ''' <summary>補助簿入力の表：見出しの項目（列 2 から）と、児童の行（名前:評価,…）</summary>
+    Private Shared Function 補助簿入力の表(ByVal prmForm As Form) As String()
+        Dim sheet As FarPoint.Win.Spread.SheetView = Find(Of ComSpread.ComSpread)(prmForm, "FpSpread1").ActiveSheet
+        Dim cols As IEnumerable(Of Integer) = Enumerable.Range(2, sheet.ColumnCount - 2)
+        Dim lst As New List(Of String) From {String.Join(",", cols.Select(Function(c) sheet.Cells(1, c).Text))}
+        For r As Integer = 2 To sheet.RowCount - 1
+            lst.Add(sheet.Cells(r, 1).Text & ":" & String.Join(",", cols.Select(Function(c) sheet.Cells(r, c).Text)))
+        Next
+        Return lst.ToArray()
+    End Function
+
+    ''' <summary>
+    ''' 補助簿入力：単元の項目（テストの態度評価を除く）の列に児童ごとの評価を打ち込んで上書きすると、補助簿の得点に保存され、開き直すと出る
+    ''' </summary>
+    <Fact>
+    Public Sub 補助簿入力は児童ごとの項目の評価を保存する()
+        テストの設定を済ませる()
+        Using frm As PRJ_HojoboInput.F_HOJOBO = 補助簿入力を開く()
+            Dim sheet As FarPoint.Win.Spread.SheetView = Find(Of ComSpread.ComSpread)(frm, "FpSpread1").ActiveSheet
+            sheet.Cells(2, 2).Text = "A"
+            sheet.Cells(3, 3).Text = "B"
+            ClickButton(frm, "btnCancel")
+            Assert.True(ErrorLog() = String.Empty, ErrorLog())
+        End Using
+        Assert.Equal({"T010001|2|A", "T010002|3|B"}, Rows(_DBFile, "SELECT JidoId, RenNo, Hyoka FROM D_TOKUTEN_HOJO WHERE TangenCd = '3030101' ORDER BY JidoId").ToArray())
+        Using frm As PRJ_HojoboInput.F_HOJOBO = 補助簿入力を開く()
+            Assert.Equal({"発言,ノート", "小野 さくら:A,", "佐藤 はると:,B"}, 補助簿入力の表(frm))
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' 補助簿入力の一括入力：全観点と評価 B を選ぶと、単元の項目すべてに児童全員の B が入り、登録して戻ると保存される
+    ''' </summary>
+    <Fact>
+    Public Sub 補助簿入力の一括入力は単元の項目すべてに児童全員の評価を置く()
+        テストの設定を済ませる()
+        Using frm As PRJ_HojoboInput.F_HOJOBO = 補助簿入力を開く()
+            _Dialogs.Enqueue(Sub(f)
+                                 Find(Of ComboBox)(f, "cmbHyoka").SelectedIndex = 1
+                                 ClickButton(f, "btnOK")
+                             End Sub)
+            ClickButton(frm, "btnInputAll")
+            Assert.True(ErrorLog() = String.Empty, ErrorLog())
+            Assert.Equal({"発言,ノート", "小野 さくら:B,B", "佐藤 はると:B,B"}, 補助簿入力の表(frm))
+            ClickButton(frm, "btnClose")
+        End Using
+        Assert.Equal({"4|B"}, Rows(_DBFile, "SELECT COUNT(*), GROUP_CONCAT(DISTINCT Hyoka) FROM D_TOKUTEN_HOJO WHERE TangenCd = '3030101'").ToArray())
+    End Sub
+
+    ''' <summary>
+    ''' 前年度の評価項目の読込：前年度のデータベースを選び、前年度の単元に今年度の「かけ算」を合わせると、前年度の単元の項目が今年度の「かけ算」の項目になる
+    ''' </summary>
+    <Fact>
+    Public Sub 補助簿入力は前年度の単元に合わせて評価項目を読み込む()
+        テストの設定を済ませる()
+        Dim db As clsDB = NewDB(_Dir, "2023data.db", "main.sql")
+        db.ExecuteParams("INSERT INTO M_TANGEN (TeacherId, Nendo, Nen, Gaki, SubjectCd, TangenCd, TangenNm, TangenKbn, Sort) VALUES ('T01', 2023, 3, 1, 3, 'OLD01', 'かけ算', 0, 1)")
+        db.ExecuteParams("INSERT INTO M_TANGEN_HOJO (TeacherId, Nendo, Nen, SubjectCd, TangenCd, RenNo, KantenCd, RyoikiCd, KantenNm, Komoku, UseTest, Sort, Gengo) VALUES ('T01', 2023, 3, 3, 'OLD01', 4, 11, 11, '', '音読', 0, 4, 0)")
+        db.DisConnect(True)
+        Using frm As PRJ_HojoboInput.F_HOJOBO = 補助簿入力を開く()
+            _Files.Enqueue(Path.Combine(_Dir, "2023data.db"))
+            _Dialogs.Enqueue(Sub(f)
+                                 Find(Of ComSpread.ComSpread)(f, "FpSpread1").ActiveSheet.Cells(1, 2).Value = "3030101"
+                                 ClickButton(f, "btnOK")
+                             End Sub)
+            ClickButton(frm, "btnMatchTangen")
+            Assert.True(ErrorLog() = String.Empty, ErrorLog())
+            Assert.Equal("音読", 補助簿入力の表(frm)(0))
+        End Using
+        Assert.Equal({"2024|4|音読"}, Rows(_DBFile, "SELECT Nendo, RenNo, Komoku FROM M_TANGEN_HOJO WHERE TeacherId = 'T01' AND TangenCd = '3030101'").ToArray())
+    End Sub
+
+    ''' <summary>
+    ''' 補助簿の設定の単元：補助簿入力から開くとテストの設定の単元が並んで選んだ単元の項目が出て、項目を足すと単元の補助簿の項目に保存され、入力の表に列が出る
+    ''' </summary>
+    <Fact>
+    Public Sub 補助簿の設定は単元を選んで評価項目を足す()
+        テストの設定を済ませる()
+        Dim tangen As String() = Nothing
+        Using frm As PRJ_HojoboInput.F_HOJOBO = 補助簿入力を開く()
+            _Dialogs.Enqueue(Sub(f)
+                                 tangen = Find(Of ComboBox)(f, "cmbTangen").Items.Cast(Of Object)().Select(Function(t) t.ToString()).ToArray()
+                                 Dim sheet As FarPoint.Win.Spread.SheetView = Find(Of ComSpread.ComSpread)(f, "FpSpread1").ActiveSheet
+                                 sheet.Cells(4, 0).Value = ComShare.clsUtil.GetKanten(11, 11).ToString()
+                                 sheet.Cells(4, 1).Value = "音読"
+                                 ClickButton(f, "btnClose")
+                             End Sub)
+            ClickButton(frm, "btnSetteiHojobo")
+            Assert.True(ErrorLog() = String.Empty, ErrorLog())
+            Assert.Equal("発言,ノート,音読", 補助簿入力の表(frm)(0))
+        End Using
+        Assert.Equal({"かけ算", "時こくと時間のもとめ方", "わり算", "たし算とひき算の筆算"}, tangen)
+        Assert.Equal({"4|11|音読"}, Rows(_DBFile, "SELECT RenNo, KantenCd, Komoku FROM M_TANGEN_HOJO WHERE TeacherId = 'T01' AND TangenCd = '3030101' AND RenNo > 3").ToArray())
+    End Sub
+
+    ''' <summary>
+    ''' 補助簿の重みの切り替え：「テストと補助簿を合わせて1」に切り替えると重みの変更を確かめ、テスト 0.5・補助簿 0.5 がそのまま採用観点に保存される
+    ''' </summary>
+    <Fact>
+    Public Sub 補助簿の重みを合わせて1に切り替えると0点5の重みが保存される()
+        テストの設定を済ませる()
+        Using frm As PRJ_HojoboInput.F_HOJOBO = 補助簿入力を開く()
+            _Dialogs.Enqueue(Sub(f)
+                                 Find(Of RadioButton)(f, "rdbOmomi2").Checked = True
+                                 ClickButton(f, "btnClose")
+                             End Sub)
+            ClickButton(frm, "btnSetteiHojobo")
+            Assert.True(ErrorLog() = String.Empty, ErrorLog())
+        End Using
+        Assert.Contains("補助簿の重みの設定を変更します。よろしいですか？", _Messages)
+        Assert.Equal({"0.5|0.5"}, Rows(_DBFile, "SELECT TestOmomi, HojoOmomi FROM M_SAIYO_KANTEN WHERE TeacherId = 'T01' AND SubjectCd = 3 AND Gaki = 1 AND TestKbn = 2 AND KantenCd = 11").ToArray())
     End Sub
 
     ''' <summary>道徳の設定を開き、教科書（どうとく 3年）と三学期制を選ぶ</summary>

@@ -68,6 +68,8 @@ Partial Public Class F_Setteikyo
         ' listed unit, so running it earlier would let the first pass override the sheet.
         For rowIdx As Integer = ROW_Title2 + 1 To FpSpread1_Sheet1.RowCount - 1
             If String.IsNullOrEmpty(FpSpread1_Sheet1.Cells(rowIdx, COL_TangenNm).Text) Then Continue For
+            ' A term row has no unit code; as an empty code it would take over another unit's items.
+            If FpSpread1_Sheet1.Cells(rowIdx, COL_GakiRowFlg).Text = "1" Then Continue For
             ' Keep these kind exclusions in step with the kind check in the first loop, or items
             ' get revived for units that loop treats as gone.
             If FpSpread1_Sheet1.Cells(rowIdx, COL_TangenKbn).Text = CS.InputCharTypeExtend.ToID(CS.clsCst.単元区分.基本単元) Then Continue For

@@ -58,6 +58,8 @@ Public Class F_MatchTangen
         ' blanks while the picks still clash.
         If Not CheckDuplicate() Then Return False
         If Not CheckNoSet() Then Return False
+        ' The picks are handed back to the owner through P_Matching.
+        SaveSpreadData()
 
         Return True
 
@@ -197,8 +199,8 @@ Public Class F_MatchTangen
             Dim lstTangen As Generic.List(Of ComTeacher.TC_TANGEN()) = Me.P_Matching.Item(SubjectCd)
             Dim Index As Integer = DirectCast(FpSpread1_Sheet1.Cells(Row, 1).Tag, Integer)
             Dim Tangen_Old As ComTeacher.TC_TANGEN = lstTangen(Index)(0)
-            If Not String.IsNullOrEmpty(FpSpread1_Sheet1.Cells(Row, 1).Value) Then
-                Dim Tangen_New As ComTeacher.TC_TANGEN = Me.L_TC_TANGEN.FindData(Tangen_Old.Gaki, Tangen_Old.SubjectCd, FpSpread1_Sheet1.Cells(Row, 1).Value)
+            If Not String.IsNullOrEmpty(FpSpread1_Sheet1.Cells(Row, 2).Value) Then
+                Dim Tangen_New As ComTeacher.TC_TANGEN = Me.L_TC_TANGEN.FindData(Tangen_Old.Gaki, Tangen_Old.SubjectCd, FpSpread1_Sheet1.Cells(Row, 2).Value)
                 lstTangen.Item(Index) = New ComTeacher.TC_TANGEN() {Tangen_Old, Tangen_New}
             Else
                 lstTangen.Item(Index) = New ComTeacher.TC_TANGEN() {Tangen_Old, Nothing}

@@ -20,7 +20,7 @@ Namespace Global.ComTeacher
 
         ''' <summary>
         ''' 先生ID・学年で絞って全列を読む。空の先生IDと 0 以下の学年は絞らない。
-        ''' prmNendo が True の表は今年度(G_Nendo)の行だけを読む。
+        ''' prmNendo が True の表は今年度(G_Nendo)の行だけを読む（prmDB が読込時に年度を無視なら年度で絞らない）。
         ''' </summary>
         Friend Function SelectTable(ByVal prmDB As clsDB, _
                                     ByVal prmTable As String, _
@@ -37,7 +37,7 @@ Namespace Global.ComTeacher
             SQL.AppendLine("     " & prmTable)
             SQL.AppendLine(" WHERE ")
             SQL.AppendLine("     0 = 0 ")
-            AppendScope(SQL, Values, prmTeacherId, prmNen, prmNendo)
+            AppendScope(SQL, Values, prmTeacherId, prmNen, prmNendo AndAlso Not prmDB.読込時に年度を無視)
             If Not String.IsNullOrEmpty(prmOrder) Then
                 SQL.AppendLine(" ORDER BY ")
                 SQL.AppendLine("     " & prmOrder)

@@ -21,7 +21,7 @@ Namespace Global.ComTeacher
         Public Property RitsuA As Integer = -1
         Public Property RitsuB As Integer = -1
         '重み
-        Public Property TestOmomi As Integer = -1
+        Public Property TestOmomi As Decimal = -1
         Public Property HojoOmomi As Decimal = -1
         '追加フラグ
         Public Property AddFlg As Integer = 1

@@ -52,6 +52,13 @@ Namespace Global.ComTeacher
         '削除フラグ
         Public Property DelFlg As Integer = -1
 
+        ''' <summary>
+        ''' 単元コンボの表示（単元名）
+        ''' </summary>
+        Public Overrides Function ToString() As String
+            Return TangenNm
+        End Function
+
         ''' <summary>M_TANGEN の列</summary>
         Friend Shared ReadOnly 列 As String() = {"TeacherId", "Nendo", "Nen", "Gaki", "SubjectCd", "TangenCd", "TangenNm", "TangenKbn", _
                                                  "JisakuFlg", "Status", "Gengo", "HoryuFlg", "OmomiRitsu", "Sort", "Nerai", "TaidoFlg"}

@@ -1058,7 +1058,7 @@ CREATE TABLE [M_SAIYO_KANTEN] (
   [TestKbn] INTEGER,
   [RitsuA] INTEGER,
   [RitsuB] INTEGER,
-  [TestOmomi] INTEGER,
+  [TestOmomi] DOUBLE,
   [HojoOmomi] DOUBLE
 );
 CREATE TABLE [M_SAIYO_MINI] (
