@@ -70,17 +70,10 @@ Public Class RecordsTests
     End Sub
 
     ''' <summary>
-    ''' 体力テストの得点の基準（男子、種目 1～8 の得点 1～9 の上限）と 3 年の総合評価の基準（E 30・D 40・C 50・B 60 まで）。
-    ''' 50m 走は速いほど高得点で、上限 19 秒～11 秒。ほかの種目は 10・20・…・90 を超えるごとに 1 点上がる。
+    ''' 3 年の総合評価の基準（E 30・D 40・C 50・B 60 まで）。得点の基準（M_TAIRYOKU1）は main.sql の新体力テストの表
     ''' </summary>
     Private Shared Function 体力の基準() As Object()()
         Dim rows As New List(Of Object())
-        For item As Integer = 1 To 8
-            For rank As Integer = 1 To 9
-                Dim upper As Decimal = If(item = 6, 20 - rank, rank * 10)
-                rows.Add(New Object() {"INSERT INTO M_TAIRYOKU1 (Sex, Item, Rank, Upper) VALUES (?, ?, ?, ?)", 1, item, rank.ToString, upper})
-            Next
-        Next
         For Each r As Object() In {New Object() {"E", 30}, New Object() {"D", 40}, New Object() {"C", 50}, New Object() {"B", 60}}
             rows.Add(New Object() {"INSERT INTO M_TAIRYOKU2 (Nen, Rank, Upper) VALUES (?, ?, ?)", 3, r(0), r(1)})
         Next
@@ -221,10 +214,11 @@ Public Class RecordsTests
         ログイン(体力の基準())
 
         Using frm As PRJ_JidouBody.F_JidouBody = OpenJidouBody()
-            ' 握力 右 25・23、左 21・19 → よい方 25 と 21 の平均 23 → 3点。上体起こし 35 → 4点、長座体前屈 45 → 5点、
-            ' 反復横とび 55 → 6点、シャトルラン 62 → 7点、50m 走 12.5秒 → 8点、立ち幅とび 85 → 9点、ソフトボール 95 → 10点
-            体力を入れる(frm, "25", "23", "21", "19", "35", "41", "45", "50", "55", "62", "12.5", "81", "85", "95", "92")
-            Assert.Equal("23", C(frm, "txtTai1").Text)
+            ' 男子（6～11歳の表）：握力 右 8・7、左 6・8 → よい方 8 と 8 の平均 8 → 3点。上体起こし 10 → 4点、
+            ' 長座体前屈 28 → 5点、反復横とび 36 → 6点、シャトルラン 50 → 7点、50m 走 8.6秒 → 8点、立ち幅とび 185 → 9点、
+            ' ソフトボール 41 → 10点
+            体力を入れる(frm, "8", "7", "6", "8", "10", "27", "28", "35", "36", "50", "8.6", "180", "185", "41", "38")
+            Assert.Equal("8", C(frm, "txtTai1").Text)
             Assert.Equal({"3", "4", "5", "6", "7", "8", "9", "10"},
                          {C(frm, "lblTai1Val").Text, C(frm, "lblTai2Val").Text, C(frm, "lblTai3Val").Text, C(frm, "lblTai4Val").Text, C(frm, "lblTai5Val").Text, C(frm, "lblTai6Val").Text, C(frm, "lblTai7Val").Text, C(frm, "lblTai8Val").Text})
             Assert.Equal("52", C(frm, "lblTaiVal").Text)
@@ -283,7 +277,7 @@ Public Class RecordsTests
         ログイン(体力の基準())
 
         Using frm As PRJ_JidouBody.F_JidouBody = OpenJidouBody()
-            体力を入れる(frm, "25", "23", "21", "19", "35", "41", "45", "50", "55", "62", "12.5", "81", "85", "95", "92")
+            体力を入れる(frm, "8", "7", "6", "8", "10", "27", "28", "35", "36", "50", "8.6", "180", "185", "41", "38")
             Dim p As ComTeacher.TC_PRINT_DEFAULT = CType(GetField(frm, "_TC_PRINT_DEFAULT"), ComTeacher.TC_PRINT_DEFAULT)
             p.S01 = "2"
             p.S04 = "2"
@@ -298,7 +292,7 @@ Public Class RecordsTests
             Assert.Contains("3年1組", texts)
             Assert.Contains("佐藤 はると", texts)
             Assert.Contains("小野 さくら", texts)
-            Assert.Contains("12.5", texts)
+            Assert.Contains("8.6", texts)
             Assert.Contains("52", texts)
             Assert.Contains("Ｂ", texts)
             Click(frm.btnClose)
@@ -314,7 +308,7 @@ Public Class RecordsTests
         Dim file As String = Path.Combine(_Dir, "体力の記録.xlsx")
 
         Using frm As PRJ_JidouBody.F_JidouBody = OpenJidouBody()
-            体力を入れる(frm, "25", "23", "21", "19", "35", "41", "45", "50", "55", "62", "12.5", "81", "85", "95", "92")
+            体力を入れる(frm, "8", "7", "6", "8", "10", "27", "28", "35", "36", "50", "8.6", "180", "185", "41", "38")
             Dim p As ComTeacher.TC_PRINT_DEFAULT = CType(GetField(frm, "_TC_PRINT_DEFAULT"), ComTeacher.TC_PRINT_DEFAULT)
             p.S01 = "2"
             p.S04 = "2"
@@ -324,8 +318,8 @@ Public Class RecordsTests
 
         Assert.Equal("3年1組", ExcelCell(file, 0, "H1"))
         Assert.Equal("佐藤 はると", ExcelCell(file, 0, "B5"))
-        Assert.Equal("25", ExcelCell(file, 0, "C5"))
-        Assert.Equal("12.5", ExcelCell(file, 0, "N5"))
+        Assert.Equal("8", ExcelCell(file, 0, "C5"))
+        Assert.Equal("8.6", ExcelCell(file, 0, "N5"))
         Assert.Equal("52", ExcelCell(file, 0, "S5"))
         Assert.Equal("Ｂ", ExcelCell(file, 0, "T5"))
         Assert.Equal("小野 さくら", ExcelCell(file, 0, "B6"))
@@ -355,6 +349,36 @@ Public Class RecordsTests
             Assert.Equal(String.Empty, C(frm, "lblAge2").Text)
             Click(frm.btnClose)
         End Using
+    End Sub
+
+    ''' <summary>
+    ''' 総合評価の設定：B が A 以上のまま OK を押すと B の欄に留まり（押したマウスを OK ボタンが掴んだままにしない）、
+    ''' B を直して OK を押すと閉じ、「メニューに戻る」で基準が保存される
+    ''' </summary>
+    <Fact>
+    Public Sub 総合評価の設定は誤りを直すとOKで保存される()
+        ログイン()
+
+        Using frm As PRJ_JidouBody.F_JidouBody = OpenJidouBody()
+            CType(C(frm, "TabControl1"), TabControl).SelectedIndex = 1
+            WithDialogs(Sub() Click(C(frm, "btnHyokaFnc")),
+                        Sub(dlg)
+                            C(dlg, "txtUpperA").Text = "50"
+                            C(dlg, "txtUpperB").Select()
+                            C(dlg, "txtUpperB").Text = "60"
+                            ' OK の上でマウスを押す（離す方は B の誤りのメッセージが受け取る）
+                            Dim ok As Control = C(dlg, "btnOK")
+                            Invoke(ok, "WndProc", Message.Create(ok.Handle, &H201, New IntPtr(1), IntPtr.Zero))
+                            Assert.Same(C(dlg, "txtUpperB"), dlg.ActiveControl)
+                            Assert.False(ok.Capture)
+                            C(dlg, "txtUpperB").Text = "40"
+                            C(dlg, "txtUpperC").Text = "30"
+                            C(dlg, "txtUpperD").Text = "20"
+                            Click(ok)
+                        End Sub)
+            Click(frm.btnClose)
+        End Using
+        Assert.Equal({"B|49", "C|39", "D|29", "E|19"}, Rows(_DBFile, "SELECT Rank, Upper FROM M_TAIRYOKU2 WHERE Nen = 3 ORDER BY Rank").ToArray())
     End Sub
 
 #End Region
@@ -406,6 +430,30 @@ Public Class RecordsTests
             Assert.Equal("友だちに声をかけた", sheet.Cells(2, 2).Text)
             Click(frm.btnClose)
         End Using
+    End Sub
+
+    ''' <summary>
+    ''' 成長の記録【道徳】：日付にならない授業日（13/45）は「日付が正しくありません。」と知らせ、記録しない
+    ''' </summary>
+    <Fact>
+    Public Sub 成長の記録道徳の日付にならない授業日は知らせて記録しない()
+        ログイン(New Object() {"INSERT INTO M_DOTOKU_TANGEN (TeacherId, Nendo, Nen, Gaki, SortNo, KyozaiCd, KyozaiNm, HoryuFlg) VALUES (?, ?, ?, ?, ?, ?, ?, 0)", "T01", 2024, 3, 1, 1, "K01", "きまりを守る"})
+        ComShare.GL.clsGlobal.G_ShowMessage = True
+        Dim texts As New List(Of String)
+        Using frm As New PRJ_DotokuInput.F_DotokuAyumi
+            frm.Show()
+            Application.DoEvents()
+            Dim sheet As FarPoint.Win.Spread.SheetView = Find(Of ComSpread.ComSpread)(frm, "FpSpread1").ActiveSheet
+            sheet.Cells(1, 1).Value = "13/45"
+            sheet.Cells(1, 2).Value = "順番を守って並べた"
+            WithDialogs(Sub() Click(frm.btnClose),
+                        Sub(dlg)
+                            texts.Add(CStr(dlg.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(dlg)))
+                            dlg.Close()
+                        End Sub)
+        End Using
+        Assert.Equal({"日付が正しくありません。"}, texts.ToArray())
+        Assert.Equal({"|順番を守って並べた"}, Rows(_DBFile, "SELECT Jyugyobi, Memo FROM D_DOTOKU_MEMO WHERE JidoId = 'T010001'").ToArray())
     End Sub
 
 #End Region
@@ -527,6 +575,21 @@ Public Class RecordsTests
     End Sub
 
 
+    ''' <summary>総合的な学習の時間の一覧を開き、語尾の変換で全児童を prmWord（rdbWord1 である調・rdbWord2 です・ます調）にする</summary>
+    Private Shared Function 全児童の語尾を変える(ByVal prmWord As String) As PRJ_Sougou.F_SougouL
+        Dim frm As New PRJ_Sougou.F_SougouL
+        frm.IsSubDialog = False
+        frm.Show()
+        Application.DoEvents()
+        WithDialogs(Sub() Click(C(frm, "btnWordChanged")),
+                    Sub(dlg)
+                        CType(C(dlg, "rdbJido2"), RadioButton).Checked = True
+                        CType(C(dlg, prmWord), RadioButton).Checked = True
+                        Click(C(dlg, "btnOK"))
+                    End Sub)
+        Return frm
+    End Function
+
     ''' <summary>
     ''' 語尾の変換：全児童の「です・ます調 → である調」で、文ごとの語尾が変わり（例「調べました。」→「調べた。」）、
     ''' 語尾の合わない文はそのまま
@@ -536,16 +599,7 @@ Public Class RecordsTests
         ログイン(New Object() {"INSERT INTO D_JIDO_INFO (JidoId, Nendo, Gaki, SGnaiyo, SHyouka) VALUES (?, ?, ?, ?, ?)", "T010001", 2024, 1, "川の生き物を調べました。図にまとめています。", "よく考えた"},
                 New Object() {"INSERT INTO D_JIDO_INFO (JidoId, Nendo, Gaki, SKanten) VALUES (?, ?, ?, ?)", "T010002", 2024, 1, "友だちと協力できます。"})
 
-        Using frm As New PRJ_Sougou.F_SougouL
-            frm.IsSubDialog = False
-            frm.Show()
-            Application.DoEvents()
-            WithDialogs(Sub() Click(C(frm, "btnWordChanged")),
-                        Sub(dlg)
-                            CType(C(dlg, "rdbJido2"), RadioButton).Checked = True
-                            CType(C(dlg, "rdbWord1"), RadioButton).Checked = True
-                            Click(C(dlg, "btnOK"))
-                        End Sub)
+        Using frm As PRJ_Sougou.F_SougouL = 全児童の語尾を変える("rdbWord1")
             Dim sheet As FarPoint.Win.Spread.SheetView = Find(Of ComSpread.ComSpread)(frm, "sprBody").ActiveSheet
             Assert.Equal("川の生き物を調べた。図にまとめている。", sheet.Cells(1, 2).Text)
             Assert.Equal("よく考えた", sheet.Cells(1, 4).Text)
@@ -553,6 +607,20 @@ Public Class RecordsTests
             Click(frm.btnClose)
         End Using
         Assert.Equal("友だちと協力できる。", Saved("D_JIDO_INFO", "SKanten", "T010002", 1))
+    End Sub
+
+    ''' <summary>
+    ''' 語尾の変換：「である調 → です・ます調」で、過去と進行の語尾が動詞の語尾の規則で変わり
+    ''' （〜した・〜えた・〜ていた・〜いた）、規則で決まらない語尾（〜った）はそのまま
+    ''' </summary>
+    <Fact>
+    Public Sub 語尾の変換でである調の過去と進行の語尾がですます調になる()
+        ログイン(New Object() {"INSERT INTO D_JIDO_INFO (JidoId, Nendo, Gaki, SGnaiyo) VALUES (?, ?, ?, ?)", "T010001", 2024, 1, "川の生き物を調べた。よく考えた。図にまとめていた。友だちの話を聞いた。最後まで頑張った。"})
+
+        Using frm As PRJ_Sougou.F_SougouL = 全児童の語尾を変える("rdbWord2")
+            Click(frm.btnClose)
+        End Using
+        Assert.Equal("川の生き物を調べました。よく考えました。図にまとめていました。友だちの話を聞きました。最後まで頑張った。", Saved("D_JIDO_INFO", "SGnaiyo", "T010001", 1))
     End Sub
 #End Region
 

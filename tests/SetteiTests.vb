@@ -570,6 +570,28 @@ Public Class SetteiTests
         Assert.Equal({"小野 さくら:A", "佐藤 はると:B"}, after)
     End Sub
 
+    ''' <summary>
+    ''' 成長の記録【道徳】（019）：教材が無ければ【道徳初期設定】へ移るかを聞き、「はい」で道徳の設定（015）が開き、
+    ''' 教科書と学期制を選んで閉じると、1学期の教材が並ぶ
+    ''' </summary>
+    <Fact>
+    Public Sub 成長の記録道徳は教材が無ければ道徳の設定を開いて選んだ教材を出す()
+        ログイン()
+        _Dialogs.Enqueue(Sub(f)
+                             Find(Of ComboBox)(f, "cmbMakerCd").SelectedIndex = 0
+                             Find(Of ComboBox)(f, "cmbGakisei").SelectedIndex = 0
+                             ClickButton(f, "btnClose")
+                         End Sub)
+        Using frm As New PRJ_DotokuInput.F_DotokuAyumi
+            frm.Show()
+            Application.DoEvents()
+            Dim sheet As FarPoint.Win.Spread.SheetView = Find(Of ComSpread.ComSpread)(frm, "FpSpread1").ActiveSheet
+            Assert.Equal({"第1回", "第2回"}, {sheet.Cells(1, 0).Text, sheet.Cells(2, 0).Text})
+            ClickButton(frm, "btnClose")
+        End Using
+        Assert.True(ErrorLog() = String.Empty, ErrorLog())
+    End Sub
+
     ''' <summary>道徳の設定を開き、教科書（どうとく 3年）と三学期制を選ぶ</summary>
     Private Function 道徳の設定を開いて教科書を選ぶ() As PRJ_SetteiDotoku.F_SetteiDotoku
         Dim frm As New PRJ_SetteiDotoku.F_SetteiDotoku

@@ -515,6 +515,9 @@ Public Class ComHimaButton
 
             If (Me.FindForm().ActiveControl IsNot Me) Then
                 _Hover = False
+                ' A message shown while validating took the mouse-up, so the capture taken for this
+                ' press is let go; else every later click anywhere comes back here.
+                Me.Capture = False
                 Exit Sub
 
             End If

@@ -46,6 +46,20 @@ Public Class F_DotokuAyumi
     ''' </summary>
     Protected Overrides Sub ProcSearch(ByVal Reason As ComControl.ComHimaFormB.画面表示理由, ByVal ParamArray params() As Object)
 
+        ' 教材がなければ【道徳初期設定】へ移り、設定して戻ったら教材を読み直す
+        If Reason = ComControl.ComHimaFormB.画面表示理由.初期処理 AndAlso C_TCN.L_TC_DOTOKU_TANGEN.LIST.Count = 0 AndAlso _
+            ComShare.MS.clsMsg.ShowMessage(Me, ComShare.MS.clsMsg.メッセージID.Msg0449) = DialogResult.Yes Then
+            Using frm As New PRJ_SetteiDotoku.F_SetteiDotoku
+                frm.ShowDialog(Me)
+            End Using
+            Try
+                Call DBGlobal.G_DB.Connect()
+                C_TCN.L_TC_DOTOKU_TANGEN = New LIST_TC_DOTOKU_TANGEN(DBGlobal.G_DB, GL.clsGlobal.G_TeacherId, GL.clsGlobal.G_Nen)
+            Finally
+                Call DBGlobal.G_DB.DisConnect(True)
+            End Try
+        End If
+
         Dim lstTangen As List(Of TC_DOTOKU_TANGEN) = GetTangenList()
         FpSpread1_Sheet1.RowCount = ROW_Data + lstTangen.Count
 
@@ -168,6 +182,9 @@ Public Class F_DotokuAyumi
                 memo.JyugyobiDate = dtDay
             ElseIf Date.TryParse(strDay, dtDay) Then
                 memo.JyugyobiDate = dtDay
+            Else
+                ' 日付にならない授業日は記録せず、そう伝える
+                ComShare.MS.clsMsg.ShowMessage(Me, ComShare.MS.clsMsg.メッセージID.Msg0234)
             End If
 
             If String.IsNullOrEmpty(memo.Memo) AndAlso memo.AddFlg = 1 Then Continue For
