@@ -114,6 +114,34 @@ Public Class AyumiListTests
         End Using
     End Sub
 
+    ''' <summary>通知表の作成の総合所見の「一覧表入力」で所見一覧を開く（開いた画面には _Dialogs の手順で答える）</summary>
+    Private Sub 所見一覧を開く()
+        Using frm As New PRJ_Ayumi.F_AyumiSeikatsu()
+            frm.Show()
+            Application.DoEvents()
+            Click(Find(Of Control)(frm, "btnAllInputSkn"))
+            Assert.True(_Errors.Count = 0, String.Join(vbLf, _Seen) & vbLf & String.Join(vbLf, _Errors))
+            Assert.True(ErrorLog() = String.Empty, ErrorLog())
+        End Using
+    End Sub
+
+    ''' <summary>検印欄を 1 つ（見出し prmTitle）にする（検印の設定の画面で決めたのと同じく、通知表の検印の設定に入れる）</summary>
+    Private Shared Sub 検印(ByVal prmTitle As String)
+        Dim kenin As ComTeacher.TC_PRINT_DEFAULT = ComDB.DBGlobal.G_TC.L_TC_PRINT_DEFAULT.FindData("Kenin")
+        kenin.S01 = "1"
+        kenin.S02 = prmTitle
+        ComDB.DBGlobal.G_TC.L_TC_PRINT_DEFAULT.SetData(kenin)
+    End Sub
+
+    ''' <summary>ブックのシートに置かれたテキストボックスの文字</summary>
+    Private Shared Function ShapeTexts(ByVal prmFile As String) As List(Of String)
+        Using doc As DocumentFormat.OpenXml.Packaging.SpreadsheetDocument = DocumentFormat.OpenXml.Packaging.SpreadsheetDocument.Open(prmFile, False)
+            Return doc.WorkbookPart.WorksheetParts.Where(Function(w) w.DrawingsPart IsNot Nothing) _
+                      .SelectMany(Function(w) w.DrawingsPart.WorksheetDrawing.Descendants(Of DocumentFormat.OpenXml.Drawing.Text)()) _
+                      .Select(Function(t) t.Text).ToList()
+        End Using
+    End Function
+
     '学習の記録（観点が上側）の児童の行と国語の列
     Private Const ROW_L_Jido1 As Integer = 3
     Private Const COL_L_Kokugo1 As Integer = 3
@@ -170,11 +198,13 @@ Public Class AyumiListTests
     End Sub
 
     ''' <summary>
-    ''' 学習の記録の Excel 出力：出力の設定を OK で、保存先のブックに児童と入れた評価が書かれる
+    ''' 学習の記録の Excel 出力（検印 1 つ）：出力の設定を OK で、保存先のブックに児童と入れた評価（記号の説明の記号で）と
+    ''' 検印欄（見出しの付いたテキストボックス）が書かれる
     ''' </summary>
     <Fact>
     Public Sub 学習の記録のExcel出力は児童と評価をブックに書く()
         ログイン()
+        検印("校長")
         Dim strFile As String = Path.Combine(_Dir, "学習のようす.xlsx")
         _Dialogs.Enqueue(Sub(frm)
                              Dim gak As ComSpread.ComSpread = Find(Of ComSpread.ComSpread)(frm, "FpSpreadGak")
@@ -191,12 +221,15 @@ Public Class AyumiListTests
             Dim cells As List(Of String) = wb.Worksheet(1).CellsUsed().Select(Function(c) c.GetString()).ToList()
             Assert.Contains("小野 さくら", cells)
             Assert.Contains("国語", cells)
-            Assert.Contains("A", cells)
+            '児童1の国語の１つめの観点（C 列。検印欄の行が先頭に入り 5 行目）と記号の説明
+            Assert.Equal("A", wb.Worksheet(1).Cell("C5").GetString())
+            Assert.Contains(cells, Function(c) c.Contains("Ａ＝A,  Ｂ＝B,  Ｃ＝C"))
         End Using
+        Assert.Contains("校長", ShapeTexts(strFile))
     End Sub
 
     ''' <summary>
-    ''' 予備項目（通知表の作成の「一覧表入力」）：記号キーで全員の予備項目を入れて閉じると、児童ごとに保存される
+    ''' 予備項目（通知表の作成の「一覧表入力」）：記号キー（保存した記号が無ければ ◎・○・△）で全員の予備項目を入れて閉じると、児童ごとに保存される
     ''' </summary>
     <Fact>
     Public Sub 予備項目の一覧は記号キーで入れて閉じると保存する()
@@ -204,12 +237,11 @@ Public Class AyumiListTests
         _Dialogs.Enqueue(Sub(dlg)
                              Dim spr As ComSpread.ComSpread = Find(Of ComSpread.ComSpread)(dlg, "FpSpread1")
                              Assert.Equal("小野 さくら", spr.ActiveSheet.Cells(2, 1).Text)
-                             Find(Of TextBox)(dlg, "txtKIGOC").Text = "◎"
-                             '児童1の予備項目1で C キー（記号）、児童2の予備項目2は打ち込み
+                             '児童1の予備項目1で Z キー（記号。保存した記号が無ければ ◎）、児童2の予備項目2は打ち込み
                              Dim move As MethodInfo = GetType(FarPoint.Win.Spread.FpSpread).GetMethod("MoveActiveCell", BindingFlags.Instance Or BindingFlags.NonPublic)
                              move.Invoke(spr, New Object() {2, 2})
                              spr.Focus()
-                             キー(spr, Keys.C)
+                             キー(spr, Keys.Z)
                              Input(spr, 3, 3, "○")
                              Click(Find(Of Control)(dlg, "btnClose"))
                          End Sub)
@@ -223,7 +255,7 @@ Public Class AyumiListTests
             Assert.True(ErrorLog() = String.Empty, ErrorLog())
         End Using
         Assert.Equal({"T010001|◎|", "T010002||○"}, Rows(_DBFile, "SELECT JidoId, Yobi1, Yobi2 FROM D_AYUMI_JIDO WHERE Gaki = 1 ORDER BY JidoId").ToArray())
-        Assert.Equal({"◎"}, Rows(_DBFile, "SELECT KigoC FROM M_AYUMI_YOBI WHERE TeacherId = 'T01' AND Nen = 3").ToArray())
+        Assert.Equal({"◎|○|△"}, Rows(_DBFile, "SELECT KigoZ, KigoX, KigoC FROM M_AYUMI_YOBI WHERE TeacherId = 'T01' AND Nen = 3").ToArray())
     End Sub
 
     '所見一覧の今の学期の所見の列
@@ -260,13 +292,7 @@ Public Class AyumiListTests
         Dim strFile As String = Path.Combine(_Dir, "所見.xlsx")
         _Dialogs.Enqueue(Sub(kenin) Click(Find(Of Control)(kenin, "btnOK")))
         _Files.Enqueue(strFile)
-        Using frm As New PRJ_Ayumi.F_AyumiSeikatsu()
-            frm.Show()
-            Application.DoEvents()
-            Click(Find(Of Control)(frm, "btnAllInputSkn"))
-            Assert.True(_Errors.Count = 0, String.Join(vbLf, _Seen) & vbLf & String.Join(vbLf, _Errors))
-            Assert.True(ErrorLog() = String.Empty, ErrorLog())
-        End Using
+        所見一覧を開く()
         Assert.Equal({"T010001|よくがんばりました。", "T010002|進んで発表しました。"}, Rows(_DBFile, "SELECT JidoId, Syoken FROM D_AYUMI_JIDO WHERE Gaki = 1 ORDER BY JidoId").ToArray())
         Assert.Contains("よくがんばりました。", texts)
         Assert.Contains("進んで発表しました。", texts)
@@ -274,6 +300,28 @@ Public Class AyumiListTests
             Dim cells As List(Of String) = wb.Worksheet(1).CellsUsed().Select(Function(c) c.GetString()).ToList()
             Assert.Contains("よくがんばりました。", cells)
             Assert.Contains("進んで発表しました。", cells)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' 所見一覧の Excel 出力（検印 1 つ）：保存先のブックに、児童の所見と検印欄（見出しの付いたテキストボックス）が書かれる
+    ''' </summary>
+    <Fact>
+    Public Sub 所見一覧のExcelは検印欄をブックに書く()
+        ログイン()
+        検印("校長")
+        Dim strFile As String = Path.Combine(_Dir, "所見.xlsx")
+        _Dialogs.Enqueue(Sub(dlg)
+                             Input(Find(Of ComSpread.ComSpread)(dlg, "FpSpread1"), 1, COL_S_Hyoka, "よくがんばりました。")
+                             Click(Find(Of Control)(dlg, "btnExcel"))
+                             Click(Find(Of Control)(dlg, "btnClose"))
+                         End Sub)
+        _Dialogs.Enqueue(Sub(kenin) Click(Find(Of Control)(kenin, "btnOK")))
+        _Files.Enqueue(strFile)
+        所見一覧を開く()
+        Assert.Contains("校長", ShapeTexts(strFile))
+        Using wb As New ClosedXML.Excel.XLWorkbook(strFile)
+            Assert.Contains("よくがんばりました。", wb.Worksheet(1).CellsUsed().Select(Function(c) c.GetString()))
         End Using
     End Sub
 
@@ -299,13 +347,7 @@ Public Class AyumiListTests
                              Find(Of RadioButton)(settei, "rdbWord1").Checked = True
                              Click(Find(Of Control)(settei, "btnOK"))
                          End Sub)
-        Using frm As New PRJ_Ayumi.F_AyumiSeikatsu()
-            frm.Show()
-            Application.DoEvents()
-            Click(Find(Of Control)(frm, "btnAllInputSkn"))
-            Assert.True(_Errors.Count = 0, String.Join(vbLf, _Seen) & vbLf & String.Join(vbLf, _Errors))
-            Assert.True(ErrorLog() = String.Empty, ErrorLog())
-        End Using
+        所見一覧を開く()
         Assert.Equal({"F_SyokenIchiran", "F_EndWordChangedSettei"}, _Seen.ToArray())
         Assert.Equal({"T010001|よく発表していた。計算ができる。", "T010002|進んで発表している。"}, Rows(_DBFile, "SELECT JidoId, Syoken FROM D_AYUMI_JIDO WHERE Gaki = 1 ORDER BY JidoId").ToArray())
     End Sub

@@ -105,6 +105,53 @@ Public Class AyumiTests
         tm.Start()
     End Sub
 
+    ''' <summary>通知表の作成の「評定の設定」を開いて prmAction を行い、OK で閉じる</summary>
+    Private Shared Sub 評定の設定で(ByVal prmAction As Action(Of PRJ_Ayumi.F_AyumiHyotei))
+        Using frm As New PRJ_Ayumi.F_AyumiSeikatsu()
+            frm.Show()
+            Application.DoEvents()
+            OnDialog(Of PRJ_Ayumi.F_AyumiHyotei)(Sub(dlg)
+                                                   prmAction(dlg)
+                                                   Click(Find(Of Control)(dlg, "btnOK"))
+                                               End Sub)
+            Click(Find(Of Control)(frm, "btnFncHyotei"))
+            Assert.True(ErrorLog() = String.Empty, ErrorLog())
+        End Using
+    End Sub
+
+    ''' <summary>次に開く保存先を選ぶ画面（SaveFileDialog）に prmFile を入れて保存を押す</summary>
+    Private Shared Sub SaveAs(ByVal prmFile As String)
+        Dim tm As New Timer With {.Interval = 300}
+        AddHandler tm.Tick, Sub()
+                                Dim save As Form = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.Visible AndAlso f.GetType().FullName = "System.Windows.Forms.CommonDialog+DialogForm")
+                                If save Is Nothing Then Exit Sub
+                                tm.Dispose()
+                                SaveFileAs(save, prmFile)
+                            End Sub
+        tm.Start()
+    End Sub
+
+    ''' <summary>
+    ''' 通知表の作成の prmTab のタブで prmButton を押し、開いた画面（T）で prmRadio を選んで OK、保存先は prmFile
+    ''' </summary>
+    Private Shared Sub TabDialogOK(Of T As Form)(ByVal prmTab As String, ByVal prmButton As String, ByVal prmRadio As String, ByVal prmFile As String)
+        ' 保存先を選ぶ画面はデスクトップから始まる（無ければ作っておく）
+        Directory.CreateDirectory(Environment.GetFolderPath(Environment.SpecialFolder.DesktopDirectory))
+        Using frm As New PRJ_Ayumi.F_AyumiSeikatsu()
+            frm.Show()
+            Application.DoEvents()
+            Find(Of TabControl)(frm, "TabControl1").SelectedTab = Find(Of TabPage)(frm, prmTab)
+            Application.DoEvents()
+            OnDialog(Of T)(Sub(dlg)
+                               SaveAs(prmFile)
+                               Find(Of RadioButton)(dlg, prmRadio).Checked = True
+                               Click(Find(Of Control)(dlg, "btnOK"))
+                           End Sub)
+            Click(Find(Of Control)(frm, prmButton))
+            Assert.True(ErrorLog() = String.Empty, ErrorLog())
+        End Using
+    End Sub
+
     ''' <summary>学習のようすの教科・観点の行</summary>
     Private Shared Function GakRow(ByVal prmSpread As ComSpread.ComSpread, ByVal prmSubjectNm As String, ByVal prmKantenNm As String) As Integer
         For r As Integer = 1 To prmSpread.ActiveSheet.RowCount - 1 Step 2
@@ -317,22 +364,7 @@ Public Class AyumiTests
             Find(Of TabControl)(frm, "TabControl1").SelectedTab = Find(Of TabPage)(frm, "tpgSkn")
             Application.DoEvents()
             OnDialog(Of PRJ_Ayumi.F_SyokenExcel)(Sub(dlg)
-                                                   Dim tm As New Timer With {.Interval = 300}
-                                                   Dim pressed As Boolean = False
-                                                   AddHandler tm.Tick, Sub()
-                                                                           ' 保存先を選ぶ画面（SaveFileDialog）にファイル名を入れて保存を押す（閉じるまで）
-                                                                           Dim save As Form = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.Visible AndAlso f.GetType().FullName = "System.Windows.Forms.CommonDialog+DialogForm")
-                                                                           If save Is Nothing Then
-                                                                               If pressed Then tm.Dispose()
-                                                                               Exit Sub
-                                                                           End If
-                                                                           pressed = True
-                                                                           Dim fd As Object = save.GetType().GetField("owner", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(save)
-                                                                           Dim field As Func(Of String, Object) = Function(n) GetType(FileDialog).GetField(n, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(fd)
-                                                                           CType(field("fileNameComboBox"), ComboBox).Text = strFile
-                                                                           CType(field("openSaveButton"), Button).PerformClick()
-                                                                       End Sub
-                                                   tm.Start()
+                                                   SaveAs(strFile)
                                                    Find(Of RadioButton)(dlg, "rdbType2").Checked = True
                                                    Find(Of CheckBox)(dlg, "chkKomoku4").Checked = True
                                                    Click(Find(Of Control)(dlg, "btnOK"))
@@ -449,6 +481,80 @@ Public Class AyumiTests
             Next
             Assert.Equal("3", grades("国語"))
             Assert.Equal("1", grades("算数"))
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' 評定の設定の貼り付け：基準点の表に貼り付けると、範囲（0.0～3.0）の数だけ小数 1 桁で入り、数でないもの・範囲の外は入らない
+    ''' </summary>
+    <Fact>
+    Public Sub 評定の基準点の貼り付けは範囲の数だけ入れる()
+        ログイン()
+        Dim cells As New List(Of String)
+        評定の設定で(Sub(dlg)
+                       Find(Of RadioButton)(dlg, "rdbHyotei2").Checked = True
+                       Dim hyo As ComSpread.ComSpread = Find(Of ComSpread.ComSpread)(dlg, "FpSpreadHyo")
+                       hyo.ActiveSheet.SetActiveCell(1, 1)
+                       Clipboard.SetText("2" & vbTab & "4" & vbCrLf & "あ" & vbTab & "１．５")
+                       '右クリックのメニューの「Excelから貼り付け」
+                       Dim menu As ContextMenuStrip = CType(GetType(ComSpread.ComSpread).GetProperty("CustomMenu", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(hyo), ContextMenuStrip)
+                       menu.Items.Cast(Of ToolStripItem)().First(Function(m) m.Text = "Excelから貼り付け").PerformClick()
+                       cells.AddRange({hyo.ActiveSheet.Cells(1, 1).Text, hyo.ActiveSheet.Cells(1, 2).Text, hyo.ActiveSheet.Cells(2, 1).Text, hyo.ActiveSheet.Cells(2, 2).Text})
+                   End Sub)
+        Assert.Equal({"2.0", "", "", "1.5"}, cells.ToArray())
+    End Sub
+
+    ''' <summary>
+    ''' 評定の設定の教科のタブ：選んでいる教科のタブは明るく、ほかのタブは灰色に描く
+    ''' </summary>
+    <Fact>
+    Public Sub 評定の設定の教科のタブは選んだタブを明るく描く()
+        ログイン()
+        Dim colors As New List(Of Integer)
+        評定の設定で(Sub(dlg)
+                       Dim tab As TabControl = Find(Of TabControl)(dlg, "TabCtl")
+                       tab.SelectedIndex = 1
+                       Using bmp As New Bitmap(tab.Width, tab.Height)
+                           tab.DrawToBitmap(bmp, New Rectangle(0, 0, tab.Width, tab.Height))
+                           For i As Integer = 0 To 1
+                               Dim rc As Rectangle = tab.GetTabRect(i)
+                               colors.Add(bmp.GetPixel(rc.Left + 3, rc.Top + 3).ToArgb())
+                           Next
+                       End Using
+                   End Sub)
+        Assert.Equal({Color.Gainsboro.ToArgb(), Color.FromArgb(250, 250, 240).ToArgb()}, colors.ToArray())
+    End Sub
+
+    ''' <summary>
+    ''' 評価・生活・特別活動の Excel（所見の「Excel」の種類 1）：児童の評価はその児童の名前の行に、評価の数は A・B・C の見出しの行に入る
+    ''' </summary>
+    <Fact>
+    Public Sub 評価のExcelは児童の評価を名前の行に出す()
+        ログイン()
+        Dim strFile As String = Path.Combine(_Dir, "評価行動特活.xlsx")
+        Execute(_DBFile, "INSERT INTO D_AYUMI_HYOKA (JidoId, Nendo, Gaki, SubjectCd, KantenCd, RyoikiCd, Hyoka) VALUES (?, 2024, 1, 1, 11, 0, 'A')", "T010002")
+        TabDialogOK(Of PRJ_Ayumi.F_SyokenExcel)("tpgSkn", "btnSyoken", "rdbType1", strFile)
+        Using wb As New ClosedXML.Excel.XLWorkbook(strFile)
+            Dim ws As ClosedXML.Excel.IXLWorksheet = wb.Worksheet(1)
+            Dim rowJido As Integer = ws.Column(2).CellsUsed().First(Function(c) c.GetString() = "佐藤 はると").Address.RowNumber
+            Assert.Equal("A", ws.Cell(rowJido, 4).GetString())
+            Dim rowA As Integer = ws.Column(1).CellsUsed().First(Function(c) c.GetString().StartsWith("A(")).Address.RowNumber
+            Assert.Equal("1", ws.Cell(rowA, 4).GetString())
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' 校務支援の出欠（出欠のタブ）：書き出しを選んで OK で、保存先のブックに児童の学期の出欠の日数が書かれる
+    ''' </summary>
+    <Fact>
+    Public Sub 校務支援の出欠の書き出しは児童の出欠をブックに書く()
+        ログイン()
+        Dim strFile As String = Path.Combine(_Dir, "出欠席の記録.xlsx")
+        Execute(_DBFile, "INSERT INTO D_SYUSSEKI_S (JidoId, Nendo, Gaki, Jnichi, Teishi, Kibiki, Byouki, Jiko, Chikoku, Soutai) VALUES (?, 2024, 1, 70, 0, 0, 2, 0, 1, 0)", "T010001")
+        TabDialogOK(Of PRJ_Ayumi.F_C4Syuketu)("tpgSyu", "btnKomuSyu", "rdbWrite", strFile)
+        Using wb As New ClosedXML.Excel.XLWorkbook(strFile)
+            Dim ws As ClosedXML.Excel.IXLWorksheet = wb.Worksheet(1)
+            Assert.Equal("小野 さくら/70/2/1", ws.Cell(3, 5).GetString() & "/" & ws.Cell(3, 8).GetString() & "/" & ws.Cell(3, 11).GetString() & "/" & ws.Cell(3, 13).GetString())
         End Using
     End Sub
 

@@ -123,13 +123,6 @@ Public Class DataKanriTests
         ComDB.DBGlobal.G_DB.DisConnect(True)
     End Sub
 
-    Private Shared Sub Execute(ByVal prmFile As String, ByVal prmSql As String, ByVal ParamArray prmValues As Object())
-        Dim db As New clsDB
-        db.Connect(prmFile, False)
-        db.ExecuteParams(prmSql, prmValues)
-        db.DisConnect(True)
-    End Sub
-
     ''' <summary>子画面を開いて［実行］を押す</summary>
     Private Shared Sub RunDialog(ByVal prmForm As Form)
         Using prmForm

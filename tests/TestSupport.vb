@@ -41,6 +41,14 @@ Friend Module TestSupport
         End Try
     End Function
 
+    ''' <summary>データベースに SQL を行う（値は ? に入れる）</summary>
+    Friend Sub Execute(ByVal prmFile As String, ByVal prmSql As String, ByVal ParamArray prmValues As Object())
+        Dim db As New clsDB
+        db.Connect(prmFile, False)
+        db.ExecuteParams(prmSql, prmValues)
+        db.DisConnect(True)
+    End Sub
+
     ''' <summary>画面のエラーのログ（無ければ空）</summary>
     Friend Function ErrorLog() As String
         Dim file As String = ComShare.GL.Path.P_LogPass

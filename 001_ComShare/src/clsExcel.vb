@@ -20,6 +20,8 @@ Public Class clsExcel
     ' 引数　－　処理前と処理後のプロセス ID 一覧（GetProcessIdList の結果）
     ' *************************************************
     Public Shared Sub EndProcess(ByVal prmBefore As ArrayList, ByVal prmAfter As ArrayList)
+        '処理後の一覧が無い（Excel を起動する前に止まった）ときは終了させるものも無い
+        If prmAfter Is Nothing Then Return
         For Each id As Integer In prmAfter
             If prmBefore.Contains(id) Then Continue For
             Try
@@ -29,5 +31,16 @@ Public Class clsExcel
             End Try
         Next
     End Sub
+
+    ' *************************************************
+    ' 機能―　Excel のオブジェクトを解放する（COM のオブジェクトだけ。Excel の代わりに動く普通の
+    ' 　　　　オブジェクトは Marshal.ReleaseComObject が受け付けないので、解放するものが無い）
+    ' 引数　－　解放するオブジェクト
+    ' 戻値－　残りの参照の数（COM でなければ 0）
+    ' *************************************************
+    Public Shared Function ReleaseComObject(ByVal prmObject As Object) As Integer
+        If Not Runtime.InteropServices.Marshal.IsComObject(prmObject) Then Return 0
+        Return Runtime.InteropServices.Marshal.ReleaseComObject(prmObject)
+    End Function
 
 End Class

@@ -14,6 +14,8 @@ Partial Public Class F_AyumiHyotei
         FpSpreadHyo.ActiveSheet.Columns(COL_HYO_Hyotei5).Visible = (Dankai >= 5)
         lblMsg4.Visible = (Dankai >= 4)
         lblMsg5.Visible = (Dankai >= 5)
+        '教科のタブの見出しは TabCtl_DrawItem が描く
+        TabCtl.DrawMode = TabDrawMode.OwnerDrawFixed
 
         Call ProcSearch()
 
@@ -52,9 +54,38 @@ Partial Public Class F_AyumiHyotei
         End Using
 
     End Sub
+
+    ''' <summary>
+    ''' 教科のタブの見出し（選んでいるタブは明るく、ほかは灰色。教科名は中央）
+    ''' </summary>
+    Private Sub TabCtl_DrawItem(ByVal sender As Object, ByVal e As System.Windows.Forms.DrawItemEventArgs) Handles TabCtl.DrawItem
+
+        Dim clrBack As Color = If((e.State And DrawItemState.Selected) = DrawItemState.Selected, Color.FromArgb(250, 250, 240), Color.Gainsboro)
+        Using brBack As New SolidBrush(clrBack), sfCenter As New StringFormat With {.Alignment = StringAlignment.Center, .LineAlignment = StringAlignment.Center}
+            e.Graphics.FillRectangle(brBack, e.Bounds)
+            e.Graphics.DrawString(TabCtl.TabPages(e.Index).Text, e.Font, Brushes.Black, e.Bounds, sfCenter)
+        End Using
+
+    End Sub
 #End Region
 
 #Region "スプレッド"
+    ''' <summary>
+    ''' 基準点の貼り付け（セルの範囲の数だけ入れ、小数 1 桁にする。数でないもの・範囲の外は貼り付けない）
+    ''' </summary>
+    Private Sub FpSpreadHyo_PasteItemCheck2(ByVal sender As Object, ByVal e As ComSpread.PasteItemCheckEventArgs) Handles FpSpreadHyo.PasteItemCheck2
+
+        Dim numType As FarPoint.Win.Spread.CellType.NumberCellType = TryCast(FpSpreadHyo.ActiveSheet.Cells(e.PasteRow, e.PasteCol).CellType, FarPoint.Win.Spread.CellType.NumberCellType)
+        Dim dblValue As Double
+        If numType Is Nothing OrElse Not Double.TryParse(StrConv(e.PasteValue, VbStrConv.Narrow), dblValue) _
+            OrElse dblValue < numType.MinimumValue OrElse dblValue > numType.MaximumValue Then
+            e.Cancel = True
+            Return
+        End If
+        e.PasteValue = dblValue.ToString("0.0")
+
+    End Sub
+
     ''' <summary>
     ''' 評定の表と組み合わせ一覧表を空にする
     ''' </summary>

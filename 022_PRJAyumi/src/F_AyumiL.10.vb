@@ -50,7 +50,7 @@ Partial Public Class F_AyumiL
         Try
             lstBefExcelpProcessIDs = ComShare.clsExcel.GetProcessIdList
             Dim xlApplicationGuid As System.Guid = New System.Guid("00024500-0000-0000-C000-000000000046")
-            xlsApp = CType(System.Activator.CreateInstance(System.Runtime.InteropServices.Marshal.GetTypeFromCLSID(xlApplicationGuid)), Excel.Application)
+            xlsApp = New Excel.Application
 
             '後処理用のエクセルプロセスID取得
             lstAftExcelpProcessIDs = ComShare.clsExcel.GetProcessIdList()
@@ -116,8 +116,8 @@ Partial Public Class F_AyumiL
                 Finally
                     ' Only the interop references are released here; both text boxes stay on the
                     ' sheet.
-                    If shapeT IsNot Nothing Then System.Runtime.InteropServices.Marshal.ReleaseComObject(shapeT)
-                    If shapeN IsNot Nothing Then System.Runtime.InteropServices.Marshal.ReleaseComObject(shapeN)
+                    If shapeT IsNot Nothing Then ComShare.clsExcel.ReleaseComObject(shapeT)
+                    If shapeN IsNot Nothing Then ComShare.clsExcel.ReleaseComObject(shapeN)
                 End Try
                 _YK -= KENIN_WIDTH_EX
             Next
@@ -134,19 +134,19 @@ Partial Public Class F_AyumiL
         Finally
             ' References are released from child to parent, and Quit runs before the application
             ' reference is released.
-            If objCells IsNot Nothing Then System.Runtime.InteropServices.Marshal.ReleaseComObject(objCells)
-            If xlsSheet IsNot Nothing Then System.Runtime.InteropServices.Marshal.ReleaseComObject(xlsSheet)
-            If xlsSheets IsNot Nothing Then System.Runtime.InteropServices.Marshal.ReleaseComObject(xlsSheets)
+            If objCells IsNot Nothing Then ComShare.clsExcel.ReleaseComObject(objCells)
+            If xlsSheet IsNot Nothing Then ComShare.clsExcel.ReleaseComObject(xlsSheet)
+            If xlsSheets IsNot Nothing Then ComShare.clsExcel.ReleaseComObject(xlsSheets)
             If xlsBook IsNot Nothing Then
                 ' Close(False) discards anything unsaved, so a failure before Save leaves the file
                 ' on disk unchanged.
                 xlsBook.Close(False)
-                System.Runtime.InteropServices.Marshal.ReleaseComObject(xlsBook)
+                ComShare.clsExcel.ReleaseComObject(xlsBook)
             End If
-            If xlsBooks IsNot Nothing Then System.Runtime.InteropServices.Marshal.ReleaseComObject(xlsBooks)
+            If xlsBooks IsNot Nothing Then ComShare.clsExcel.ReleaseComObject(xlsBooks)
             If xlsApp IsNot Nothing Then
                 xlsApp.Quit()
-                System.Runtime.InteropServices.Marshal.ReleaseComObject(xlsApp)
+                ComShare.clsExcel.ReleaseComObject(xlsApp)
             End If
             ComShare.clsExcel.EndProcess(lstBefExcelpProcessIDs, lstAftExcelpProcessIDs)
         End Try

@@ -298,7 +298,7 @@ Partial Public Class F_AyumiSeikatsu
         DBGlobal.G_TC.L_TC_PRINT_DEFAULT.SetData(buf)
     End Sub
 
-    Private Sub btnExcelRW_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExcelRWGak.Click, btnExcelRWOth.Click, btnExcelRWDtk.Click, btnExcelRWSyu.Click, btnExcelRWKou.Click, btnExcelRWYob.Click, btnExcelRWSou.Click, btnExcelRWTok.Click, btnExcelRWSei.Click, btnExcelRWSkn.Click, btnExcelRWGai.Click, btnKomuSyu.Click
+    Private Sub btnExcelRW_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExcelRWGak.Click, btnExcelRWOth.Click, btnExcelRWDtk.Click, btnExcelRWSyu.Click, btnExcelRWKou.Click, btnExcelRWYob.Click, btnExcelRWSou.Click, btnExcelRWTok.Click, btnExcelRWSei.Click, btnExcelRWSkn.Click, btnExcelRWGai.Click
 
     End Sub
 

@@ -102,7 +102,7 @@ Partial Public Class F_AyumiSeikatsu
     ''' 外部データ読込・書出
     ''' </summary>
     ''' <remarks></remarks>
-    Private Sub btnExcelRW_Click() Handles btnExcelRWGai.Click, btnExcelRWGak.Click, btnExcelRWSyu.Click, btnExcelRWKou.Click, btnExcelRWYob.Click, btnExcelRWDtk.Click, btnExcelRWSou.Click, btnExcelRWTok.Click, btnExcelRWSei.Click, btnExcelRWSkn.Click, btnExcelRWOth.Click, btnKomuSyu.Click
+    Private Sub btnExcelRW_Click() Handles btnExcelRWGai.Click, btnExcelRWGak.Click, btnExcelRWSyu.Click, btnExcelRWKou.Click, btnExcelRWYob.Click, btnExcelRWDtk.Click, btnExcelRWSou.Click, btnExcelRWTok.Click, btnExcelRWSei.Click, btnExcelRWSkn.Click, btnExcelRWOth.Click
         ' The on-screen values are stored first, so the read/write dialog works on current data.
         Me.SetSaveData()
         Using frm As New PRJ_ExcelReadWrite.F_ReadWriteSelect
@@ -128,7 +128,7 @@ Partial Public Class F_AyumiSeikatsu
     ''' 出席入力画面の起動
     ''' </summary>
     ''' <remarks></remarks>
-    Private Sub btnKomuSyu_Click()
+    Private Sub btnKomuSyu_Click() Handles btnKomuSyu.Click
         Me._ImagePreview.Hide()
         '入力画面を閉じる
         If Not Me._JidoBunrei Is Nothing Then

@@ -82,6 +82,17 @@ Public Class F_PrintSetteiAyumi
             ComDB.DBGlobal.G_TC.L_TC_PRINT_DEFAULT.SetData(kenin)
         End If
 
+        '評価の記号（一覧表の印刷・Excel の A～E の印字、S05～S09）が決まっていなければ画面と同じ A～E
+        If _TC_PRINT_DEFAULT IsNot Nothing AndAlso PrintMode <> 印刷モード.生活 AndAlso String.IsNullOrEmpty(_TC_PRINT_DEFAULT.S05) Then
+            With _TC_PRINT_DEFAULT
+                .S05 = "A"
+                .S06 = "B"
+                .S07 = "C"
+                .S08 = "D"
+                .S09 = "E"
+            End With
+        End If
+
         If ExecMode = 起動モード.印刷 AndAlso FpSpread IsNot Nothing Then
             '印刷の拡大率（%）は呼び出し元の設定の S03（見出しの文字の大きさに使う）。決まっていなければ 100%
             If _TC_PRINT_DEFAULT IsNot Nothing AndAlso String.IsNullOrEmpty(_TC_PRINT_DEFAULT.S03) Then _TC_PRINT_DEFAULT.S03 = "100"

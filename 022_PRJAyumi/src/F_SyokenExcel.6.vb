@@ -22,11 +22,10 @@ Partial Public Class F_SyokenExcel
  ''' <remarks></remarks>
  Private Sub OutputJido(ByVal xls As ComControl.ComExcel, lstGaki As List(Of Integer))
 
-   ' Pupil rows start at row 7. Row 6's height is the template copied to every pupil row and
-   ' legend row below.
+   ' Pupil rows start at row 6 (_StartRow, where SetJidoInfo and SetTotal write each pupil's
+   ' marks). Row 6's height is the template copied to every pupil row and legend row below.
    Dim iRow As Integer = 6
 
-   iRow += 1
    Me.S_BAR1.Value += 1
 
    'マスタ(ｸﾗｽ)をソート順/名簿番号順に並べ替え

@@ -12,7 +12,7 @@ Imports ComShare.GL
 Imports ComCL
 Imports System.IO
 
-Imports System.Runtime.InteropServices.Marshal
+Imports ComShare.clsExcel
 Imports Excel = Microsoft.Office.Interop.Excel
 Imports Office = Microsoft.Office.Core
 Imports ExcelCreator = AdvanceSoftware.ExcelCreator

@@ -297,10 +297,10 @@ Partial Class F_SyokenIchiran
                                 txtNo.TextFrame.VerticalAlignment = Excel.XlVAlign.xlVAlignCenter
                             Finally
                                 If txtNo IsNot Nothing Then
-                                    System.Runtime.InteropServices.Marshal.ReleaseComObject(txtNo)
+                                    clsExcel.ReleaseComObject(txtNo)
                                 End If
                                 If txtPage IsNot Nothing Then
-                                    System.Runtime.InteropServices.Marshal.ReleaseComObject(txtPage)
+                                    clsExcel.ReleaseComObject(txtPage)
                                 End If
 
                             End Try
@@ -327,26 +327,26 @@ Partial Class F_SyokenIchiran
                     ' COM objects are released from child to parent, and the book is closed
                     ' and Excel quit before their references are released.
                     If xlsRange IsNot Nothing Then
-                        System.Runtime.InteropServices.Marshal.ReleaseComObject(xlsRange)
+                        clsExcel.ReleaseComObject(xlsRange)
                     End If
                     If xlWs IsNot Nothing Then
-                        System.Runtime.InteropServices.Marshal.ReleaseComObject(xlWs)
+                        clsExcel.ReleaseComObject(xlWs)
                     End If
                     If xlsSheets IsNot Nothing Then
-                        System.Runtime.InteropServices.Marshal.ReleaseComObject(xlsSheets)
+                        clsExcel.ReleaseComObject(xlsSheets)
                     End If
 
                     If xlsBook IsNot Nothing Then
                         xlsBook.Close(False)
-                        System.Runtime.InteropServices.Marshal.ReleaseComObject(xlsBook)
+                        clsExcel.ReleaseComObject(xlsBook)
                     End If
                     If xlsBooks IsNot Nothing Then
-                        System.Runtime.InteropServices.Marshal.ReleaseComObject(xlsBooks)
+                        clsExcel.ReleaseComObject(xlsBooks)
                     End If
 
                     If xlsAct IsNot Nothing Then
                         xlsAct.Quit()
-                        System.Runtime.InteropServices.Marshal.ReleaseComObject(xlsAct)
+                        clsExcel.ReleaseComObject(xlsAct)
                     End If
 
                     Call clsExcel.EndProcess(xlsBefIDList, xlsActIDList)

@@ -41,11 +41,11 @@ Partial Public Class F_YobiS
 
 #Region "初期処理"
     Protected Overrides Sub ModuleInitialize()
-        '記号
+        '記号（保存が無ければ、Z・X・C キーで ◎・○・△。ほかの一覧の記号キーと同じ）
         Dim tcYobi As ComTeacher.TC_AYUMI_YOBI = C_TCN.L_TC_AYUMI_YOBI.FindData()
-        If tcYobi.KigoC <> String.Empty Then txtKIGOC.Text = tcYobi.KigoC
-        If tcYobi.KigoX <> String.Empty Then txtKIGOX.Text = tcYobi.KigoX
-        If tcYobi.KigoZ <> String.Empty Then txtKIGOZ.Text = tcYobi.KigoZ
+        txtKIGOC.Text = If(tcYobi.KigoC <> String.Empty, tcYobi.KigoC, "△")
+        txtKIGOX.Text = If(tcYobi.KigoX <> String.Empty, tcYobi.KigoX, "○")
+        txtKIGOZ.Text = If(tcYobi.KigoZ <> String.Empty, tcYobi.KigoZ, "◎")
         chkImagePreview.Checked = _Preview
     End Sub
 
