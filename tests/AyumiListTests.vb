@@ -125,23 +125,6 @@ Public Class AyumiListTests
         End Using
     End Sub
 
-    ''' <summary>検印欄を 1 つ（見出し prmTitle）にする（検印の設定の画面で決めたのと同じく、通知表の検印の設定に入れる）</summary>
-    Private Shared Sub 検印(ByVal prmTitle As String)
-        Dim kenin As ComTeacher.TC_PRINT_DEFAULT = ComDB.DBGlobal.G_TC.L_TC_PRINT_DEFAULT.FindData("Kenin")
-        kenin.S01 = "1"
-        kenin.S02 = prmTitle
-        ComDB.DBGlobal.G_TC.L_TC_PRINT_DEFAULT.SetData(kenin)
-    End Sub
-
-    ''' <summary>ブックのシートに置かれたテキストボックスの文字</summary>
-    Private Shared Function ShapeTexts(ByVal prmFile As String) As List(Of String)
-        Using doc As DocumentFormat.OpenXml.Packaging.SpreadsheetDocument = DocumentFormat.OpenXml.Packaging.SpreadsheetDocument.Open(prmFile, False)
-            Return doc.WorkbookPart.WorksheetParts.Where(Function(w) w.DrawingsPart IsNot Nothing) _
-                      .SelectMany(Function(w) w.DrawingsPart.WorksheetDrawing.Descendants(Of DocumentFormat.OpenXml.Drawing.Text)()) _
-                      .Select(Function(t) t.Text).ToList()
-        End Using
-    End Function
-
     '学習の記録（観点が上側）の児童の行と国語の列
     Private Const ROW_L_Jido1 As Integer = 3
     Private Const COL_L_Kokugo1 As Integer = 3
@@ -262,11 +245,12 @@ Public Class AyumiListTests
     Private Const COL_S_Hyoka As Integer = 5
 
     ''' <summary>
-    ''' 所見一覧（通知表の作成の総合所見「一覧表入力」）：全員の所見を入れると印刷の一覧表と Excel のブックに出て、閉じると児童ごとに保存される
+    ''' 所見一覧（通知表の作成の総合所見「一覧表入力」）：全員の所見を入れると印刷の一覧表と Excel のブック（検印欄 1 つ）に出て、閉じると児童ごとに保存される
     ''' </summary>
     <Fact>
     Public Sub 所見一覧は全員の所見を入れて印刷とExcelに出し閉じると保存する()
         ログイン()
+        検印("校長")
         _Dialogs.Enqueue(Sub(dlg)
                              Dim spr As ComSpread.ComSpread = Find(Of ComSpread.ComSpread)(dlg, "FpSpread1")
                              '学期表示：今の学期の所見の列（SpreadCol.HYOUKA）
@@ -301,28 +285,7 @@ Public Class AyumiListTests
             Assert.Contains("よくがんばりました。", cells)
             Assert.Contains("進んで発表しました。", cells)
         End Using
-    End Sub
-
-    ''' <summary>
-    ''' 所見一覧の Excel 出力（検印 1 つ）：保存先のブックに、児童の所見と検印欄（見出しの付いたテキストボックス）が書かれる
-    ''' </summary>
-    <Fact>
-    Public Sub 所見一覧のExcelは検印欄をブックに書く()
-        ログイン()
-        検印("校長")
-        Dim strFile As String = Path.Combine(_Dir, "所見.xlsx")
-        _Dialogs.Enqueue(Sub(dlg)
-                             Input(Find(Of ComSpread.ComSpread)(dlg, "FpSpread1"), 1, COL_S_Hyoka, "よくがんばりました。")
-                             Click(Find(Of Control)(dlg, "btnExcel"))
-                             Click(Find(Of Control)(dlg, "btnClose"))
-                         End Sub)
-        _Dialogs.Enqueue(Sub(kenin) Click(Find(Of Control)(kenin, "btnOK")))
-        _Files.Enqueue(strFile)
-        所見一覧を開く()
         Assert.Contains("校長", ShapeTexts(strFile))
-        Using wb As New ClosedXML.Excel.XLWorkbook(strFile)
-            Assert.Contains("よくがんばりました。", wb.Worksheet(1).CellsUsed().Select(Function(c) c.GetString()))
-        End Using
     End Sub
 
     ''' <summary>
@@ -353,11 +316,12 @@ Public Class AyumiListTests
     End Sub
 
     ''' <summary>
-    ''' 生活の記録（メニューの 特活出欠行動の記録）：Z・X キーで記号（◎・○）が入って A・B として数えられ、印刷・Excel に出て、閉じると児童ごとに保存される
+    ''' 生活の記録（メニューの 特活出欠行動の記録）：Z・X キーで記号（◎・○）が入って A・B として数えられ、印刷・Excel（検印欄 1 つ）に出て、閉じると児童ごとに保存される
     ''' </summary>
     <Fact>
     Public Sub 生活の記録の一覧は記号キーの評価を数えて印刷とExcelに出し閉じると保存する()
         ログイン()
+        検印("校長")
         _Dialogs.Enqueue(Sub(dlg)
                              Dim gak As ComSpread.ComSpread = Find(Of ComSpread.ComSpread)(dlg, "FpSpreadGak")
                              Assert.Equal("あいさつや返事がしっかりできる", gak.ActiveSheet.Cells(1, 3).Text)
@@ -392,6 +356,7 @@ Public Class AyumiListTests
             Assert.Contains("◎", cells)
             Assert.Contains("○", cells)
         End Using
+        Assert.Contains("校長", ShapeTexts(strFile))
     End Sub
 
 End Class

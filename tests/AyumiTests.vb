@@ -526,11 +526,12 @@ Public Class AyumiTests
     End Sub
 
     ''' <summary>
-    ''' 評価・生活・特別活動の Excel（所見の「Excel」の種類 1）：児童の評価はその児童の名前の行に、評価の数は A・B・C の見出しの行に入る
+    ''' 評価・生活・特別活動の Excel（所見の「Excel」の種類 1、検印欄 1 つ）：児童の評価はその児童の名前の行に、評価の数は A・B・C の見出しの行に入る
     ''' </summary>
     <Fact>
     Public Sub 評価のExcelは児童の評価を名前の行に出す()
         ログイン()
+        検印("校長")
         Dim strFile As String = Path.Combine(_Dir, "評価行動特活.xlsx")
         Execute(_DBFile, "INSERT INTO D_AYUMI_HYOKA (JidoId, Nendo, Gaki, SubjectCd, KantenCd, RyoikiCd, Hyoka) VALUES (?, 2024, 1, 1, 11, 0, 'A')", "T010002")
         TabDialogOK(Of PRJ_Ayumi.F_SyokenExcel)("tpgSkn", "btnSyoken", "rdbType1", strFile)
@@ -541,6 +542,7 @@ Public Class AyumiTests
             Dim rowA As Integer = ws.Column(1).CellsUsed().First(Function(c) c.GetString().StartsWith("A(")).Address.RowNumber
             Assert.Equal("1", ws.Cell(rowA, 4).GetString())
         End Using
+        Assert.Contains("校長", ShapeTexts(strFile))
     End Sub
 
     ''' <summary>

@@ -49,6 +49,23 @@ Friend Module TestSupport
         db.DisConnect(True)
     End Sub
 
+    ''' <summary>検印欄を 1 つ（見出し prmTitle）にする（検印の設定の画面で決めたのと同じく、通知表の検印の設定に入れる）</summary>
+    Friend Sub 検印(ByVal prmTitle As String)
+        Dim kenin As ComTeacher.TC_PRINT_DEFAULT = ComDB.DBGlobal.G_TC.L_TC_PRINT_DEFAULT.FindData("Kenin")
+        kenin.S01 = "1"
+        kenin.S02 = prmTitle
+        ComDB.DBGlobal.G_TC.L_TC_PRINT_DEFAULT.SetData(kenin)
+    End Sub
+
+    ''' <summary>ブックのシートに置かれたテキストボックスの文字</summary>
+    Friend Function ShapeTexts(ByVal prmFile As String) As List(Of String)
+        Using doc As DocumentFormat.OpenXml.Packaging.SpreadsheetDocument = DocumentFormat.OpenXml.Packaging.SpreadsheetDocument.Open(prmFile, False)
+            Return doc.WorkbookPart.WorksheetParts.Where(Function(w) w.DrawingsPart IsNot Nothing) _
+                      .SelectMany(Function(w) w.DrawingsPart.WorksheetDrawing.Descendants(Of DocumentFormat.OpenXml.Drawing.Text)()) _
+                      .Select(Function(t) t.Text).ToList()
+        End Using
+    End Function
+
     ''' <summary>画面のエラーのログ（無ければ空）</summary>
     Friend Function ErrorLog() As String
         Dim file As String = ComShare.GL.Path.P_LogPass

@@ -50,7 +50,7 @@ Partial Public Class F_AyumiSeikatsuL
             oOldPro = (clsExcel.GetProcessIdList)
             ' The process-id list is taken before and after this line so that EndProcess in the
             ' Finally block can compare the two. Keep both snapshots around the creation call.
-            Dim objApp As Object = Activator.CreateInstance(System.Runtime.InteropServices.Marshal.GetTypeFromCLSID(New Guid("00024500-0000-0000-C000-000000000046")))
+            Dim objApp As Object = New Excel.Application
             oExcelApp = CType(objApp, Excel.Application)
 
             oNewPro = (clsExcel.GetProcessIdList)
@@ -138,11 +138,11 @@ Partial Public Class F_AyumiSeikatsuL
                         ' Shape references are released on every pass, even when setting the text
                         ' fails, so no COM reference outlives the loop.
                         If Not objShape1 Is Nothing Then
-                            System.Runtime.InteropServices.Marshal.ReleaseComObject(objShape1)
+                            clsExcel.ReleaseComObject(objShape1)
                         End If
 
                         If Not objShape2 Is Nothing Then
-                            System.Runtime.InteropServices.Marshal.ReleaseComObject(objShape2)
+                            clsExcel.ReleaseComObject(objShape2)
                         End If
                     End Try
 
@@ -170,32 +170,32 @@ Partial Public Class F_AyumiSeikatsuL
             ' References are released child before parent: range, sheet, sheets, book, books, then
             ' the application.
             If Not oExcelRg Is Nothing Then
-                System.Runtime.InteropServices.Marshal.ReleaseComObject(oExcelRg)
+                clsExcel.ReleaseComObject(oExcelRg)
             End If
 
             If Not oExcelST Is Nothing Then
-                System.Runtime.InteropServices.Marshal.ReleaseComObject(oExcelST)
+                clsExcel.ReleaseComObject(oExcelST)
             End If
 
             If Not oExcelSTs Is Nothing Then
-                System.Runtime.InteropServices.Marshal.ReleaseComObject(oExcelSTs)
+                clsExcel.ReleaseComObject(oExcelSTs)
             End If
 
             If Not oExcelBK Is Nothing Then
                 ' Closing with False does not save again. If an error occurs before Save, the file
                 ' on disk keeps its earlier content.
                 oExcelBK.Close(False)
-                System.Runtime.InteropServices.Marshal.ReleaseComObject(oExcelBK)
+                clsExcel.ReleaseComObject(oExcelBK)
             End If
 
             If Not oExcelBKs Is Nothing Then
-                System.Runtime.InteropServices.Marshal.ReleaseComObject(oExcelBKs)
+                clsExcel.ReleaseComObject(oExcelBKs)
             End If
 
             If Not oExcelApp Is Nothing Then
                 ' Quit runs before the application reference is released.
                 oExcelApp.Quit()
-                System.Runtime.InteropServices.Marshal.ReleaseComObject(oExcelApp)
+                clsExcel.ReleaseComObject(oExcelApp)
             End If
 
             ' This runs even when Excel failed to start, in which case oNewPro is still Nothing.

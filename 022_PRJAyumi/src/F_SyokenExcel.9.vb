@@ -45,7 +45,7 @@ Partial Public Class F_SyokenExcel
                 ' throws if the class is anything else.
                 Dim test As Guid = New Guid("00024500-0000-0000-C000-000000000046")
 
-                appExcel = CType(Activator.CreateInstance(System.Runtime.InteropServices.Marshal.GetTypeFromCLSID(test)), Excel.Application)
+                appExcel = New Excel.Application
 
                 inHenshuProcessId = GetProcessIdList()
 
@@ -119,11 +119,11 @@ Partial Public Class F_SyokenExcel
 
                         '---メモリ解放---
                         If Not shapeKeninTitle Is Nothing Then
-                            System.Runtime.InteropServices.Marshal.ReleaseComObject(shapeKeninTitle)
+                            ReleaseComObject(shapeKeninTitle)
                             shapeKeninTitle = Nothing
                         End If
                         If Not shapeKeninNaiyou Is Nothing Then
-                            System.Runtime.InteropServices.Marshal.ReleaseComObject(shapeKeninNaiyou)
+                            ReleaseComObject(shapeKeninNaiyou)
                             shapeKeninNaiyou = Nothing
                         End If
 
@@ -153,29 +153,29 @@ Partial Public Class F_SyokenExcel
                 ' References are released from innermost to outermost, and Excel is quit last.
                 ' EndProcess then ends the process even if a reference is still held.
                 If Not rngMeisaiCells Is Nothing Then
-                    System.Runtime.InteropServices.Marshal.ReleaseComObject(rngMeisaiCells)
+                    ReleaseComObject(rngMeisaiCells)
                     rngMeisaiCells = Nothing
                 End If
                 If Not wstResult Is Nothing Then
-                    System.Runtime.InteropServices.Marshal.ReleaseComObject(wstResult)
+                    ReleaseComObject(wstResult)
                     wstResult = Nothing
                 End If
                 If Not wstsResult Is Nothing Then
-                    System.Runtime.InteropServices.Marshal.ReleaseComObject(wstsResult)
+                    ReleaseComObject(wstsResult)
                     wstsResult = Nothing
                 End If
                 If Not wbkResult Is Nothing Then
                     wbkResult.Close(False)
-                    System.Runtime.InteropServices.Marshal.ReleaseComObject(wbkResult)
+                    ReleaseComObject(wbkResult)
                     wbkResult = Nothing
                 End If
                 If Not wbksResult Is Nothing Then
-                    System.Runtime.InteropServices.Marshal.ReleaseComObject(wbksResult)
+                    ReleaseComObject(wbksResult)
                     wbksResult = Nothing
                 End If
                 If Not appExcel Is Nothing Then
                     appExcel.Quit()
-                    System.Runtime.InteropServices.Marshal.ReleaseComObject(appExcel)
+                    ReleaseComObject(appExcel)
                     appExcel = Nothing
                 End If
                 EndProcess(inKaihiProcessId, inHenshuProcessId)

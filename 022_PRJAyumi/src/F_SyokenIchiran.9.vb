@@ -184,7 +184,7 @@ Partial Public Class F_SyokenIchiran
                         beforeExcelProcesses = clsExcel.GetProcessIdList()
 
                         Dim _t As Type = Type.GetTypeFromCLSID(New Guid("00024500-0000-0000-C000-000000000046"))
-                        xlApp = Activator.CreateInstance(_t)
+                        xlApp = New Microsoft.Office.Interop.Excel.Application
 
                         '起動後のプロセスID一覧を保持
                         afterExcelProcesses = clsExcel.GetProcessIdList()
@@ -244,10 +244,10 @@ Partial Public Class F_SyokenIchiran
                                     OBJ_Kenin1.TextFrame.VerticalAlignment = Microsoft.Office.Interop.Excel.XlVAlign.xlVAlignCenter
                                 Finally
                                     If Not OBJ_Kenin1 Is Nothing Then
-                                        System.Runtime.InteropServices.Marshal.ReleaseComObject(OBJ_Kenin1)
+                                        clsExcel.ReleaseComObject(OBJ_Kenin1)
                                     End If
                                     If Not OBJ_KininSTART Is Nothing Then
-                                        System.Runtime.InteropServices.Marshal.ReleaseComObject(OBJ_KininSTART)
+                                        clsExcel.ReleaseComObject(OBJ_KininSTART)
                                     End If
                                 End Try
                                 pos = pos - 48
@@ -264,24 +264,24 @@ Partial Public Class F_SyokenIchiran
                         Throw ex
                     Finally
                         If Not xlRanges Is Nothing Then
-                            System.Runtime.InteropServices.Marshal.ReleaseComObject(xlRanges)
+                            clsExcel.ReleaseComObject(xlRanges)
                         End If
                         If Not xlSheet Is Nothing Then
-                            System.Runtime.InteropServices.Marshal.ReleaseComObject(xlSheet)
+                            clsExcel.ReleaseComObject(xlSheet)
                         End If
                         If Not xlSheets Is Nothing Then
-                            System.Runtime.InteropServices.Marshal.ReleaseComObject(xlSheets)
+                            clsExcel.ReleaseComObject(xlSheets)
                         End If
                         If Not xlBook Is Nothing Then
                             xlBook.Close(False)
-                            System.Runtime.InteropServices.Marshal.ReleaseComObject(xlBook)
+                            clsExcel.ReleaseComObject(xlBook)
                         End If
                         If Not xlBooks Is Nothing Then
-                            System.Runtime.InteropServices.Marshal.ReleaseComObject(xlBooks)
+                            clsExcel.ReleaseComObject(xlBooks)
                         End If
                         If Not xlApp Is Nothing Then
                             xlApp.Quit()
-                            System.Runtime.InteropServices.Marshal.ReleaseComObject(xlApp)
+                            clsExcel.ReleaseComObject(xlApp)
                         End If
 
                         '念のため起動直後のプロセスが残っていれば終了する
