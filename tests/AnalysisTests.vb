@@ -276,6 +276,56 @@ Public Class AnalysisTests
     End Sub
 
     ''' <summary>
+    ''' 単元別：国語の教科書の単元（知識・技能と、漢字・言葉に分けた観点を持つ）は、漢字と言葉に分けた単元では漢字・言葉・思判表の
+    ''' 列で、分けない単元では知識・技能・思判表の列で出し、単元別配点はどちらも 100（知識・技能を二重に数えない）
+    ''' </summary>
+    <Fact>
+    Public Sub 単元別集計表は国語の単元を漢字言葉の分け方に合った列と配点で出す()
+        Dim db As New clsDB
+        db.Connect(_DBFile, False)
+        For Each t As Object() In {New Object() {"3010201", 1, 1}, New Object() {"3010202", 0, 2}}
+            db.ExecuteParams("INSERT INTO M_TANGEN (TeacherId, Nendo, Nen, Gaki, SubjectCd, TangenCd, TangenNm, TangenKbn, Status, Gengo, Omomiritsu, HoryuFlg, JisakuFlg, TaidoFlg, Sort) VALUES ('1001', 2024, 3, 1, 1, ?, ?, 0, 0, ?, 100, 0, 0, 0, ?)", t(0), t(0), t(1), t(2))
+            ' テストの設定で採用したのと同じく、教科書の単元の観点（S_KANTEN）を写す
+            For Each k As String In Rows(_FixFile, "SELECT Nyujun, KantenCd, RyoikiCd, Haiten FROM S_KANTEN WHERE TangenCd = ?", t(0))
+                Dim v As String() = k.Split("|"c)
+                db.ExecuteParams("INSERT INTO M_KANTEN (TeacherId, Nendo, Nen, Gaki, SubjectCd, TangenCd, TangenKbn, Nyujun, KantenCd, RyoikiCd, Haiten, HyokaA, HyokaB, HoryuFlg) VALUES ('1001', 2024, 3, 1, 1, ?, 0, ?, ?, ?, ?, 0, 0, 0)", t(0), v(0), v(1), v(2), v(3))
+            Next
+        Next
+        db.ExecuteParams("INSERT INTO M_SENKA_TANTO (TeacherId, Nendo, Nen, Gaki, SubjectCd, KamokuId) VALUES ('1001', 2024, 3, 1, 1, 0)")
+        ComDB.DBGlobal.G_TC = New ComTeacher.TC(db, ComDB.DBGlobal.G_SY, "1001")
+        db.DisConnect(True)
+        ComShare.GL.clsGlobal.G_SubjectCd = 1
+
+        Using frm As New PRJ_SYUKEITAN.F_SYUKEITAN()
+            frm.MenuNo = ComShare.CS.clsCst.メニューNO._8_集計_単元別
+            Show(frm)
+            Dim sheet As FarPoint.Win.Spread.SheetView = Find(Of ComSpread.ComSpread)(frm, "FpSpread1").ActiveSheet
+            ' 学期（2～6 列）の後に単元ごとの観点・単元合計・到達率・評価
+            Assert.Equal({"200", "", "", "", "", "100", "", "", "", "", "", "100"}, Cells(sheet, 1, 2, 13))
+            Assert.Equal({"漢字", "言葉", "思考・判断・表現", "単元合計"}, Cells(sheet, 2, 7, 10))
+            Assert.Equal({"知識・技能", "思考・判断・表現", "単元合計"}, Cells(sheet, 2, 13, 15))
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' 単元別：閉じるボタンで画面が閉じ、表示の設定（得点・ＡＢＣ、並び順）を印刷の既定に保存する
+    ''' </summary>
+    <Fact>
+    Public Sub 単元別集計表は閉じるボタンで閉じ表示の設定を保存する()
+        Using frm As New PRJ_SYUKEITAN.F_SYUKEITAN()
+            frm.MenuNo = ComShare.CS.clsCst.メニューNO._8_集計_単元別
+            Show(frm)
+            Find(Of RadioButton)(frm, "rdbDisp2").Checked = True
+            ClickButton(frm, "btnClose")
+            Assert.False(frm.Visible)
+        End Using
+        ComDB.DBGlobal.G_DB.Connect()
+        Dim tc As New ComTeacher.TC(ComDB.DBGlobal.G_DB, ComDB.DBGlobal.G_SY, "1001")
+        ComDB.DBGlobal.G_DB.DisConnect(True)
+        Assert.Equal("2", tc.L_TC_PRINT_DEFAULT.FindData("F_SYUKEITAN").S01)
+    End Sub
+
+    ''' <summary>
     ''' 評価一覧表：教科・観点ごとに児童の評価（A/B/C）を並べ、印刷（上指定）のページと Excel にも出る
     ''' </summary>
     <Fact>

@@ -27,6 +27,8 @@ Public Class ClassDataTests
         ComShare.GL.Path.P_DBPass = _DBFile
         ComShare.GL.Path.P_ORIGINALDB = _DBFile
         ComShare.GL.Path.P_CURRENTDB = _DBFile
+        ComShare.GL.Path.P_TemporaryPath = _Dir
+        ComShare.GL.Path.P_ExcelPass = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Excel")
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
@@ -320,6 +322,65 @@ Public Class ClassDataTests
         Finally
             db.DisConnect(True)
         End Try
+    End Sub
+
+    ''' <summary>前学年の復習の全クリア（はい）：入力中のセルの得点も消え、セルを移っても戻らず、消えたまま保存される</summary>
+    <Fact>
+    Public Sub 前学年の復習の全クリアは入力中の得点も消して保存する()
+        ログイン(Pupil("T01C01", "T010001", 1, "小野 さくら"))
+        ComShare.GL.clsGlobal.G_SubjectCd = 3
+
+        Using frm As New PRJ_Teichaku.F_Teichaku
+            frm.Show()
+            Application.DoEvents()
+            ' 表 80・裏 70 を打ち込み、裏のセルは入力中のまま
+            Dim spread As ComSpread.ComSpread = Find(Of ComSpread.ComSpread)(frm, "FpSpread1")
+            spread.Select()
+            GetType(FarPoint.Win.Spread.FpSpread).GetMethod("MoveActiveCell", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(spread, New Object() {2, 2})
+            キー(spread, Keys.D8, "8"c) : キー(spread, Keys.D0, "0"c) : キー(spread, Keys.Tab)
+            キー(spread, Keys.D7, "7"c) : キー(spread, Keys.D0, "0"c)
+            ' 「全児童の入力データをクリアします。よろしいですか？」に「はい」
+            WithDialogs(Sub() ClickButton(frm, "btnClear"),
+                        Sub(f) f.BeginInvoke(New Action(Sub() f.Controls.OfType(Of Button)().First(Function(b) b.Text.Contains("Yes")).PerformClick())))
+            キー(spread, Keys.Tab) : キー(spread, Keys.Tab)
+            Assert.Equal({"", ""}, {spread.ActiveSheet.Cells(2, 2).Text, spread.ActiveSheet.Cells(2, 3).Text})
+            Click(frm.btnClose)
+        End Using
+
+        Assert.Equal({"T010001|-1|-1"}, Rows(_DBFile, "SELECT JidoId, Tokuten1, Tokuten2 FROM D_TEICHAKU").ToArray())
+    End Sub
+
+    ''' <summary>前学年の復習の Excel 出力：得点集計表のブックに児童と得点が入り、「保存しました。」と知らせる</summary>
+    <Fact>
+    Public Sub 前学年の復習のExcel出力はブックに書いて保存を知らせる()
+        ログイン(Pupil("T01C01", "T010001", 1, "小野 さくら"))
+        ComShare.GL.clsGlobal.G_SubjectCd = 3
+        Dim file As String = Path.Combine(_Dir, "step.xlsx")
+        Dim texts As New List(Of String)
+
+        Using frm As New PRJ_Teichaku.F_Teichaku
+            frm.Show()
+            Application.DoEvents()
+            Dim spread As ComSpread.ComSpread = Find(Of ComSpread.ComSpread)(frm, "FpSpread1")
+            spread.Select()
+            Input(spread, 2, 2, "80")
+            ComShare.GL.clsGlobal.G_ShowMessage = True
+            WithDialogs(Sub() ClickButton(frm, "btnExcel"),
+                        Sub(f)
+                            If f.GetType().Name <> "MessageBoxForm" Then
+                                SaveFileAs(f, file)
+                            Else
+                                texts.Add(CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))
+                                f.Close()
+                            End If
+                        End Sub)
+            ComShare.GL.clsGlobal.G_ShowMessage = False
+        End Using
+
+        Assert.Equal({"保存しました。"}, texts.ToArray())
+        Using book As New ClosedXML.Excel.XLWorkbook(file)
+            Assert.Equal({"小野 さくら", "80"}, {book.Worksheet(1).Cell(6, 2).GetFormattedString(), book.Worksheet(1).Cell(6, 3).GetFormattedString()})
+        End Using
     End Sub
 
 End Class

@@ -99,7 +99,11 @@ Public Class ScoreEntryTests
         Next
         db.ExecuteParams("INSERT INTO M_TANGEN (TeacherId, Nendo, Nen, Gaki, SubjectCd, TangenCd, TangenNm, TangenKbn, Status, Gengo, Omomiritsu, HoryuFlg, JisakuFlg, TaidoFlg, Sort) VALUES ('T01', 2024, 3, 1, ?, ?, ?, 0, 0, ?, 100, 0, 0, 0, 1)", _
                          prmSubjectCd, prmTangenCd, "かけ算", prmGengo)
-        ' prmKanten は（観点コード, 配点）の組
+        ' prmKanten は（観点コード, 配点）の組。無ければテストの設定で採用したのと同じく、教科書の単元の観点（S_KANTEN）を写す
+        If prmKanten.Length = 0 Then
+            prmKanten = Rows(_FixFile, "SELECT KantenCd * 1000 + RyoikiCd, Haiten FROM S_KANTEN WHERE TangenCd = ? ORDER BY Nyujun", prmTangenCd) _
+                .SelectMany(Function(r) r.Split("|"c)).Select(Function(v) CInt(v)).ToArray()
+        End If
         For i As Integer = 0 To prmKanten.Length - 1 Step 2
             db.ExecuteParams("INSERT INTO M_KANTEN (TeacherId, Nendo, Nen, Gaki, SubjectCd, TangenCd, TangenKbn, Nyujun, KantenCd, RyoikiCd, Haiten, HyokaA, HyokaB, HoryuFlg) VALUES ('T01', 2024, 3, 1, ?, ?, 0, ?, ?, ?, ?, 0, 0, 0)", _
                              prmSubjectCd, prmTangenCd, i \ 2 + 1, ComShare.clsUtil.GetPKanten(prmKanten(i)), ComShare.clsUtil.GetCKanten(prmKanten(i)), prmKanten(i + 1))
@@ -198,14 +202,7 @@ Public Class ScoreEntryTests
                              f.Close()
                          End Sub)
 
-        Using frm As New PRJ_Tokuten.F_Tokuten()
-            frm.Show()
-            Application.DoEvents()
-            Find(Of ComControl.ComClassicComboBox)(frm, "cmbTangenCd").SelectedValue = "0301"
-            Application.DoEvents()
-            ClickButton(frm, "btnPrint")
-            Assert.True(ErrorLog() = String.Empty, ErrorLog())
-        End Using
+        単元のボタンを押す("0301", "btnPrint")
 
         Assert.Contains("単元名：かけ算（100点）", texts)
         Assert.Equal({"知識・技能", "50", "思考・判断・表現", "50"}, texts.SkipWhile(Function(t) t <> "児童名").Skip(1).Take(4).ToArray())
@@ -224,14 +221,7 @@ Public Class ScoreEntryTests
         Dim file As String = Path.Combine(_Dir, "得点表.xlsx")
         _Files.Enqueue(file)
 
-        Using frm As New PRJ_Tokuten.F_Tokuten()
-            frm.Show()
-            Application.DoEvents()
-            Find(Of ComControl.ComClassicComboBox)(frm, "cmbTangenCd").SelectedValue = "0301"
-            Application.DoEvents()
-            ClickButton(frm, "btnExcel")
-            Assert.True(ErrorLog() = String.Empty, ErrorLog())
-        End Using
+        単元のボタンを押す("0301", "btnExcel")
 
         ' 6 行目に配点、7 行目から児童、児童の次の行にクラス平均（3 列目が児童名、4 列目から観点 5 列、9 列目が合計）
         Dim cols As Integer() = {3, 4, 5, 9}
@@ -277,51 +267,66 @@ Public Class ScoreEntryTests
     End Sub
 
     ''' <summary>
-    ''' CLIP採点の読込：単元の小設問（シメ S1 の 1～4 問）の得点が入った CSV を読むと、小設問の得点
-    ''' （D_TOKUTEN_SYO）と、観点ごとの和（D_TOKUTEN、直接入力と小設問の両方）が保存される
+    ''' CLIP採点の読込：教科書の単元「きつつきの商売」の小設問（シメ 3010201 の 1～6 問）の得点が入った CSV（tests/clip.csv）を
+    ''' 読むと、小設問の得点（D_TOKUTEN_SYO）と、観点ごとの和（D_TOKUTEN、直接入力と小設問の両方。知識・技能は漢字と言葉の和）が
+    ''' 保存される
     ''' </summary>
     <Fact>
     Public Sub CLIP採点のCSVを読むと小設問と観点ごとの和を保存する()
-        ログイン(3, "0301", 0, ComShare.clsUtil.GetKanten(11, 11), 50, ComShare.clsUtil.GetKanten(12, 12), 50)
-        Dim fix As New clsDB
-        fix.Connect(_FixFile, False)
-        For n As Integer = 1 To 4
-            fix.ExecuteParams("INSERT INTO S_SYOSETSUMON (Nendo, TangenCd, RenNo, KantenCd, RyoikiCd, Haiten, SimenCd, SimenRenNo) VALUES (2024, '0301', ?, ?, ?, 25, 'S1', ?)",
-                              n, If(n <= 2, 11, 12), If(n <= 2, 11, 12), n)
-        Next
-        fix.DisConnect(True)
+        ログイン(1, "3010201", 0)
 
-        ' CLIP採点支援システムの出力：1 行目は 122 列、2・3 行目は見出し、4 行目から児童（23 列目から小設問の得点）
-        Dim csv As String = Path.Combine(_Dir, "clip.csv")
-        Dim cols As Func(Of String(), String) = Function(v)
-                                                    Dim f As String() = Enumerable.Repeat(String.Empty, 122).ToArray()
-                                                    Array.Copy(v, f, v.Length)
-                                                    Return String.Join(",", f)
-                                                End Function
-        Dim jido As String() = Enumerable.Repeat(String.Empty, 26).ToArray()
-        jido(0) = "T010001" : jido(1) = "3" : jido(2) = "1" : jido(12) = "S1"
-        jido(22) = "25" : jido(23) = "20" : jido(24) = "25" : jido(25) = "10"
-        IO.File.WriteAllLines(csv, {cols({"CLIP"}), cols({"見出し"}), cols({"見出し"}), cols(jido)}, Text.Encoding.GetEncoding("Shift_JIS"))
-
-        _Files.Enqueue(csv)
+        _Files.Enqueue(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "clip.csv"))
         Using frm As New PRJ_Tokuten.F_Tokuten()
             frm.Show()
             Application.DoEvents()
-            Find(Of ComControl.ComClassicComboBox)(frm, "cmbTangenCd").SelectedValue = "0301"
+            Find(Of ComControl.ComClassicComboBox)(frm, "cmbTangenCd").SelectedValue = "3010201"
             Application.DoEvents()
             ClickButton(frm, "btnReadClicp")
             Assert.True(ErrorLog() = String.Empty, ErrorLog())
 
-            ' 読んだ得点が表に出る
+            ' 読んだ得点が表に出る（知識・技能 20+25、思考・判断・表現 35）
             Dim fp1 As ComSpread.ComSpread = Find(Of ComSpread.ComSpread)(frm, "FpSpread1")
             Assert.Equal({"45", "35", "80"}, {fp1.ActiveSheet.Cells(ROW_Jido1, COL_Kanten1).Text, fp1.ActiveSheet.Cells(ROW_Jido1, COL_Kanten1 + 1).Text,
                                             fp1.ActiveSheet.Cells(ROW_Jido1, COL_Goukei).Text})
         End Using
 
-        Assert.Equal({"1|25|○", "2|20|△", "3|25|○", "4|10|△"},
+        Assert.Equal({"1|15|○", "2|5|△", "3|15|○", "4|10|○", "5|25|○", "6|10|△"},
                      Rows(_DBFile, "SELECT RenNo, Tokuten, Hyoka FROM D_TOKUTEN_SYO WHERE JidoId = ? ORDER BY RenNo", "T010001").ToArray())
-        Assert.Equal({"0|11|45", "0|12|35", "1|11|45", "1|12|35"},
-                     Rows(_DBFile, "SELECT Syosetsu, KantenCd, Tokuten FROM D_TOKUTEN WHERE JidoId = ? ORDER BY Syosetsu, KantenCd", "T010001").ToArray())
+        Assert.Equal({"0|11|11|45", "0|11|14|20", "0|11|15|25", "0|12|12|35", "1|11|11|45", "1|11|14|20", "1|11|15|25", "1|12|12|35"},
+                     Rows(_DBFile, "SELECT Syosetsu, KantenCd, RyoikiCd, Tokuten FROM D_TOKUTEN WHERE JidoId = ? ORDER BY Syosetsu, KantenCd, RyoikiCd", "T010001").ToArray())
+    End Sub
+
+    ''' <summary>
+    ''' 小設問入力：教科書の単元「きつつきの商売」で開くと、見出しの下に小設問（観点・大設問・中設問・小設問・配点）が並ぶ
+    ''' </summary>
+    <Fact>
+    Public Sub 小設問入力は教科書の単元の小設問を並べる()
+        ログイン(1, "3010201", 0)
+        Dim lines As New List(Of String)
+        _Dialogs.Enqueue(Sub(f)
+                             Dim sheet As FarPoint.Win.Spread.SheetView = Find(Of ComSpread.ComSpread)(f, "FpSpread1").ActiveSheet
+                             For r As Integer = 1 To sheet.RowCount - 1
+                                 lines.Add(String.Join("|", Enumerable.Range(0, 5).Select(Function(c) sheet.Cells(r, c).Text)))
+                             Next
+                             f.Close()
+                         End Sub)
+
+        単元のボタンを押す("3010201", "btnSyosetsu")
+
+        Assert.Equal({"漢字|1||(1)|15", "漢字|1||(2)|10", "言葉|2||(1)|15", "言葉|2||(2)|10", "思考・判断・表現|3||(1)|25", "思考・判断・表現|3||(2)|25"},
+                     lines.ToArray())
+    End Sub
+
+    ''' <summary>単元別入力で単元を選んでボタンを押し、画面を閉じる（エラーのログは出ない）</summary>
+    Private Sub 単元のボタンを押す(ByVal prmTangenCd As String, ByVal prmButton As String)
+        Using frm As New PRJ_Tokuten.F_Tokuten()
+            frm.Show()
+            Application.DoEvents()
+            Find(Of ComControl.ComClassicComboBox)(frm, "cmbTangenCd").SelectedValue = prmTangenCd
+            Application.DoEvents()
+            ClickButton(frm, prmButton)
+            Assert.True(ErrorLog() = String.Empty, ErrorLog())
+        End Using
     End Sub
 
     ''' <summary>1人目 40・35、2人目 欠 の得点（単元 0301）</summary>
@@ -450,34 +455,40 @@ Public Class ScoreEntryTests
     End Sub
 
     ''' <summary>
-    ''' 国語で漢字・言葉を分けて入力する単元：漢字と言葉の得点を入れて閉じると、知識・技能の得点として和が保存される
+    ''' 国語の教科書の単元で「漢字と言葉に分けて入力する」をチェックすると、チェックは残り、知識・技能の列の代わりに漢字と言葉の
+    ''' 列が出る。漢字と言葉の得点を入れて閉じると、知識・技能の得点として和が保存される
     ''' </summary>
     <Fact>
     Public Sub 漢字と言葉に分けた国語の単元は閉じると知識技能に和を保存する()
-        ログイン(1, "0101", 1, ComShare.CS.clsCst.C_知技知技, 30, ComShare.CS.clsCst.C_知技漢字, 10, ComShare.CS.clsCst.C_知技言葉, 20,
-                ComShare.clsUtil.GetKanten(12, 12), 40)
+        ログイン(1, "3010201", 0)
 
         Using frm As New PRJ_Tokuten.F_Tokuten()
             frm.Show()
             Application.DoEvents()
-            Find(Of ComControl.ComClassicComboBox)(frm, "cmbTangenCd").SelectedValue = "0101"
+            Find(Of ComControl.ComClassicComboBox)(frm, "cmbTangenCd").SelectedValue = "3010201"
+            Application.DoEvents()
+            Dim fp1 As ComSpread.ComSpread = Find(Of ComSpread.ComSpread)(frm, "FpSpread1")
+            Assert.Equal({"知識・技能", "思考・判断・表現"}, Enumerable.Range(COL_Kanten1, 2).Select(Function(c) fp1.ActiveSheet.Cells(0, c).Text).ToArray())
+
+            Dim chk As ComControl.ComCheckBox = Find(Of ComControl.ComCheckBox)(frm, "chkGengo")
+            chk.Checked = True
             Application.DoEvents()
             Assert.True(ErrorLog() = String.Empty, ErrorLog())
+            Assert.True(chk.Checked)
 
             ' 漢字・言葉・思判表の列（知識・技能の列は出ない）
-            Dim fp1 As ComSpread.ComSpread = Find(Of ComSpread.ComSpread)(frm, "FpSpread1")
             Assert.Equal({"漢字", "言葉", "思考・判断・表現"}, Enumerable.Range(COL_Kanten1, 3).Select(Function(c) fp1.ActiveSheet.Cells(0, c).Text).ToArray())
 
-            Input(fp1, ROW_Jido1, COL_Kanten1, "8")
+            Input(fp1, ROW_Jido1, COL_Kanten1, "20")
             Input(fp1, ROW_Jido1, COL_Kanten1 + 1, "15")
-            Input(fp1, ROW_Jido1, COL_Kanten1 + 2, "30")
-            Assert.Equal("53", fp1.ActiveSheet.Cells(ROW_Jido1, COL_Goukei).Text)
+            Input(fp1, ROW_Jido1, COL_Kanten1 + 2, "40")
+            Assert.Equal("75", fp1.ActiveSheet.Cells(ROW_Jido1, COL_Goukei).Text)
 
             ClickButton(frm, "btnClose")
             Assert.True(ErrorLog() = String.Empty, ErrorLog())
         End Using
 
-        Assert.Equal({"11|11|23", "11|14|8", "11|15|15", "12|12|30"},
+        Assert.Equal({"11|11|35", "11|14|20", "11|15|15", "12|12|40"},
                      Rows(_DBFile, "SELECT KantenCd, RyoikiCd, Tokuten FROM D_TOKUTEN WHERE JidoId = ? ORDER BY KantenCd, RyoikiCd", "T010001").ToArray())
     End Sub
 

@@ -117,6 +117,16 @@ Namespace Global.ComTeacher
         End Function
 
         ''' <summary>
+        ''' 単元の配点に数える観点か。国語の単元は知識・技能を Gengo で一つに決める（1: 漢字・言葉、ほか: 知識・技能）。
+        ''' </summary>
+        Public Shared Function GengoUse(ByVal prmTC_TANGEN As TC_TANGEN, ByVal prmDAT As TC_KANTEN) As Boolean
+            If prmTC_TANGEN.SubjectCd.ToString <> clsCst.教科コード.国語.ToID Then Return True
+            If prmDAT.KantenCd = clsCst.C_知技知技 Then Return prmTC_TANGEN.Gengo <> 1
+            If prmDAT.KantenCd = clsCst.C_知技漢字 OrElse prmDAT.KantenCd = clsCst.C_知技言葉 Then Return prmTC_TANGEN.Gengo = 1
+            Return True
+        End Function
+
+        ''' <summary>
         ''' 単元の観点を集計単位でまとめる（親観点なら親観点ごと、ほかは観点ごと）。配点・基準は足し合わせる。
         ''' </summary>
         Public Function PickupKanten(ByVal prmTC_TANGEN As TC_TANGEN, ByVal prmType As clsCst.Enum集計単位) As List(Of TC_KANTEN)
@@ -130,6 +140,7 @@ Namespace Global.ComTeacher
             Dim dic As New SortedDictionary(Of Integer, TC_KANTEN)
             For Each Tangen As TC_TANGEN In prmTC_TANGEN
                 For Each DAT As TC_KANTEN In PickupKanten(Tangen.Gaki, Tangen.SubjectCd, Tangen.TangenCd)
+                    If Not GengoUse(Tangen, DAT) Then Continue For
                     Dim Key As Integer = If(prmType = clsCst.Enum集計単位.親観点, ComShare.clsUtil.GetKanten(DAT.PKantenCd, 0), DAT.KantenCd)
                     If Not dic.ContainsKey(Key) Then
                         Dim Sum As New TC_KANTEN
@@ -162,7 +173,7 @@ Namespace Global.ComTeacher
             For Each Tangen As TC_TANGEN In prmTCN.L_TC_TANGEN.PickupTangen(prmTCN, prmGaki, prmSubjectCd, prmKantenCd)
                 Dim Sum As TC_KANTEN = Nothing
                 For Each DAT As TC_KANTEN In FindList(Tangen.Gaki, prmSubjectCd, Tangen.TangenCd, prmKantenCd)
-                    If DAT.DelFlg = 1 OrElse DAT.HoryuFlg = 1 Then Continue For
+                    If DAT.DelFlg = 1 OrElse DAT.HoryuFlg = 1 OrElse Not GengoUse(Tangen, DAT) Then Continue For
                     If Sum Is Nothing Then
                         Sum = New TC_KANTEN
                         Sum.TeacherId = DAT.TeacherId
@@ -189,7 +200,7 @@ Namespace Global.ComTeacher
         Public Function HaitenTotalEx(ByVal prmTC_TANGEN As TC_TANGEN, ByVal prmKantenCd As Integer) As Integer
             Dim Haiten As Integer = 0
             For Each DAT As TC_KANTEN In FindList(prmTC_TANGEN.Gaki, prmTC_TANGEN.SubjectCd, prmTC_TANGEN.TangenCd, prmKantenCd)
-                If DAT.DelFlg = 1 OrElse DAT.HoryuFlg = 1 Then Continue For
+                If DAT.DelFlg = 1 OrElse DAT.HoryuFlg = 1 OrElse Not GengoUse(prmTC_TANGEN, DAT) Then Continue For
                 Haiten += DAT.Haiten
             Next
             Return CInt(ComShare.clsUtil.ToRoundDown(Haiten * prmTC_TANGEN.OmomiRitsu / 100, 0))

@@ -118,6 +118,7 @@ Namespace Global.ComTeacher
                     Kanten.HyokaAEx = CDec(CInt(Kanten.HyokaA * OmomiRitsu) / 100)
                     Kanten.HyokaBEx = CDec(CInt(Kanten.HyokaB * OmomiRitsu) / 100)
                     '単元の配点合計（集計表の単元別配点）
+                    If Not LIST_TC_KANTEN.GengoUse(Tangen, Kanten) Then Continue For
                     Tangen.HaitenGoukei += CInt(Kanten.HaitenEx)
                     Tangen.BaseHaitenGoukei += Kanten.Haiten
                 Next
