@@ -385,7 +385,7 @@ Public Class AnalysisTests
                     Dim texts As List(Of String) = PageTexts(rpt)
                     Assert.Contains("3 年 1 組 1 番 小野 さくら", texts)
                     ' 小野：知識・技能 70/90 の評価・到達率と学級平均
-                    Dim i As Integer = texts.IndexOf("知識・技能")
+                    Dim i As Integer = texts.IndexOf("知識・技能", texts.IndexOf("算数"))
                     Assert.Equal({"知識・技能", "B", "77", "78"}, texts.Skip(i).Take(4).ToArray())
                 End Using
 
@@ -394,7 +394,8 @@ Public Class AnalysisTests
                 Using wb As New ClosedXML.Excel.XLWorkbook(file)
                     Dim ws As ClosedXML.Excel.IXLWorksheet = wb.Worksheets.Single()
                     Assert.Equal("1小野 さくら", ws.Name)
-                    Assert.Equal({"算数", "知識・技能", "B"}, {"A5", "B5", "C5"}.Select(Function(a) ws.Cell(a).GetString()).ToArray())
+                    Dim r As Integer = ws.Column("A").CellsUsed().First(Function(c) c.GetString() = "算数").Address.RowNumber
+                    Assert.Equal({"知識・技能", "B"}, {"B", "C"}.Select(Function(col) ws.Cell(r, col).GetString()).ToArray())
                 End Using
             End Using
         End Using
@@ -457,6 +458,33 @@ Public Class AnalysisTests
                     Assert.Equal({"かけ算", "知識・技能", "A", "80", "73"}, {"B4", "I4", "L4", "N4", "P4"}.Select(Function(a) ws.Cell(a).GetFormattedString()).ToArray())
                     Assert.Equal({"【知技】", "知技Ｂの診断文"}, {ws.Cell("B18").GetString(), ws.Cell("D18").GetString()})
                 End Using
+            End Using
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' 成績診断シート（観点別単元別）の学期別の条件：教科の受け持ちのない学級担任には、国語・社会・算数・理科の
+    ''' 教科がみな選ばれて選べ、OK で印刷・Excel に進む
+    ''' </summary>
+    <Fact>
+    Public Sub 観点別単元別診断シートの学期別は学級担任に全教科を選ばせる()
+        ComDB.DBGlobal.G_DB.Connect()
+        ComDB.DBGlobal.G_DB.ExecuteParams("DELETE FROM M_SENKA_TANTO")
+        ComDB.DBGlobal.G_TC = New ComTeacher.TC(ComDB.DBGlobal.G_DB, ComDB.DBGlobal.G_SY, "1001")
+        ComDB.DBGlobal.G_DB.DisConnect(True)
+        Using frm As New PRJ_SINDAN.F_SINDAN()
+            Show(frm)
+            Using joken As New PRJ_SINDAN.F_WHERESIN()
+                joken.C_TCN = frm.C_TCN
+                joken.C_CL = frm.C_CL
+                joken.Gaki = 1
+                Show(joken)
+                Assert.True(Find(Of RadioButton)(joken, "rdbSelect1").Checked)
+                For Each name As String In {"chkSubject1", "chkSubject2", "chkSubject3", "chkSubject4"}
+                    Dim chk As CheckBox = Find(Of CheckBox)(joken, name)
+                    Assert.True(chk.Checked AndAlso chk.Enabled, name)
+                Next
+                Assert.True(CBool(Invoke(joken, "OnOkButton")))
             End Using
         End Using
     End Sub

@@ -515,4 +515,83 @@ Public Class AyumiTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' 評定の設定（学級担任）：教科ごとの観点の A・B・C の組み合わせの表が出て、自動計算を選んで OK すると、
+    ''' 開き直しても自動計算が選ばれている
+    ''' </summary>
+    <Fact>
+    Public Sub 評定の設定は学級担任に組み合わせの表を出し自動計算を開き直しても選ぶ()
+        ログイン()
+        Using frm As New PRJ_Ayumi.F_AyumiSeikatsu()
+            frm.Show()
+            Application.DoEvents()
+            Dim count As Integer = 0
+            Dim first As String() = Nothing
+            OnDialog(Of PRJ_Ayumi.F_AyumiHyotei)(Sub(dlg)
+                                                   Dim sheet As FarPoint.Win.Spread.SheetView = Find(Of ComSpread.ComSpread)(dlg, "FpSpreadSub1").ActiveSheet
+                                                   count = sheet.RowCount
+                                                   first = Enumerable.Range(0, 5).Select(Function(c) sheet.Cells(1, c).Text).ToArray()
+                                                   Find(Of RadioButton)(dlg, "rdbHyotei2").Checked = True
+                                                   Click(Find(Of Control)(dlg, "btnOK"))
+                                               End Sub)
+            Click(Find(Of Control)(frm, "btnFncHyotei"))
+            ' 国語の観点 3 つ：見出しの下に A・B・C の数の組み合わせ 10 通り（A が 3 つは合計 9・平均 3.0）
+            Assert.Equal(11, count)
+            Assert.Equal({"3", "0", "0", "9", "3.0"}, first)
+
+            Dim auto As Boolean = False
+            OnDialog(Of PRJ_Ayumi.F_AyumiHyotei)(Sub(dlg)
+                                                   auto = Find(Of RadioButton)(dlg, "rdbHyotei2").Checked
+                                                   Click(Find(Of Control)(dlg, "btnClose"))
+                                               End Sub)
+            Click(Find(Of Control)(frm, "btnFncHyotei"))
+            Assert.True(auto)
+            Assert.True(ErrorLog() = String.Empty, ErrorLog())
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' 単元の評価：書式に単元評価の要素（国語）があると、通知表から開いた画面に教科の単元と単元グループが出る。
+    ''' 単元をグループへ移して閉じると保存され、開き直すとそのグループに出る
+    ''' </summary>
+    <Fact>
+    Public Sub 単元の評価は単元をグループに移して保存し開き直すと出す()
+        ログイン()
+        Dim db As New clsDB
+        db.Connect(_DBFile, False)
+        For Each k As Object() In {New Object() {11000, "知識・技能"}, New Object() {61001, "単元の評価"}}
+            db.ExecuteParams("INSERT INTO M_GAKUSYU_YOSU_SAVE (SyoshikiMei, TeacherId, Nendo, Nen, Gaki, SubjectCd, SubjectNm, KantenCd, KantenNm, Komoku, HyojiFlg) VALUES ('T01', 'T01', 2024, 3, 1, 1, '国語', ?, ?, ?, 1)", k(0), k(1), k(1))
+        Next
+        db.ExecuteParams("INSERT INTO M_TANGEN (TeacherId, Nendo, Nen, Gaki, SubjectCd, TangenCd, TangenNm, TangenKbn, Status, Gengo, Omomiritsu, HoryuFlg, JisakuFlg, TaidoFlg, Sort) VALUES ('T01', 2024, 3, 1, 1, '0101', 'きつつきの商売', 0, 0, 0, 100, 0, 0, 0, 1)")
+        db.DisConnect(True)
+
+        Dim handler As Func(Of String, Type, MethodInfo) = Function(n, t) GetType(PRJ_Ayumi.F_TangenHyoka).GetMethod(n, BindingFlags.Instance Or BindingFlags.NonPublic, Nothing, {GetType(Object), t}, Nothing)
+        Using frm As New PRJ_Ayumi.F_AyumiSeikatsu()
+            frm.Show()
+            Application.DoEvents()
+            Dim group As String = Nothing
+            OnDialog(Of PRJ_Ayumi.F_TangenHyoka)(Sub(dlg)
+                                                   group = Find(Of Control)(dlg, "edtName1").Text
+                                                   ' 単元を選んでグループ 1 の欄へドラッグ＆ドロップする
+                                                   Dim tangen As ComSpread.ComSpread = Find(Of ComSpread.ComSpread)(dlg, "FpSpread0")
+                                                   tangen.ActiveSheet.AddSelection(0, 0, 1, 1)
+                                                   handler("FpSpread_MouseUp", GetType(MouseEventArgs)).Invoke(dlg, {tangen, New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)})
+                                                   handler("FpSpread_DragDrop", GetType(DragEventArgs)).Invoke(dlg, {Find(Of ComSpread.ComSpread)(dlg, "FpSpread1"), New DragEventArgs(New DataObject(""), 0, 0, 0, DragDropEffects.Move, DragDropEffects.Move)})
+                                                   Click(Find(Of Control)(dlg, "btnClose"))
+                                               End Sub)
+            Click(Find(Of Control)(frm, "btnTangenHyoka"))
+            Assert.Equal("単元の評価", group)
+            Assert.True(ErrorLog() = String.Empty, ErrorLog())
+            Assert.Equal({"1|1|0101|61001"}, Rows(_DBFile, "SELECT Gaki, SubjectCd, TangenCd, KantenCd FROM M_TANGEN_HYOKA").ToArray())
+
+            Dim texts As String() = Nothing
+            OnDialog(Of PRJ_Ayumi.F_TangenHyoka)(Sub(dlg)
+                                                   texts = {Find(Of ComSpread.ComSpread)(dlg, "FpSpread1").ActiveSheet.Cells(0, 0).Text, Find(Of ComSpread.ComSpread)(dlg, "FpSpread0").ActiveSheet.RowCount.ToString()}
+                                                   Click(Find(Of Control)(dlg, "btnClose"))
+                                               End Sub)
+            Click(Find(Of Control)(frm, "btnTangenHyoka"))
+            Assert.Equal({"きつつきの商売", "0"}, texts)
+        End Using
+    End Sub
+
 End Class

@@ -176,7 +176,7 @@ Public Class F_WHEREKAN2
         End If
 
         '先生の場合、全教科の担当をもっていないことがある。
-        If DBGlobal.G_TC.D_TC_INFO.TeacherKbn = CInt(ToID(clsCst.先生区分.先生)) Then
+        If DBGlobal.G_TC.D_TC_INFO.TeacherKbn = CInt(ToID(clsCst.先生区分.専科)) Then
 
             ' An ordinary class disables every subject the teacher is not assigned. A selected
             ' class instead keeps only the class's own subject enabled, whatever the teacher's

@@ -41,7 +41,7 @@ Partial Public Class F_AyumiHyotei
                 For Each oKBN In C_TCN.L_TC_GAKUSYU_HYOTEI.FindList(Shokishi)
                     Dim Flag As Boolean = True
 
-                    If G_TeacherKbn = ComShare.CS.InputCharTypeExtend.ToID(先生区分.クラス担任) Then
+                    If G_TeacherKbn = ComShare.CS.InputCharTypeExtend.ToID(先生区分.専科) Then
                         'クラス担任の場合は、教科担当していない教科を表示しない
                         Flag = Not String.IsNullOrEmpty(DBGlobal.G_TC.L_TC_SENKA.FindData(G_Nen, oKBN.SubjectCd).TeacherId)
                     End If
@@ -72,7 +72,7 @@ Partial Public Class F_AyumiHyotei
 
                     Dim Flag As Boolean = True
 
-                    If G_TeacherKbn = ComShare.CS.InputCharTypeExtend.ToID(先生区分.クラス担任) Then
+                    If G_TeacherKbn = ComShare.CS.InputCharTypeExtend.ToID(先生区分.専科) Then
                         'クラス担任の場合は、教科担当していない教科を表示しない
                         Flag = Not String.IsNullOrEmpty(DBGlobal.G_TC.L_TC_SENKA.FindData(G_Nen, oKbn.SubjectCd).TeacherId)
                     End If
@@ -148,7 +148,7 @@ Partial Public Class F_AyumiHyotei
                 For Each oKBN In C_TCN.L_TC_GAKUSYU_HYOTEI.FindList(Shokishi)
                     Dim Flag As Boolean = True
 
-                    If G_TeacherKbn = ComShare.CS.InputCharTypeExtend.ToID(先生区分.クラス担任) Then
+                    If G_TeacherKbn = ComShare.CS.InputCharTypeExtend.ToID(先生区分.専科) Then
                         'クラス担任の場合は、教科担当していない教科を表示しない
                         Flag = Not String.IsNullOrEmpty(DBGlobal.G_TC.L_TC_SENKA.FindData(G_Nen, oKBN.SubjectCd).TeacherId)
                     End If
@@ -177,7 +177,7 @@ Partial Public Class F_AyumiHyotei
                 For Each oKBN In C_TCN.L_TC_GAKUSYU_HYOTEI_KOUMU.FindList(G_Gaki)
                     Dim Flag As Boolean = True
 
-                    If G_TeacherKbn = ComShare.CS.InputCharTypeExtend.ToID(先生区分.クラス担任) Then
+                    If G_TeacherKbn = ComShare.CS.InputCharTypeExtend.ToID(先生区分.専科) Then
                         'クラス担任の場合は、教科担当していない教科を表示しない
                         Flag = Not String.IsNullOrEmpty(DBGlobal.G_TC.L_TC_SENKA.FindData(G_Nen, oKBN.SubjectCd).TeacherId)
                     End If
@@ -203,7 +203,7 @@ Partial Public Class F_AyumiHyotei
                 For Each oKbn In C_TCN.L_TC_GAKUSYU_HYOTEI_KOUMU.FindList(G_Gaki)
                     Dim Flag As Boolean = True
 
-                    If G_TeacherKbn = ComShare.CS.InputCharTypeExtend.ToID(先生区分.クラス担任) Then
+                    If G_TeacherKbn = ComShare.CS.InputCharTypeExtend.ToID(先生区分.専科) Then
                         'クラス担任の場合は、教科担当していない教科を表示しない
                         Flag = Not String.IsNullOrEmpty(DBGlobal.G_TC.L_TC_SENKA.FindData(G_Nen, oKbn.SubjectCd).TeacherId)
                     End If
@@ -265,7 +265,7 @@ Partial Public Class F_AyumiHyotei
                 For Each oKBN In C_TCN.L_TC_GAKUSYU_HYOTEI_KOUMU.FindList(G_Gaki)
                     Dim Flag As Boolean = True
 
-                    If G_TeacherKbn = ComShare.CS.InputCharTypeExtend.ToID(先生区分.クラス担任) Then
+                    If G_TeacherKbn = ComShare.CS.InputCharTypeExtend.ToID(先生区分.専科) Then
                         'クラス担任の場合は、教科担当していない教科を表示しない
                         Flag = Not String.IsNullOrEmpty(DBGlobal.G_TC.L_TC_SENKA.FindData(G_Nen, oKBN.SubjectCd).TeacherId)
                     End If
@@ -326,7 +326,7 @@ Partial Public Class F_AyumiHyotei
 
                         Dim HyojiFlag As Boolean = clsUtil.CheckUseSubject(G_Nen, oKbn.SubjectCd)
 
-                        If G_TeacherKbn = ComShare.CS.InputCharTypeExtend.ToID(先生区分.クラス担任) Then
+                        If G_TeacherKbn = ComShare.CS.InputCharTypeExtend.ToID(先生区分.専科) Then
 
                             ' For a class teacher, 道徳 below grade 5 is always locked. Otherwise
                             ' the SENKA check replaces the CheckUseSubject result rather than
@@ -388,7 +388,7 @@ Partial Public Class F_AyumiHyotei
                         spd = DirectCast(Me.Controls.Find("FpSpreadSub" & CntLine.ToString, True)(0), ComSpread.ComSpread)
                         Dim flag As Boolean = clsUtil.CheckUseSubject(G_Nen, oKBN.SubjectCd)
 
-                        If G_TeacherKbn = ComShare.CS.InputCharTypeExtend.ToID(先生区分.クラス担任) Then
+                        If G_TeacherKbn = ComShare.CS.InputCharTypeExtend.ToID(先生区分.専科) Then
 
                             If oKBN.SubjectCd.ToString = ComShare.CS.InputCharTypeExtend.ToID(ComShare.CS.clsCst.教科コード.道徳) AndAlso G_Nen < 5 Then
                                 flag = False

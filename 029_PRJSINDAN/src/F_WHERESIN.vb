@@ -191,7 +191,7 @@ Public Class F_WHERESIN
             rdbSelect1.Text = rdbSelect1.Text.Replace("４", "５")
         End If
         '先生の権限チェック
-        If ComDB.DBGlobal.G_TC.D_TC_INFO.TeacherKbn = CInt(ComShare.CS.InputCharTypeExtend.ToID(ComShare.CS.clsCst.先生区分.先生)) Then
+        If ComDB.DBGlobal.G_TC.D_TC_INFO.TeacherKbn = CInt(ComShare.CS.InputCharTypeExtend.ToID(ComShare.CS.clsCst.先生区分.専科)) Then
             ' For a single class, access comes from CheckSenkaSubject per subject. For all
             ' classes, only the current G_SubjectCd subject stays enabled.
             If ComShare.GL.clsGlobal.G_ClassKbn.ToString <> ComShare.CS.InputCharTypeExtend.ToID(ComShare.CS.clsCst.クラス区分.全クラス) Then
