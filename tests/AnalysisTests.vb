@@ -92,11 +92,7 @@ Public Class AnalysisTests
         Next
         db.DisConnect(True)
 
-        ComDB.DBGlobal.G_DB = New clsDB
-        ComDB.DBGlobal.G_DB.Connect(_DBFile, False)
-        ComDB.DBGlobal.G_SY = New TaldeLix.SY(ComDB.DBGlobal.G_DB)
-        ComDB.DBGlobal.G_TC = New ComTeacher.TC(ComDB.DBGlobal.G_DB, ComDB.DBGlobal.G_SY, "1001")
-        ComDB.DBGlobal.G_DB.DisConnect(True)
+        先生のデータを読む(_DBFile, "1001")
     End Sub
 
     ''' <summary>画面を出す</summary>

@@ -57,11 +57,7 @@ Public Class ClassDataTests
         rows.AddRange(prmRows)
         NewDB(_DBFile, "main.sql", rows.ToArray())
 
-        ComDB.DBGlobal.G_DB = New clsDB
-        ComDB.DBGlobal.G_DB.Connect(_DBFile, False)
-        ComDB.DBGlobal.G_SY = New TaldeLix.SY(ComDB.DBGlobal.G_DB)
-        ComDB.DBGlobal.G_TC = New ComTeacher.TC(ComDB.DBGlobal.G_DB, ComDB.DBGlobal.G_SY, "T01")
-        ComDB.DBGlobal.G_DB.DisConnect(True)
+        先生のデータを読む(_DBFile, "T01")
     End Sub
 
     ''' <summary>児童 1 人（D_JIDO と D_JIDO_CLASS）の行</summary>

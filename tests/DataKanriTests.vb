@@ -116,11 +116,7 @@ Public Class DataKanriTests
         ComShare.GL.Path.P_CURRENTDB = prmFile
         ComShare.GL.clsGlobal.G_TeacherId = prmTeacherId
         ComShare.GL.clsGlobal.G_TeacherKbn = prmTeacherKbn
-        ComDB.DBGlobal.G_DB = New clsDB
-        ComDB.DBGlobal.G_DB.Connect(prmFile, False)
-        ComDB.DBGlobal.G_SY = New TaldeLix.SY(ComDB.DBGlobal.G_DB)
-        ComDB.DBGlobal.G_TC = New ComTeacher.TC(ComDB.DBGlobal.G_DB, ComDB.DBGlobal.G_SY, prmTeacherId)
-        ComDB.DBGlobal.G_DB.DisConnect(True)
+        先生のデータを読む(prmFile, prmTeacherId)
     End Sub
 
     ''' <summary>子画面を開いて［実行］を押す</summary>

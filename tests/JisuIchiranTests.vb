@@ -94,11 +94,7 @@ Public Class JisuIchiranTests
         Next
         db.DisConnect(True)
 
-        ComDB.DBGlobal.G_DB = New clsDB
-        ComDB.DBGlobal.G_DB.Connect(_DBFile, False)
-        ComDB.DBGlobal.G_SY = New TaldeLix.SY(ComDB.DBGlobal.G_DB)
-        ComDB.DBGlobal.G_TC = New ComTeacher.TC(ComDB.DBGlobal.G_DB, ComDB.DBGlobal.G_SY, "T01")
-        ComDB.DBGlobal.G_DB.DisConnect(True)
+        先生のデータを読む(_DBFile, "T01")
     End Sub
 
     ''' <summary>パネルの prmRow 行目のラベル（名前の後ろに行番号）の文字。分数の改行は / にする</summary>

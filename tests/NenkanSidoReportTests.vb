@@ -98,11 +98,7 @@ Public Class NenkanSidoReportTests
         db.ExecuteParams("INSERT INTO M_YOTEI (TeacherId, ClassId, Nendo, Date, Yotei, KyujitsuFlg) VALUES ('T01', 'T01C01', 2024, '20240429', '昭和の日', 1)")
         db.DisConnect(True)
 
-        ComDB.DBGlobal.G_DB = New clsDB
-        ComDB.DBGlobal.G_DB.Connect(_DBFile, False)
-        ComDB.DBGlobal.G_SY = New TaldeLix.SY(ComDB.DBGlobal.G_DB)
-        ComDB.DBGlobal.G_TC = New ComTeacher.TC(ComDB.DBGlobal.G_DB, ComDB.DBGlobal.G_SY, "T01")
-        ComDB.DBGlobal.G_DB.DisConnect(True)
+        先生のデータを読む(_DBFile, "T01")
     End Sub
 
     ''' <summary>

@@ -137,11 +137,7 @@ Public Class SetteiTests
 
         ComShare.GL.clsGlobal.G_TeacherId = prmTeacherId
         ComShare.GL.clsGlobal.G_ClassId = prmTeacherId & "C01"
-        ComDB.DBGlobal.G_DB = New clsDB
-        ComDB.DBGlobal.G_DB.Connect(_DBFile, False)
-        ComDB.DBGlobal.G_SY = New TaldeLix.SY(ComDB.DBGlobal.G_DB)
-        ComDB.DBGlobal.G_TC = New ComTeacher.TC(ComDB.DBGlobal.G_DB, ComDB.DBGlobal.G_SY, prmTeacherId)
-        ComDB.DBGlobal.G_DB.DisConnect(True)
+        先生のデータを読む(_DBFile, prmTeacherId)
     End Sub
 
     ''' <summary>行を選ぶ（右クリックと同じく行全体）</summary>

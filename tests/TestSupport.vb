@@ -49,6 +49,15 @@ Friend Module TestSupport
         db.DisConnect(True)
     End Sub
 
+    ''' <summary>ログインと同じく、データベース prmFile を G_DB にして、システムと先生 prmTeacherId のデータを読む</summary>
+    Friend Sub 先生のデータを読む(ByVal prmFile As String, ByVal prmTeacherId As String)
+        ComDB.DBGlobal.G_DB = New clsDB
+        ComDB.DBGlobal.G_DB.Connect(prmFile, False)
+        ComDB.DBGlobal.G_SY = New TaldeLix.SY(ComDB.DBGlobal.G_DB)
+        ComDB.DBGlobal.G_TC = New ComTeacher.TC(ComDB.DBGlobal.G_DB, ComDB.DBGlobal.G_SY, prmTeacherId)
+        ComDB.DBGlobal.G_DB.DisConnect(True)
+    End Sub
+
     ''' <summary>検印欄を 1 つ（見出し prmTitle）にする（検印の設定の画面で決めたのと同じく、通知表の検印の設定に入れる）</summary>
     Friend Sub 検印(ByVal prmTitle As String)
         Dim kenin As ComTeacher.TC_PRINT_DEFAULT = ComDB.DBGlobal.G_TC.L_TC_PRINT_DEFAULT.FindData("Kenin")
