@@ -131,8 +131,6 @@ Public Class AyumiTests
     ''' 通知表の作成の prmTab のタブで prmButton を押し、開いた画面（T）で prmRadio を選んで OK、保存先は prmFile
     ''' </summary>
     Private Shared Sub TabDialogOK(Of T As Form)(ByVal prmTab As String, ByVal prmButton As String, ByVal prmRadio As String, ByVal prmFile As String)
-        ' 保存先を選ぶ画面はデスクトップから始まる（無ければ作っておく）
-        Directory.CreateDirectory(Environment.GetFolderPath(Environment.SpecialFolder.DesktopDirectory))
         Using frm As New PRJ_Ayumi.F_AyumiSeikatsu()
             frm.Show()
             Application.DoEvents()
@@ -348,8 +346,6 @@ Public Class AyumiTests
     Public Sub 所見一覧のExcelは児童の所見を出す()
         ログイン()
         Dim strFile As String = Path.Combine(_Dir, "所見一覧.xlsx")
-        ' 保存先を選ぶ画面はデスクトップから始まる（Windows と同じく、無ければ作っておく。消すと次の画面が無いフォルダから始まる）
-        Directory.CreateDirectory(Environment.GetFolderPath(Environment.SpecialFolder.DesktopDirectory))
         Dim db As New clsDB
         db.Connect(_DBFile, False)
         db.ExecuteParams("INSERT INTO D_AYUMI_JIDO (JidoId, Nendo, Gaki, Syoken) VALUES (?, 2024, 1, ?)", "T010002", "進んで発表しました。")

@@ -18,7 +18,6 @@ Public Class DataKanriTests
     Private ReadOnly _Dir As String = Path.Combine(Path.GetTempPath(), "DataKanriTests_" & Guid.NewGuid().ToString("N"))
     Private ReadOnly _DBFile As String = Path.Combine(_Dir, "2024data.db")
     Private ReadOnly _Watch As New Timer
-    Private ReadOnly _DesktopDir As String = Environment.GetEnvironmentVariable("XDG_DESKTOP_DIR")
 
     ''' <summary>開いたファイル選択画面に入れるファイル名</summary>
     Private _FileName As String = String.Empty
@@ -44,8 +43,6 @@ Public Class DataKanriTests
         ComShare.GL.Path.P_CURRENTDB = _DBFile
         ComShare.GL.Path.P_BackupPass = Path.Combine(_Dir, "Backup")
         ComShare.GL.Path.P_LogPass = Path.Combine(_Dir, "ErrorLog.txt")
-        'ファイルの選択画面が最初に開くデスクトップ（無いと開けない）はテストのフォルダにする
-        Environment.SetEnvironmentVariable("XDG_DESKTOP_DIR", _Dir)
         _Watch.Interval = 100
         AddHandler _Watch.Tick, AddressOf AnswerDialogs
         _Watch.Start()
@@ -55,7 +52,6 @@ Public Class DataKanriTests
         _Watch.Dispose()
         If ComDB.DBGlobal.G_DB IsNot Nothing Then ComDB.DBGlobal.G_DB.DisConnect(True)
         ComShare.GL.clsGlobal.G_ShowMessage = True
-        Environment.SetEnvironmentVariable("XDG_DESKTOP_DIR", _DesktopDir)
         Directory.Delete(_Dir, True)
     End Sub
 

@@ -14,7 +14,6 @@ Public Class JisuIchiranTests
     Private ReadOnly _DBFile As String = Path.Combine(_Dir, "2024data.db")
     Private ReadOnly _ExcelFile As String = Path.Combine(_Dir, "時数一覧表.xlsx")
     Private ReadOnly _Watch As New Timer
-    Private ReadOnly _DesktopDir As String = Environment.GetEnvironmentVariable("XDG_DESKTOP_DIR")
     Private _Report As GrapeCity.ActiveReports.SectionReport = Nothing
 
     Public Sub New()
@@ -34,8 +33,6 @@ Public Class JisuIchiranTests
         ComShare.GL.Path.P_ExcelPass = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Excel")
         ComShare.GL.Path.P_TemporaryPath = Path.Combine(_Dir, "Temp")
         ComShare.GL.Path.P_LogPass = Path.Combine(_Dir, "ErrorLog.txt")
-        'ファイルの選択画面が最初に開くデスクトップ（無いと開けない）はテストのフォルダにする
-        Environment.SetEnvironmentVariable("XDG_DESKTOP_DIR", _Dir)
         _Watch.Interval = 100
         AddHandler _Watch.Tick, AddressOf AnswerDialogs
         _Watch.Start()
@@ -45,7 +42,6 @@ Public Class JisuIchiranTests
         _Watch.Dispose()
         If ComDB.DBGlobal.G_DB IsNot Nothing Then ComDB.DBGlobal.G_DB.DisConnect(True)
         ComShare.GL.clsGlobal.G_ShowMessage = True
-        Environment.SetEnvironmentVariable("XDG_DESKTOP_DIR", _DesktopDir)
         Directory.Delete(_Dir, True)
     End Sub
 

@@ -21,7 +21,6 @@ Public Class NenkanSidoReportTests
     Private ReadOnly _DBFile As String = Path.Combine(_Dir, "2024data.db")
     Private _ExcelFile As String = String.Empty
     Private ReadOnly _Watch As New Timer
-    Private ReadOnly _DesktopDir As String = Environment.GetEnvironmentVariable("XDG_DESKTOP_DIR")
 
     Public Sub New()
         Directory.CreateDirectory(Path.Combine(_Dir, "Temp"))
@@ -39,8 +38,6 @@ Public Class NenkanSidoReportTests
         ComShare.GL.Path.P_ExcelPass = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Excel")
         ComShare.GL.Path.P_TemporaryPath = Path.Combine(_Dir, "Temp")
         ComShare.GL.Path.P_LogPass = Path.Combine(_Dir, "ErrorLog.txt")
-        'ファイルの選択画面が最初に開くデスクトップ（無いと開けない）はテストのフォルダにする
-        Environment.SetEnvironmentVariable("XDG_DESKTOP_DIR", _Dir)
         _Watch.Interval = 100
         AddHandler _Watch.Tick, AddressOf AnswerDialogs
         _Watch.Start()
@@ -50,7 +47,6 @@ Public Class NenkanSidoReportTests
         _Watch.Dispose()
         If ComDB.DBGlobal.G_DB IsNot Nothing Then ComDB.DBGlobal.G_DB.DisConnect(True)
         ComShare.GL.clsGlobal.G_ShowMessage = True
-        Environment.SetEnvironmentVariable("XDG_DESKTOP_DIR", _DesktopDir)
         Directory.Delete(_Dir, True)
     End Sub
 

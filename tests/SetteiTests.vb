@@ -35,7 +35,6 @@ Public Class SetteiTests
     Private ReadOnly _DialogErrors As New List(Of String)
     ''' <summary>出たメッセージの文言</summary>
     Private ReadOnly _Messages As New List(Of String)
-    Private ReadOnly _DesktopDir As String
 
     Public Sub New()
         Directory.CreateDirectory(_Dir)
@@ -54,9 +53,6 @@ Public Class SetteiTests
         ComShare.GL.Path.P_LogPass = Path.Combine(_Dir, "ErrorLog.txt")
         ComShare.GL.Path.P_ExcelPass = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Excel")
         ComShare.GL.Path.P_TemporaryPath = _Dir
-        ' ファイルの選択はデスクトップから始まる（無いと Mono のダイアログが警告を出す）ので、一時フォルダにする
-        _DesktopDir = Environment.GetEnvironmentVariable("XDG_DESKTOP_DIR")
-        Environment.SetEnvironmentVariable("XDG_DESKTOP_DIR", _Dir)
         _Watch.Interval = 100
         AddHandler _Watch.Tick, Sub() AnswerDialogs()
         _Watch.Start()
@@ -64,7 +60,6 @@ Public Class SetteiTests
 
     Public Sub Dispose() Implements IDisposable.Dispose
         _Watch.Dispose()
-        Environment.SetEnvironmentVariable("XDG_DESKTOP_DIR", _DesktopDir)
         If ComDB.DBGlobal.G_DB IsNot Nothing Then ComDB.DBGlobal.G_DB.DisConnect(True)
         Directory.Delete(_Dir, True)
     End Sub

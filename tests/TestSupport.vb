@@ -4,6 +4,24 @@ Imports System.Windows.Forms
 Imports ComLib.DB
 Imports Xunit
 
+<Assembly: TestFramework("Tests.TestRun", "Tests")>
+
+''' <summary>
+''' テストの実行の準備：ファイルの選択画面が最初に開くデスクトップ（無いと Mono のダイアログが警告を出して止まる）を、
+''' 機械のホームフォルダではなく一時フォルダにする
+''' </summary>
+Public Class TestRun
+    Inherits Xunit.Sdk.XunitTestFramework
+
+    Public Sub New(ByVal prmSink As Xunit.Abstractions.IMessageSink)
+        MyBase.New(prmSink)
+        Dim dir As String = Path.Combine(Path.GetTempPath(), "TestsDesktop")
+        Directory.CreateDirectory(dir)
+        Environment.SetEnvironmentVariable("XDG_DESKTOP_DIR", dir)
+    End Sub
+
+End Class
+
 ''' <summary>テストで共通に使う手順（データベース・画面の操作・ログ）</summary>
 Friend Module TestSupport
 
