@@ -119,6 +119,8 @@ Public Class LogonTests
     Private Class 見張り
         Implements IDisposable
         Public ReadOnly Errors As New List(Of String)
+        ''' <summary>出たメッセージの文</summary>
+        Public ReadOnly Messages As New List(Of String)
         Public ReadOnly Seen As New List(Of String)
         Private ReadOnly _Actions As New Dictionary(Of String, Action(Of Form))
         Private ReadOnly _Done As New HashSet(Of Form)
@@ -144,6 +146,7 @@ Public Class LogonTests
             For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray()
                 If f.GetType().Name = "MessageBoxForm" Then
                     Errors.Add(f.Text)
+                    Messages.Add(CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))
                     f.Close()
                 ElseIf f.Visible AndAlso Not _Done.Contains(f) AndAlso _Actions.ContainsKey(f.GetType().Name) Then
                     _Done.Add(f)
@@ -274,6 +277,32 @@ Public Class LogonTests
             End Using
             Assert.Empty(w.Errors)
             Assert.Equal({"F_Login", "F_Menu", "F_CLASS_JIDO"}, w.Seen.ToArray())
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' クラスデータを残さずに書き出した先生（DataDel = 1）の次のログイン：そのことを欠けのない文で知らせ、データ管理を開く
+    ''' </summary>
+    <Fact>
+    Public Sub クラスデータを残さず書き出した先生はログインで知らせを見てデータ管理に進む()
+        MakeDB(_DBFile, "main.sql", "T01", "山田", 0, "", -1, "")
+        Execute(_DBFile, "UPDATE M_SENSEI SET DataDel = 1 WHERE TeacherId = ?", "T01")
+        ComShare.GL.clsGlobal.G_ShowMessage = True
+        Using w As New 見張り(
+            "F_Login", New Action(Of Form)(Sub(f) ログインする(f, "T01", "")),
+            "F_DataKanri", New Action(Of Form)(Sub(f)
+                                                   ' データ管理を閉じると、メニューが開き終わる。それからログアウトする
+                                                   ComShare.GL.clsGlobal.G_ShowMessage = False
+                                                   f.Close()
+                                                   Dim menu As Form = Application.OpenForms.OfType(Of PRJ_LOGON.F_Menu)().First()
+                                                   menu.BeginInvoke(New MethodInvoker(Sub() ログアウトして閉じる(menu)))
+                                               End Sub))
+            Using login As New PRJ_LOGON.F_Login
+                login.ShowDialog()
+            End Using
+            Assert.Equal({"クラスデータが書き出されています。" & vbCrLf & "「データ管理」からクラスデータの読み込みを行ってください。"}, w.Messages.ToArray())
+            Assert.Equal({"F_Login", "F_DataKanri"}, w.Seen.ToArray())
+            Assert.DoesNotContain("時間切れ", w.Errors)
         End Using
     End Sub
 

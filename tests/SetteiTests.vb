@@ -323,6 +323,31 @@ Public Class SetteiTests
         Assert.Equal(10, Rows(_DBFile, "SELECT TangenCd FROM M_TANGEN WHERE TeacherId = 'T02'").ToArray().Length)
     End Sub
 
+    ''' <summary>
+    ''' 設定の読み込み：ほかの学年で書き出したファイルは読み込まず、学年が違うことを欠けのない文で知らせる
+    ''' </summary>
+    <Fact>
+    Public Sub ほかの学年で書き出した設定は読み込まず学年の違いを知らせる()
+        ログイン()
+        Dim file As String = Path.Combine(_Dir, "nen4.db")
+        Assert.True(clsDB.CreateDataBase(file))
+        Execute(file, "CREATE TABLE M_EXPORT_TEST (Nendo INTEGER, Nen INTEGER, CreateDateTime TEXT)")
+        Execute(file, "INSERT INTO M_EXPORT_TEST VALUES (?, ?, ?)", 2024, 4, "日付:07/01 時刻:10:00")
+        Using frm As New PRJ_Setteikyo.F_Setteikyo()
+            frm.Show()
+            Application.DoEvents()
+            _Files.Enqueue(file)
+            _Dialogs.Enqueue(Sub(f)
+                                 Find(Of RadioButton)(f, "rdbRead").Checked = True
+                                 ClickButton(f, "btnOK")
+                                 ClickButton(f, "btnClose")
+                             End Sub)
+            ClickButton(frm, "btnFncRW")
+            Assert.True(ErrorLog() = String.Empty, ErrorLog())
+        End Using
+        Assert.Equal({"書き出した学年と現在の学年が異なります。読み込みできません。"}, _Messages.ToArray())
+    End Sub
+
     ''' <summary>テストの設定（算数の教科書）を開いて閉じ、ログインし直す</summary>
     Private Sub テストの設定を済ませる()
         ログイン()

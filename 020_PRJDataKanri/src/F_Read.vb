@@ -114,7 +114,7 @@ Public Class F_Read
         '受け渡すクラスと同じ学年・組の担任クラス
         Dim TargetClass As TC_CLASS = G_TC.L_TC_CLASS.LIST.Find(Function(x) x.Nen = ExportData.Nen AndAlso x.Kumi = ExportData.Kumi)
         If TargetClass Is Nothing Then
-            ComShare.MS.ShowMessage(Me, ComShare.MS.メッセージID.学年度も一致しません, ExportData.Nen.ToString & "年" & ExportData.Kumi & "組")
+            ComShare.MS.ShowMessage(Me, ComShare.MS.メッセージID.Msg0350, ExportData.Nen.ToString & "年" & ExportData.Kumi & "組")
             Return False
         End If
 
