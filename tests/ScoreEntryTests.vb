@@ -155,6 +155,43 @@ Public Class ScoreEntryTests
     End Sub
 
     ''' <summary>
+    ''' 単元別入力の元に戻す・やり直し：2 つの得点を入れて 2 回戻し 2 回やり直すと、得点と合計が戻り、閉じると保存される
+    ''' （ボタンを押すとグリッドの編集が終わり、値の変わらない記録がやり直す履歴を消していた）
+    ''' </summary>
+    <Fact>
+    Public Sub 単元別入力は元に戻した得点をやり直しで戻す()
+        ログイン(3, "0301", 0, ComShare.clsUtil.GetKanten(11, 11), 50, ComShare.clsUtil.GetKanten(12, 12), 50)
+
+        Using frm As New PRJ_Tokuten.F_Tokuten()
+            frm.Show()
+            Application.DoEvents()
+            Find(Of ComControl.ComClassicComboBox)(frm, "cmbTangenCd").SelectedValue = "0301"
+            Application.DoEvents()
+            Dim fp1 As ComSpread.ComSpread = Find(Of ComSpread.ComSpread)(frm, "FpSpread1")
+            Dim 得点 As Func(Of String()) = Function() {fp1.ActiveSheet.Cells(ROW_Jido1, COL_Kanten1).Text, fp1.ActiveSheet.Cells(ROW_Jido1, COL_Kanten1 + 1).Text,
+                                                       fp1.ActiveSheet.Cells(ROW_Jido1, COL_Goukei).Text}
+            fp1.Focus()
+            fp1.CustomSetActiveCell(ROW_Jido1, COL_Kanten1, True)
+            キー(fp1, Keys.D4, "4"c) : キー(fp1, Keys.D0, "0"c) : キー(fp1, Keys.Tab)
+            キー(fp1, Keys.D3, "3"c) : キー(fp1, Keys.D5, "5"c) : キー(fp1, Keys.Tab)
+            Assert.Equal({"40", "35", "75"}, 得点())
+
+            ClickButton(frm, "btnUndo")
+            ClickButton(frm, "btnUndo")
+            Assert.Equal({"", "", ""}, 得点())
+            ClickButton(frm, "btnRedo")
+            ClickButton(frm, "btnRedo")
+            Assert.Equal({"40", "35", "75"}, 得点())
+            Assert.True(Find(Of Control)(frm, "btnUndo").Enabled)
+
+            ClickButton(frm, "btnClose")
+            Assert.True(ErrorLog() = String.Empty, ErrorLog())
+        End Using
+
+        Assert.Equal({"T010001|40", "T010001|35"}, Rows(_DBFile, "SELECT JidoId, Tokuten FROM D_TOKUTEN WHERE TangenCd = ? AND Tokuten >= 0 ORDER BY JidoId, Nyujun", "0301").ToArray())
+    End Sub
+
+    ''' <summary>
     ''' テンキーの「全員満点」：チェックした観点の列が全員配点になり、閉じると保存される
     ''' </summary>
     <Fact>

@@ -17,14 +17,15 @@ Public Class clsUndoRedoChanged
     Public ReadOnly Property RedoList As New List(Of clsUndoRedoWrite)
 
     ''' <summary>
-    ''' 変更を積み上げます。やり直す履歴は消えます。
+    ''' 変更を積み上げます。値の変わる変更では、やり直す履歴は消えます。
     ''' </summary>
     ''' <remarks>
     ''' 直前の記録と同じ対象・同じ位置で、直前が入力中（文字入力の途中）または入力エラーの時は
     ''' 直前の記録の変更後を置き換えて１件にまとめます。まとめた結果、値が元と同じになれば消します。
     ''' </remarks>
     Public Sub Add(ByVal prmWrite As clsUndoRedoWrite)
-        RedoList.Clear()
+        'フォーカスが外れただけの値の変わらない記録では、やり直す履歴を残す
+        If Not prmWrite.IsNoChange() Then RedoList.Clear()
 
         If UndoList.Count > 0 Then
             Dim last As clsUndoRedoWrite = UndoList(UndoList.Count - 1)
