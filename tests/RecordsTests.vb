@@ -65,17 +65,6 @@ Public Class RecordsTests
         先生のデータを読む(_DBFile, "T01")
     End Sub
 
-    ''' <summary>
-    ''' 3 年の総合評価の基準（E 30・D 40・C 50・B 60 まで）。得点の基準（M_TAIRYOKU1）は main.sql の新体力テストの表
-    ''' </summary>
-    Private Shared Function 体力の基準() As Object()()
-        Dim rows As New List(Of Object())
-        For Each r As Object() In {New Object() {"E", 30}, New Object() {"D", 40}, New Object() {"C", 50}, New Object() {"B", 60}}
-            rows.Add(New Object() {"INSERT INTO M_TAIRYOKU2 (Nen, Rank, Upper) VALUES (?, ?, ?)", 3, r(0), r(1)})
-        Next
-        Return rows.ToArray()
-    End Function
-
     ''' <summary>保存された D_JIDO_INFO（1学期）の列の値</summary>
     Private Function Saved(ByVal prmTable As String, ByVal prmColumn As String, ByVal prmJidoId As String, ByVal prmGaki As Integer) As String
         Dim db As New clsDB
@@ -161,7 +150,7 @@ Public Class RecordsTests
     ''' </summary>
     <Fact>
     Public Sub 身体体力の記録は二人分保存され開き直すと出る()
-        ログイン(体力の基準())
+        ログイン()
 
         Using frm As PRJ_JidouBody.F_JidouBody = OpenJidouBody()
             Assert.Equal("T010001", Lst(frm).SelectedValue)
@@ -203,11 +192,12 @@ Public Class RecordsTests
     End Sub
 
     ''' <summary>
-    ''' 体力テストの 8 種目の記録は基準で得点になり（握力は左右のよい方の平均）、合計が 3 年の基準で総合評価になる
+    ''' 体力テストの 8 種目の記録は基準で得点になり（握力は左右のよい方の平均）、合計が 3 年の基準で総合評価になる。
+    ''' 基準は main.sql の新体力テストの表（得点 M_TAIRYOKU1、総合評価 M_TAIRYOKU2 の 3 年は 8 歳）
     ''' </summary>
     <Fact>
     Public Sub 体力テストの記録は基準で得点と総合評価になる()
-        ログイン(体力の基準())
+        ログイン()
 
         Using frm As PRJ_JidouBody.F_JidouBody = OpenJidouBody()
             ' 男子（6～11歳の表）：握力 右 8・7、左 6・8 → よい方 8 と 8 の平均 8 → 3点。上体起こし 10 → 4点、
@@ -218,8 +208,13 @@ Public Class RecordsTests
             Assert.Equal({"3", "4", "5", "6", "7", "8", "9", "10"},
                          {C(frm, "lblTai1Val").Text, C(frm, "lblTai2Val").Text, C(frm, "lblTai3Val").Text, C(frm, "lblTai4Val").Text, C(frm, "lblTai5Val").Text, C(frm, "lblTai6Val").Text, C(frm, "lblTai7Val").Text, C(frm, "lblTai8Val").Text})
             Assert.Equal("52", C(frm, "lblTaiVal").Text)
-            ' 52 は C の上限 50 を超え B の上限 60 以下
+            ' 8 歳の B は 46～52、A は 53 以上
             Assert.Equal("Ｂ", C(frm, "lblTaisou").Text)
+            ' 上体起こし 12 → 5点で合計 53
+            C(frm, "txtTai2").Text = "12"
+            Invoke(frm, "txtTai_Validating", C(frm, "txtTai2"), New System.ComponentModel.CancelEventArgs())
+            Assert.Equal("53", C(frm, "lblTaiVal").Text)
+            Assert.Equal("Ａ", C(frm, "lblTaisou").Text)
 
             ' 一つでも記録がなければ「未」
             C(frm, "txtTai5").Text = String.Empty
@@ -234,7 +229,7 @@ Public Class RecordsTests
     ''' </summary>
     <Fact>
     Public Sub 一括入力の表の記録は保存され個人の画面に出る()
-        ログイン(体力の基準())
+        ログイン()
 
         Using frm As PRJ_JidouBody.F_JidouBody = OpenJidouBody()
             WithDialogs(Sub() Click(C(frm, "btnAllInput")),
@@ -270,7 +265,7 @@ Public Class RecordsTests
     ''' </summary>
     <Fact>
     Public Sub 体力の記録の印刷のページに記録と総合評価が出る()
-        ログイン(体力の基準())
+        ログイン()
 
         Using frm As PRJ_JidouBody.F_JidouBody = OpenJidouBody()
             体力を入れる(frm, "8", "7", "6", "8", "10", "27", "28", "35", "36", "50", "8.6", "180", "185", "41", "38")
@@ -300,7 +295,7 @@ Public Class RecordsTests
     ''' </summary>
     <Fact>
     Public Sub 体力の記録のExcelのセルに記録と総合評価が入る()
-        ログイン(体力の基準())
+        ログイン()
         Dim file As String = Path.Combine(_Dir, "体力の記録.xlsx")
 
         Using frm As PRJ_JidouBody.F_JidouBody = OpenJidouBody()
@@ -348,17 +343,19 @@ Public Class RecordsTests
     End Sub
 
     ''' <summary>
-    ''' 総合評価の設定：B が A 以上のまま OK を押すと B の欄に留まり（押したマウスを OK ボタンが掴んだままにしない）、
-    ''' B を直して OK を押すと閉じ、「メニューに戻る」で基準が保存される
+    ''' 総合評価の設定：開くと 3 年（8 歳）の新体力テストの基準が出る。B が A 以上のまま OK を押すと B の欄に留まり
+    ''' （押したマウスを OK ボタンが掴んだままにしない）、B を直して OK を押すと閉じ、「メニューに戻る」で基準が保存される
     ''' </summary>
     <Fact>
     Public Sub 総合評価の設定は誤りを直すとOKで保存される()
         ログイン()
+        Dim opened As String() = Nothing
 
         Using frm As PRJ_JidouBody.F_JidouBody = OpenJidouBody()
             CType(C(frm, "TabControl1"), TabControl).SelectedIndex = 1
             WithDialogs(Sub() Click(C(frm, "btnHyokaFnc")),
                         Sub(dlg)
+                            opened = {C(dlg, "txtUpperA").Text, C(dlg, "txtUpperB").Text, C(dlg, "txtUpperC").Text, C(dlg, "txtUpperD").Text, C(dlg, "lblUpperE").Text}
                             C(dlg, "txtUpperA").Text = "50"
                             C(dlg, "txtUpperB").Select()
                             C(dlg, "txtUpperB").Text = "60"
@@ -374,6 +371,7 @@ Public Class RecordsTests
                         End Sub)
             Click(frm.btnClose)
         End Using
+        Assert.Equal({"53", "46", "39", "32", "31"}, opened)
         Assert.Equal({"B|49", "C|39", "D|29", "E|19"}, Rows(_DBFile, "SELECT Rank, Upper FROM M_TAIRYOKU2 WHERE Nen = 3 ORDER BY Rank").ToArray())
     End Sub
 

@@ -608,7 +608,8 @@ Public Class SetteiTests
     End Function
 
     ''' <summary>
-    ''' 補助簿入力：単元の項目（テストの態度評価を除く）の列に児童ごとの評価を打ち込んで上書きすると、補助簿の得点に保存され、開き直すと出る
+    ''' 補助簿入力：単元の項目（テストの態度評価を除く）の列に児童ごとの評価を打ち込んで上書きすると、補助簿の得点に保存され、開き直すと出る。
+    ''' 発言・ノートの観点（態度の 51・52）は観点の欄と見出しに名前で出る
     ''' </summary>
     <Fact>
     Public Sub 補助簿入力は児童ごとの項目の評価を保存する()
@@ -623,6 +624,9 @@ Public Class SetteiTests
         Assert.Equal({"T010001|2|A", "T010002|3|B"}, Rows(_DBFile, "SELECT JidoId, RenNo, Hyoka FROM D_TOKUTEN_HOJO WHERE TangenCd = '3030101' ORDER BY JidoId").ToArray())
         Using frm As PRJ_HojoboInput.F_HOJOBO = 補助簿入力を開く()
             Assert.Equal({"発言,ノート", "小野 さくら:A,", "佐藤 はると:,B"}, 補助簿入力の表(frm))
+            Dim sheet As FarPoint.Win.Spread.SheetView = Find(Of ComSpread.ComSpread)(frm, "FpSpread1").ActiveSheet
+            Assert.Equal({"粘り強さ", "自己調整"}, {sheet.Cells(0, 2).Text, sheet.Cells(0, 3).Text})
+            Assert.Equal({"全観点", "粘り強さ", "自己調整"}, Find(Of ComboBox)(frm, "cmbKanten").Items.Cast(Of Object)().Select(Function(k) k.ToString()).ToArray())
         End Using
     End Sub
 
@@ -669,26 +673,31 @@ Public Class SetteiTests
     End Sub
 
     ''' <summary>
-    ''' 補助簿の設定の単元：補助簿入力から開くとテストの設定の単元が並んで選んだ単元の項目が出て、項目を足すと単元の補助簿の項目に保存され、入力の表に列が出る
+    ''' 補助簿の設定の単元：補助簿入力から開くとテストの設定の単元が並んで選んだ単元の項目が出て、項目を足すと単元の補助簿の項目に保存され、入力の表に列が出る。
+    ''' 項目の観点には態度（13/13）も選べる
     ''' </summary>
     <Fact>
     Public Sub 補助簿の設定は単元を選んで評価項目を足す()
         テストの設定を済ませる()
         Dim tangen As String() = Nothing
+        Dim kanten As String() = Nothing
         Using frm As PRJ_HojoboInput.F_HOJOBO = 補助簿入力を開く()
             _Dialogs.Enqueue(Sub(f)
                                  tangen = Find(Of ComboBox)(f, "cmbTangen").Items.Cast(Of Object)().Select(Function(t) t.ToString()).ToArray()
                                  Dim sheet As FarPoint.Win.Spread.SheetView = Find(Of ComSpread.ComSpread)(f, "FpSpread1").ActiveSheet
-                                 sheet.Cells(4, 0).Value = ComShare.clsUtil.GetKanten(11, 11).ToString()
+                                 kanten = CType(sheet.Cells(4, 0).CellType, FarPoint.Win.Spread.CellType.ComboBoxCellType).Items
+                                 sheet.Cells(4, 0).Value = ComShare.clsUtil.GetKanten(13, 13).ToString()
                                  sheet.Cells(4, 1).Value = "音読"
                                  ClickButton(f, "btnClose")
                              End Sub)
             ClickButton(frm, "btnSetteiHojobo")
             Assert.True(ErrorLog() = String.Empty, ErrorLog())
             Assert.Equal("発言,ノート,音読", 補助簿入力の表(frm)(0))
+            Assert.Equal("主体的に学習に取り組む態度", Find(Of ComSpread.ComSpread)(frm, "FpSpread1").ActiveSheet.Cells(0, 4).Text)
         End Using
         Assert.Equal({"かけ算", "時こくと時間のもとめ方", "わり算", "たし算とひき算の筆算"}, tangen)
-        Assert.Equal({"4|11|音読"}, Rows(_DBFile, "SELECT RenNo, KantenCd, Komoku FROM M_TANGEN_HOJO WHERE TeacherId = 'T01' AND TangenCd = '3030101' AND RenNo > 3").ToArray())
+        Assert.Equal({"", "知識・技能", "思考・判断・表現", "主体的に学習に取り組む態度", "粘り強さ", "自己調整"}, kanten)
+        Assert.Equal({"4|13|音読"}, Rows(_DBFile, "SELECT RenNo, KantenCd, Komoku FROM M_TANGEN_HOJO WHERE TeacherId = 'T01' AND TangenCd = '3030101' AND RenNo > 3").ToArray())
     End Sub
 
     ''' <summary>
