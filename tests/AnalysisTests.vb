@@ -52,6 +52,8 @@ Public Class AnalysisTests
         If ComDB.DBGlobal.G_DB IsNot Nothing Then ComDB.DBGlobal.G_DB.DisConnect(True)
         ComShare.GL.clsGlobal.G_ShowMessage = True
         ComShare.GL.clsGlobal.G_Gaki = 1
+        ComShare.GL.clsGlobal.G_TeacherKbn = -1
+        ComShare.GL.clsGlobal.G_ClassKbn = -1
         Directory.Delete(_Dir, True)
     End Sub
 
@@ -532,6 +534,35 @@ Public Class AnalysisTests
                 Next
                 Assert.True(CBool(Invoke(joken, "OnOkButton")))
             End Using
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' 専科の先生（3年算数を受け持ち、自分のクラス 3年1組）でも、成績診断シートの観点別（014）と観点別単元別（029）の
+    ''' 学級の箱にそのクラスが出て、児童の算数の評価・到達率・学級平均が出る
+    ''' </summary>
+    <Fact>
+    Public Sub 専科の先生の成績診断シートは受け持つクラスの算数の得点を出す()
+        ComDB.DBGlobal.G_DB.Connect()
+        ComDB.DBGlobal.G_DB.ExecuteParams("UPDATE M_SENSEI SET TeacherKbn = 1")
+        ComDB.DBGlobal.G_DB.ExecuteParams("UPDATE M_CLASS SET ClassKbn = 1")
+        ComDB.DBGlobal.G_TC = New ComTeacher.TC(ComDB.DBGlobal.G_DB, ComDB.DBGlobal.G_SY, "1001")
+        ComDB.DBGlobal.G_DB.DisConnect(True)
+        ' メニューと同じく、専科の先生の（少人数でない）クラス区分
+        ComShare.GL.clsGlobal.G_TeacherKbn = 1
+        ComShare.GL.clsGlobal.G_ClassKbn = 1
+
+        Using frm As New PRJ_ChartSindan.F_CHARTSINDAN()
+            Show(frm)
+            Assert.Equal("3年1組", frm.cmbClass.Text)
+            Dim sheet As FarPoint.Win.Spread.SheetView = Find(Of ComSpread.ComSpread)(frm, "FpSpread1").ActiveSheet
+            Dim row As Integer = Enumerable.Range(0, sheet.RowCount).First(Function(r) sheet.Cells(r, 0).Text = "算数")
+            Assert.Equal({"知識・技能", "Ｂ", "77", "78"}, Cells(sheet, row + 1, 0, 3))
+        End Using
+        Using frm As New PRJ_SINDAN.F_SINDAN()
+            Show(frm)
+            Assert.Equal("3年1組", frm.cmbClass.Text)
+            Assert.Equal({"かけ算", "知識・技能", "A", "80", "73"}, Cells(Find(Of ComSpread.ComSpread)(frm, "FpSpread1").ActiveSheet, 2, 0, 4))
         End Using
     End Sub
 

@@ -14,8 +14,11 @@ Public Class ClassDataTests
 
     Private ReadOnly _Dir As String = Path.Combine(Path.GetTempPath(), "ClassDataTests_" & Guid.NewGuid().ToString("N"))
     Private ReadOnly _DBFile As String = Path.Combine(_Dir, "2024data.db")
+    ''' <summary>画面の読み込みで起きた例外は、エラーの画面を出さずにテストへ投げる</summary>
+    Private ReadOnly _例外 As Threading.ThreadExceptionEventHandler = Sub(sender, e) Throw New InvalidOperationException(e.Exception.ToString(), e.Exception)
 
     Public Sub New()
+        AddHandler Application.ThreadException, _例外
         Directory.CreateDirectory(_Dir)
         ComShare.GL.clsGlobal.G_Nendo = 2024
         ComShare.GL.clsGlobal.G_TeacherId = "T01"
@@ -32,6 +35,7 @@ Public Class ClassDataTests
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
+        RemoveHandler Application.ThreadException, _例外
         If ComDB.DBGlobal.G_DB IsNot Nothing Then ComDB.DBGlobal.G_DB.DisConnect(True)
         ComShare.GL.clsGlobal.G_ShowMessage = True
         Directory.Delete(_Dir, True)
@@ -152,6 +156,36 @@ Public Class ClassDataTests
         End Using
 
         Assert.Equal({"青木 ゆい", "石川 そら"}, SavedNames("T01C01"))
+    End Sub
+
+    ''' <summary>
+    ''' 専科の先生（3年算数、クラス 3年1組）の名簿: 組に自分のクラスが出て、今年度の担任のクラスを選んで呼び込んだ
+    ''' 児童が名簿に入り、登録すると自分のクラスの児童になる
+    ''' </summary>
+    <Fact>
+    Public Sub 専科の先生の名簿は担任のクラスの児童を呼び込んで登録する()
+        Dim rows As New List(Of Object())
+        rows.Add(New Object() {"INSERT INTO M_SENSEI (TeacherId, Nendo, TeacherNm, TeacherKbn, Gakisei, NiniHanei, Security) VALUES (?, ?, ?, ?, ?, ?, ?)", "T02", 2024, "佐藤", 1, 0, 0, 0})
+        rows.Add(New Object() {"INSERT INTO M_CLASS (Nendo, Nen, Kumi, ClassKbn, ClassId, TeacherId, ClassNo) VALUES (?, ?, ?, ?, ?, ?, ?)", 2024, 3, "1", 1, "T02C01", "T02", 1})
+        rows.Add(New Object() {"INSERT INTO M_SENKA_TANTO (TeacherId, Nen, SubjectCd) VALUES (?, ?, ?)", "T02", 3, 3})
+        rows.AddRange(Pupil("T01C01", "T010001", 1, "小野 さくら"))
+        rows.AddRange(Pupil("T01C01", "T010002", 2, "佐藤 はると"))
+        ログイン(rows.ToArray())
+        ComShare.GL.clsGlobal.G_TeacherId = "T02"
+        ComShare.GL.clsGlobal.G_TeacherKbn = 1
+        ComShare.GL.clsGlobal.G_ClassId = "T02C01"
+        先生のデータを読む(_DBFile, "T02")
+
+        Using frm As PRJ_ClassJido.F_CLASS_JIDO = OpenMeibo()
+            Assert.Equal("1", Find(Of ComboBox)(frm, "cmbKumiEx").Text)
+            Dim cmbMeibo As ComboBox = Find(Of ComboBox)(frm, "cmbMeibo")
+            Assert.Equal({"2024年度 3年1組 山田先生"}, cmbMeibo.Items.Cast(Of Object)().Select(Function(x) x.ToString()).ToArray())
+            cmbMeibo.SelectedIndex = 0
+            Click(Find(Of Control)(frm, "btnRead"))
+            Click(frm.btnClose)
+        End Using
+
+        Assert.Equal({"小野 さくら", "佐藤 はると"}, SavedNames("T02C01"))
     End Sub
 
     ''' <summary>名簿順: 2 人目を選んで「上へ」を押すと入れ替わり、その順で保存される</summary>

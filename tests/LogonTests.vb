@@ -182,6 +182,36 @@ Public Class LogonTests
         Assert.Equal("T01C001", Scalar("SELECT NowClassId FROM M_SENSEI WHERE TeacherId = ?", "T01"))
     End Sub
 
+    ''' <summary>
+    ''' 専科の先生（3年算数、クラス 3年1組）はログインすると、学級の箱に自分のクラスが出て、そのクラスが表示中の
+    ''' クラスになる（ログアウトで残る）
+    ''' </summary>
+    <Fact>
+    Public Sub 専科の先生はログインすると自分のクラスが表示中のクラスになる()
+        MakeDB(_DBFile, "main.sql", "T05", "佐藤", 1, "", -1, "")
+        Dim db As New clsDB
+        db.Connect(_DBFile, False)
+        db.ExecuteParams("UPDATE M_CLASS SET ClassKbn = 1")
+        db.ExecuteParams("INSERT INTO M_SENKA_TANTO (TeacherId, Nen, SubjectCd) VALUES ('T05', 3, 3)")
+        db.DisConnect(True)
+        Dim classId As String = Nothing
+
+        Using w As New 見張り(
+            "F_Login", New Action(Of Form)(Sub(f) ログインする(f, "T05", "")),
+            "F_Menu", New Action(Of Form)(Sub(f)
+                                              classId = Ctl(f, "cmbClass").SelectedClass
+                                              ログアウトして閉じる(f)
+                                          End Sub))
+            Using login As New PRJ_LOGON.F_Login
+                login.ShowDialog()
+            End Using
+            Assert.Empty(w.Errors)
+        End Using
+
+        Assert.Equal("T05C001", classId)
+        Assert.Equal("T05C001", Scalar("SELECT NowClassId FROM M_SENSEI WHERE TeacherId = ?", "T05"))
+    End Sub
+
     <Fact>
     Public Sub パスワードが違うと秘密の質問に進み正しいパスワードならログインする()
         MakeDB(_DBFile, "main.sql", "T02", "鈴木", 0, "abcd1", 1, "はなこ")

@@ -400,7 +400,7 @@ Partial Public Class F_Menu
     '******************************************************************************
     Private Sub SetClassKbn()
         If G_TeacherKbn.ToString = ToID(先生区分.専科) Then
-            G_ClassKbn = If(chkSenka.Checked, ToID(クラス区分.専科クラス), ToID(クラス区分.授業者))
+            G_ClassKbn = If(chkSenka.Checked, ToID(クラス区分.専科クラス), ToID(クラス区分.専科))
         Else
             G_ClassKbn = ToID(クラス区分.担任)
         End If

@@ -215,7 +215,7 @@ Namespace Global.ComTeacher
             Dim dt As New DataTable
             dt.Columns.Add("ClassId", Type.GetType("System.String"))
             dt.Columns.Add("Kumi", Type.GetType("System.String"))
-            For Each DAT As TC_CLASS In L_TC_CLASS.FindList(-1, ComShare.clsUtil.gfncNullDefInt(prmClassKbn), ComShare.clsUtil.gfncNullDefInt(prmNen))
+            For Each DAT As TC_CLASS In L_TC_CLASS.FindList(-1, ComShare.clsUtil.gfncNullDefInt(prmClassKbn), ComShare.clsUtil.gfncNullDefInt(prmNen)).FindAll(AddressOf L_TC_CLASS.LIST.Contains)
                 Dim dr As DataRow = dt.NewRow
                 dr("ClassId") = DAT.ClassId
                 dr("Kumi") = DAT.Kumi

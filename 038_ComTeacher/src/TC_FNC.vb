@@ -12,8 +12,8 @@ Namespace Global.ComTeacher
         Public Property Nen As Integer = -1
         '出欠の記録の入力方法
         Public Property Syuseki As Integer = 0
-        '専科モード
-        Public Property SenkaMode As Integer = -1
+        '専科モード（1 単式、2 単複式）
+        Public Property SenkaMode As Integer = 1
         '補助簿の評価
         Public Property HojoHyokaFlg As Integer = -1
         '評価の表示名
