@@ -106,10 +106,32 @@ Public Class AnalysisTests
         Throw New InvalidOperationException(e.Exception.ToString(), e.Exception)
     End Sub
 
-    ''' <summary>モーダルで開いたダイアログ（エラーのメッセージなど）は取り消して閉じる。エラーはログに残る。</summary>
-    Private Shared Sub ダイアログを閉じる(ByVal sender As Object, ByVal e As EventArgs)
+    ''' <summary>次に開くモーダルのダイアログで利用者が行う手順（無ければ閉じる）と、その手順の失敗</summary>
+    Private _Dialog As Action(Of Form)
+    Private _DialogError As Exception
+
+    ''' <summary>モーダルで開いたダイアログ（エラーのメッセージなど）は取り消して閉じる。エラーはログに残る。_Dialog があればその手順を行う。</summary>
+    Private Sub ダイアログを閉じる(ByVal sender As Object, ByVal e As EventArgs)
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-            If f.Visible AndAlso f.Modal Then f.Close()
+            If Not (f.Visible AndAlso f.Modal) Then Continue For
+            If _Dialog Is Nothing Then
+                f.Close()
+                Continue For
+            End If
+            Dim act As Action(Of Form) = _Dialog
+            _Dialog = Nothing
+            _Watch.Stop()
+            Try
+                ' 画面の Shown の処理（一覧の表示）を済ませてから
+                Application.DoEvents()
+                act(f)
+            Catch ex As Exception
+                ' 手順の失敗はテストで確かめ、ダイアログは閉じる（次のテストが止まらないよう）
+                _DialogError = ex
+                f.Close()
+            Finally
+                _Watch.Start()
+            End Try
         Next
     End Sub
 
@@ -185,6 +207,7 @@ Public Class AnalysisTests
     ''' <summary>
     ''' 観点別：学期の総計・到達率・評価と、観点ごとの単元の得点・観点合計・到達率・評価を出し（欠は「欠」で合計から除く）、
     ''' 評価の列ごとにＡＢＣの人数と割合を数える。観点を選ぶとその到達率の順に並び、Excel には表示している行だけが写る。
+    ''' 学期の欄の年間を選ぶと、観点ごとに学期の列と学期を通した合計を出す。
     ''' </summary>
     <Fact>
     Public Sub 観点別集計表は観点ごとの合計到達率評価とＡＢＣの人数を出しExcelに写す()
@@ -213,6 +236,11 @@ Public Class AnalysisTests
             Assert.Equal("200", ExcelCell(file, "C6"))
             Assert.Equal("C", ExcelCell(file, "L8"))
             Assert.Equal(" 1人( 33%)", ExcelCell(file, "C9"))
+
+            ' 年間：単元の列は学期の列になり、学期を通した合計を出す
+            一覧から選ぶ(Find(Of ComControl.ComHimaGakiCombo)(frm, "cmbGaki"), "年　間")
+            Assert.Equal({"1学期", "2学期", "3学期", "観点合計"}, Cells(sheet, 1, 7, 10))
+            Assert.Equal({"90", "0", "0", "90"}, Cells(sheet, 2, 7, 10))
         End Using
     End Sub
 
@@ -506,6 +534,82 @@ Public Class AnalysisTests
                 End Using
             End Using
         End Using
+    End Sub
+
+    ''' <summary>
+    ''' 成績診断シート（観点別）：学期の欄に年間と選択単元があり、選択単元を選ぶと単元の選択が開き、
+    ''' 選んだ単元（算数のかけ算）だけで観点の評価・到達率を出す
+    ''' </summary>
+    <Fact>
+    Public Sub 観点別診断シートの選択単元は選んだ単元だけで到達率を出す()
+        Using frm As New PRJ_ChartSindan.F_CHARTSINDAN()
+            Show(frm)
+            Dim cmb As ComControl.ComHimaGakiCombo = Find(Of ComControl.ComHimaGakiCombo)(frm, "cmbGaki")
+            Assert.Equal({"1学期", "2学期", "3学期", "年　間", "選択単元"}, cmb.Items.Select(Function(x) x.ToString()).ToArray())
+            _Dialog = Sub(dlg) 単元を選ぶ(dlg, "算数", "かけ算")
+            一覧から選ぶ(cmb, "選択単元")
+            ダイアログの手順を済ませた()
+            Dim sheet As FarPoint.Win.Spread.SheetView = Find(Of ComSpread.ComSpread)(frm, "FpSpread1").ActiveSheet
+            Dim row As Integer = Enumerable.Range(0, sheet.RowCount).First(Function(r) sheet.Cells(r, 0).Text = "算数")
+            ' 小野：かけ算だけの知識・技能 40/50、思考・判断・表現 35/50（1学期のわり算を入れると 70/90・85/110）
+            Assert.Equal({"知識・技能", "Ａ", "80"}, Cells(sheet, row + 1, 0, 2))
+            Assert.Equal({"思考・判断・表現", "Ｂ", "70"}, Cells(sheet, row + 2, 0, 2))
+        End Using
+        Assert.Equal({"3|0301|1", "3|0302|0"}, Rows(_DBFile, "SELECT SubjectCd, TangenCd, SelectFlg FROM M_SENTAKUTANGEN ORDER BY TangenCd").ToArray())
+    End Sub
+
+    ''' <summary>
+    ''' 成績診断シート（観点別単元別）：学期の欄に選択単元があり、選ぶと単元の選択が開き、シートには選んだ単元（かけ算）だけが出る
+    ''' </summary>
+    <Fact>
+    Public Sub 観点別単元別診断シートの選択単元は選んだ単元だけを出す()
+        Using frm As New PRJ_SINDAN.F_SINDAN()
+            Show(frm)
+            Dim cmb As ComControl.ComHimaGakiCombo = Find(Of ComControl.ComHimaGakiCombo)(frm, "cmbGaki")
+            Assert.Equal({"1学期", "2学期", "3学期", "選択単元"}, cmb.Items.Select(Function(x) x.ToString()).ToArray())
+            _Dialog = Sub(dlg) 単元を選ぶ(dlg, "算数", "かけ算")
+            一覧から選ぶ(cmb, "選択単元")
+            ダイアログの手順を済ませた()
+            Dim sheet As FarPoint.Win.Spread.SheetView = Find(Of ComSpread.ComSpread)(frm, "FpSpread1").ActiveSheet
+            Assert.Equal({"かけ算", "知識・技能", "A", "80", "73"}, Cells(sheet, 2, 0, 4))
+            Assert.Equal({"かけ算"}, Enumerable.Range(2, sheet.RowCount - 2).Select(Function(r) sheet.Cells(r, 0).Text).Where(Function(t) t <> "").ToArray())
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' 診断文の編集（観点別、成績診断シートの「診断文の編集」）：学期の欄に年間と選択単元があり、年間では総評の診断文を書けない
+    ''' </summary>
+    <Fact>
+    Public Sub 観点別の診断文の編集は年間と選択単元を選べ年間では総評を書けない()
+        Using frm As New PRJ_SINDAN.F_SINDAN()
+            Show(frm)
+            _Dialog = Sub(dlg)
+                          Dim cmb As ComControl.ComHimaGakiCombo = Find(Of ComControl.ComHimaGakiCombo)(dlg, "cmbGaki")
+                          Assert.Equal({"1学期", "2学期", "3学期", "年　間", "選択単元"}, cmb.Items.Select(Function(x) x.ToString()).ToArray())
+                          Dim sheet As FarPoint.Win.Spread.SheetView = Find(Of ComSpread.ComSpread)(dlg, "FpSpread1").ActiveSheet
+                          Assert.False(sheet.Cells(sheet.RowCount - 1, 3).Locked)
+                          一覧から選ぶ(cmb, "年　間")
+                          Assert.True(sheet.Cells(sheet.RowCount - 1, 3).Locked)
+                          dlg.Close()
+                      End Sub
+            Click(Find(Of Control)(frm, "btnSindanKanten"))
+            ダイアログの手順を済ませた()
+        End Using
+    End Sub
+
+    ''' <summary>_Dialog の手順が行われ、失敗しなかった</summary>
+    Private Sub ダイアログの手順を済ませた()
+        Assert.True(_DialogError Is Nothing, If(_DialogError Is Nothing, "", _DialogError.ToString()))
+        Assert.Null(_Dialog)
+    End Sub
+
+    ''' <summary>単元の選択（ComSentakuTangen）で教科 prmSubjectNm を選び、単元 prmTangenNm だけにチェックを入れて OK</summary>
+    Private Shared Sub 単元を選ぶ(ByVal prmDialog As Form, ByVal prmSubjectNm As String, ByVal prmTangenNm As String)
+        Dim cmb As ComboBox = Find(Of ComboBox)(prmDialog, "cmbSubject")
+        cmb.SelectedIndex = Enumerable.Range(0, cmb.Items.Count).First(Function(i) cmb.GetItemText(cmb.Items(i)) = prmSubjectNm)
+        Dim sheet As FarPoint.Win.Spread.SheetView = Find(Of ComSpread.ComSpread)(prmDialog, "FpSpread1").ActiveSheet
+        sheet.Cells(Enumerable.Range(1, sheet.RowCount - 1).First(Function(r) sheet.Cells(r, 2).Text = prmTangenNm), 0).Value = True
+        Click(Find(Of Control)(prmDialog, "btnOK"))
     End Sub
 
     ''' <summary>

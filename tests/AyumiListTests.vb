@@ -361,4 +361,59 @@ Public Class AyumiListTests
         Assert.Contains("校長", ShapeTexts(strFile))
     End Sub
 
+    ''' <summary>
+    ''' 生活の記録（メニューの 特活出欠行動の記録）：学期の欄に年間があり、年間を選ぶと年間の表示の切替と評価の貼り付けが出る
+    ''' </summary>
+    <Fact>
+    Public Sub 生活の記録の一覧は年間を選ぶと年間の表示になる()
+        ログイン()
+        _Dialogs.Enqueue(Sub(dlg)
+                             一覧から選ぶ(Find(Of ComControl.ComHimaGakiCombo)(dlg, "cmbGaki"), "年　間")
+                             Assert.True(Find(Of Control)(dlg, "pnlNenkan").Visible)
+                             Assert.True(Find(Of Control)(dlg, "btnPasteHyoka").Visible)
+                             Click(Find(Of Control)(dlg, "btnClose"))
+                         End Sub)
+        Menu("特活出欠行動の記録")
+        Assert.True(_Errors.Count = 0, String.Join(vbLf, _Seen) & vbLf & String.Join(vbLf, _Errors))
+        Assert.True(ErrorLog() = String.Empty, ErrorLog())
+    End Sub
+
+    ''' <summary>
+    ''' 所見一覧（指導要録）：学期の欄に年間があり、年間では「１～３学期の評価を貼り付け」が出て、全児童の１～３学期の所見を
+    ''' 年間の所見に貼り付け、閉じると保存する（指導要録資料の作成はこのコードにない画面なので、その画面と同じく先生・学級の情報を渡して開く）
+    ''' </summary>
+    <Fact>
+    Public Sub 指導要録の所見一覧は年間で各学期の所見を年間に貼り付ける()
+        ログイン()
+        For gaki As Integer = 1 To 3
+            Execute(_DBFile, "INSERT INTO D_JIDO_INFO (JidoId, Nendo, Gaki, Syoken) VALUES (?, 2024, ?, ?)", "T010001", gaki, gaki & "学期の所見")
+        Next
+        ComDB.DBGlobal.G_DB.Connect()
+        Dim tcn As New ComTeacher.TCN(ComShare.CS.clsCst.メニューNO.通知表の作成, ComDB.DBGlobal.G_DB, ComDB.DBGlobal.G_SY, ComDB.DBGlobal.G_TC, "T01", 3, False, True)
+        Dim cl As New ComClass.CL(ComDB.DBGlobal.G_DB, ComDB.DBGlobal.G_SY, ComDB.DBGlobal.G_TC, tcn, "T01", "T01C001", ComShare.CS.clsCst.メニューNO.通知表の作成)
+        ComDB.DBGlobal.G_DB.DisConnect(True)
+        '貼り付けの設定：全児童
+        _Dialogs.Enqueue(Sub(opt)
+                             Find(Of RadioButton)(opt, "rdbJido2").Checked = True
+                             Click(Find(Of Control)(opt, "btnOK"))
+                         End Sub)
+        Using frm As New PRJ_Ayumi.F_SyokenIchiran
+            frm.ExecMode = PRJ_Ayumi.F_SyokenIchiran.起動モード.指導要録
+            frm.C_TCN = tcn
+            frm.C_CL = cl
+            frm.Show()
+            Application.DoEvents()
+            Dim btn As Control = Find(Of Control)(frm, "btnGakiPaste")
+            Assert.False(btn.Visible)
+            一覧から選ぶ(Find(Of ComControl.ComHimaGakiCombo)(frm, "cmbGaki"), "年　間")
+            Assert.True(btn.Visible)
+            Click(btn)
+            Click(Find(Of Control)(frm, "btnClose"))
+        End Using
+        Assert.True(_Errors.Count = 0, String.Join(vbLf, _Seen) & vbLf & String.Join(vbLf, _Errors))
+        Assert.True(ErrorLog() = String.Empty, ErrorLog())
+        Assert.Equal({"F_PasteOption"}, _Seen.ToArray())
+        Assert.Equal({"T010001|1学期の所見" & vbCrLf & "2学期の所見" & vbCrLf & "3学期の所見"}, Rows(_DBFile, "SELECT JidoId, Syoken FROM D_JIDO_INFO WHERE Gaki = 9 AND Syoken <> ''").ToArray())
+    End Sub
+
 End Class

@@ -197,4 +197,14 @@ Friend Module TestSupport
         t.GetMethod("OnClickOpenSaveButton", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(dlg, {Nothing, EventArgs.Empty})
     End Sub
 
+    ''' <summary>丸い一覧（学期・学級の欄）で文字の項目を選ぶ（利用者が一覧から選ぶときと同じく ItemSelected が起きる）</summary>
+    Friend Sub 一覧から選ぶ(ByVal prmCombo As ComControl.ComHimaCombobox, ByVal prmText As String)
+        Dim i As Integer = prmCombo.Items.FindIndex(Function(x) x.ToString() = prmText)
+        Assert.True(i >= 0, prmText & " が無い：" & String.Join(",", prmCombo.Items))
+        Dim flags As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic
+        GetType(ComControl.ComHimaCombobox).GetField("_DropDown", flags).SetValue(prmCombo, New ComControl.ComHimaDropDown With {.SelectedItem = i})
+        GetType(ComControl.ComHimaCombobox).GetMethod("ItemSelected", flags).Invoke(prmCombo, New Object() {prmCombo, EventArgs.Empty})
+        Application.DoEvents()
+    End Sub
+
 End Module

@@ -907,7 +907,7 @@ Public Class LIST_CL_AVERAGE_TANGEN
 
         Dim List As New List(Of CL_AVERAGE_TANGEN)
         Dim ftangenlist As List(Of ComTeacher.TC_TANGEN)
-        ' True picks units by subject only. False also narrows them by prmGaki.
+        ' True picks the subject's units chosen in 選択単元. False narrows them by prmGaki.
         If blnSentakuTangen = True Then
             ftangenlist = prmCL.TCN.L_TC_TANGEN.PickupTangen(prmCL.TCN, prmSubjectCd)
         Else

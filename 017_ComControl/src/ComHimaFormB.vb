@@ -103,16 +103,15 @@ Public Class ComHimaFormB
         週案
         現学期
         週案年間あり
-        ' Kinds of their own that the screens name.
-        前期後期
-        前後期ある
-        学年
-        学年制
-        学年集計
-        教科別
-        指導要録
-        通知表_後期まで
         ' Names the screens use for the same kinds.
+        前期後期 = 組合せ設定あり
+        前後期ある = 年間あり
+        学年 = 学期のみ
+        学年制 = 学期のみ
+        学年集計 = 組合せ設定あり
+        教科別 = 年間あり
+        指導要録 = 年間あり
+        通知表_後期まで = 選択単元あり
         無し = なし
         使用しない = なし
         選択なし = なし

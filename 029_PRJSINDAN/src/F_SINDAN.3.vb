@@ -221,7 +221,7 @@ Partial Public Class F_SINDAN
         Dim L_TangenInfo As New List(Of TangenInfo)
         Dim l_Tangen As List(Of TC_TANGEN)
         ' Term 0 uses the PickupTangen overload that takes no term, so units are not limited to
-        ' one term.
+        ' one term; it gives only the units chosen in 選択単元.
         If intGaki = 0 Then
             l_Tangen = C_TCN.L_TC_TANGEN.PickupTangen(C_TCN, intSubjectCd)
         Else

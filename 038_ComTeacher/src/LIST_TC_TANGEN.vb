@@ -133,10 +133,10 @@ Namespace Global.ComTeacher
         End Function
 
         ''' <summary>
-        ''' 教科の全学期の画面に出す単元
+        ''' 教科の全学期の画面に出す単元のうち、選択単元に選んだもの（M_SENTAKUTANGEN の SelectFlg 1）
         ''' </summary>
         Public Function PickupTangen(ByVal prmTCN As TCN, ByVal prmSubjectCd As Integer) As List(Of TC_TANGEN)
-            Return PickupTangen(prmTCN, -1, prmSubjectCd)
+            Return PickupTangen(prmTCN, -1, prmSubjectCd).FindAll(Function(x) prmTCN.L_TC_SENTAKU_TANGEN.FindData(prmSubjectCd, x.TangenCd).SelectFlg = 1)
         End Function
 
         ''' <summary>

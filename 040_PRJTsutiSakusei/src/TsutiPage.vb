@@ -115,8 +115,8 @@ End Class
 Public Class TsutiSeikatsu
     ''' <summary>欄の作り</summary>
     Public Property Report As EnumReport = EnumReport.学期別
-    ''' <summary>学期ごとの列数（添字は学期）</summary>
-    Public Property SeikatsuRetsuSu As Integer() = {1, 1, 1, 1}
+    ''' <summary>学期ごとの列数（添字は学期。9 は年間）</summary>
+    Public Property SeikatsuRetsuSu As Integer() = Enumerable.Repeat(1, 10).ToArray()
     ''' <summary>生活のようすの欄</summary>
     Public Property SeikatsuYosu As New TsutiSeikatsuYosu
     ''' <summary>特別活動の欄（Detail 0～3 は活動、4 は活動のようす）</summary>
@@ -150,8 +150,8 @@ End Class
 ''' </summary>
 Public Class TsutiSeikatsuYosu
     Public Property HeaderKihon As New TsutiSeikatsuHeaderKihon
-    ''' <summary>学期ごとの設定（添字は学期）</summary>
-    Public Property DetailGakki As TsutiSeikatuDetailGaki() = {New TsutiSeikatuDetailGaki, New TsutiSeikatuDetailGaki, New TsutiSeikatuDetailGaki, New TsutiSeikatuDetailGaki}
+    ''' <summary>学期ごとの設定（添字は学期。9 は年間）</summary>
+    Public Property DetailGakki As TsutiSeikatuDetailGaki() = Enumerable.Range(0, 10).Select(Function(i) New TsutiSeikatuDetailGaki).ToArray()
 End Class
 
 Public Class TsutiSeikatsuHeaderKihon
