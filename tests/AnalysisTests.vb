@@ -537,10 +537,11 @@ Public Class AnalysisTests
 
     ''' <summary>
     ''' メニューの評価基準の設定（ComSetteiritsu を学級のデータを渡さずに開く）も学級の児童を読み、
-    ''' 観点の到達率（A 80%・B 50%）で分けた A・B・C の人数を出す
+    ''' 観点の到達率（A 80%・B 50%）で分けた A・B・C の人数を出す。Excel は保存先に選んだブック（雛形の写し）に
+    ''' 教科ごとの観点の到達率と人数を書く。
     ''' </summary>
     <Fact>
-    Public Sub メニューの評価基準の設定は学級の児童のＡＢＣの人数を出す()
+    Public Sub メニューの評価基準の設定は学級の児童のＡＢＣの人数を出しExcelに書く()
         ComDB.DBGlobal.G_DB.Connect()
         For Each k As Integer In {11, 12}
             ComDB.DBGlobal.G_DB.ExecuteParams("INSERT INTO M_SAIYO_KANTEN (TeacherId, Nendo, Nen, Gaki, SubjectCd, KantenCd, TestKbn, RitsuA, RitsuB, TestOmomi, HojoOmomi) VALUES ('1001', 2024, 3, 1, 3, ?, 1, 80, 50, 1, 0)", k)
@@ -552,6 +553,22 @@ Public Class AnalysisTests
             Dim sheet As FarPoint.Win.Spread.SheetView = Find(Of ComSpread.ComSpread)(frm, "sprTest").ActiveSheet
             ' 知識・技能の 1学期：鈴木 100%（A）・小野 77%（B）・佐藤 40%（C）
             Assert.Equal({"80", "1", "1", "1"}, {sheet.Cells(2, 2).Text, sheet.Cells(2, 3).Text, sheet.Cells(3, 3).Text, sheet.Cells(4, 3).Text})
+
+            ' Excel：保存先を選ぶと雛形（評価基準の設定2024.xlsx）を写して書く（ダイアログを閉じる時計は止めて保存先に答える）
+            Dim file As String = Path.Combine(_Dir, "評価基準の設定・3年.xlsx")
+            _Watch.Stop()
+            WithDialogs(Sub() ClickButton(frm, "btnExcel"),
+                        Sub(f)
+                            If f.GetType().Name = "MessageBoxForm" Then f.Close() Else SaveFileAs(f, file)
+                        End Sub)
+            _Watch.Start()
+            Using wb As New ClosedXML.Excel.XLWorkbook(file)
+                Dim ws As ClosedXML.Excel.IXLWorksheet = wb.Worksheet(1)
+                ' 算数の行の 2 行下が知識・技能：1学期の A・B の到達率と A・B・C の人数
+                Dim r As Integer = ws.Column(1).CellsUsed().First(Function(c) c.GetString() = "算数").Address.RowNumber + 2
+                Assert.Equal({"知識・技能", "80", "50", "1", "1", "1"}, {ws.Cell(r, 1).GetString(), ws.Cell(r, 3).GetString(), ws.Cell(r + 1, 3).GetString(),
+                                                                   ws.Cell(r, 4).GetString(), ws.Cell(r + 1, 4).GetString(), ws.Cell(r + 2, 4).GetString()})
+            End Using
         End Using
     End Sub
 

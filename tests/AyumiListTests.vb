@@ -291,6 +291,39 @@ Public Class AyumiListTests
     End Sub
 
     ''' <summary>
+    ''' 外国語活動の所見一覧（通知表の作成の外国語を所見形式にして所見を入れ「一覧表入力」）の Excel：出力の設定を OK で、
+    ''' 保存先のブック（3年は補助簿の雛形の写し）に児童ごとの所見が書かれる
+    ''' </summary>
+    <Fact>
+    Public Sub 外国語活動の所見一覧はExcelに児童の所見を書く()
+        ログイン()
+        Dim strFile As String = Path.Combine(_Dir, "外国語活動の記録.xlsx")
+        _Dialogs.Enqueue(Sub(dlg)
+                             Dim spr As ComSpread.ComSpread = Find(Of ComSpread.ComSpread)(dlg, "FpSpread1")
+                             Assert.Equal("小野 さくら", spr.ActiveSheet.Cells(1, 1).Text)
+                             Click(Find(Of Control)(dlg, "btnExcel"))
+                             Click(Find(Of Control)(dlg, "btnClose"))
+                         End Sub)
+        _Dialogs.Enqueue(Sub(kenin) Click(Find(Of Control)(kenin, "btnOK")))
+        _Files.Enqueue(strFile)
+        Using frm As New PRJ_Ayumi.F_AyumiSeikatsu()
+            frm.Show()
+            Application.DoEvents()
+            Find(Of TabControl)(frm, "TabControl1").SelectedTab = Find(Of TabPage)(frm, "tpgGai")
+            Find(Of RadioButton)(frm, "rdbGaiInput2").Checked = True
+            Find(Of TextBox)(frm, "txtLSyoken1").Text = "英語の歌を楽しく歌いました。"
+            Click(Find(Of Control)(frm, "btnAllInputGai"))
+            Assert.True(_Errors.Count = 0, String.Join(vbLf, _Seen) & vbLf & String.Join(vbLf, _Errors))
+            Assert.True(ErrorLog() = String.Empty, ErrorLog())
+        End Using
+        Assert.Equal({"F_SyokenIchiran", "ComKenin"}, _Seen.ToArray())
+        Using wb As New ClosedXML.Excel.XLWorkbook(strFile)
+            Dim ws As ClosedXML.Excel.IXLWorksheet = wb.Worksheets.Single()
+            Assert.Equal({"小野 さくら", "英語の歌を楽しく歌いました。"}, {ws.Cell("B3").GetString(), ws.Cell("E3").GetString()})
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' 所見一覧の語尾の変換：全児童を です・ます調 → である調 にすると、2人の所見の文ごとの語尾が変わって保存される
     ''' </summary>
     <Fact>

@@ -620,6 +620,47 @@ Public Class AyumiTests
     End Sub
 
     ''' <summary>
+    ''' 文例集の書き出しと読込：所見の「文例」の一覧で「閉じる」（Excel 出力）を押すと、保存先のブック（雛形の写し）に
+    ''' 学年・ポイント・文例が書かれ、「登録」（文例集の読込）でそのブックを総合所見へ読み込むと同じ文例が登録される
+    ''' </summary>
+    <Fact>
+    Public Sub 文例集の書き出したブックを読込で登録できる()
+        ログイン()
+        Dim db As New clsDB
+        db.Connect(_DBFile, False)
+        db.ExecuteParams("INSERT INTO M_BUNREI (TeacherId, Nendo, KomokuId, NEN, Point, Id, Bunrei, Fix, InsertDate) VALUES ('T01', 2024, 6, 3, 1, 1, ?, 1, '20240401000000000')", "学習に意欲的に取り組みました。")
+        db.DisConnect(True)
+        Dim file As String = Path.Combine(_Dir, "学習所見文例集.xlsx")
+
+        Using frm As New PRJ_Ayumi.F_AyumiSeikatsu()
+            frm.Show()
+            Application.DoEvents()
+            Find(Of TabControl)(frm, "TabControl1").SelectedTab = Find(Of TabPage)(frm, "tpgSkn")
+            Application.DoEvents()
+            Click(Find(Of Control)(frm, "btnBunrei"))
+            Dim dlg As ComDialog.ComJidoBunrei = Application.OpenForms.OfType(Of ComDialog.ComJidoBunrei)().Single()
+            WithDialogs(Sub() ClickButton(dlg, "btnClose"), Sub(f) SaveFileAs(f, file))
+            '読込の画面は項目（総合所見）のまま OK、ファイルの選択で書き出したブックを開く
+            WithDialogs(Sub() ClickButton(dlg, "btnOK"),
+                        Sub(f)
+                            If TypeOf f Is ComDialog.ComBunreiReadWrite Then
+                                f.BeginInvoke(New Action(Sub() ClickButton(f, "btnOK")))
+                            Else
+                                SaveFileAs(f, file)
+                            End If
+                        End Sub)
+            Assert.True(ErrorLog() = String.Empty, ErrorLog())
+            dlg.Close()
+        End Using
+
+        Using wb As New ClosedXML.Excel.XLWorkbook(file)
+            Dim ws As ClosedXML.Excel.IXLWorksheet = wb.Worksheets.Single()
+            Assert.Equal({"学習所見", "3年", "所見", "学習に意欲的に取り組みました。"}, {ws.Name, ws.Cell("A2").GetString(), ws.Cell("B2").GetString(), ws.Cell("C2").GetString()})
+        End Using
+        Assert.Equal({"1|3|1|学習に意欲的に取り組みました。"}, Rows(_DBFile, "SELECT KomokuId, NEN, Point, Bunrei FROM M_BUNREI WHERE KomokuId <> 6").ToArray())
+    End Sub
+
+    ''' <summary>
     ''' 評定の設定（学級担任）：教科ごとの観点の A・B・C の組み合わせの表が出て、自動計算を選んで OK すると、
     ''' 開き直しても自動計算が選ばれている
     ''' </summary>

@@ -407,6 +407,53 @@ Public Class SetteiTests
     End Sub
 
     ''' <summary>
+    ''' 補助簿の評価基準の設定（補助簿の設定の「評価項目設定」）の Excel：保存先のブック（雛形の写し）に、画面の観点ごとの
+    ''' A・B の到達率が教科の順（国語・社会・算数…）のかたまりで書かれる
+    ''' </summary>
+    <Fact>
+    Public Sub 補助簿の評価基準の設定はExcelに観点ごとの到達率を書く()
+        テストの設定を済ませる()
+        '算数の補助簿の評価基準（1学期の知識・技能だけ A85・B45、ほかは A80・B40）
+        Execute(_DBFile, "DELETE FROM M_SAIYO_KANTEN WHERE TeacherId = 'T01' AND SubjectCd = 3 AND TestKbn = 2")
+        For Each gaki As Integer In {1, 2, 3, 9}
+            For Each kanten As Integer In {11, 12, 13}
+                Dim first As Boolean = gaki = 1 AndAlso kanten = 11
+                Execute(_DBFile, "INSERT INTO M_SAIYO_KANTEN (TeacherId, Nendo, Nen, Gaki, SubjectCd, KantenCd, TestKbn, RitsuA, RitsuB, TestOmomi, HojoOmomi) VALUES ('T01', 2024, 3, ?, 3, ?, 2, ?, ?, 1, 0.5)",
+                        gaki, kanten, If(first, 85, 80), If(first, 45, 40))
+            Next
+        Next
+        ログイン()
+        Dim file As String = Path.Combine(_Dir, "hyokakijun_hojo.xlsx")
+        Dim shown As String() = Nothing
+        Using frm As New PRJ_HojoboInput.F_HOJOBO
+            frm.MenuNo = ComShare.CS.clsCst.メニューNO._3_補助簿
+            frm.Show()
+            Application.DoEvents()
+            _Files.Enqueue(file)
+            _Dialogs.Enqueue(Sub(f)
+                                 ClickButton(f, "btnHyoka")
+                                 ClickButton(f, "btnClose")
+                             End Sub)
+            _Dialogs.Enqueue(Sub(f)
+                                 Dim sheet As FarPoint.Win.Spread.SheetView = Find(Of ComSpread.ComSpread)(f, "FpSpread1").ActiveSheet
+                                 '算数（今の教科）の知識・技能：1学期の A・B
+                                 shown = {sheet.Cells(2, 1).Text, sheet.Cells(2, 2).Text}
+                                 ClickButton(f, "btnExcel")
+                                 ClickButton(f, "btnClose")
+                             End Sub)
+            ClickButton(frm, "btnSetteiHojobo")
+            Assert.True(ErrorLog() = String.Empty, ErrorLog())
+        End Using
+        Assert.Equal({"85", "45"}, shown)
+        Using wb As New ClosedXML.Excel.XLWorkbook(file)
+            Dim ws As ClosedXML.Excel.IXLWorksheet = wb.Worksheet(1)
+            '3 つめのかたまり（算数）の知識・技能の行
+            Dim r As Integer = ws.Column(1).CellsUsed().Where(Function(c) c.GetString() = "知識・技能").ElementAt(2).Address.RowNumber
+            Assert.Equal(shown, {ws.Cell(r, 2).GetString(), ws.Cell(r, 3).GetString()})
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' 補助簿の設定：一覧から設定を開き、A・B・C の素点とテスト・補助簿の重みを変えて閉じると、採用と採用観点に保存される
     ''' </summary>
     <Fact>
