@@ -323,6 +323,54 @@ Public Class AyumiListTests
         End Using
     End Sub
 
+    '外国語活動の所見一覧の学期ごとの所見の列（_Col_EHyoka1～3）と学期表示の所見の列（_Col_EHyoka）
+    Private Const COL_G_Hyoka1 As Integer = 5
+    Private Const COL_G_Hyoka As Integer = 8
+
+    ''' <summary>
+    ''' 外国語活動の所見一覧の全学期表示：今の学期の所見を打ち込んで全学期表示にすると 3 つの学期の所見が並び、
+    ''' Excel（全学期の雛形の写し）の C～E 列に学期ごとの所見が書かれる
+    ''' </summary>
+    <Fact>
+    Public Sub 外国語活動の所見一覧は全学期表示で学期ごとの所見をExcelに書く()
+        ログイン()
+        Dim db As New clsDB
+        db.Connect(_DBFile, False)
+        db.ExecuteParams("INSERT INTO D_AYUMI_JIDO (JidoId, Nendo, Gaki, LSyoken) VALUES (?, 2024, 2, ?)", "T010001", "アルファベットを読めました。")
+        db.ExecuteParams("INSERT INTO D_AYUMI_JIDO (JidoId, Nendo, Gaki, LSyoken) VALUES (?, 2024, 3, ?)", "T010001", "進んで英語で話しました。")
+        db.DisConnect(True)
+        Dim strFile As String = Path.Combine(_Dir, "外国語活動の記録_全学期.xlsx")
+        _Dialogs.Enqueue(Sub(dlg)
+                             Dim spr As ComSpread.ComSpread = Find(Of ComSpread.ComSpread)(dlg, "FpSpread1")
+                             Input(spr, 1, COL_G_Hyoka, "英語の歌を楽しく歌いました。")
+                             Dim rdb As RadioButton = Find(Of RadioButton)(dlg, "rdbDisp2")
+                             rdb.Select()
+                             rdb.Checked = True
+                             Assert.Equal({"英語の歌を楽しく歌いました。", "アルファベットを読めました。", "進んで英語で話しました。"},
+                                          Enumerable.Range(COL_G_Hyoka1, 3).Select(Function(c) spr.ActiveSheet.Cells(1, c).Text).ToArray())
+                             Click(Find(Of Control)(dlg, "btnExcel"))
+                             Click(Find(Of Control)(dlg, "btnClose"))
+                         End Sub)
+        _Dialogs.Enqueue(Sub(kenin) Click(Find(Of Control)(kenin, "btnOK")))
+        _Files.Enqueue(strFile)
+        Using frm As New PRJ_Ayumi.F_AyumiSeikatsu()
+            frm.Show()
+            Application.DoEvents()
+            Find(Of TabControl)(frm, "TabControl1").SelectedTab = Find(Of TabPage)(frm, "tpgGai")
+            Find(Of RadioButton)(frm, "rdbGaiInput2").Checked = True
+            Click(Find(Of Control)(frm, "btnAllInputGai"))
+            Assert.True(_Errors.Count = 0, String.Join(vbLf, _Seen) & vbLf & String.Join(vbLf, _Errors))
+            Assert.True(ErrorLog() = String.Empty, ErrorLog())
+        End Using
+        Assert.Equal({"F_SyokenIchiran", "ComKenin"}, _Seen.ToArray())
+        Assert.Equal({"T010001|英語の歌を楽しく歌いました。"}, Rows(_DBFile, "SELECT JidoId, LSyoken FROM D_AYUMI_JIDO WHERE Gaki = 1 AND LSyoken <> '' ORDER BY JidoId").ToArray())
+        Using wb As New ClosedXML.Excel.XLWorkbook(strFile)
+            Dim ws As ClosedXML.Excel.IXLWorksheet = wb.Worksheets.Single()
+            Assert.Equal({"小野 さくら", "英語の歌を楽しく歌いました。", "アルファベットを読めました。", "進んで英語で話しました。"},
+                         {ws.Cell("B3").GetString(), ws.Cell("C3").GetString(), ws.Cell("D3").GetString(), ws.Cell("E3").GetString()})
+        End Using
+    End Sub
+
     ''' <summary>
     ''' 所見一覧の語尾の変換：全児童を です・ます調 → である調 にすると、2人の所見の文ごとの語尾が変わって保存される
     ''' </summary>
