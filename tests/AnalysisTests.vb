@@ -478,6 +478,30 @@ Public Class AnalysisTests
     End Sub
 
     ''' <summary>
+    ''' 成績診断シート（観点別）：平均を全国にすると、採用した教科書の単元の全国平均点（配点 50 の観点で 41・38）を
+    ''' 配点で割った到達率を出す（算数 1学期にかけ算 3030101 を加えると知識・技能 82・思考・判断・表現 76。100 を超えない）
+    ''' </summary>
+    <Fact>
+    Public Sub 観点別診断シートの全国平均は教科書の単元の全国平均点の到達率を出す()
+        Dim db As New clsDB
+        db.Connect(_DBFile, False)
+        db.ExecuteParams("INSERT INTO M_TANGEN (TeacherId, Nendo, Nen, Gaki, SubjectCd, TangenCd, TangenNm, TangenKbn, Status, Gengo, Omomiritsu, HoryuFlg, JisakuFlg, TaidoFlg, Sort) VALUES ('1001', 2024, 3, 1, 3, '3030101', 'かけ算', 0, 0, 0, 100, 0, 0, 0, 3)")
+        For Each k As String In Rows(_FixFile, "SELECT Nyujun, KantenCd, RyoikiCd, Haiten FROM S_KANTEN WHERE TangenCd = '3030101'")
+            Dim v As String() = k.Split("|"c)
+            db.ExecuteParams("INSERT INTO M_KANTEN (TeacherId, Nendo, Nen, Gaki, SubjectCd, TangenCd, TangenKbn, Nyujun, KantenCd, RyoikiCd, Haiten, HyokaA, HyokaB, HoryuFlg) VALUES ('1001', 2024, 3, 1, 3, '3030101', 0, ?, ?, ?, ?, 0, 0, 0)", v(0), v(1), v(2), v(3))
+        Next
+        db.DisConnect(True)
+
+        Using frm As New PRJ_ChartSindan.F_CHARTSINDAN()
+            Show(frm)
+            Find(Of ComControl.ComClassicComboBox)(frm, "cmbAvgType").SelectedIndex = 2
+            Dim sheet As FarPoint.Win.Spread.SheetView = Find(Of ComSpread.ComSpread)(frm, "FpSpread1").ActiveSheet
+            Dim row As Integer = Enumerable.Range(0, sheet.RowCount).First(Function(r) sheet.Cells(r, 0).Text = "算数")
+            Assert.Equal({"82", "76"}, {sheet.Cells(row + 1, 3).Text, sheet.Cells(row + 2, 3).Text})
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' 成績診断シート（観点別）：児童の学期のメモは、入力欄を離れるとその児童・学期に付き、閉じると保存される
     ''' </summary>
     <Fact>
