@@ -124,6 +124,20 @@ Public Class AyumiListTests
         End Using
     End Sub
 
+    ''' <summary>通知表の作成の外国語を所見形式にして（1学期の所見 prmSyoken を入れて）「一覧表入力」を押す</summary>
+    Private Sub 外国語活動の所見一覧を開く(Optional ByVal prmSyoken As String = Nothing)
+        Using frm As New PRJ_Ayumi.F_AyumiSeikatsu()
+            frm.Show()
+            Application.DoEvents()
+            Find(Of TabControl)(frm, "TabControl1").SelectedTab = Find(Of TabPage)(frm, "tpgGai")
+            Find(Of RadioButton)(frm, "rdbGaiInput2").Checked = True
+            If prmSyoken IsNot Nothing Then Find(Of TextBox)(frm, "txtLSyoken1").Text = prmSyoken
+            Click(Find(Of Control)(frm, "btnAllInputGai"))
+            Assert.True(_Errors.Count = 0, String.Join(vbLf, _Seen) & vbLf & String.Join(vbLf, _Errors))
+            Assert.True(ErrorLog() = String.Empty, ErrorLog())
+        End Using
+    End Sub
+
     '学習の記録（観点が上側）の児童の行と国語の列
     Private Const ROW_L_Jido1 As Integer = 3
     Private Const COL_L_Kokugo1 As Integer = 3
@@ -306,16 +320,7 @@ Public Class AyumiListTests
                          End Sub)
         _Dialogs.Enqueue(Sub(kenin) Click(Find(Of Control)(kenin, "btnOK")))
         _Files.Enqueue(strFile)
-        Using frm As New PRJ_Ayumi.F_AyumiSeikatsu()
-            frm.Show()
-            Application.DoEvents()
-            Find(Of TabControl)(frm, "TabControl1").SelectedTab = Find(Of TabPage)(frm, "tpgGai")
-            Find(Of RadioButton)(frm, "rdbGaiInput2").Checked = True
-            Find(Of TextBox)(frm, "txtLSyoken1").Text = "英語の歌を楽しく歌いました。"
-            Click(Find(Of Control)(frm, "btnAllInputGai"))
-            Assert.True(_Errors.Count = 0, String.Join(vbLf, _Seen) & vbLf & String.Join(vbLf, _Errors))
-            Assert.True(ErrorLog() = String.Empty, ErrorLog())
-        End Using
+        外国語活動の所見一覧を開く("英語の歌を楽しく歌いました。")
         Assert.Equal({"F_SyokenIchiran", "ComKenin"}, _Seen.ToArray())
         Using wb As New ClosedXML.Excel.XLWorkbook(strFile)
             Dim ws As ClosedXML.Excel.IXLWorksheet = wb.Worksheets.Single()
@@ -353,15 +358,7 @@ Public Class AyumiListTests
                          End Sub)
         _Dialogs.Enqueue(Sub(kenin) Click(Find(Of Control)(kenin, "btnOK")))
         _Files.Enqueue(strFile)
-        Using frm As New PRJ_Ayumi.F_AyumiSeikatsu()
-            frm.Show()
-            Application.DoEvents()
-            Find(Of TabControl)(frm, "TabControl1").SelectedTab = Find(Of TabPage)(frm, "tpgGai")
-            Find(Of RadioButton)(frm, "rdbGaiInput2").Checked = True
-            Click(Find(Of Control)(frm, "btnAllInputGai"))
-            Assert.True(_Errors.Count = 0, String.Join(vbLf, _Seen) & vbLf & String.Join(vbLf, _Errors))
-            Assert.True(ErrorLog() = String.Empty, ErrorLog())
-        End Using
+        外国語活動の所見一覧を開く()
         Assert.Equal({"F_SyokenIchiran", "ComKenin"}, _Seen.ToArray())
         Assert.Equal({"T010001|英語の歌を楽しく歌いました。"}, Rows(_DBFile, "SELECT JidoId, LSyoken FROM D_AYUMI_JIDO WHERE Gaki = 1 AND LSyoken <> '' ORDER BY JidoId").ToArray())
         Using wb As New ClosedXML.Excel.XLWorkbook(strFile)
