@@ -293,10 +293,11 @@ Public Class LogonTests
         Using w As New 見張り(
             "F_Login", New Action(Of Form)(Sub(f) ログインする(f, "T01", "")),
             "F_Menu", New Action(Of Form)(Sub(f)
-                                              ' 基本設定のタブの「クラス情報の変更」
+                                              ' 基本設定のタブの「クラス情報の変更」。タブのボタンはどれもその中央でクリックを受ける（座席表が隣に隠れない）
                                               押す(Ctl(f, "btnMenu6"))
                                               For Each i As Integer In Enumerable.Range(1, 9)
                                                   Dim btn As Control = Ctl(f, "btnKomoku" & i.ToString)
+                                                  If btn.Visible Then Assert.Same(btn, ControlAt(btn, New Drawing.Point(btn.Width \ 2, btn.Height \ 2)))
                                                   If Equals(btn.Tag, ComShare.CS.clsCst.メニューNO.クラス情報の変更) Then 押す(btn)
                                               Next
                                               ログアウトして閉じる(f)

@@ -353,6 +353,7 @@ Partial Class F_CLASS_JIDO
         Me.btnSansyo.CausesValidation = False
         Me.btnSansyo.Size = New System.Drawing.Size(90, 33)
         Me.btnSansyo.ImageName = "B_参照"
+        Me.btnSansyo.Caption = "参照"
         Me.btnSansyo.Location = New System.Drawing.Point(6, 64)
         Me.btnSansyo.Name = "btnSansyo"
         Me.btnSansyo.TabIndex = 2
@@ -371,6 +372,7 @@ Partial Class F_CLASS_JIDO
         Me.btnRead.CausesValidation = False
         Me.btnRead.Size = New System.Drawing.Size(90, 33)
         Me.btnRead.ImageName = "B_呼込"
+        Me.btnRead.Caption = "呼込"
         Me.btnRead.Location = New System.Drawing.Point(202, 99)
         Me.btnRead.Name = "btnRead"
         Me.btnRead.TabIndex = 4
@@ -391,6 +393,7 @@ Partial Class F_CLASS_JIDO
         Me.btnReadSido.CausesValidation = False
         Me.btnReadSido.Size = New System.Drawing.Size(185, 33)
         Me.btnReadSido.ImageName = "B_要録読込"
+        Me.btnReadSido.Caption = "要録読込"
         Me.btnReadSido.Location = New System.Drawing.Point(6, 10)
         Me.btnReadSido.Name = "btnReadSido"
         Me.btnReadSido.TabIndex = 0
@@ -442,6 +445,7 @@ Partial Class F_CLASS_JIDO
         Me.btnClassHen.CausesValidation = False
         Me.btnClassHen.Size = New System.Drawing.Size(185, 33)
         Me.btnClassHen.ImageName = "B_クラス編成"
+        Me.btnClassHen.Caption = "クラス編成"
         Me.btnClassHen.Location = New System.Drawing.Point(14, 10)
         Me.btnClassHen.Name = "btnClassHen"
         Me.btnClassHen.TabIndex = 0
@@ -462,6 +466,7 @@ Partial Class F_CLASS_JIDO
         Me.btnUp.CausesValidation = False
         Me.btnUp.Size = New System.Drawing.Size(90, 33)
         Me.btnUp.ImageName = "B_上へ"
+        Me.btnUp.Caption = "上へ"
         Me.btnUp.Location = New System.Drawing.Point(14, 96)
         Me.btnUp.Name = "btnUp"
         Me.btnUp.TabIndex = 2
@@ -472,6 +477,7 @@ Partial Class F_CLASS_JIDO
         Me.btnDown.CausesValidation = False
         Me.btnDown.Size = New System.Drawing.Size(90, 33)
         Me.btnDown.ImageName = "B_下へ"
+        Me.btnDown.Caption = "下へ"
         Me.btnDown.Location = New System.Drawing.Point(109, 96)
         Me.btnDown.Name = "btnDown"
         Me.btnDown.TabIndex = 3
@@ -482,6 +488,7 @@ Partial Class F_CLASS_JIDO
         Me.btnClear.CausesValidation = False
         Me.btnClear.Size = New System.Drawing.Size(185, 33)
         Me.btnClear.ImageName = "B_空行クリア"
+        Me.btnClear.Caption = "空行クリア"
         Me.btnClear.Location = New System.Drawing.Point(14, 139)
         Me.btnClear.Name = "btnClear"
         Me.btnClear.TabIndex = 4
@@ -492,6 +499,7 @@ Partial Class F_CLASS_JIDO
         Me.btnManagement1.CausesValidation = False
         Me.btnManagement1.Size = New System.Drawing.Size(185, 33)
         Me.btnManagement1.ImageName = "B_全校管理番号"
+        Me.btnManagement1.Caption = "全校管理番号"
         Me.btnManagement1.Location = New System.Drawing.Point(14, 182)
         Me.btnManagement1.Name = "btnManagement1"
         Me.btnManagement1.TabIndex = 5
