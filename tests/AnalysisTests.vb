@@ -697,7 +697,7 @@ Public Class AnalysisTests
     ''' <summary>
     ''' メニューの評価基準の設定（ComSetteiritsu を学級のデータを渡さずに開く）も学級の児童を読み、
     ''' 観点の到達率（A 80%・B 50%）で分けた A・B・C の人数を出す。Excel は保存先に選んだブック（雛形の写し）に
-    ''' 教科ごとの観点の到達率と人数を書く。
+    ''' 教科ごとの観点の到達率と人数を、雛形の見出しの下に書く。
     ''' </summary>
     <Fact>
     Public Sub メニューの評価基準の設定は学級の児童のＡＢＣの人数を出しExcelに書く()
@@ -727,6 +727,8 @@ Public Class AnalysisTests
                 Dim r As Integer = ws.Column(1).CellsUsed().First(Function(c) c.GetString() = "算数").Address.RowNumber + 2
                 Assert.Equal({"知識・技能", "80", "50", "1", "1", "1"}, {ws.Cell(r, 1).GetString(), ws.Cell(r, 3).GetString(), ws.Cell(r + 1, 3).GetString(),
                                                                    ws.Cell(r, 4).GetString(), ws.Cell(r + 1, 4).GetString(), ws.Cell(r + 2, 4).GetString()})
+                ' 雛形の見出し：到達率・人数、評価の A、年間
+                Assert.Equal({"到達率", "人数", "A（%以上）", "年　間"}, {ws.Cell(r - 1, 3).GetString(), ws.Cell(r - 1, 4).GetString(), ws.Cell(r, 2).GetString(), ws.Cell(r - 2, 9).GetString()})
             End Using
         End Using
     End Sub

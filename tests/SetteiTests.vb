@@ -428,7 +428,7 @@ Public Class SetteiTests
 
     ''' <summary>
     ''' 補助簿の評価基準の設定（補助簿の設定の「評価項目設定」）の Excel：保存先のブック（雛形の写し）に、画面の観点ごとの
-    ''' A・B の到達率が教科の順（国語・社会・算数…）のかたまりで書かれる
+    ''' A・B の到達率が教科の順（国語・社会・算数…）のかたまりで、雛形の教科名と見出しの下に書かれる
     ''' </summary>
     <Fact>
     Public Sub 補助簿の評価基準の設定はExcelに観点ごとの到達率を書く()
@@ -470,6 +470,8 @@ Public Class SetteiTests
             '3 つめのかたまり（算数）の知識・技能の行
             Dim r As Integer = ws.Column(1).CellsUsed().Where(Function(c) c.GetString() = "知識・技能").ElementAt(2).Address.RowNumber
             Assert.Equal(shown, {ws.Cell(r, 2).GetString(), ws.Cell(r, 3).GetString()})
+            ' かたまりの頭（雛形）：教科名と、値の列の見出し
+            Assert.Equal({"算数", "A（%以上）", "B（%以上）"}, {ws.Cell(r - 2, 1).GetString(), ws.Cell(r - 1, 2).GetString(), ws.Cell(r - 1, 3).GetString()})
         End Using
     End Sub
 
