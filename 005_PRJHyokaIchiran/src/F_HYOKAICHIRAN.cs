@@ -488,8 +488,9 @@ namespace PRJ_HyokaIchiran {
                 }
 
                 rowCount++; // 合計分
-                // For a subject with no viewpoints, row stays -1 and only the total line would be
-                // merged. The merge would then start at index -1.
+                // For a subject with no viewpoints, row is taken from the total line, so only the
+                // total line is merged.
+                if (row == -1) { row = GetKantenPos(subjectCd, SUM_KantenCd); } // 列位置
                 CellSetMarge(行列.行, row, POS_SubjectNm, rowCount);
             }
 
@@ -984,6 +985,7 @@ namespace PRJ_HyokaIchiran {
                     j = j + 1;
                 }
 
+                if (rowPos == -1) { rowPos = j; }  // 行位置
                 cntRow++; // 合計分
                 j = j + 1;
                 // The subject-name cells are merged down over the viewpoint lines and the total
@@ -1157,12 +1159,13 @@ namespace PRJ_HyokaIchiran {
                     i = i + 1;
                 }
 
+                if (rowPos == -1) { rowPos = i; }  // 列位置
                 XlsCreator1.Cell(clsUtil.ExlR1C1ToA1(EL_ROW_KantenNm1, i, EL_ROW_KantenNm2, i)).Attr.MergeCells = true;  // マージ処理（合計）
                 cntCol++;
                 i = i + 1;
 
-                // rowPos is the first column of the subject. With no viewpoints it stays -1, so
-                // the merge range would start at column -1.
+                // rowPos is the first column of the subject. With no viewpoints it is the total
+                // column, so only that column is merged.
                 XlsCreator1.Cell(clsUtil.ExlR1C1ToA1(EL_ROW_SubjectNm, rowPos, EL_ROW_SubjectNm, rowPos + cntCol - 1)).Attr.MergeCells = true; // マージ処理（教科）
             }
 
@@ -1522,7 +1525,7 @@ namespace PRJ_HyokaIchiran {
                         // belong to the other method are dropped. Index 0 and index 1 are the two
                         // states returned by テスト入力方法チェック.
                         if (wkTangenStates[0] == true && wkTangenStates[1] == false) {
-                            if (kantenList[i].CKantenCd == 14 || kantenList[i].KantenCd == 15) { kantenList.RemoveAt(i); }
+                            if (kantenList[i].CKantenCd == 14 || kantenList[i].CKantenCd == 15) { kantenList.RemoveAt(i); }
                         } else if (wkTangenStates[0] == false && wkTangenStates[1] == true) {
                             if (kantenList[i].CKantenCd == 11) { kantenList.RemoveAt(i); }
                         }
