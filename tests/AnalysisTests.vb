@@ -396,6 +396,26 @@ Public Class AnalysisTests
     End Sub
 
     ''' <summary>
+    ''' 評価一覧表：観点が残らない教科（評価領域別で粘り強さを選ぶ）は、合計の行（左指定では列）だけを教科名でまとめて Excel に書く
+    ''' </summary>
+    <Fact>
+    Public Sub 評価一覧表は観点のない教科を合計だけでExcelに書く()
+        Using frm As New PRJ_HyokaIchiran.F_HYOKAICHIRAN()
+            Show(frm)
+            Find(Of RadioButton)(frm, "rdbKanten2").Checked = True
+            Find(Of RadioButton)(frm, "rdbTaido2").Checked = True
+            Dim file As String = ExcelCopy("テスト評価一覧表上.xlsx")
+            Invoke(frm, "OutPutExcelU", file)
+            Assert.Equal({"国語", "合　　計", "社会"}, {ExcelCell(file, "A4"), ExcelCell(file, "B4"), ExcelCell(file, "A5")})
+
+            Find(Of RadioButton)(frm, "rdbTitle2").Checked = True
+            file = ExcelCopy("テスト評価一覧表左.xlsx")
+            Invoke(frm, "OutPutExcelL", file)
+            Assert.Equal({"国語", "合　　計", "社会"}, {ExcelCell(file, "C2"), ExcelCell(file, "C3"), ExcelCell(file, "D2")})
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' 成績診断シート（観点別）：児童の観点ごとの評価・到達率・学級平均と、評価に合う診断文を出し、
     ''' 印刷（学期）のページと Excel（児童ごとのシート）にも同じ値と診断文が出る
     ''' </summary>
