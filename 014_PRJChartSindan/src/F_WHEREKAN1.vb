@@ -253,7 +253,7 @@ Public Class F_WHEREKAN1
         End If
         Dim defInfo As ComTeacher.TC_PRINT_DEFAULT = DBGlobal.G_TC.L_TC_PRINT_DEFAULT.FindData(title)
         ' A blank saved sheet name keeps the current name.
-        If Not String.IsNullOrEmpty(defInfo.S01) Then txtSheetName.Text = defInfo.S01      'タグNo.6360
+        If Not String.IsNullOrEmpty(defInfo.S01) Then txtSheetName.Text = defInfo.S01
         '国語
         If chkSubject1.Visible AndAlso chkSubject1.Enabled = True Then
             ' Saved choices are applied only to visible, enabled boxes, so a stored "1" cannot
@@ -357,7 +357,7 @@ Public Class F_WHEREKAN1
         defInfo.TeacherId = G_TeacherId
         defInfo.Title = title
         'シート名
-        defInfo.S01 = txtSheetName.Text      'タグNo.6360
+        defInfo.S01 = txtSheetName.Text
         '教科選択ボタンの設定(成績処分対象外の教科を保存時は『0』とする)
         '国語
         If chkSubject1.Visible AndAlso chkSubject1.Enabled Then
