@@ -230,11 +230,11 @@ Partial Public Class F_Menu
             lblTalk1.Visible = False
             lblTalk2.Visible = False
 
-            ' 全校生徒発表の場合はテカされずに表示する 2017/07/14 No.006
+            ' 全校生徒発表の場合はテカされずに表示する 2017/07/14
             If clsGlobal.G_機能制限 = "000000" Then
                 btnMenu5.Checked = True
                 btnMenu1.Enabled = False
-                btnMenu6.Enabled = False ' 2017/07/20 No.016
+                btnMenu6.Enabled = False
                 btnMenu1_Click(btnMenu5, EventArgs.Empty)
             Else
                 btnMenu1.Checked = True
@@ -242,7 +242,7 @@ Partial Public Class F_Menu
             End If
             ' The form is repainted before the procedure list is drawn.
             Refresh()
-            ShowZenkoTejun()    ' 2017/07/06 no.004 
+            ShowZenkoTejun()
         End If
 
         SetTalkingComment()
@@ -642,7 +642,7 @@ Partial Public Class F_Menu
         SetTalkingComment()
         CheckDispCount()
 
-        Me.Show() ' 2017/07/14 No.005
+        Me.Show()
     End Sub
 
 
