@@ -463,7 +463,6 @@ Public Class LIST_JD_INFO_M
                     ' This mode adds nothing here, so its totals stay 0.
                     Case CS.InputCharTypeExtend.ToID(clsCst.出欠の記録入力方法.月の操作で日の入力を行う)
                     Case CS.InputCharTypeExtend.ToID(clsCst.出欠の記録入力方法.月の欄へ出席数を直接入力する)
-                        'Add 小百合サポートメール№5357 対応 2013/11/08-->
                         Dim wkJd_SyuSeki_M As JD_SYUSSEKI_M = prmCL.L_JD_SYUSSEKI_M.FindData(prmJidoId, chgGakuKikan, prmMonth)
                         ' Records with an empty JidoId are skipped.
                         If Not String.IsNullOrEmpty(wkJd_SyuSeki_M.JidoId) Then
@@ -475,7 +474,6 @@ Public Class LIST_JD_INFO_M
                             wkSumChikoku += wkJd_SyuSeki_M.Chikoku
                             wkSumSoutai += wkJd_SyuSeki_M.Soutai
                         End If
-                        'Add <--
                     Case CS.InputCharTypeExtend.ToID(clsCst.出欠の記録入力方法.月の欄へ〇印数等を入力する), CS.InputCharTypeExtend.ToID(clsCst.出欠の記録入力方法.欠席項目の欄へ出席数を直接入力する)
                         ' These modes hold several detail records per month, and all of them
                         ' are added up.
