@@ -84,12 +84,12 @@ Public Class LIST_JD_GAKUTORE
                 Next
             End Using
 
-            '2018.09.19 バグ_42231対応（UPD_160681のDB一括処理）ここから
+            '2018.09.19 DB一括処理ここから
             If GL.Path.P_LanDBFlg = True AndAlso _
                 GL.clsGlobal.G_LocalCopyMode = True AndAlso _
                 GL.clsGlobal.G_TeacherKbn.ToString = CS.clsCst.先生区分.会計年度採用.ToID AndAlso _
                 String.IsNullOrEmpty(prmClassId) = True Then
-                '2018.09.19 バグ_42231対応（UPD_160681のDB一括処理）ここまで
+                '2018.09.19 DB一括処理ここまで
 
                 Dim _OriginalDB As New clsDB
                 Try
@@ -549,11 +549,9 @@ Public Class LIST_JD_GAKUTORE
         TokutenB = 0
         For Each subjectCd As Integer In aryCode
 
-            '2020.09.23 教科単位品質評価指摘修正ここから
             Dim arrListGakusei_TokutenA As New List(Of String)
             Dim arrListGakusei_TokutenB As New List(Of String)
 
-            '2020.09.23 教科単位品質評価指摘修正ここまで
             Dim SuhiTokutenA As Integer = 0
             Dim SuhiTokutenB As Integer = 0
             Dim SuhiTokuten As Boolean = False
@@ -572,20 +570,16 @@ Public Class LIST_JD_GAKUTORE
                 If _JDGR.Ketsu <> 1 AndAlso _JDGR.Syosetsu = TC_SYOSETSU.Status Then
                     If _JDGR.TokutenA <> -1 Then
                         SuhiTokutenA += _JDGR.TokutenA
-                        '2020.09.23 教科単位品質評価指摘修正ここから
                         If Not arrListGakusei_TokutenA.Contains(_JDGR.JidoId) Then
                             arrListGakusei_TokutenA.Add(_JDGR.JidoId)
                         End If
-                        '2020.09.23 教科単位品質評価指摘修正ここまで
                         SuhiTokutenGokeiA += FX_GAKUTORE_SUBJECT.HaitenA
                     End If
                     If _JDGR.TokutenB <> -1 Then
                         SuhiTokutenB += _JDGR.TokutenB
-                        '2020.09.23 教科単位品質評価指摘修正ここから
                         If Not arrListGakusei_TokutenB.Contains(_JDGR.JidoId) Then
                             arrListGakusei_TokutenB.Add(_JDGR.JidoId)
                         End If
-                        '2020.09.23 教科単位品質評価指摘修正ここまで
                         SuhiTokutenGokeiB += FX_GAKUTORE_SUBJECT.HaitenB
                     End If
                     ' HaitenA and HaitenB hold the full marks of one paper: each subject's
@@ -600,7 +594,6 @@ Public Class LIST_JD_GAKUTORE
                 End If
             Next
 
-            '2020.09.23 教科単位品質評価指摘修正ここから
             If arrListGakusei_TokutenA.Count > 0 Then
                 ' Each subject's average goes through ToHalfAdjust before being added. For
                 ' example, 国語 A scores of 30 and 40 give 35, and 数学 A 20 from one pupil gives
@@ -610,7 +603,6 @@ Public Class LIST_JD_GAKUTORE
             If arrListGakusei_TokutenB.Count > 0 Then
                 AverageB += CInt(clsUtil.ToHalfAdjust(SuhiTokutenB / arrListGakusei_TokutenB.Count, 0))
             End If
-            '2020.09.23 教科単位品質評価指摘修正ここまで
 
             TokutenA += SuhiTokutenA
             TokutenB += SuhiTokutenB
