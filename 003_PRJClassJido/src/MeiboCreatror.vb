@@ -112,7 +112,7 @@ Public Class MeiboCreatror
                     Return False
                 End If
             Else
-                ' # 2013/07/02 req_新ひまわり対応 ↓ -----
+                ' # 2013/07/02 新ひまわり対応 ↓ -----
                 '学年児童名簿選択ﾀﾞｲｱﾛｸﾞを生成
                 Using dlgFileOPen As New OpenFileDialog
 
@@ -216,7 +216,7 @@ Public Class MeiboCreatror
         ' The field is set directly rather than through CurrentDataType, because the setter would
         ' clear _SDF, which was just assigned above.
         _LoadDataType = prmLoadDataType
-        ' # 2013/07/02 req_新ひまわり対応 ↑ -----
+        ' # 2013/07/02 新ひまわり対応 ↑ -----
         _LIST.Clear()
 
         Select Case prmLoadDataType
@@ -243,7 +243,7 @@ Public Class MeiboCreatror
 
             Dim CmdSQL As New StringBuilder
 
-            '2014/10/29 req_リストの不具合対応 ↓ -----
+            '2014/10/29 リストの不具合対応 ↓ -----
             CmdSQL.AppendLine("SELECT ")
             CmdSQL.AppendLine("     A.Nendo ")
             CmdSQL.AppendLine("    ,A.Nen ")
@@ -275,7 +275,7 @@ Public Class MeiboCreatror
             ' duplicate, so this order decides which entry survives.
             CmdSQL.AppendLine("    ,CASE WHEN A.ClassKbn = 0 THEN '1' ELSE B.TeacherId END ")
             CmdSQL.AppendLine("    ,A.Kumi ")
-            '2014/10/29 req_リストの不具合対応 ↑ -----
+            '2014/10/29 リストの不具合対応 ↑ -----
 
             If C_TC.D_TC_INFO.TeacherKbn = 2 OrElse String.IsNullOrEmpty(_SDF) Then
                 _DB.Connect(GL.Path.P_ORIGINALDB, False)
@@ -331,7 +331,7 @@ Public Class MeiboCreatror
 
             Dim CmdSQL As New StringBuilder
 
-            '2014/10/29 req_リストの不具合対応 ↓ -----
+            '2014/10/29 リストの不具合対応 ↓ -----
             CmdSQL.AppendLine("SELECT ")
             CmdSQL.AppendLine("     A.Nendo ")
             CmdSQL.AppendLine("    ,A.Nen ")
@@ -358,7 +358,7 @@ Public Class MeiboCreatror
             CmdSQL.AppendLine("    ,A.Nen DESC ")
             CmdSQL.AppendLine("    ,CASE WHEN A.ClassKbn = 0 THEN '1' ELSE B.TeacherId END ")
             CmdSQL.AppendLine("    ,A.Kumi ")
-            '2014/10/29 req_リストの不具合対応 ↑ -----
+            '2014/10/29 リストの不具合対応 ↑ -----
 
             _DB.Connect(_SDF, False)
 
