@@ -342,7 +342,7 @@ Partial Public Class ComTokutenSyo
                 End If
             Next
 
-            If flg = False Then 'B得としてタグ #9848
+            If flg = False Then 'B得としてタグ
                 lblSlash2.Visible = False
                 chkInput2.Visible = False
                 lblGoukei2.Visible = False
@@ -350,7 +350,7 @@ Partial Public Class ComTokutenSyo
                 pnlKanten.Visible = False
                 ' The viewpoint column is hidden and the remaining widths are reassigned to fill
                 ' the grid.
-                FpSpread1_Sheet2.Columns(P_COL_KantenNm).Visible = False ' #9957
+                FpSpread1_Sheet2.Columns(P_COL_KantenNm).Visible = False
                 FpSpread1_Sheet2.Columns(P_COL_Daisetsu).Width = 208
                 FpSpread1_Sheet2.Columns(P_COL_Cyusetsu).Width = 98
                 FpSpread1_Sheet2.Columns(P_COL_Syosetsu).Width = 98
