@@ -531,7 +531,7 @@ Public Class LIST_REP_KAMOKU
 
     '2017/10/25 インターフェース追加
     Public Function GetMaxLines(ByVal intMonth As Integer) As Integer
-        Dim max As Integer = 0 '2018/3/6 バグ1058を修正
+        Dim max As Integer = 0
         For Each KMK As REP_KAMOKU In Me
             If KMK.SeqNo1 = 0 Then
                 If KMK.YOTEI.ContainsKey(intMonth) Then
