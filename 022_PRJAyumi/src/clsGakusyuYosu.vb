@@ -494,7 +494,7 @@ Public Class clsGakusyuYosu
             If Jido <> F_AyumiPaste1.児童.全児童 AndAlso JD_BASE.JidoId <> _JidoId Then Continue For
             Select Case _NenkanPasteExecMode
                 Case F_AyumiPasteNenkan.起動モード.学習
-                    '[Enterprise-306]年間の学習評価からコピーする処理に、先生区分が考慮されていないバグに対応
+                    '年間の学習評価からコピーする処理に、先生区分が考慮されていないバグに対応
                     If JD_BASE.TenFlg <> 1 Then
                         '転学児童でない場合のみコピー
                         Dim mayGaki As Integer = GetSyoshikiGaki(EnumPage.GAKUSYU)
@@ -555,7 +555,7 @@ Public Class clsGakusyuYosu
                     End If
 
                 Case F_AyumiPasteNenkan.起動モード.校務連携一覧表
-                    '[Enterprise-306]年間の学習評価からコピーする処理に、先生区分が考慮されていないバグに対応
+                    '年間の学習評価からコピーする処理に、先生区分が考慮されていないバグに対応
                     If JD_BASE.TenFlg <> 1 Then
                         '転学児童でない場合のみコピー
                         For Each SY_SUBJECT As TaldeLix.SY_SUBJECT In C_SY.L_SY_SUBJECT.LIST
@@ -608,7 +608,7 @@ Public Class clsGakusyuYosu
                     End If
 
                 Case F_AyumiPasteNenkan.起動モード.生活
-                    '[Enterprise-306] 年間の生活からコピーする処理に、先生区分が考慮されていないバグに対応
+                    '年間の生活からコピーする処理に、先生区分が考慮されていないバグに対応
                     '転学児童ではない場合のみコピー
                     If JD_BASE.TenFlg <> 1 Then
                         ' Life items are looked up by RenNo under the life page's layout term.
