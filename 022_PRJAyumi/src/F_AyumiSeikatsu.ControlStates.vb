@@ -18,7 +18,7 @@ Partial Public Class F_AyumiSeikatsu
         lblLKanten.Visible = rdbGaiInput1.Checked
         lblLHyouka.Visible = rdbGaiInput1.Checked
         lblLSyoken.Visible = rdbGaiInput2.Checked
-        'V4.0　000862　2017/03/01 補助欄表示をみまもり、通知に合わせる
+        'V4.0　2017/03/01 補助欄表示をみまもり、通知に合わせる
         Dim k As Integer = 0
         ' k numbers the lblLHojo labels from 0, one per entry. A label with each resulting name
         ' must exist, or indexing the empty Find result throws.
@@ -39,7 +39,7 @@ Partial Public Class F_AyumiSeikatsu
             Me.Controls.Find("txtLKanten" & j.ToString(), True)(0).Visible = rdbGaiInput1.Checked
             Me.Controls.Find("txtLHyouka" & j.ToString(), True)(0).Visible = rdbGaiInput1.Checked
             Me.Controls.Find("txtLSyoken" & j.ToString(), True)(0).Visible = rdbGaiInput2.Checked
-            'V4.0　000862　2017/03/01 補助欄表示をみまもり、通知に合わせる
+            'V4.0　2017/03/01 補助欄表示をみまもり、通知に合わせる
             k = 0
             For Each ent In G_SY.L_SY_KANTEN.GetKantenRyoiki(CInt(ComShare.CS.InputCharTypeExtend.ToID(ComShare.CS.clsCst.教科コード.外国語活動)), False)
                 If G_Nen < 5 Then
@@ -244,7 +244,7 @@ Partial Public Class F_AyumiSeikatsu
         End Select
     End Sub
 
-    Private Sub ControlMojiSu(ByVal FpSpread As ComSpread.ComSpread, ByVal intRow As Integer, ByVal intCol As Integer)             'V4.5   00075    2020/11/20
+    Private Sub ControlMojiSu(ByVal FpSpread As ComSpread.ComSpread, ByVal intRow As Integer, ByVal intCol As Integer)
         ' Only FpSpreadKou is handled. Other sheets leave the counter unchanged.
         Select Case FpSpread.Name
             Case FpSpreadKou.Name
