@@ -69,13 +69,9 @@ Public Class F_C4Syuketu
         strFileName = C_CL.D_CL_INFO.Nen.ToString() & "年" & C_CL.D_CL_INFO.Kumi & "組_"
         ' When G_Gaki is 9, the suggested file name ends in 年間 instead of the term name.
         If G_Gaki = 9 Then
-            'A-291 追加--------------------------------------------------start
             strMsg = "通知表入力_出欠席の記録_" & strFileName & "年間.xlsx"
-            'A-291 追加--------------------------------------------------end
         Else
-            'A-291 修正--------------------------------------------------start
             strMsg = "通知表入力_出欠席の記録_" & strFileName & GAKI.NmGaki & ".xlsx"
-            'A-291 修正--------------------------------------------------end
         End If
         ' strMsg is the suggested file name. A cancelled dialog returns an empty name and nothing
         ' is written.
@@ -96,9 +92,7 @@ Public Class F_C4Syuketu
             xls.SetValue(1, 8, GAKI.NmGakiOmit2)
             xls.CellMergeEx(1, 8, 1, 7)
 
-            'A-291 修正--------------------------------------------------start
             xls.SetValue(1, 15, GAKI.NmGakiOmit2)
-            'A-291 修正--------------------------------------------------end
 
             intRow = 3
             For Each CL_BASE As ComClass.JD_BASE In C_CL.L_JD_BASE.LIST
@@ -114,7 +108,6 @@ Public Class F_C4Syuketu
                 xls.SetValue(intRow, 6, G_Nendo)
                 xls.SetValue(intRow, 7, GAKI.NmGakiOmit2)
                 '1学期に対する値を設定
-                'A-291 修正--------------------------------------------------end
                 Dim SySSet As ComClass.JD_SYUSSEKI_S = C_CL.L_JD_SYUSSEKI_S.FindData(CL_BASE.JidoId, G_Gaki)
 
                 SetIntValue(xls, intRow, 8, SySSet.Jnichi)
@@ -128,11 +121,9 @@ Public Class F_C4Syuketu
                 '備考の設定
                 Dim jdInfo As ComClass.JD_INFO = C_CL.L_JD_INFO.FindData(G_Gaki, CL_BASE.JidoId)
                 xls.SetValue(intRow, 15, jdInfo.Biko)
-                'A-291 修正--------------------------------------------------end
                 intRow += 1
             Next CL_BASE
         Else
-            'A-291 修正--------------------------------------------------start
             Dim MonthArr() As String = {"4月", "5月", "6月", "7月", "8月", "9月", "10月", "11月", "12月", "1月", "2月", "3月"}
             Dim monthNo As Integer
             Dim intStartMonth, intEndMonth As Integer
@@ -180,7 +171,6 @@ Public Class F_C4Syuketu
                 xls.SetValue(intRow, 6, G_Nendo)
                 xls.SetValue(intRow, 7, GAKI.NmGakiOmit2)
                 '1学期に対する値を設定
-                'A-291 修正--------------------------------------------------end
                 Dim SySSet As ComClass.JD_SYUSSEKI_M
                 intCol = 8
                 ' These columns must match the headers written above: seven counts per month,
@@ -200,7 +190,6 @@ Public Class F_C4Syuketu
                 '備考の設定
                 Dim jdInfo As ComClass.JD_INFO = C_CL.L_JD_INFO.FindData(G_Gaki, CL_BASE.JidoId)
                 xls.SetValue(intRow, intCol, jdInfo.Biko)
-                'A-291 修正--------------------------------------------------end
                 intRow += 1
             Next
         End If
