@@ -118,10 +118,8 @@ Partial Public Class F_JidouBody
     '''/// <param name="sender"></param>
     '''/// <param name="e"></param>
     Private Sub txtSei_Validating(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles txtSeihi.Validating, txtSeituki.Validating, txtSeinen.Validating
-        '2017/02/02 対応②_20170105 ここから
         '年齢計算はテキストボックスのvalidatingで行う
         ControlAge()
-        '2017/02/02 対応②_20170105 ここまで
     End Sub
 
     '''/// <summary>
@@ -130,10 +128,8 @@ Partial Public Class F_JidouBody
     '''/// <param name="sender"></param>
     '''/// <param name="e"></param>
     Private Sub txtTai_Validating(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles txtTai12R.Validating, txtTai11R.Validating, txtTai82.Validating, txtTai81.Validating, txtTai72.Validating, txtTai71.Validating, txtTai6.Validating, txtTai5.Validating, txtTai42.Validating, txtTai41.Validating, txtTai32.Validating, txtTai31.Validating, txtTai2.Validating, txtTai12L.Validating, txtTai11L.Validating
-        '2017/02/02 対応②_20170105 ここから
         '標数更新は直接更新されているから大丈夫
         Call SetJD_INFO(True)
-        '2017/02/02 対応②_20170105 ここまで
         Call ControlTai()
     End Sub
 
@@ -144,7 +140,6 @@ Partial Public Class F_JidouBody
     '''/// <param name="e"></param>
     Private Sub txtEye_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtEyeB.KeyPress, txtEyeL.KeyPress, txtEyeR.KeyPress
 
-        '2017/02/02 対応②_20170105 ここから
         '視力は数字、ピリオド、バックスペースまで
         If e.KeyChar = "+"c Or e.KeyChar = "-"c Or e.KeyChar = "\"c Or e.KeyChar = "$"c Or e.KeyChar = "%"c Or e.KeyChar = ","c Then
             ' Signs, currency, percent and comma never reach the field. The checks below then
@@ -152,7 +147,6 @@ Partial Public Class F_JidouBody
             e.Handled = True
             Exit Sub
         End If
-        '2017/02/02 対応②_20170105 ここまで
 
         '-------コピー・ペースト時の項目桁数制御---------
         'Ctrl + V
@@ -509,10 +503,8 @@ Partial Public Class F_JidouBody
                     ' with one decimal, so "1" becomes "1.0". The empty/numeric check guards the
                     ' Decimal conversion.
                     If Not String.IsNullOrEmpty(eTmp.Text) AndAlso IsNumeric(eTmp.Text) Then
-                        '****2017/02/02 対応②_20170105 ここから
                         '小数点第1位にする 
                         eTmp.Text = String.Format("{0:0.0}", clsUtil.ToHalfAdjust(CType(eTmp.Text, Decimal), 1))
-                        '****2017/02/02 対応②_20170105 ここまで
                     End If
 
                 End If
