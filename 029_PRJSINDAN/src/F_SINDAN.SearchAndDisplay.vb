@@ -463,7 +463,7 @@ Partial Public Class F_SINDAN
                 End If
             Next
 
-            '体育科目用♯953-900機能（ＴＣ修正項目）　create 2010/09/14 ------------->>>>>
+            '体育科目用機能（ＴＣ修正項目）　create 2010/09/14 ------------->>>>>
             jdResult = C_CL.L_JD_TOKUTEN_HOJO.GetHyokaValue(info.TC_TANGEN.Gaki, prmJidoId, prmSubjectCd, info.TC_TANGEN.TangenCd, GetKanten(13, 0))
             ' When chkKanitai is off, TAIDO is -1, and this value is passed to the bar graph.
             If chkKanitai.Checked Then

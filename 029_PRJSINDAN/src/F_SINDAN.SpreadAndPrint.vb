@@ -246,7 +246,7 @@ Partial Public Class F_SINDAN
             If info.LS_KANTEN.Count = 0 Then Continue For
 
             '単元名の設定
-            FpSpread1_Sheet1.Cells(CurRow, COL_TANGEN).Tag = info                           ''//判定性向上のために追加 2017.1.30 id:819
+            FpSpread1_Sheet1.Cells(CurRow, COL_TANGEN).Tag = info                           ''//判定性向上のために追加 2017.1.30
             ' The unit name, graph and notes cells are anchored on the unit's first row and span
             ' all of its viewpoint rows.
             FpSpread1_Sheet1.Cells(CurRow, COL_TANGEN).RowSpan = info.LS_KANTEN.Count
@@ -262,7 +262,7 @@ Partial Public Class F_SINDAN
             '観点の設定
             For index As Integer = 0 To info.LS_KANTEN.Count - 1
 
-                FpSpread1_Sheet1.Cells(CurRow, COL_KANTEN).Tag = info.LS_KANTEN(index)      ''//判定性向上のために追加 2017.1.30 id:819
+                FpSpread1_Sheet1.Cells(CurRow, COL_KANTEN).Tag = info.LS_KANTEN(index)      ''//判定性向上のために追加 2017.1.30
                 ' Viewpoint code 99 is labelled 合計 directly instead of being looked up in
                 ' L_SY_KANTEN.
                 If info.LS_KANTEN(index).KantenCd = 99 Then
