@@ -124,7 +124,7 @@ Partial Public Class F_SYUKEITAN
         intRow += 1
         blnLineDelete = False
         If chkNationalAve.Checked = True AndAlso chkGroup.Checked = False Then
-            'chkGroupをチェックするとCplan側の学年平均は出力されないことになっている（不具合1335のコメント(20001022)より）
+            'chkGroupをチェックするとCplan側の学年平均は出力されないことになっている
             CopySpreadDataToExcel(intTHCnt, intRow, COLS_JIDO, intSpCols, XC.BorderStyle.Hair)
             intRow += 1
         Else

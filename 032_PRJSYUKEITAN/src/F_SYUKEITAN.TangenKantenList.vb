@@ -77,7 +77,7 @@ Partial Public Class F_SYUKEITAN
         L_TANGEN_INFO.Add(New TangenKantenInfo(TangenKantenInfo.Enumデータ種別.学期到達率))
         L_TANGEN_INFO.Add(New TangenKantenInfo(TangenKantenInfo.Enumデータ種別.学期評価))
 
-        '500848 2012/7/13 集計の観点集計単位がまだ未指定だった件 
+        '2012/7/13 集計の観点集計単位がまだ未指定だった件 
         '観点集計単位
         If rdbKanten1.Checked Then
             intKantenManager = Enum集計単位.中学観点
