@@ -2752,7 +2752,6 @@ Public Class LIST_JD_TANGEN_KANTEN
                                   ByVal prmJidoId As String, _
                                   ByVal L_TC_TANGEN As List(Of ComTeacher.TC_TANGEN)) As List(Of JD_RESULT)
 
-        '00000000001対応により、処理を追加している
         Dim L_JD_RESULT As New List(Of JD_RESULT)
 
         For Each TC_TANGEN As ComTeacher.TC_TANGEN In L_TC_TANGEN
