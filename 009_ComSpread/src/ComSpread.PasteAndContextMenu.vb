@@ -12,9 +12,6 @@ Partial Public Class ComSpread
 
 #Region "変数等宣言"
 
-    '2012/12/17　Add begin　印刷時データバインドしたくない時用
-    '2012/12/17　Add end
-
 #End Region
 
 #Region "オーバーライド処理"
