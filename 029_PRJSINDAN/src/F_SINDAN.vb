@@ -100,10 +100,6 @@ Partial Public Class F_SINDAN
 
 #Region "定数定義"
 
-    '--<ADD><2012.09.19> Start
-
-    '--<ADD><2012.09.19> End
-
 
     '--<報告書作成(Excel出力)用定数定義><2012.09.12> Start
     '--単元(スプレッド列位置)
