@@ -250,38 +250,38 @@ Partial Public Class ComTokutenSyo
                     '*** 20120508 ST Start 地歴データの件数と配点データの件数が異なる場合の対応
                     Dim chkKantenNo As Integer = -1
                     Dim chkKantenItem As Integer = 1
-                    ' aaa is the column of the current sub-question and stays -1 when there are
+                    ' intSyosetsuCol is the column of the current sub-question and stays -1 when there are
                     ' none, which skips the closing border.
-                    Dim aaa As Integer = -1
+                    Dim intSyosetsuCol As Integer = -1
 
                     For Each obj In _小設問情報
-                        aaa = L_COL_Ketsu + chkKantenItem
+                        intSyosetsuCol = L_COL_Ketsu + chkKantenItem
                         ' At each kanten change the previous column gets a right border and this
                         ' one a left border, boxing each group.
                         If chkKantenNo <> obj.KantenCd Then
                             If chkKantenNo <> -1 Then
                                 '縦方向の区切り線
-                                FpSpread2.CustomCellSetLineOnly(L_ROW_KantenCd + 1, aaa - 1, FpSpread2.ActiveSheet.RowCount - 1, aaa - 1, Color.Black, 1, False, False, True, False)
+                                FpSpread2.CustomCellSetLineOnly(L_ROW_KantenCd + 1, intSyosetsuCol - 1, FpSpread2.ActiveSheet.RowCount - 1, intSyosetsuCol - 1, Color.Black, 1, False, False, True, False)
                             End If
                             '縦方向の区切り線
-                            FpSpread2.CustomCellSetLineOnly(L_ROW_KantenCd + 1, aaa, FpSpread2.ActiveSheet.RowCount - 1, aaa, Color.Black, 1, True, False, False, False)
+                            FpSpread2.CustomCellSetLineOnly(L_ROW_KantenCd + 1, intSyosetsuCol, FpSpread2.ActiveSheet.RowCount - 1, intSyosetsuCol, Color.Black, 1, True, False, False, False)
                         End If
 
-                        FpSpread2.ActiveSheet.Cells(L_ROW_KantenNm, aaa).Value = obj.KantenNm
-                        FpSpread2.ActiveSheet.Cells(L_ROW_Daisetsu, aaa).Value = obj.Daisetsu
-                        FpSpread2.ActiveSheet.Cells(L_ROW_Cyusetsu, aaa).Value = obj.Cyusetsu
-                        FpSpread2.ActiveSheet.Cells(L_ROW_Syosetsu, aaa).Value = obj.Syosetsu
-                        FpSpread2.ActiveSheet.Cells(L_ROW_Haiten, aaa).Value = obj.Haiten
-                        FpSpread2.ActiveSheet.Cells(L_ROW_RenNo, aaa).Value = obj.RenNo
-                        FpSpread2.ActiveSheet.Cells(L_ROW_KantenCd, aaa).Value = obj.KantenCd
-                        FpSpread2.ActiveSheet.Cells(L_ROW_KantenCd, aaa).Tag = obj
+                        FpSpread2.ActiveSheet.Cells(L_ROW_KantenNm, intSyosetsuCol).Value = obj.KantenNm
+                        FpSpread2.ActiveSheet.Cells(L_ROW_Daisetsu, intSyosetsuCol).Value = obj.Daisetsu
+                        FpSpread2.ActiveSheet.Cells(L_ROW_Cyusetsu, intSyosetsuCol).Value = obj.Cyusetsu
+                        FpSpread2.ActiveSheet.Cells(L_ROW_Syosetsu, intSyosetsuCol).Value = obj.Syosetsu
+                        FpSpread2.ActiveSheet.Cells(L_ROW_Haiten, intSyosetsuCol).Value = obj.Haiten
+                        FpSpread2.ActiveSheet.Cells(L_ROW_RenNo, intSyosetsuCol).Value = obj.RenNo
+                        FpSpread2.ActiveSheet.Cells(L_ROW_KantenCd, intSyosetsuCol).Value = obj.KantenCd
+                        FpSpread2.ActiveSheet.Cells(L_ROW_KantenCd, intSyosetsuCol).Tag = obj
                         chkKantenNo = obj.KantenCd
                         chkKantenItem = chkKantenItem + 1
                     Next
 
-                    If aaa <> -1 Then
+                    If intSyosetsuCol <> -1 Then
                         '縦方向の区切り線
-                        FpSpread2.CustomCellSetLineOnly(L_ROW_KantenCd + 1, aaa, FpSpread2.ActiveSheet.RowCount - 1, aaa, Color.Black, 1, False, False, True, False)
+                        FpSpread2.CustomCellSetLineOnly(L_ROW_KantenCd + 1, intSyosetsuCol, FpSpread2.ActiveSheet.RowCount - 1, intSyosetsuCol, Color.Black, 1, False, False, True, False)
                     End If
 
                 Else
