@@ -357,9 +357,9 @@ Partial Public Class F_AyumiL
             If Not (G_Gaki = 9 AndAlso rdbNenkan2.Checked OrElse G_Gaki <> 9 AndAlso rdbGakiAll.Checked) Then
                 ' The width is read before the delete and added to COL_Title2, so the total width
                 ' of the title area stays the same.
-                Dim dfdf As Double = XlsCreator1.Cell(cu.ExlR1C1ToA1(Me.ROW_Title1 + 2, COL_Title3 + 1)).ColWidth
+                Dim dblTitle3Width As Double = XlsCreator1.Cell(cu.ExlR1C1ToA1(Me.ROW_Title1 + 2, COL_Title3 + 1)).ColWidth
                 XlsCreator1.ColumnDelete(COL_Title3, 1)
-                XlsCreator1.Cell(cu.ExlR1C1ToA1(Me.ROW_Title1 + 2, COL_Title2 + 1)).ColWidth += dfdf
+                XlsCreator1.Cell(cu.ExlR1C1ToA1(Me.ROW_Title1 + 2, COL_Title2 + 1)).ColWidth += dblTitle3Width
                 ' COL_Title2 is now the last title column, so it takes the right border.
                 XlsCreator1.Cell(cu.ExlR1C1ToA1(Me.ROW_Title1 + 2, COL_Title2 + 1, Me.fpSpreadGak.ActiveSheet.RowCount - 6 + _FooterCount + 1, COL_Title2 + 1)).Attr.LineRight(Excel.BorderStyle.Thin, Excel.xlColor.Black)
                 _OutPutDateCol = _OutPutDateCol - 1
