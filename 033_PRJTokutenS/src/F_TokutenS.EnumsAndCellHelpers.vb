@@ -424,13 +424,13 @@ Partial Public Class F_TokutenS
         If _ColList.Count = 0 Then Exit Sub
         Dim curColInfo As ColInfo = GetColInfo()
         If curColInfo.ColType = ColInfo.Enum列種類.単元観点 Then
-            Dim tkntkn As New TenkeyKanten
-            tkntkn.Tangen = curColInfo.TC_TANGEN
-            tkntkn.KantenCd = curColInfo.SY_KANTEN.KantenCd
-            tkntkn.Col = curColInfo.ColIndex
-            tkntkn.KantenNm = curColInfo.SY_KANTEN.KantenNm
-            tkntkn.Visible = True   '20110629
-            _ComTenkey.KantenInfo(0) = tkntkn
+            Dim kantenEntry As New TenkeyKanten
+            kantenEntry.Tangen = curColInfo.TC_TANGEN
+            kantenEntry.KantenCd = curColInfo.SY_KANTEN.KantenCd
+            kantenEntry.Col = curColInfo.ColIndex
+            kantenEntry.KantenNm = curColInfo.SY_KANTEN.KantenNm
+            kantenEntry.Visible = True   '20110629
+            _ComTenkey.KantenInfo(0) = kantenEntry
         ElseIf curColInfo.ColType = ColInfo.Enum列種類.態度 Then
             Dim Toppoint As New TenkeyKanten
             Toppoint.Tangen = curColInfo.TC_TANGEN
@@ -465,15 +465,15 @@ Partial Public Class F_TokutenS
         Dim Pos As Integer = 0
         For i As Integer = curColInfo.StartIndex To curColInfo.StartIndex + curColInfo.ColSpan - 1
             If _ColList(i).ColType = ColInfo.Enum列種類.単元観点 Then
-                Dim tkntkn As New TenkeyKanten
-                tkntkn.KantenCd = _ColList(i).SY_KANTEN.KantenCd
-                tkntkn.Col = _ColList(i).ColIndex
-                tkntkn.KantenNm = _ColList(i).SY_KANTEN.KantenNm
-                tkntkn.Visible = True   '20110629
+                Dim kantenEntry As New TenkeyKanten
+                kantenEntry.KantenCd = _ColList(i).SY_KANTEN.KantenCd
+                kantenEntry.Col = _ColList(i).ColIndex
+                kantenEntry.KantenNm = _ColList(i).SY_KANTEN.KantenNm
+                kantenEntry.Visible = True   '20110629
                 ' Viewpoint columns fill slots from 0 in column order, while 態度 always takes slot
                 ' 5. A block must hold at most five viewpoint columns: a sixth shares slot 5 and a
                 ' seventh is past the end of the list.
-                _ComTenkey.KantenInfo(Pos) = tkntkn
+                _ComTenkey.KantenInfo(Pos) = kantenEntry
                 Pos = Pos + 1
             ElseIf _ColList(i).ColType = ColInfo.Enum列種類.態度 Then
                 Dim Toppoint As New TenkeyKanten
