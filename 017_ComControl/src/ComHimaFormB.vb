@@ -1731,7 +1731,7 @@ Public Class ComHimaFormB
         Dim result As Boolean = False
 
         Dim CTC As ComTeacher.TC_CLASS
-        Dim yyyyFlg As Boolean
+        Dim nenkanFlg As Boolean
         Dim widthFlg As Boolean
         Dim tyouFlg As Boolean
         Dim shuuFlg As Boolean
@@ -1804,8 +1804,8 @@ Public Class ComHimaFormB
                     End If
 
                     If Not _GakiComboType = 学期種類.なし Then
-                        yyyyFlg = (_GakiComboType = 学期種類.年間あり)
-                        cmbGaki.Initialize(ComDB.DBGlobal.G_SY, _MyGakiSei, yyyyFlg)
+                        nenkanFlg = (_GakiComboType = 学期種類.年間あり)
+                        cmbGaki.Initialize(ComDB.DBGlobal.G_SY, _MyGakiSei, nenkanFlg)
                     End If
 
                     ' 組コンボをセット
@@ -1884,15 +1884,15 @@ Public Class ComHimaFormB
 
                 ' 学期コンボをセットする
                 If (_GakiComboType <> 学期種類.なし) Then
-                    ' Flag mapping: 年間あり gives yyyy; 組合せ設定あり gives yyyy and tyou; 週案年間あり gives
-                    ' yyyy and shuu; 総合あり gives width; 選択単元あり gives tyou; 週案 gives shuu; 現学期 gives
+                    ' Flag mapping: 年間あり gives nenkan; 組合せ設定あり gives nenkan and tyou; 週案年間あり gives
+                    ' nenkan and shuu; 総合あり gives width; 選択単元あり gives tyou; 週案 gives shuu; 現学期 gives
                     ' kimatu; 学期のみ sets none.
-                    yyyyFlg = (_GakiComboType = 学期種類.年間あり OrElse _GakiComboType = 学期種類.組合せ設定あり OrElse _GakiComboType = 学期種類.週案年間あり)
+                    nenkanFlg = (_GakiComboType = 学期種類.年間あり OrElse _GakiComboType = 学期種類.組合せ設定あり OrElse _GakiComboType = 学期種類.週案年間あり)
                     widthFlg = (_GakiComboType = 学期種類.総合あり)
                     tyouFlg = (_GakiComboType = 学期種類.選択単元あり OrElse _GakiComboType = 学期種類.組合せ設定あり)
                     shuuFlg = (_GakiComboType = 学期種類.週案 OrElse _GakiComboType = 学期種類.週案年間あり)
                     kimatuFlg = (_GakiComboType = 学期種類.現学期)
-                    cmbGaki.Initialize(DBGlobal.G_TC, yyyyFlg, widthFlg, tyouFlg, shuuFlg, C_TCN.L_TC_PERIOD, kimatuFlg)
+                    cmbGaki.Initialize(DBGlobal.G_TC, nenkanFlg, widthFlg, tyouFlg, shuuFlg, C_TCN.L_TC_PERIOD, kimatuFlg)
                 End If
 
                 ' 学級クラスの設定
