@@ -55,7 +55,7 @@ Partial Public Class ComSpread
     Private _LeftKeyAction As 移動方向 = 移動方向.なし
     Private _RightKeyAction As 移動方向 = 移動方向.なし
     Private _TabKeyAction As 移動方向 = 移動方向.なし
-    Private _ShitTabKeyAction As 移動方向 = 移動方向.なし
+    Private _ShiftTabKeyAction As 移動方向 = 移動方向.なし
 
     Private _EditingValidateFlg As Boolean = False     '編集中に入力検証をするか否か
 
@@ -208,19 +208,19 @@ Partial Public Class ComSpread
     <DefaultValue(GetType(移動方向), "なし")> _
     Public Property ShiftTabKeyAction As 移動方向
         Get
-            Return _ShitTabKeyAction
+            Return _ShiftTabKeyAction
         End Get
         Set(value As 移動方向)
-            _ShitTabKeyAction = value
+            _ShiftTabKeyAction = value
             Try
                 Dim MyActionMap As ActionMap = Me.GetActionMap
                 ' Shift+Tab uses its own action name and a Tab+Shift keystroke, so it never
                 ' overwrites the plain Tab mapping from TabKeyAction.
                 MyActionMap.Remove("CustomSimpleActionNextShiftTab")
-                If _ShitTabKeyAction = 移動方向.なし Then
+                If _ShiftTabKeyAction = 移動方向.なし Then
                 Else
                     Dim theAction As New CustomSimpleActionNext(Me)
-                    theAction.KeyAction = _ShitTabKeyAction
+                    theAction.KeyAction = _ShiftTabKeyAction
                     theAction.KeyData = Keys.Tab
                     theAction.Modifier = Keys.Shift
                     MyActionMap.Put("CustomSimpleActionNextShiftTab", theAction)
