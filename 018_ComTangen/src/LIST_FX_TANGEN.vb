@@ -164,17 +164,17 @@ Public Class LIST_FX_TANGEN
                         ByVal prmGaki As Integer,
                         ByVal prmSubjectCd As Integer,
                         ByVal prmTangenCd As String) As Integer
-        Dim L_TC_TAYGEN As List(Of ComTeacher.TC_TANGEN)
+        Dim lstTcTangen As List(Of ComTeacher.TC_TANGEN)
         If prmTangenCd <> "9999999999" Then
-            L_TC_TAYGEN = New List(Of ComTeacher.TC_TANGEN)
-            L_TC_TAYGEN.Add(prmTCN.L_TC_TANGEN.FindData(prmGaki, prmSubjectCd, prmTangenCd))
+            lstTcTangen = New List(Of ComTeacher.TC_TANGEN)
+            lstTcTangen.Add(prmTCN.L_TC_TANGEN.FindData(prmGaki, prmSubjectCd, prmTangenCd))
         Else
-            L_TC_TAYGEN = prmTCN.L_TC_TANGEN.PickupTangen(prmTCN, prmGaki, prmSubjectCd)
+            lstTcTangen = prmTCN.L_TC_TANGEN.PickupTangen(prmTCN, prmGaki, prmSubjectCd)
         End If
         Dim kyotei As Integer = 0
         Dim atarime As Integer = 0
         Dim FX_TANGENEntity As FX_TANGEN
-        For Each TC_TANGENEntity As ComTeacher.TC_TANGEN In L_TC_TAYGEN
+        For Each TC_TANGENEntity As ComTeacher.TC_TANGEN In lstTcTangen
             FX_TANGENEntity = FindData(ComShare.GL.clsGlobal.G_Nendo, TC_TANGENEntity.TangenCd)
             ' A unit missing from this year's master is left out of both sums, so it neither
             ' lowers the rate nor adds to the points.
@@ -201,17 +201,17 @@ Public Class LIST_FX_TANGEN
                         ByVal prmGaki As Integer,
                         ByVal prmSubjectCd As Integer,
                         ByVal prmTangenCd As String) As Integer
-        Dim L_TC_TAYGEN As List(Of ComTeacher.TC_TANGEN)
+        Dim lstTcTangen As List(Of ComTeacher.TC_TANGEN)
         If prmTangenCd <> "9999999999" Then
-            L_TC_TAYGEN = New List(Of ComTeacher.TC_TANGEN)
-            L_TC_TAYGEN.Add(prmTCN.L_TC_TANGEN.FindData(prmGaki, prmSubjectCd, prmTangenCd))
+            lstTcTangen = New List(Of ComTeacher.TC_TANGEN)
+            lstTcTangen.Add(prmTCN.L_TC_TANGEN.FindData(prmGaki, prmSubjectCd, prmTangenCd))
         Else
-            L_TC_TAYGEN = prmTCN.L_TC_TANGEN.PickupTangen(prmTCN, prmGaki, prmSubjectCd)
+            lstTcTangen = prmTCN.L_TC_TANGEN.PickupTangen(prmTCN, prmGaki, prmSubjectCd)
         End If
         Dim kyotei As Integer = 0
         Dim isFound As Boolean = False
         Dim FX_TANGENEntity As FX_TANGEN
-        For Each TC_TANGENEntity As ComTeacher.TC_TANGEN In L_TC_TAYGEN
+        For Each TC_TANGENEntity As ComTeacher.TC_TANGEN In lstTcTangen
             FX_TANGENEntity = FindData(ComShare.GL.clsGlobal.G_Nendo, TC_TANGENEntity.TangenCd)
             If String.IsNullOrEmpty(FX_TANGENEntity.TangenCd) Then
             Else
