@@ -106,7 +106,7 @@ Public Class LIST_JD_KANTEN
     ''' <returns>検索結果</returns>
     Public Function FindList(ByVal prmGaki As Integer, ByVal prmJidoId As String, ByVal prmSubjectCd As Integer) As List(Of JD_KANTEN)
         Try
-            Dim tmp6 As List(Of JD_KANTEN_KEY)
+            Dim lstKey As List(Of JD_KANTEN_KEY)
             Dim tmpList As New List(Of JD_KANTEN)
             Me._FindStructure.Gaki = prmGaki
             Me._FindStructure.JidoId = prmJidoId
@@ -114,8 +114,8 @@ Public Class LIST_JD_KANTEN
             ' KantenCd -1 returns every viewpoint for the matched keys.
             Me._FindStructure.KantenCd = -1
 
-            tmp6 = KEY.FindAll(AddressOf KeyFind)
-            For Each row In tmp6
+            lstKey = KEY.FindAll(AddressOf KeyFind)
+            For Each row In lstKey
                 For Each rowA In row.L_JD_KANTEN.FindAll(AddressOf Find)
                     tmpList.Add(rowA)
                 Next
@@ -139,18 +139,18 @@ Public Class LIST_JD_KANTEN
     Public Function FindData(ByVal prmGaki As Integer, ByVal prmJidoId As String, ByVal prmSubjectCd As Integer, ByVal prmKantenCd As Integer) As JD_KANTEN
         Try
             Dim ret As New JD_KANTEN
-            Dim tmp6 As List(Of JD_KANTEN_KEY)
+            Dim lstKey As List(Of JD_KANTEN_KEY)
             Dim tmpList As List(Of JD_KANTEN)
             Me._FindStructure.Gaki = prmGaki
             Me._FindStructure.JidoId = prmJidoId
             Me._FindStructure.SubjectCd = prmSubjectCd
             Me._FindStructure.KantenCd = prmKantenCd
 
-            tmp6 = KEY.FindAll(AddressOf KeyFind)
+            lstKey = KEY.FindAll(AddressOf KeyFind)
             ' Only the first matching key's list is searched. With no match, a new empty JD_KANTEN
             ' is returned, never Nothing.
-            If tmp6.Count > 0 Then
-                tmpList = tmp6(0).L_JD_KANTEN.FindAll(AddressOf Find)
+            If lstKey.Count > 0 Then
+                tmpList = lstKey(0).L_JD_KANTEN.FindAll(AddressOf Find)
                 If tmpList.Count > 0 Then
                     ret = tmpList(0)
                 End If
