@@ -276,9 +276,9 @@ Partial Public Class ComSpread
 
         End If
         If TypeOf (Me.ActiveSheet.ActiveCell.CellType) Is CustomTextCellType Then
-            Dim ctct As CustomTextCellType
-            ctct = CType(Me.ActiveSheet.ActiveCell.CellType, CustomTextCellType)
-            If ctct.LengtnAsByte Then
+            Dim textType As CustomTextCellType
+            textType = CType(Me.ActiveSheet.ActiveCell.CellType, CustomTextCellType)
+            If textType.LengtnAsByte Then
                 Dim dug As FarPoint.Win.Spread.CellType.GeneralEditor
                 dug = CType(Me.EditingControl, FarPoint.Win.Spread.CellType.GeneralEditor)
                 Dim content_length As Integer = 0
@@ -295,7 +295,7 @@ Partial Public Class ComSpread
                     ' Rejects the key when the result would exceed MaxLength in bytes as counted
                     ' by LenB. Example: 9 bytes of text, 2 of them selected, and a key char of 2
                     ' bytes gives 9 + 2 - 2 = 9, which is allowed when MaxLength is 10.
-                    If clsUtil.LenB(dug.Text) + CInt(clsUtil.LenB(e.KeyChar.ToString)) - content_length > ctct.MaxLength Then
+                    If clsUtil.LenB(dug.Text) + CInt(clsUtil.LenB(e.KeyChar.ToString)) - content_length > textType.MaxLength Then
                         e.Handled = True
                         Exit Sub
 
@@ -322,9 +322,9 @@ Partial Public Class ComSpread
     Private Sub EditingControlDoubleClick(sender As Object, e As EventArgs)
         Try
             If TypeOf Me.ActiveSheet.ActiveCell.CellType Is CustomTokutenCellType Then
-                Dim ctct As CustomTokutenCellType
-                ctct = CType(Me.ActiveSheet.ActiveCell.CellType, CustomTokutenCellType)
-                If ctct.Kesseki Then
+                Dim tokutenType As CustomTokutenCellType
+                tokutenType = CType(Me.ActiveSheet.ActiveCell.CellType, CustomTokutenCellType)
+                If tokutenType.Kesseki Then
                     '実施欠席
                     Dim ea As New CustomCellEventArgs(Me.ActiveSheet.ActiveRowIndex, Me.ActiveSheet.ActiveColumnIndex)
                     ' Toggling compares the displayed text with 欠席. Setting raises
