@@ -524,72 +524,72 @@ Public Class LIST_JD_INFO
         '=======================================================================================
         ' ①体力得点
         '=======================================================================================
-        For Each jyog As JD_INFO In FindList(Gaki)
+        For Each info As JD_INFO In FindList(Gaki)
 
             '1件のみ更新
-            If Not String.IsNullOrEmpty(JidoId) AndAlso Not JidoId = jyog.JidoId Then
+            If Not String.IsNullOrEmpty(JidoId) AndAlso Not JidoId = info.JidoId Then
                 ' Only part ① honours JidoId. The averages from ② onwards are always recomputed
                 ' over every student of the term.
                 Continue For
             End If
 
             ' 握力（右）、握力（左）から平均値、得点、総合評価の順序で更新
-            Dim strMaxValue As String = GetMaxValue(jyog.Tai11R, jyog.Tai12R)
+            Dim strMaxValue As String = GetMaxValue(info.Tai11R, info.Tai12R)
             ' Despite its name, strMinValue holds the larger of the two left-hand readings, not a
             ' minimum.
-            Dim strMinValue As String = GetMaxValue(jyog.Tai11L, jyog.Tai12L)
+            Dim strMinValue As String = GetMaxValue(info.Tai11L, info.Tai12L)
             ' The grip value is the rounded mean of the best right and best left readings. For
             ' example, a right best of 20 and a left best of 18 give 19.
             Dim strAvgValue As String = GetAvgValue(strMaxValue, strMinValue)
-            jyog.Tai1 = strAvgValue
-            jyog.Tai1Val = GetTaiTokuten(prmSY, prmCL, jyog.JidoId, 体力テスト項目.握力, jyog.Tai1)
+            info.Tai1 = strAvgValue
+            info.Tai1Val = GetTaiTokuten(prmSY, prmCL, info.JidoId, 体力テスト項目.握力, info.Tai1)
 
             ' 2,3,4,5,6,7,8
-            Dim Value2 As String = jyog.Tai2
+            Dim Value2 As String = info.Tai2
             ' 上体起こし, 二十メートルシャトルラン and 五十メートル走 each take a single value. The other items take the
             ' better of two attempts.
-            jyog.Tai2Val = GetTaiTokuten(prmSY, prmCL, jyog.JidoId, 体力テスト項目.上体起こし, Value2)
-            Dim Value3 As String = GetMaxValue(jyog.Tai31, jyog.Tai32)
-            jyog.Tai3Val = GetTaiTokuten(prmSY, prmCL, jyog.JidoId, 体力テスト項目.長座体前屈, Value3)
-            Dim Value4 As String = GetMaxValue(jyog.Tai41, jyog.Tai42)
-            jyog.Tai4Val = GetTaiTokuten(prmSY, prmCL, jyog.JidoId, 体力テスト項目.反復横とび, Value4)
-            Dim Value5 As String = jyog.Tai5
-            jyog.Tai5Val = GetTaiTokuten(prmSY, prmCL, jyog.JidoId, 体力テスト項目.二十メートルシャトルラン, Value5)
-            Dim Value6 As String = jyog.Tai6
-            jyog.Tai6Val = GetTaiTokuten(prmSY, prmCL, jyog.JidoId, 体力テスト項目.五十メートル走, Value6)
-            Dim Value7 As String = GetMaxValue(jyog.Tai71, jyog.Tai72)
-            jyog.Tai7Val = GetTaiTokuten(prmSY, prmCL, jyog.JidoId, 体力テスト項目.立ち幅とび, Value7)
-            Dim Value8 As String = GetMaxValue(jyog.Tai81, jyog.Tai82)
-            jyog.Tai8Val = GetTaiTokuten(prmSY, prmCL, jyog.JidoId, 体力テスト項目.ソフトボール投げ, Value8)
+            info.Tai2Val = GetTaiTokuten(prmSY, prmCL, info.JidoId, 体力テスト項目.上体起こし, Value2)
+            Dim Value3 As String = GetMaxValue(info.Tai31, info.Tai32)
+            info.Tai3Val = GetTaiTokuten(prmSY, prmCL, info.JidoId, 体力テスト項目.長座体前屈, Value3)
+            Dim Value4 As String = GetMaxValue(info.Tai41, info.Tai42)
+            info.Tai4Val = GetTaiTokuten(prmSY, prmCL, info.JidoId, 体力テスト項目.反復横とび, Value4)
+            Dim Value5 As String = info.Tai5
+            info.Tai5Val = GetTaiTokuten(prmSY, prmCL, info.JidoId, 体力テスト項目.二十メートルシャトルラン, Value5)
+            Dim Value6 As String = info.Tai6
+            info.Tai6Val = GetTaiTokuten(prmSY, prmCL, info.JidoId, 体力テスト項目.五十メートル走, Value6)
+            Dim Value7 As String = GetMaxValue(info.Tai71, info.Tai72)
+            info.Tai7Val = GetTaiTokuten(prmSY, prmCL, info.JidoId, 体力テスト項目.立ち幅とび, Value7)
+            Dim Value8 As String = GetMaxValue(info.Tai81, info.Tai82)
+            info.Tai8Val = GetTaiTokuten(prmSY, prmCL, info.JidoId, 体力テスト項目.ソフトボール投げ, Value8)
 
             ' 体力合計
-            jyog.TaiVal = GetSumValue( _
-                          jyog.Tai1Val _
-                        , jyog.Tai2Val _
-                        , jyog.Tai3Val _
-                        , jyog.Tai4Val _
-                        , jyog.Tai5Val _
-                        , jyog.Tai6Val _
-                        , jyog.Tai7Val _
-                        , jyog.Tai8Val)
+            info.TaiVal = GetSumValue( _
+                          info.Tai1Val _
+                        , info.Tai2Val _
+                        , info.Tai3Val _
+                        , info.Tai4Val _
+                        , info.Tai5Val _
+                        , info.Tai6Val _
+                        , info.Tai7Val _
+                        , info.Tai8Val)
 
             '総合評価
             Dim strTaiHyoka As String = "未"
             ' 得点が一つでもない場合は「未」とする
-            If String.IsNullOrEmpty(jyog.Tai1Val) OrElse _
-                String.IsNullOrEmpty(jyog.Tai2Val) OrElse _
-                String.IsNullOrEmpty(jyog.Tai3Val) OrElse _
-                String.IsNullOrEmpty(jyog.Tai4Val) OrElse _
-                String.IsNullOrEmpty(jyog.Tai5Val) OrElse _
-                String.IsNullOrEmpty(jyog.Tai6Val) OrElse _
-                String.IsNullOrEmpty(jyog.Tai7Val) OrElse _
-                String.IsNullOrEmpty(jyog.Tai8Val) Then
+            If String.IsNullOrEmpty(info.Tai1Val) OrElse _
+                String.IsNullOrEmpty(info.Tai2Val) OrElse _
+                String.IsNullOrEmpty(info.Tai3Val) OrElse _
+                String.IsNullOrEmpty(info.Tai4Val) OrElse _
+                String.IsNullOrEmpty(info.Tai5Val) OrElse _
+                String.IsNullOrEmpty(info.Tai6Val) OrElse _
+                String.IsNullOrEmpty(info.Tai7Val) OrElse _
+                String.IsNullOrEmpty(info.Tai8Val) Then
             Else
                 ' TaiVal is summed from whatever scores exist, but a grade is given only when all
                 ' eight scores are present. Otherwise TaisouHyoka stays "未".
-                strTaiHyoka = GetTaisou(prmSY, jyog.TaiVal)
+                strTaiHyoka = GetTaisou(prmSY, info.TaiVal)
             End If
-            jyog.TaisouHyoka = strTaiHyoka
+            info.TaisouHyoka = strTaiHyoka
 
         Next
 
@@ -611,11 +611,11 @@ Public Class LIST_JD_INFO
 
         ' Students with no grip readings are left out of the counts, so they do not pull the class
         ' averages toward 0.
-        For Each jyog As JD_INFO In FindList(Gaki)
+        For Each info As JD_INFO In FindList(Gaki)
 
             '平均値（握力）
-            Dim strMaxValue As String = GetMaxValue(jyog.Tai11R, jyog.Tai12R)
-            Dim strMinValue As String = GetMaxValue(jyog.Tai11L, jyog.Tai12L)
+            Dim strMaxValue As String = GetMaxValue(info.Tai11R, info.Tai12R)
+            Dim strMinValue As String = GetMaxValue(info.Tai11L, info.Tai12L)
             Dim strAvgValue As String = GetAvgValue(strMaxValue, strMinValue)
 
             ' 握力（右）
@@ -658,11 +658,11 @@ Public Class LIST_JD_INFO
         End If
 
         ' レコードセット
-        For Each jyog As JD_INFO In FindList(Gaki)
+        For Each info As JD_INFO In FindList(Gaki)
             ' The same class figure is stored on every record of the term.
-            jyog.Tai1RAvg = Tai1RAvg.ToString
-            jyog.Tai1LAvg = Tai1LAvg.ToString
-            jyog.Tai1Avg = Tai1Avg.ToString
+            info.Tai1RAvg = Tai1RAvg.ToString
+            info.Tai1LAvg = Tai1LAvg.ToString
+            info.Tai1Avg = Tai1Avg.ToString
         Next
 
         '=======================================================================================
@@ -673,9 +673,9 @@ Public Class LIST_JD_INFO
         Dim Avg As Integer = 0
 
         '平均値
-        For Each jyog As JD_INFO In FindList(Gaki)
+        For Each info As JD_INFO In FindList(Gaki)
             ' 体力（上体起こし）
-            Dim strValue As String = jyog.Tai2
+            Dim strValue As String = info.Tai2
             ' CInt throws if a stored value is not a whole number. Empty values are skipped.
             If Not String.IsNullOrEmpty(strValue) Then
                 Gokei += CInt(strValue)
@@ -689,8 +689,8 @@ Public Class LIST_JD_INFO
         End If
 
         ' レコードセット
-        For Each jyog As JD_INFO In FindList(Gaki)
-            jyog.Tai2Avg = Avg.ToString
+        For Each info As JD_INFO In FindList(Gaki)
+            info.Tai2Avg = Avg.ToString
         Next
 
         '=======================================================================================
@@ -702,10 +702,10 @@ Public Class LIST_JD_INFO
         Dim Tai3_Kensu As Integer = 0
         Dim Tai3 As Integer = 0
 
-        For Each jyog As JD_INFO In FindList(Gaki)
+        For Each info As JD_INFO In FindList(Gaki)
 
             ' 体力（長座体前屈）
-            Dim strMaxValue As String = GetMaxValue(jyog.Tai31, jyog.Tai32)
+            Dim strMaxValue As String = GetMaxValue(info.Tai31, info.Tai32)
 
             If Not String.IsNullOrEmpty(strMaxValue) Then
                 Tai3_Gokei += CInt(strMaxValue)
@@ -720,8 +720,8 @@ Public Class LIST_JD_INFO
         End If
 
         ' レコードセット
-        For Each jyog As JD_INFO In FindList(Gaki)
-            jyog.Tai3Avg = Tai3.ToString
+        For Each info As JD_INFO In FindList(Gaki)
+            info.Tai3Avg = Tai3.ToString
         Next
 
         '=======================================================================================
@@ -733,10 +733,10 @@ Public Class LIST_JD_INFO
         Dim Tai4_Kensu As Integer = 0
         Dim Tai4 As Integer = 0
 
-        For Each jyog As JD_INFO In FindList(Gaki)
+        For Each info As JD_INFO In FindList(Gaki)
 
             ' 体力（反復横とび）
-            Dim strMaxValue As String = GetMaxValue(jyog.Tai41, jyog.Tai42)
+            Dim strMaxValue As String = GetMaxValue(info.Tai41, info.Tai42)
 
             If Not String.IsNullOrEmpty(strMaxValue) Then
                 Tai4_Gokei += CInt(strMaxValue)
@@ -751,8 +751,8 @@ Public Class LIST_JD_INFO
         End If
 
         ' レコードセット
-        For Each jyog As JD_INFO In FindList(Gaki)
-            jyog.Tai4Avg = Tai4.ToString
+        For Each info As JD_INFO In FindList(Gaki)
+            info.Tai4Avg = Tai4.ToString
         Next
 
         '=======================================================================================
@@ -764,9 +764,9 @@ Public Class LIST_JD_INFO
         Dim Kensu5 As Integer = 0
         Dim Avg5 As Integer = 0
 
-        For Each jyog As JD_INFO In FindList(Gaki)
+        For Each info As JD_INFO In FindList(Gaki)
             ' 体力（20mシャトルラン）
-            Dim strValue As String = jyog.Tai5
+            Dim strValue As String = info.Tai5
             If Not String.IsNullOrEmpty(strValue) Then
                 Gokei5 += CInt(strValue)
                 Kensu5 += 1
@@ -779,8 +779,8 @@ Public Class LIST_JD_INFO
         End If
 
         ' レコードセット
-        For Each jyog As JD_INFO In FindList(Gaki)
-            jyog.Tai5Avg = Avg5.ToString
+        For Each info As JD_INFO In FindList(Gaki)
+            info.Tai5Avg = Avg5.ToString
         Next
 
         '=======================================================================================
@@ -792,9 +792,9 @@ Public Class LIST_JD_INFO
         Dim Kensu6 As Integer = 0
         Dim Avg6 As Decimal = 0
 
-        For Each jyog As JD_INFO In FindList(Gaki)
+        For Each info As JD_INFO In FindList(Gaki)
             ' 体力（50m走）
-            Dim strValue As String = jyog.Tai6
+            Dim strValue As String = info.Tai6
             If Not String.IsNullOrEmpty(strValue) Then
                 ' The 50 m run keeps decimals, so its average uses Decimal and is rounded to 1
                 ' place. For example, 9.2, 9.5 and 10.1 give 28.8 / 3 = 9.6.
@@ -809,8 +809,8 @@ Public Class LIST_JD_INFO
         End If
 
         ' レコードセット
-        For Each jyog As JD_INFO In FindList(Gaki)
-            jyog.Tai6Avg = Avg6.ToString
+        For Each info As JD_INFO In FindList(Gaki)
+            info.Tai6Avg = Avg6.ToString
         Next
 
         '=======================================================================================
@@ -822,10 +822,10 @@ Public Class LIST_JD_INFO
         Dim Tai7_Kensu As Integer = 0
         Dim Tai7 As Integer = 0
 
-        For Each jyog As JD_INFO In FindList(Gaki)
+        For Each info As JD_INFO In FindList(Gaki)
 
             ' 体力（立ち幅とび）
-            Dim strMaxValue As String = GetMaxValue(jyog.Tai71, jyog.Tai72)
+            Dim strMaxValue As String = GetMaxValue(info.Tai71, info.Tai72)
 
             If Not String.IsNullOrEmpty(strMaxValue) Then
                 Tai7_Gokei += CInt(strMaxValue)
@@ -840,8 +840,8 @@ Public Class LIST_JD_INFO
         End If
 
         ' レコードセット
-        For Each jyog As JD_INFO In FindList(Gaki)
-            jyog.Tai7Avg = Tai7.ToString
+        For Each info As JD_INFO In FindList(Gaki)
+            info.Tai7Avg = Tai7.ToString
         Next
 
         '=======================================================================================
@@ -853,10 +853,10 @@ Public Class LIST_JD_INFO
         Dim Tai8_Kensu As Integer = 0
         Dim Tai8 As Integer = 0
 
-        For Each jyog As JD_INFO In FindList(Gaki)
+        For Each info As JD_INFO In FindList(Gaki)
 
             ' 体力（ソフトボール投げ）
-            Dim strMaxValue As String = GetMaxValue(jyog.Tai81, jyog.Tai82)
+            Dim strMaxValue As String = GetMaxValue(info.Tai81, info.Tai82)
 
             If Not String.IsNullOrEmpty(strMaxValue) Then
                 Tai8_Gokei += CInt(strMaxValue)
@@ -871,8 +871,8 @@ Public Class LIST_JD_INFO
         End If
 
         ' レコードセット
-        For Each jyog As JD_INFO In FindList(Gaki)
-            jyog.Tai8Avg = Tai8.ToString
+        For Each info As JD_INFO In FindList(Gaki)
+            info.Tai8Avg = Tai8.ToString
         Next
 
     End Sub
@@ -1199,7 +1199,7 @@ Public Class LIST_JD_INFO
 
             ' This may be a new blank record, so JidoId and Gaki are filled in before SetData adds
             ' it.
-            Dim jyog As JD_INFO = FindData(prmGaki, jydb.JidoId)
+            Dim info As JD_INFO = FindData(prmGaki, jydb.JidoId)
 
             Dim Jnichi_Gokei As Integer = 0       ' 授業日数
             Dim Teishi_Gokei As Integer = 0       ' 出席停止日数
@@ -1226,7 +1226,7 @@ Public Class LIST_JD_INFO
 
                     ' 日記録 stores one summary per student per term, so its values are taken as they
                     ' are and the month range is not used.
-                    Dim rets As JD_SYUSSEKI_S = prmL_JD_SYUSSEKI_S.FindData(jyog.JidoId, prmGaki)
+                    Dim rets As JD_SYUSSEKI_S = prmL_JD_SYUSSEKI_S.FindData(info.JidoId, prmGaki)
 
                     ' A lookup with an empty JidoId is skipped, which leaves that source's totals
                     ' at 0.
@@ -1246,7 +1246,7 @@ Public Class LIST_JD_INFO
                     ' adds months 5, 6, 7, 8 and 9.
                     For K As Integer = FROM_ To TO_
 
-                        Dim rets As JD_SYUSSEKI_M = prmL_JD_SYUSSEKI_M.FindData(jyog.JidoId, prmGaki, K)
+                        Dim rets As JD_SYUSSEKI_M = prmL_JD_SYUSSEKI_M.FindData(info.JidoId, prmGaki, K)
 
                         If Not String.IsNullOrEmpty(rets.JidoId) Then
                             Jnichi_Gokei += rets.Jnichi                          'Jnichi[int]        
@@ -1265,7 +1265,7 @@ Public Class LIST_JD_INFO
 
                     For K As Integer = FROM_ To TO_
 
-                        For Each M As JD_SYUSSEKI_D In prmL_JD_SYUSSEKI_D.FindList(jyog.JidoId, prmGaki, K)
+                        For Each M As JD_SYUSSEKI_D In prmL_JD_SYUSSEKI_D.FindList(info.JidoId, prmGaki, K)
 
                             If Not String.IsNullOrEmpty(M.JidoId) Then
                                 Jnichi_Gokei += M.Jnichi                        'Jnichi[int]        
@@ -1297,26 +1297,26 @@ Public Class LIST_JD_INFO
             '------------------------------------------------------------------------------------
             'レコードセット
             '------------------------------------------------------------------------------------
-            jyog.JidoId = jydb.JidoId
-            jyog.Gaki = prmGaki
+            info.JidoId = jydb.JidoId
+            info.Gaki = prmGaki
 
-            jyog.Jnichi = Jnichi_Gokei        ' 授業日数
-            jyog.Teishi = Teishi_Gokei        ' 出席停止日数
-            jyog.Kibiki = Kibiki_Gokei        ' 忌引日数
-            jyog.Byouki = Byouki_Gokei        ' 病気欠席日数
-            jyog.Jiko = Jiko_Gokei        ' 事故欠席日数
-            jyog.Chikoku = Chikoku
-            jyog.Soutai = Soutai
+            info.Jnichi = Jnichi_Gokei        ' 授業日数
+            info.Teishi = Teishi_Gokei        ' 出席停止日数
+            info.Kibiki = Kibiki_Gokei        ' 忌引日数
+            info.Byouki = Byouki_Gokei        ' 病気欠席日数
+            info.Jiko = Jiko_Gokei        ' 事故欠席日数
+            info.Chikoku = Chikoku
+            info.Soutai = Soutai
 
             ' The derived totals are stored with the raw ones so that GetNenkan can sum them per
             ' term without recomputing.
-            jyog.TeiKib = TeiKib_Gokei        ' 出席停止・忌引等の日数
-            jyog.YouSyuseki = TeiKib        ' 要出席日数
-            jyog.Kesseki = Kesseki_Gokei        ' 欠席日数
-            jyog.Syuseki = Syuseki_Gokei        ' 出席日数
+            info.TeiKib = TeiKib_Gokei        ' 出席停止・忌引等の日数
+            info.YouSyuseki = TeiKib        ' 要出席日数
+            info.Kesseki = Kesseki_Gokei        ' 欠席日数
+            info.Syuseki = Syuseki_Gokei        ' 出席日数
             ' SetData writes the record back under (JidoId, prmGaki), adding it only if that pair
             ' is not yet in LIST.
-            SetData(jyog)
+            SetData(info)
 
         Next
 
@@ -1348,25 +1348,25 @@ Public Class LIST_JD_INFO
         ' FindList(-1) returns every term, and the loop then keeps only this student and the terms
         ' in lstGaki. An empty lstGaki gives all zeros, and a term listed twice is still counted
         ' once.
-        For Each jyog As JD_INFO In FindList(-1)
-            If prmJidoId = jyog.JidoId Then
-                If Not lstGaki.Contains(jyog.Gaki) Then
+        For Each info As JD_INFO In FindList(-1)
+            If prmJidoId = info.JidoId Then
+                If Not lstGaki.Contains(info.Gaki) Then
                     Continue For
                 End If
-                Jnichi += jyog.Jnichi
-                Teishi += jyog.Teishi
-                Kibiki += jyog.Kibiki
-                Byouki += jyog.Byouki
-                Jiko += jyog.Jiko
-                Chikoku += jyog.Chikoku
-                Soutai += jyog.Soutai
+                Jnichi += info.Jnichi
+                Teishi += info.Teishi
+                Kibiki += info.Kibiki
+                Byouki += info.Byouki
+                Jiko += info.Jiko
+                Chikoku += info.Chikoku
+                Soutai += info.Soutai
                 ' The derived fields are summed as stored. Each is a sum or difference of the raw
                 ' counts, so the yearly figures match what recomputing from the summed raw counts
                 ' would give.
-                TeiKib += jyog.TeiKib
-                YouSyuseki += jyog.YouSyuseki
-                Kesseki += jyog.Kesseki
-                Syuseki += jyog.Syuseki
+                TeiKib += info.TeiKib
+                YouSyuseki += info.YouSyuseki
+                Kesseki += info.Kesseki
+                Syuseki += info.Syuseki
             End If
         Next
 
