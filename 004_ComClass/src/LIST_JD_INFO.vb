@@ -534,13 +534,11 @@ Public Class LIST_JD_INFO
             End If
 
             ' 握力（右）、握力（左）から平均値、得点、総合評価の順序で更新
-            Dim strMaxValue As String = GetMaxValue(info.Tai11R, info.Tai12R)
-            ' Despite its name, strMinValue holds the larger of the two left-hand readings, not a
-            ' minimum.
-            Dim strMinValue As String = GetMaxValue(info.Tai11L, info.Tai12L)
+            Dim strRightMax As String = GetMaxValue(info.Tai11R, info.Tai12R)
+            Dim strLeftMax As String = GetMaxValue(info.Tai11L, info.Tai12L)
             ' The grip value is the rounded mean of the best right and best left readings. For
             ' example, a right best of 20 and a left best of 18 give 19.
-            Dim strAvgValue As String = GetAvgValue(strMaxValue, strMinValue)
+            Dim strAvgValue As String = GetAvgValue(strRightMax, strLeftMax)
             info.Tai1 = strAvgValue
             info.Tai1Val = GetTaiTokuten(prmSY, prmCL, info.JidoId, 体力テスト項目.握力, info.Tai1)
 
@@ -614,19 +612,19 @@ Public Class LIST_JD_INFO
         For Each info As JD_INFO In FindList(Gaki)
 
             '平均値（握力）
-            Dim strMaxValue As String = GetMaxValue(info.Tai11R, info.Tai12R)
-            Dim strMinValue As String = GetMaxValue(info.Tai11L, info.Tai12L)
-            Dim strAvgValue As String = GetAvgValue(strMaxValue, strMinValue)
+            Dim strRightMax As String = GetMaxValue(info.Tai11R, info.Tai12R)
+            Dim strLeftMax As String = GetMaxValue(info.Tai11L, info.Tai12L)
+            Dim strAvgValue As String = GetAvgValue(strRightMax, strLeftMax)
 
             ' 握力（右）
-            If Not String.IsNullOrEmpty(strMaxValue) Then
-                Tai1R_Gokei += CInt(strMaxValue)
+            If Not String.IsNullOrEmpty(strRightMax) Then
+                Tai1R_Gokei += CInt(strRightMax)
                 Tai1R_Kensu += 1
             End If
 
             ' 握力（左）
-            If Not String.IsNullOrEmpty(strMinValue) Then
-                Tai1L_Gokei += CInt(strMinValue)
+            If Not String.IsNullOrEmpty(strLeftMax) Then
+                Tai1L_Gokei += CInt(strLeftMax)
                 Tai1L_Kensu += 1
             End If
 
