@@ -133,24 +133,24 @@ Public Class LIST_JD_MIMAMORI
                     dat.Nen = ComShare.clsUtil.gfncNullDefInt(r("Nen").ToString)
                     dat.Kumi = r("Kumi").ToString
                     If Not prmFilter Is Nothing Then
-                        Dim blln As Boolean = False
+                        Dim blnFilterOn As Boolean = False
                         For cnt As Integer = 1 To 10
                             If prmFilter(cnt - 1) Then
-                                blln = True
+                                blnFilterOn = True
                                 Exit For
                             End If
                         Next
-                        If blln Then
-                            blln = False
+                        If blnFilterOn Then
+                            Dim blnMatch As Boolean = False
                             For cnt As Integer = 1 To 10
                                 If prmFilter(cnt - 1) Then
                                     If dat.GetTagOnOff(cnt) Then
-                                        blln = True
+                                        blnMatch = True
                                         Exit For
                                     End If
                                 End If
                             Next
-                            If blln = False Then
+                            If blnMatch = False Then
                                 Continue For
                             End If
                         End If
