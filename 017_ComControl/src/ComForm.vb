@@ -216,19 +216,19 @@ Public Class ComForm
     ''' </summary>
     Private Sub Application_UnhandledException(ByVal sender As System.Object, ByVal e As System.UnhandledExceptionEventArgs)
 
-        Dim objed As System.Exception = DirectCast(e.ExceptionObject, Exception)
+        Dim ex As System.Exception = DirectCast(e.ExceptionObject, Exception)
 
         Dim strErrInfo As String
         Dim sw As Integer
 
-        If objed IsNot Nothing Then
+        If ex IsNot Nothing Then
             'ログファイルの存在しない場合には作成
             If Not String.IsNullOrEmpty(ComShare.GL.Path.P_LogPass) AndAlso IO.Directory.Exists(IO.Path.GetDirectoryName(ComShare.GL.Path.P_LogPass)) Then
                 'エラーログ作成
                 strErrInfo = String.Concat(Now.ToString("yyyy/MM/dd HH:mm:ss") & vbNewLine & _
                                            "TYPE A" & vbNewLine & _
-                                           "【エラー内容】" & vbNewLine & objed.Message & vbNewLine & vbNewLine & _
-                                           "【スタックトレース】" & vbNewLine & objed.StackTrace)
+                                           "【エラー内容】" & vbNewLine & ex.Message & vbNewLine & vbNewLine & _
+                                           "【スタックトレース】" & vbNewLine & ex.StackTrace)
 
                 sw = FreeFile()
                 FileOpen(sw, ComShare.GL.Path.P_LogPass, OpenMode.Append, OpenAccess.Write)
@@ -240,7 +240,7 @@ Public Class ComForm
             MessageBox.Show("システムエラーが発生しました。" & vbCrLf & _
                             "詳細はログを参照してください。" & vbCrLf & _
                             "この画面での登録・変更は反映されません。", "ひまわり先生" & ComShare.GL.clsGlobal.G_Nendo.ToString, MessageBoxButtons.OK, MessageBoxIcon.Error)
-            If objed.Message = "外部コンポーネントが例外をスローしました。" Then
+            If ex.Message = "外部コンポーネントが例外をスローしました。" Then
                 MessageBox.Show("ネットワークの通信が切断されていた可能性があります。" & vbCrLf & "再度ひまわり先生" & ComShare.GL.clsGlobal.G_Nendo.ToString & "を起動してください。", "ひまわり先生" & ComShare.GL.clsGlobal.G_Nendo.ToString, MessageBoxButtons.OK, MessageBoxIcon.Error)
                 Environment.Exit(0) '全強制終了
             End If
