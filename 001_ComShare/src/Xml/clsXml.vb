@@ -36,16 +36,16 @@ Public Class clsXml
                                       ByVal Exe As String, _
                                       ByVal Element As String) As String
         Dim fs As FileStream
-        Dim Myxm As XmlDocument
+        Dim xmlDoc As XmlDocument
         Dim singleNode As XmlNode
         Dim element1 As XmlElement
         Try
-            Myxm = New XmlDocument
+            xmlDoc = New XmlDocument
             ' FileShare.ReadWrite lets the read go ahead while another process holds the file open
             ' for writing.
             fs = New FileStream(StrPath, FileMode.Open, FileAccess.Read, FileShare.ReadWrite)
-            Myxm.Load(fs)
-            element1 = Myxm.DocumentElement(Exe)
+            xmlDoc.Load(fs)
+            element1 = xmlDoc.DocumentElement(Exe)
             If Not (IsNothing(element1)) Then
 
                 For Each singleNode In element1.ChildNodes
@@ -75,7 +75,7 @@ Public Class clsXml
                                ByVal Value As String)
         Dim i As Integer
         Dim singleNode As XmlNode
-        Dim myxm As XmlDocument
+        Dim xmlDoc As XmlDocument
         Dim element1 As XmlElement
         Dim owner As XmlElement
         Dim text1 As XmlText
@@ -84,16 +84,16 @@ Public Class clsXml
         Dim elem As XmlNode
         Dim item2 As XmlElement
         Try
-            myxm = New XmlDocument
-            myxm.Load(XmlPath)
+            xmlDoc = New XmlDocument
+            xmlDoc.Load(XmlPath)
 
-            element1 = myxm.DocumentElement.Item(Exe)
-            owner = myxm.CreateElement(Element)
-            text1 = myxm.CreateTextNode(Value)
+            element1 = xmlDoc.DocumentElement.Item(Exe)
+            owner = xmlDoc.CreateElement(Element)
+            text1 = xmlDoc.CreateTextNode(Value)
             owner.AppendChild(text1)
-            root = myxm.DocumentElement
+            root = xmlDoc.DocumentElement
             If Not (IsNothing(element1)) Then
-                elements = myxm.GetElementsByTagName(Exe)
+                elements = xmlDoc.GetElementsByTagName(Exe)
                 i = 0
                 elem = elements.Item(i)
                 ' Children with the same name are removed first, so the new element replaces them
@@ -108,15 +108,15 @@ Public Class clsXml
                 elem = Nothing
                 element1.AppendChild(owner)
             Else
-                elem = myxm.DocumentElement
-                item2 = myxm.CreateElement(Exe)
+                elem = xmlDoc.DocumentElement
+                item2 = xmlDoc.CreateElement(Exe)
                 item2.AppendChild(owner)
                 ' On an empty Root LastChild is Nothing, and InsertAfter then places the new group
                 ' at the start.
                 elem.InsertAfter(item2, elem.LastChild)
             End If
 
-            myxm.Save(XmlPath)
+            xmlDoc.Save(XmlPath)
         Catch ex As Exception
             Throw
         End Try
@@ -128,13 +128,13 @@ Public Class clsXml
                                  ByVal Element As String)
 
         Dim singleNode As XmlNode
-        Dim myxm As XmlDocument
+        Dim xmlDoc As XmlDocument
         Dim element1 As XmlElement
         Try
-            myxm = New XmlDocument
-            myxm.Load(StrPath)
+            xmlDoc = New XmlDocument
+            xmlDoc.Load(StrPath)
 
-            element1 = myxm.DocumentElement.Item(Exe)
+            element1 = xmlDoc.DocumentElement.Item(Exe)
             If Not (IsNothing(element1)) Then
 
 
@@ -151,7 +151,7 @@ Public Class clsXml
             End If
 
             ' The file is rewritten even when nothing was removed.
-            myxm.Save(StrPath)
+            xmlDoc.Save(StrPath)
         Catch ex As Exception
             Throw
         End Try
