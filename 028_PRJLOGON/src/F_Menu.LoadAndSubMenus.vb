@@ -23,7 +23,7 @@ Partial Public Class F_Menu
     '*　処理概要  :
     '*    
     '******************************************************************************
-    Private Sub F_Login_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub F_Menu_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         'ウェイトフォーム表示中なら消さないようにしておく
         If clsGlobal.G_Waiting IsNot Nothing AndAlso clsGlobal.G_Waiting.Visible Then
             clsGlobal.G_Waiting.Refresh()
