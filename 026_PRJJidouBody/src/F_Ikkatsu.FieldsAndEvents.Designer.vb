@@ -121,7 +121,7 @@ Partial Class F_Ikkatsu
         InitializeComponent()
     End Sub
 
-    Private Sub F_Tokuten_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub F_Ikkatsu_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         If _ComTenkey IsNot Nothing Then
             _ComTenkey.Close()
         End If
