@@ -81,7 +81,7 @@ Partial Public Class F_JidouBody
     ''' <summary>
     ''' Close the keypad with this form. Its FormClosed handler then disposes it.
     ''' </summary>
-    Private Sub F_Tokuten_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
+    Private Sub F_JidouBody_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
 
         'テンキー画面
         If _ComTenkey IsNot Nothing Then _ComTenkey.Close()
