@@ -546,7 +546,7 @@ Partial Public Class F_TangenHyoka
 
   End Function
 
-  Private Sub xxx(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ScrollEventArgs) Handles HScrollBar1.Scroll
+  Private Sub HScrollBar1_Scroll(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ScrollEventArgs) Handles HScrollBar1.Scroll
     ' The panel moves only when scrolling ends. While the thumb is being dragged, the lists stay
     ' where they are.
     If e.Type = ScrollEventType.EndScroll Then
