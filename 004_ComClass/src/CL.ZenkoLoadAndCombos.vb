@@ -592,8 +592,8 @@ Partial Public Class CL
                             ByVal prmSubjectCd As Integer
     ) As Integer
 
-        Dim SyohousukiGoukei As Integer = 0       'クラス合計授業時数
-        Dim HaitenGoukei As Integer = 0
+        Dim HaitenGoukei As Integer = 0       '重み付き配点合計
+        Dim AvgAllGoukei As Integer = 0
         Dim ikitatta As Boolean = False
 
         '学期の児童教材取得
@@ -649,10 +649,8 @@ Partial Public Class CL
             ' not set ikitatta.
             If Not jisseki Then Continue For
 
-            ' Despite its name, SyohousukiGoukei collects the weighted maximum points (Haiten),
-            ' and HaitenGoukei collects the weighted national averages (AvgAll).
-            SyohousukiGoukei = SyohousukiGoukei + CInt(ComShare.clsUtil.ToRoundDown((Haiten * Tangen.OmomiRitsu) / 100, 0))
-            HaitenGoukei = HaitenGoukei + CInt(ComShare.clsUtil.ToRoundDown((AvgAll * Tangen.OmomiRitsu) / 100, 0))
+            HaitenGoukei = HaitenGoukei + CInt(ComShare.clsUtil.ToRoundDown((Haiten * Tangen.OmomiRitsu) / 100, 0))
+            AvgAllGoukei = AvgAllGoukei + CInt(ComShare.clsUtil.ToRoundDown((AvgAll * Tangen.OmomiRitsu) / 100, 0))
             ikitatta = True
 
         Next
@@ -664,7 +662,7 @@ Partial Public Class CL
         ' Both totals are rounded down per unit before they are summed, so the rate is the
         ' weighted national average as a percentage of the weighted maximum. Example: one unit
         ' with Haiten 50, AvgAll 40 and OmomiRitsu 100 gives 50 and 40, so (40 * 100) / 50 = 80.
-        Return CInt(ComShare.clsUtil.ToRoundDown((HaitenGoukei * 100) / SyohousukiGoukei, 0))
+        Return CInt(ComShare.clsUtil.ToRoundDown((AvgAllGoukei * 100) / HaitenGoukei, 0))
 
     End Function
 
