@@ -391,7 +391,7 @@ Public Class LIST_JD_GAKUTORE
                 , CInt(CS.clsCst.教科コード.社会.ToID)}
 
         '2020.09.24 「A」50％＋「B」50％換算の総合点得点取得処理修正ここから
-        Dim blnIsKetsu As Boolean = False
+        Dim blnHasTokuten As Boolean = False
         ' Worked example: 国語 A 30 and B 40, plus 数学 A 20, gives 90.
         For Each subjectCd As Integer In aryCode
             '2020.09.24 「A」50％＋「B」50％換算の総合点得点取得処理修正ここまで
@@ -411,22 +411,21 @@ Public Class LIST_JD_GAKUTORE
                     If _JDGR.TokutenA <> -1 Then
                         SUB_SuhiTokutenGokei += _JDGR.TokutenA
                         '2020.09.24 「A」50％＋「B」50％換算の総合点得点取得処理修正ここから
-                        blnIsKetsu = True
+                        blnHasTokuten = True
                         '2020.09.24 「A」50％＋「B」50％換算の総合点得点取得処理修正ここまで
                     End If
                     If _JDGR.TokutenB <> -1 Then
                         SUB_SuhiTokutenGokei += _JDGR.TokutenB
                         '2020.09.24 「A」50％＋「B」50％換算の総合点得点取得処理修正ここから
-                        blnIsKetsu = True
+                        blnHasTokuten = True
                         '2020.09.24 「A」50％＋「B」50％換算の総合点得点取得処理修正ここまで
                     End If
                 End If
             Next
         Next
         '2020.09.24 「A」50％＋「B」50％換算の総合点得点取得処理修正ここから
-        If Not blnIsKetsu Then
-            ' blnIsKetsu, despite its name, is set when any score was found. -1 therefore
-            ' means "no score at all", while 0 means the pupil scored zero.
+        If Not blnHasTokuten Then
+            ' No score was found. -1 means "no score at all", while 0 means the pupil scored zero.
             Return -1
         End If
         Return SUB_SuhiTokutenGokei
