@@ -241,15 +241,15 @@ Partial Public Class F_AyumiSeikatsu
         ' This counts template items only, to size the sheet.
         Dim intYosuCnt As Integer = 0                                   'Count：要素数
 
-        ' This is a term number despite its name. It is 1 when the learning page is monthly, and
+        ' This is a term number. It is 1 when the learning page is monthly, and
         ' the current term otherwise.
-        Dim strGaki As Integer
-        strGaki = GetSyoshikiGaki(PRJ_TsutiSakusei.mdlDefine.EnumPage.Mokuhyou)
+        Dim intGaki As Integer
+        intGaki = GetSyoshikiGaki(PRJ_TsutiSakusei.mdlDefine.EnumPage.Mokuhyou)
 
         ' This must use the same term key as KouSearch's fill loop. Otherwise that loop writes
         ' past the last row or leaves rows blank. With no template items, only the title rows
         ' remain.
-        For Each TC_TOKUGAKU_YOSU_SAVE In Me.C_TCN.L_TC_TOKUGAKU_YOSU_SAVE.FindList(strGaki)
+        For Each TC_TOKUGAKU_YOSU_SAVE In Me.C_TCN.L_TC_TOKUGAKU_YOSU_SAVE.FindList(intGaki)
 
             intYosuCnt = intYosuCnt + 1
 
@@ -373,10 +373,10 @@ Partial Public Class F_AyumiSeikatsu
                     For Each TC_TOKUGAKU_YOSU_SAVE In Me.C_TCN.L_TC_TOKUGAKU_YOSU_SAVE.FindList(1)
                         ' A monthly report copies each term 1 template item into terms 1 to 3. For
                         ' example, 4 items give 12 new records for the pupil.
-                        For strGaki As Integer = 1 To 3
+                        For intGaki As Integer = 1 To 3
                             Dim JD_AYUMI_TOKUGAKU As New ComClass.JD_AYUMI_TOKUGAKU
                             JD_AYUMI_TOKUGAKU.JidoId = _JidoId
-                            JD_AYUMI_TOKUGAKU.Gaki = strGaki
+                            JD_AYUMI_TOKUGAKU.Gaki = intGaki
                             JD_AYUMI_TOKUGAKU.SubjectCd = TC_TOKUGAKU_YOSU_SAVE.SubjectCd
                             JD_AYUMI_TOKUGAKU.Komoku = TC_TOKUGAKU_YOSU_SAVE.Komoku
                             JD_AYUMI_TOKUGAKU.UpdFlg = 1
