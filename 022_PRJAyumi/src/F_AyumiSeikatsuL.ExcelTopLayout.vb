@@ -43,9 +43,9 @@ Partial Public Class F_AyumiSeikatsuL
         strDstFile = ComShare.clsUtil.ExcelSaveFileDialog(Me, strOraFile, dllPszName)
         ' Nothing is opened, written or reported unless the dialog returns a path.
         If Not String.IsNullOrEmpty(strDstFile) Then
-            ' Despite its name, this value is only used as the width of each rating column, set at
+            ' This value is only used as the width of each rating column, set at
             ' the end of the header loop.
-            Dim ExcelFontSize As Decimal = 0
+            Dim ExcelHyokaColWidth As Decimal = 0
 
             Dim lastrow As Integer
             Dim ExcelRow As Integer
@@ -62,10 +62,10 @@ Partial Public Class F_AyumiSeikatsuL
                 ' The template holds two layouts; the unused sheet is deleted so that the
                 ' remaining one becomes sheet 0.
                 XlsCreator1.DeleteSheet(1, 1)
-                ExcelFontSize = 6.75
+                ExcelHyokaColWidth = 6.75
             Else
                 XlsCreator1.DeleteSheet(0, 1)
-                ExcelFontSize = 3.75
+                ExcelHyokaColWidth = 3.75
             End If
             XlsCreator1.SheetNo = 0
             XlsCreator1.SheetName = C_CL.D_CL_INFO.Nen.ToString & " 年 " & C_CL.D_CL_INFO.Kumi & " 組"
@@ -117,7 +117,7 @@ Partial Public Class F_AyumiSeikatsuL
                     XlsCreator1.Cell(ComShare.clsUtil.ExlR1C1ToA1(ROW_Title1 + RANGE_ADD_2, ExcelCol + RANGE_ADD_1, FpSpreadGak.ActiveSheet.RowCount - RANGE_SUB_4 + _FooterHyoteiCount + RANGE_ADD_1, ExcelCol + RANGE_ADD_1)).Attr.LineRight(AdvanceSoftware.ExcelCreator.BorderStyle.Hair, AdvanceSoftware.ExcelCreator.xlColor.Black)
                 End If
                 ' ColWidth set through a single cell applies to the whole column.
-                XlsCreator1.Cell(ComShare.clsUtil.ExlR1C1ToA1(ROW_Title2 + RANGE_ADD_2, ExcelCol + RANGE_ADD_1)).ColWidth = ExcelFontSize
+                XlsCreator1.Cell(ComShare.clsUtil.ExlR1C1ToA1(ROW_Title2 + RANGE_ADD_2, ExcelCol + RANGE_ADD_1)).ColWidth = ExcelHyokaColWidth
             Next ExcelCol
 
             'レイアウト各階層先頭行
