@@ -455,15 +455,15 @@ Partial Public Class F_SyokenExcel
  ''' </summary>
  Private Sub 評価評定部分の結合(ByVal xls As ComControl.ComExcel)
 
-   ' Despite the name, this is a row count, inclusive of both ends. For example, with total-A row
+   ' This is a row count, inclusive of both ends. For example, with total-A row
    ' 40 and last row 45, it is 6.
-   Dim iColSpan As Integer = 評価評定最終行() - 評価評定合計ARow() + 1
+   Dim iRowSpan As Integer = 評価評定最終行() - 評価評定合計ARow() + 1
 
    '生活
    For Each ExcelColInfo As SyokenExcelColInfo In _ColList
      If ExcelColInfo.ColType = SyokenExcelColInfo.EnmColType.生活 Then
        '合計A行に結合
-       xls.CellMergeEx(評価評定合計ARow(), ExcelColInfo.ColIndex, iColSpan, 生活列数())
+       xls.CellMergeEx(評価評定合計ARow(), ExcelColInfo.ColIndex, iRowSpan, 生活列数())
        ' Only the first matching column starts the block. The merge widens from there by 生活列数().
        Exit For
      End If
@@ -473,7 +473,7 @@ Partial Public Class F_SyokenExcel
    For Each ExcelColInfo As SyokenExcelColInfo In _ColList
      If ExcelColInfo.ColType = SyokenExcelColInfo.EnmColType.学級活動 Then
        '合計A行に結合
-       xls.CellMergeEx(評価評定合計ARow(), ExcelColInfo.ColIndex, iColSpan, 5)
+       xls.CellMergeEx(評価評定合計ARow(), ExcelColInfo.ColIndex, iRowSpan, 5)
        Exit For
      End If
    Next
@@ -482,7 +482,7 @@ Partial Public Class F_SyokenExcel
    For Each ExcelColInfo As SyokenExcelColInfo In _ColList
      If ExcelColInfo.ColType = SyokenExcelColInfo.EnmColType.行動 Then
        '合計A行に結合
-       xls.CellMergeEx(評価評定合計ARow(), ExcelColInfo.ColIndex, iColSpan, 11)
+       xls.CellMergeEx(評価評定合計ARow(), ExcelColInfo.ColIndex, iRowSpan, 11)
        Exit For
      End If
    Next
