@@ -57,7 +57,7 @@ Partial Public Class F_CLASS_JIDO
         Dim strClassNm As String = String.Empty     'クラス名
 
         Dim intRow As Integer
-        Dim intClassId_Pre As Integer
+        Dim intNen_Pre As Integer
 
         Dim objClassSort As ClassSort
         Dim strClassId As String
@@ -87,7 +87,7 @@ Partial Public Class F_CLASS_JIDO
             XlsCreator1.OpenBook(strFULLPATH_DIALOG, String.Empty)
 
             intSheet = 0
-            intClassId_Pre = -1
+            intNen_Pre = -1
             ' Classes must come from SetClassSort grouped by grade. A new sheet starts whenever
             ' Nen differs from the previous class, so a grade that appears again later would get a
             ' second sheet.
@@ -96,13 +96,13 @@ Partial Public Class F_CLASS_JIDO
 
                 ClassInfo = DIC_C_CL(strClassId).L_CL_INFO.FindData(strClassId)
 
-                ' intClassId_Pre holds the previous class's grade (Nen), not a class ID. -1 means
+                ' intNen_Pre holds the previous class's grade (Nen). -1 means
                 ' no sheet has been started yet.
-                If intClassId_Pre <> ClassInfo.Nen Then
+                If intNen_Pre <> ClassInfo.Nen Then
                     ' The first class has no earlier sheet to finish. Later grade changes close
                     ' the current sheet first: borders, then the column delete, then the sheet
                     ' name.
-                    If intClassId_Pre <> -1 Then
+                    If intNen_Pre <> -1 Then
                         XlsCreator1.Cell(ExlR1C1ToA1(E_ROW_Title, E_COL_Nen, E_ROW_Title, E_COL_TenFlg)).Attr.LineTop(AdvanceSoftware.ExcelCreator.BorderStyle.Thin, AdvanceSoftware.ExcelCreator.xlColor.Black)
                         XlsCreator1.Cell(ExlR1C1ToA1(E_ROW_Title, E_COL_Nen, E_ROW_Title, E_COL_TenFlg)).Attr.LineBottom(AdvanceSoftware.ExcelCreator.BorderStyle.Thin, AdvanceSoftware.ExcelCreator.xlColor.Black)
 
@@ -126,7 +126,7 @@ Partial Public Class F_CLASS_JIDO
 
                         ' The name comes from the grade of the sheet being closed. That is why it
                         ' is set before SheetNo moves on.
-                        XlsCreator1.SheetName = intClassId_Pre.ToString & "年"
+                        XlsCreator1.SheetName = intNen_Pre.ToString & "年"
                         intSheet = intSheet + 1
 
                     End If
@@ -184,7 +184,7 @@ Partial Public Class F_CLASS_JIDO
 
                 Next
 
-                intClassId_Pre = ClassInfo.Nen
+                intNen_Pre = ClassInfo.Nen
 
             Next
 
@@ -209,8 +209,8 @@ Partial Public Class F_CLASS_JIDO
             End If
 
             ' With no classes at all, no sheet was started, so no name is set.
-            If intClassId_Pre <> -1 Then
-                XlsCreator1.SheetName = intClassId_Pre.ToString & "年"
+            If intNen_Pre <> -1 Then
+                XlsCreator1.SheetName = intNen_Pre.ToString & "年"
             End If
 
             ' Deletes the template sheets the export did not use, going from the highest index
