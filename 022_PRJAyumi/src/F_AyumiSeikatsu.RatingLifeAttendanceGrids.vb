@@ -414,11 +414,11 @@ Partial Public Class F_AyumiSeikatsu
                 For intGaki As Integer = 1 To 3
                     '連番取得
                     If Not String.IsNullOrEmpty(Me.FpSpreadSei.ActiveSheet.Cells(intCnt1, COL_SEI_Komoku).Tag.ToString) Then
-                        ' This holds the item's RenNo read back from the tag, not a term; the term
+                        ' This holds the item's RenNo read back from the tag; the term
                         ' is intGaki.
-                        Dim GakiIndex As Integer = Me.FpSpreadSei.ActiveSheet.Cells(intCnt1, COL_SEI_Komoku).Tag.ToString()
+                        Dim intRenNo As Integer = Me.FpSpreadSei.ActiveSheet.Cells(intCnt1, COL_SEI_Komoku).Tag.ToString()
                         '登録値から表示文字を取得
-                        Dim itemSeikatsu As JD_AYUMI_SEIKATSU = C_CL.L_JD_AYUMI_SEIKATSU.FindData(_JidoId, intGaki, GakiIndex)
+                        Dim itemSeikatsu As JD_AYUMI_SEIKATSU = C_CL.L_JD_AYUMI_SEIKATSU.FindData(_JidoId, intGaki, intRenNo)
                         ' The tag keeps the stored A/B/C value while the cell shows the term's
                         ' symbol. The two differ whenever the term uses its own symbols.
                         FpSpreadSei.ActiveSheet.Cells(intCnt1, COL_SEI_Yosu + intGaki).Tag = itemSeikatsu.Hyoka
