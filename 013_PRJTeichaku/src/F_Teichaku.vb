@@ -49,7 +49,7 @@ Public Class F_Teichaku
     End Sub
 
 
-    Private Sub F_Tokuten_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub F_Teichaku_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         ' Closing the form also closes the keypad.
         If Not _ComTenkey Is Nothing Then _ComTenkey.Close()
 
