@@ -139,7 +139,7 @@ Public Class ComNumberEx
     ''' <summary>
     ''' Empty handler; wheel stepping is done in NumberUpDownEx.OnMouseWheel.
     ''' </summary>
-    Private Sub xxx() Handles numEdit.MouseWheel
+    Private Sub numEdit_MouseWheel() Handles numEdit.MouseWheel
 
     End Sub
 
