@@ -579,7 +579,7 @@ Public Class F_English
     '-------------------------------------------------------------------------------
     ' 明細部にフォーカスが移った時のイベント()
     '-------------------------------------------------------------------------------
-    Private Sub xxx(sender As System.Object, e As System.EventArgs) _
+    Private Sub txtMeisai_Enter(sender As System.Object, e As System.EventArgs) _
             Handles txtLearning1.Enter, txtLearning2.Enter, txtLearning3.Enter, txtLearning9.Enter, _
                     txtKanten1.Enter, txtKanten2.Enter, txtKanten3.Enter, txtKanten9.Enter, _
                     txtHyoka1.Enter, txtHyoka2.Enter, txtHyoka3.Enter, txtHyoka9.Enter
