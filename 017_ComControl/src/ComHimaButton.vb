@@ -697,11 +697,11 @@ Public Class ComHimaButton
                         path.StartFigure()
                         ' The icon is scaled to 32x32 at (4,4) and clipped to a circle of that
                         ' size, whatever its source size.
-                        path.AddEllipse(CInt(4), 4, 32, 32)
+                        path.AddEllipse(4, 4, 32, 32)
                         path.CloseFigure()
                         g.SetClip(path)
 
-                        g.DrawImage(bmpIcon, CInt(4), 4, 32, 32)
+                        g.DrawImage(bmpIcon, 4, 4, 32, 32)
 
                     End Using
 

@@ -26,7 +26,7 @@ Public Class ComHimaCombobox
 
     Public Sub New()
         InitializeComponent()
-        Me.ForeColor = Color.FromArgb(CInt(110), CInt(90), CInt(70))
+        Me.ForeColor = Color.FromArgb(110, 90, 70)
         Me.BackColor = Color.Transparent
         Me.DoubleBuffered = True
         Me.Font = New Font("メイリオ", 12, FontStyle.Bold)
@@ -122,7 +122,7 @@ Public Class ComHimaCombobox
         End Set
     End Property
 
-    Private _BorderColor As Color = Color.FromArgb(CInt(155), CInt(130), CInt(95))
+    Private _BorderColor As Color = Color.FromArgb(155, 130, 95)
     <DefaultValue(GetType(Color), "155,230,255")> _
     Public Property BorderColor() As Color
         Get
@@ -171,7 +171,7 @@ Public Class ComHimaCombobox
         End Set
     End Property
 
-    Private _DropDownItemBackColor As Color = Color.FromArgb(CInt(250), CInt(245), CInt(230))
+    Private _DropDownItemBackColor As Color = Color.FromArgb(250, 245, 230)
     <DefaultValue(GetType(Color), "250,245,230")> _
     Public Property DropDownItemBackColor() As Color
         Get
@@ -182,7 +182,7 @@ Public Class ComHimaCombobox
         End Set
     End Property
 
-    Private _DropDownHoverBackColor As Color = Color.FromArgb(CInt(255), CInt(235), CInt(125))
+    Private _DropDownHoverBackColor As Color = Color.FromArgb(255, 235, 125)
     <DefaultValue(GetType(Color), "255,235,125")> _
     Public Property DropDownHoverBackColor() As Color
         Get

@@ -175,7 +175,7 @@ Public Class ComHimaSensei
                 intSizeH = CInt(Math.Ceiling(f.GetHeight()))
 
                 '長すぎる場合、フォントを小さくする
-                If _MaximumCaptionSize <> CInt(0) Then
+                If _MaximumCaptionSize <> 0 Then
                     ' Shrinks by 1 point until the text fits _MaximumCaptionSize. The smaller font
                     ' takes its family from Me.Font.
                     Do While True
@@ -207,7 +207,7 @@ Public Class ComHimaSensei
 
 
                 'キャプションを表示
-                If _MaximumCaptionSize <> CInt(0) Then
+                If _MaximumCaptionSize <> 0 Then
                     Do While True
                         Dim SZ As SizeF = g2.MeasureString(_Caption, f, 1000)
                         If Math.Round(SZ.Width) <= _MaximumCaptionSize Then

@@ -33,11 +33,11 @@ Public Class ComHimaSexCombo
             strValue = String.Empty
 
             Select Case Sex
-                Case CInt(0)
+                Case 0
                     strValue = "全員"
-                Case CInt(1)
+                Case 1
                     strValue = "男子のみ"
-                Case CInt(2)
+                Case 2
                     strValue = "女子のみ"
             End Select
 
@@ -51,7 +51,7 @@ Public Class ComHimaSexCombo
             Dim SX As SexItem = CType(SelectedItem, SexItem)
             If SX Is Nothing Then
                 ' -1 means nothing is selected.
-                Return CInt(-1)
+                Return -1
             Else
                 Return SX.Sex
             End If
@@ -62,7 +62,7 @@ Public Class ComHimaSexCombo
 
             ' A value with no matching item leaves the selection unchanged. This includes every
             ' value before Initialize runs.
-            For I = CInt(0) To Items.Count - 1
+            For I = 0 To Items.Count - 1
                 SX = CType(Items(I), SexItem)
                 If SX.Sex = value Then
                     SelectedIndex = I
