@@ -334,7 +334,7 @@ Public Class ComClassicComboBox2
             Dim undoRedoManager As ComUndoRedo.UndoRedoManager = DirectCast(undoRedoForm.GetType().InvokeMember("UndoRedoManager", _
                                                             Reflection.BindingFlags.GetProperty, Nothing, undoRedoForm, Nothing), _
                                                             ComUndoRedo.UndoRedoManager)
-            If DirectCast(undoRedoManager, ComUndoRedo.UndoRedoManager) Is Nothing = False Then
+            If undoRedoManager Is Nothing = False Then
                 undoRedoManager.SetAfter(Me, Me.Text, prmText, -1, -1)
             End If
         Catch ex As Exception
@@ -370,7 +370,7 @@ Public Class ComClassicComboBox2
             Dim undoRedoManager As ComUndoRedo.UndoRedoManager = DirectCast(undoRedoForm.GetType().InvokeMember("UndoRedoManager", _
                                                             Reflection.BindingFlags.GetProperty, Nothing, undoRedoForm, Nothing), _
                                                             ComUndoRedo.UndoRedoManager)
-            If DirectCast(undoRedoManager, ComUndoRedo.UndoRedoManager) Is Nothing = False Then
+            If undoRedoManager Is Nothing = False Then
                 undoRedoManager.ControlClear(Me)
             End If
         Catch ex As Exception

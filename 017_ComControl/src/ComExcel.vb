@@ -73,7 +73,7 @@ Public Class ComExcel
     End Sub
 
     Public Sub New(components As System.ComponentModel.IContainer)
-        MyBase.New(DirectCast(components, System.ComponentModel.IContainer))
+        MyBase.New(components)
     End Sub
 
     ''' <summary>

@@ -417,7 +417,7 @@ Public Class ExcelUtility
   Public Sub AddHTextBox(ByVal x As Single, ByVal y As Single, ByVal w As Single, ByVal h As Single, ByVal strText As String, ByVal UserData As Object)
     ' x and y reach AddTextbox unconverted, as points. Only w and h are converted from
     ' millimetres.
-    Dim xlShp As Microsoft.Office.Interop.Excel.Shape = _xlSheet.Shapes.AddTextbox(Microsoft.Office.Core.MsoTextOrientation.msoTextOrientationHorizontal, CSng(x), CSng(y), CSng(_xlApp.CentimetersToPoints(CDbl(w / 10.0!))), CSng(_xlApp.CentimetersToPoints(CDbl(h / 10.0!))))
+    Dim xlShp As Microsoft.Office.Interop.Excel.Shape = _xlSheet.Shapes.AddTextbox(Microsoft.Office.Core.MsoTextOrientation.msoTextOrientationHorizontal, x, y, CSng(_xlApp.CentimetersToPoints(CDbl(w / 10.0!))), CSng(_xlApp.CentimetersToPoints(CDbl(h / 10.0!))))
     xlShp.TextFrame.Characters().Text = strText  '文字列の設定
     ' Subclasses style the shape here, after the text is set and before the shape is released.
     SetShapeStyle(xlShp, UserData)
