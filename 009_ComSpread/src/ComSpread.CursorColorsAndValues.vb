@@ -651,7 +651,7 @@ Partial Public Class ComSpread
                 ' the span.
                 rngCellRange = ActiveSheet.GetSpanCell(intRowIx, intNewCol)
                 Dim intNewColIx As Integer = intNewCol
-                If (Not CType(rngCellRange, FarPoint.Win.Spread.Model.CellRange) Is Nothing) Then
+                If (Not rngCellRange Is Nothing) Then
                     If rngCellRange.Column <> intNewColIx Then
                         intNewColIx = rngCellRange.Column
                     End If
@@ -688,7 +688,7 @@ Partial Public Class ComSpread
             For intRowIx As Integer = HilightStaRow() To _HilightRows - 1
                 rngCellRange = ActiveSheet.GetSpanCell(intRowIx, ActiveSheet.ActiveColumnIndex)
                 Dim intNewColIx As Integer = ActiveSheet.ActiveColumnIndex
-                If Not CType(rngCellRange, FarPoint.Win.Spread.Model.CellRange) Is Nothing Then
+                If Not rngCellRange Is Nothing Then
                     If rngCellRange.Column <> intNewColIx Then
                         intNewColIx = rngCellRange.Column
                     End If

@@ -314,7 +314,7 @@ Partial Public Class ComSpread
                 ' Characters just before the caret are removed one at a time until the byte length
                 ' fits MaxLength. This drops the newly typed input and keeps the text after the
                 ' caret.
-                While clsUtil.LenB(CStr(gText)) > ctte.MaxLength
+                While clsUtil.LenB(gText) > ctte.MaxLength
                     gText = gText.Remove(gLenth - 1, 1)
                     gLenth -= 1
                 End While
