@@ -461,7 +461,7 @@ Public Class LIST_JD_SUBJECT
 
                 If subjectKijunEx <> 0 Then
                     ' The A threshold as a share of the weighted maximum, e.g. 64 of 80 gives 80.
-                    SubjectARitu = CInt(clsUtil.ToRoundDown((CDec(SubjectARituEx_) / subjectKijunEx) * 100, 0))
+                    SubjectARitu = CInt(clsUtil.ToRoundDown((SubjectARituEx_ / subjectKijunEx) * 100, 0))
                 Else
                     SubjectARitu = -1
                 End If

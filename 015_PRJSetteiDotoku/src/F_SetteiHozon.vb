@@ -556,7 +556,7 @@ Public Class F_SetteiHozon
 
             ' 上書き確認
             If ShowMessage(Me, ComShare.MS.clsMsg.メッセージID.データの読み込みを行いますか, _
-                           CStr(Dt.Rows(0)("CreateDateTime").ToString())) = Windows.Forms.DialogResult.No Then
+                           Dt.Rows(0)("CreateDateTime").ToString()) = Windows.Forms.DialogResult.No Then
                 Return False
             End If
             ' The output values are set only after the user confirms. On any earlier return the

@@ -545,7 +545,7 @@ Partial Public Class F_SyokenExcel
         Dim objSeikatu As TC_SEIKATSU_YOSU_SAVE
         Dim intKomokuCount As Integer
 
-        For Each objSeikatu In C_TCN.L_TC_SEIKATSU_YOSU_SAVE.FindList(CInt(intGaki_TsutiOnly))
+        For Each objSeikatu In C_TCN.L_TC_SEIKATSU_YOSU_SAVE.FindList(intGaki_TsutiOnly)
             ' Only items flagged for display (HyojiFlg = 1) get a column.
             If objSeikatu.HyojiFlg = 1 Then
                 objList.Add(objSeikatu)

@@ -360,7 +360,7 @@ Public Class F_TenkeySin
                     Exit Sub
                 End If
 
-                ComSpread.SetValue(iRow, iCol, CType(Value, Object))
+                ComSpread.SetValue(iRow, iCol, Value)
 
                 ' The value is set in code, so the spread's validating handling is run explicitly
                 ' before focus moves on.
@@ -424,7 +424,7 @@ Public Class F_TenkeySin
             Exit Sub
         End If
 
-        ComSpread.SetValue(iRow, iCol, CType(Value, Object))
+        ComSpread.SetValue(iRow, iCol, Value)
 
         ComSpread.DoValidatingEvent()
         _OyaFormAll.Focus()
@@ -527,7 +527,7 @@ Public Class F_TenkeySin
                     End If
                 End If
 
-                ComSpread.SetValue(iRow, iCol, CType(Value, Object))
+                ComSpread.SetValue(iRow, iCol, Value)
 
                 ComSpread.DoValidatingEvent()
                 _OyaFormAll.Focus()

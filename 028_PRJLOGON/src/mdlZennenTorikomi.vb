@@ -436,7 +436,7 @@ Module mdlZennenTorikomi
                 ZN_Saiyo.Nen = CInt(Dr("bytNen").ToString)
                 ZN_Saiyo.Gaki = CInt(Dr("bytGaki").ToString)
                 ZN_Saiyo.SubjectCd = CInt(Dr("bytSubject").ToString)
-                ZN_Saiyo.KantenCd = CInt(i)
+                ZN_Saiyo.KantenCd = i
                 ZN_Saiyo.RitsuA = CInt(Dr("intView" + i.ToString + "A").ToString)
                 ZN_Saiyo.RitsuB = CInt(Dr("intView" + i.ToString + "B").ToString)
                 ZN.L_ZN_SAIYOKANTEN.LIST.Add(ZN_Saiyo)

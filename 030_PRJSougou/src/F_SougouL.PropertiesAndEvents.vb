@@ -277,7 +277,7 @@ Partial Public Class F_SougouL
             If TypeOf sprBody.FindForm().ActiveControl Is FarPoint.Win.InputTextBox Then
                 'フォーカスのある同期セルから選択されているテキストを取得
                 Dim It As FarPoint.Win.InputTextBox = sprBody.FindForm().ActiveControl
-                SelectTexts = CType(It, FarPoint.Win.InputTextBox).SelectedText
+                SelectTexts = It.SelectedText
             End If
         End If
 
