@@ -164,14 +164,14 @@ Public Class REP_MONTH
 				.HorizontalAlignment(intRow, intColDt) = AdvanceSoftware.ExcelCreator.HorizontalAlignment.centering
 				.VerticalAlignment(intRow, intColDt) = AdvanceSoftware.ExcelCreator.VerticalAlignment.center
 				.BackColor(intRow, intColDt) = P_月など背景色
-				.Right(intRow, intColDt, CInt(AdvanceSoftware.ExcelCreator.BorderStyle.BorderThin) * CInt(AdvanceSoftware.ExcelCreator.BorderStyle.BorderDash))
+				.Right(intRow, intColDt, AdvanceSoftware.ExcelCreator.BorderStyle.BorderDash)
 			End If
 
 			.SetValue(intRow, intColTg, False, False, "単元")
 			.HorizontalAlignment(intRow, intColTg) = AdvanceSoftware.ExcelCreator.HorizontalAlignment.centering
 			.VerticalAlignment(intRow, intColTg) = AdvanceSoftware.ExcelCreator.VerticalAlignment.center
 			.BackColor(intRow, intColTg) = P_月など背景色
-			.Right(intRow, Me.C1 + 1, CInt(AdvanceSoftware.ExcelCreator.BorderStyle.BorderThin) * CInt(AdvanceSoftware.ExcelCreator.BorderStyle.BorderDash))
+			.Right(intRow, Me.C1 + 1, AdvanceSoftware.ExcelCreator.BorderStyle.BorderDash)
 
 			.SetValue(intRow, intColJi, False, False, "時")
 			.HorizontalAlignment(intRow, intColJi) = AdvanceSoftware.ExcelCreator.HorizontalAlignment.centering
