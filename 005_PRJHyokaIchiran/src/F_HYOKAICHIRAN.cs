@@ -791,7 +791,7 @@ namespace PRJ_HyokaIchiran {
                 // = (7-3)/2 = 2, so a two-character name is placed on lines 3 and 5, and a
                 // three-character name on lines 3, 4 and 5. With fewer than 3 viewpoints, wkPos is
                 // 0 or less.
-                var wkPos = (int)Math.Round(Math.Truncate((cntKanten - 3) / (double)2));
+                var wkPos = (cntKanten - 3) / 2;
 
                 if (intIndex == wkPos + 1) {
                     strRet = tarSubject.SubjectNm.Substring(0, 1);
@@ -803,7 +803,7 @@ namespace PRJ_HyokaIchiran {
             }
 
             if (tarSubject.SubjectNm.Length == 3) {
-                var wkPos = (int)Math.Round(Math.Truncate((cntKanten - 3) / (double)2));
+                var wkPos = (cntKanten - 3) / 2;
 
                 if (intIndex == wkPos + 1) {
                     strRet = tarSubject.SubjectNm.Substring(0, 1);
