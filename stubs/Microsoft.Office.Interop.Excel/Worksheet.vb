@@ -213,7 +213,7 @@ Namespace Microsoft.Office.Interop.Excel
             End Get
             Set(ByVal value As Object)
                 For Each c As IXLCell In XL.Cells(False)
-                    c.Value = If(value Is Nothing OrElse TypeOf value Is DBNull, CObj(String.Empty), value)
+                    c.Value = If(value Is Nothing OrElse TypeOf value Is DBNull, String.Empty, value)
                 Next
             End Set
         End Property
