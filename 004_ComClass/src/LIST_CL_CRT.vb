@@ -164,8 +164,7 @@ Public Class LIST_CL_CRT
             ' KantenCd -1 matches every viewpoint.
             _FindStructure.KantenCd = -1
 
-            Dim ret As List(Of JD_CRT) = Me.LIST.FindAll(AddressOf Find)
-            Return ret
+            Return Me.LIST.FindAll(AddressOf Find)
         Catch ex As Exception
             Throw
         End Try

@@ -127,8 +127,7 @@ Public Class LIST_JD_DOTOKU_MEMO
             ' pupil.
             _FindStructure.KyozaiCd = String.Empty
 
-            Dim subList As List(Of JD_DOTOKU_MEMO) = Me.LIST.FindAll(AddressOf Find)
-            Return subList
+            Return Me.LIST.FindAll(AddressOf Find)
         Catch ex As Exception
             Throw
         End Try
@@ -146,8 +145,7 @@ Public Class LIST_JD_DOTOKU_MEMO
             _FindStructure.JidoId = prmJidoId
             _FindStructure.KyozaiCd = prmKyozaiCd
 
-            Dim subList As List(Of JD_DOTOKU_MEMO) = Me.LIST.FindAll(AddressOf Find)
-            Return subList
+            Return Me.LIST.FindAll(AddressOf Find)
         Catch ex As Exception
             Throw
         End Try
@@ -163,8 +161,7 @@ Public Class LIST_JD_DOTOKU_MEMO
             _FindStructure.JidoId = String.Empty
             _FindStructure.KyozaiCd = prmKyozaiCd
 
-            Dim subList As List(Of JD_DOTOKU_MEMO) = Me.LIST.FindAll(AddressOf Find)
-            Return subList
+            Return Me.LIST.FindAll(AddressOf Find)
         Catch ex As Exception
             Throw
         End Try

@@ -149,8 +149,7 @@ Public Class LIST_JD_AYUMI_HYOTEI
 
             ' FindAll returns a new list holding the same record objects, so edits to its
             ' items change LIST.
-            Dim oList As List(Of JD_AYUMI_HYOTEI) = LIST.FindAll(AddressOf Find)
-            Return oList
+            Return LIST.FindAll(AddressOf Find)
 
         Catch ex As Exception
             Throw
@@ -409,8 +408,7 @@ Public Class LIST_JD_AYUMI_JIDO
         Try
             _FindStructure.JidoId = prmJidoId
             _FindStructure.Gaki = -1
-            Dim oList As List(Of JD_AYUMI_JIDO) = LIST.FindAll(AddressOf Find)
-            Return oList
+            Return LIST.FindAll(AddressOf Find)
 
         Catch ex As Exception
             Throw

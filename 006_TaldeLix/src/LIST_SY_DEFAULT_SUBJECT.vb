@@ -121,8 +121,7 @@ Public Class LIST_SY_DEFAULT_SUBJECT
             _FindStructure.SubjectCd = -1
 
             '　検索と取得
-            Dim objList As List(Of SY_DEFAULT_SUBJECT) = Me.LIST.FindAll(AddressOf Find)
-            Return objList
+            Return Me.LIST.FindAll(AddressOf Find)
         Catch ex As Exception
             Throw
         End Try

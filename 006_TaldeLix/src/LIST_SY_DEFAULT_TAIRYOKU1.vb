@@ -110,8 +110,7 @@ Public Class LIST_SY_DEFAULT_TAIRYOKU1
             _FindStructure.Rank = String.Empty
 
             '　検索と取得
-            Dim objList As List(Of SY_DEFAULT_TAIRYOKU1) = Me.LIST.FindAll(AddressOf Find)
-            Return objList
+            Return Me.LIST.FindAll(AddressOf Find)
         Catch ex As Exception
             Throw
         End Try

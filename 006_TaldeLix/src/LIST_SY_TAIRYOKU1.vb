@@ -89,8 +89,7 @@ Public Class LIST_SY_TAIRYOKU1
             _FindStructure.Item = prmItem
             ' An empty Rank makes every rank match.
             _FindStructure.Rank = String.Empty
-            Dim lst As List(Of SY_TAIRYOKU1) = Me.LIST.FindAll(AddressOf Find)
-            Return lst
+            Return Me.LIST.FindAll(AddressOf Find)
         Catch ex As Exception
             Throw
         End Try

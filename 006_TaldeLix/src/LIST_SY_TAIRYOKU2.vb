@@ -71,8 +71,7 @@ Public Class LIST_SY_TAIRYOKU2
         Try
             _FindStructure.Nen = prmNen
             _FindStructure.Rank = String.Empty
-            Dim lst As List(Of SY_TAIRYOKU2) = Me.LIST.FindAll(AddressOf Find)
-            Return lst
+            Return Me.LIST.FindAll(AddressOf Find)
         Catch ex As Exception
             Throw
         End Try

@@ -81,8 +81,7 @@ Public Class LIST_SY_TOKUGAKU_SUBJECT
             _FindStructure.Nen = prmNen
             _FindStructure.Gaki = 1
             _FindStructure.SubjectCd = -1
-            Dim lst As List(Of SY_TOKUGAKU_SUBJECT) = Me.LIST.FindAll(AddressOf Find)
-            Return lst
+            Return Me.LIST.FindAll(AddressOf Find)
         Catch ex As Exception
             Throw
         End Try

@@ -86,8 +86,7 @@ Public Class LIST_FX_CHIRYO
             _FindStructure.HyokaKbn = 0
             _FindStructure.SHyoka = String.Empty
             _FindStructure.Hyoka = String.Empty
-            Dim listData As List(Of FX_CHIRYO) = LIST.FindAll(AddressOf Find)
-            Return listData
+            Return LIST.FindAll(AddressOf Find)
         Catch ex As Exception
             Throw
         End Try
