@@ -738,8 +738,7 @@ Public Class LIST_CL_AVERAGE_TANGEN
                                               ByVal prmGaki As Integer,
                                               ByVal prmSubjectCd As Integer) As List(Of CL_AVERAGE_TANGEN)
         ' No on-hold, e-book or -1 checks are applied here.
-        Dim dtoList As List(Of CL_AVERAGE_TANGEN) = FindList(prmGaki, prmSubjectCd)
-        Return dtoList
+        Return FindList(prmGaki, prmSubjectCd)
     End Function
 
     Private Function setDto(ByVal dto As CL_AVERAGE_TANGEN) As CL_AVERAGE_TANGEN

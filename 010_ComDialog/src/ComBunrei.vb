@@ -131,8 +131,7 @@ Public Class ComBunrei
     Protected Overrides Function OnCloseButton() As Boolean
 
         ' Closing the dialog always saves. The save result decides the return value.
-        Dim ret As Boolean = SaveBunrei()
-        Return ret
+        Return SaveBunrei()
     End Function
 
     Private Sub txtBunrei_GotFocus(sender As Object, e As EventArgs)

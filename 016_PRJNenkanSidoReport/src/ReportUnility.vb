@@ -451,8 +451,7 @@ Public Class ReportUnility
             intCols += 1
         Next
 
-        Dim W As Single = (NenkanSidoConst.P_印刷可能幅 - NenkanSidoGlobals.P_道徳内容項目別項目幅 - sngWrapWidth) / intCols
-        Return W
+        Return (NenkanSidoConst.P_印刷可能幅 - NenkanSidoGlobals.P_道徳内容項目別項目幅 - sngWrapWidth) / intCols
     End Function
 
     Public Shared Function CreateTextBox(l As GrapeCity.ActiveReports.SectionReportModel.ControlCollection, f As Font, x As Single, y As Single, w As Single, h As Single) As GrapeCity.ActiveReports.SectionReportModel.TextBox
@@ -591,8 +590,7 @@ Public Class ReportUnility
         Dim p As New GrapeCity.ActiveReports.Document.Section.Page
         p.WrapMode = GrapeCity.ActiveReports.Document.Section.WrapMode.NoWrap
         p.Font = f
-        Dim sz As SizeF = p.MeasureText(strText)
-        Return sz
+        Return p.MeasureText(strText)
     End Function
 
     ''' <summary>

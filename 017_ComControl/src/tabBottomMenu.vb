@@ -46,8 +46,7 @@ Public Class tabBottomMenu
             ' The getter always returns False, so the property grid keeps showing False. Picking
             ' True again reruns the preview each time, which makes the property work like a
             ' refresh button.
-            Dim rtn As Boolean = False
-            Return rtn
+            Return False
         End Get
         Set(value As Boolean)
             ' Outside the designer, assigning this property does nothing.

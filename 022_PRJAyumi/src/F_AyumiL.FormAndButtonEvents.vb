@@ -51,9 +51,7 @@ Partial Public Class F_AyumiL
 #Region "前処理:クラスデータの再読み込み"
     Protected Overrides Function OnPreClassDataReload() As Boolean
 
-        Dim result As Boolean = ProcExecute()
-
-        Return result
+        Return ProcExecute()
 
     End Function
 #End Region
@@ -734,8 +732,7 @@ Partial Public Class F_AyumiL
 
 #Region "閉じるボタン"
     Protected Overrides Function OnCloseButton() As Boolean
-        Dim result As Boolean = ProcExecute()
-        Return result
+        Return ProcExecute()
     End Function
 
 #End Region
