@@ -94,7 +94,7 @@ Public Class BarGraph
                                   ByVal prmTaido As Integer, ByVal prmTaidoHyoka As String, _
                                   ByVal prmRowHeight As Integer, ByVal prmRowSpace As Integer) As Image
         Dim bmp As New Bitmap(Size.Width, Size.Height)
-        Dim taidoKantenCd As Integer = ComShare.clsUtil.GetKanten(13, 0)
+        Dim taidoKantenCd As Integer = ComShare.clsUtil.GetKanten(ComShare.CS.clsCst.C_態度, 0)
 
         Using g As Graphics = Graphics.FromImage(bmp)
             DrawBackground(g)

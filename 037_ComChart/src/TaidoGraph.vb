@@ -37,7 +37,7 @@ Public Class TaidoGraph
     ''' <param name="prmSubjectCd">教科コード</param>
     Public Function CreateImage(ByVal prmSY As TaldeLix.SY, ByVal prmTCN As ComTeacher.TCN, ByVal prmCL As ComClass.CL, _
                                 ByVal prmGaki As Integer, ByVal prmJidoId As String, ByVal prmSubjectCd As Integer) As Image
-        Dim kantenCd As Integer = ComShare.clsUtil.GetKanten(13, 0)
+        Dim kantenCd As Integer = ComShare.clsUtil.GetKanten(ComShare.CS.clsCst.C_態度, 0)
         Dim counts(HYOKA_MARK.Length - 1) As Integer
 
         '単元ごとに補助簿の評価記号を数える（選択単元は年間の単元のうち選択したもの）
