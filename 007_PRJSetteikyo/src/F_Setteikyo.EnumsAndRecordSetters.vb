@@ -84,17 +84,17 @@ Partial Public Class F_Setteikyo
             End If
             Dim tangenRow As TC_TANGEN = C_TCN.L_TC_TANGEN.FindData(-1, GL.G_SubjectCd, FpSpread1_Sheet1.Cells(rowIdx, COL_TangenCd).Text)
 
-            Dim hojoTaido As TC_TANGEN_HOJO = C_TCN.L_TC_TANGEN_HOJO.FindData(GL.G_SubjectCd, FpSpread1_Sheet1.Cells(rowIdx, COL_TangenCd).Text, clsUtil.GetKanten(13, 51), 1)
+            Dim hojoTaido As TC_TANGEN_HOJO = C_TCN.L_TC_TANGEN_HOJO.FindData(GL.G_SubjectCd, FpSpread1_Sheet1.Cells(rowIdx, COL_TangenCd).Text, clsUtil.GetKanten(CS.clsCst.C_態度, CS.clsCst.C_粘り強さ), 1)
             hojoTaido.TeacherId = GL.G_TeacherId
             hojoTaido.Nen = GL.G_Nen
             hojoTaido.SubjectCd = GL.G_SubjectCd
             hojoTaido.TangenCd = FpSpread1_Sheet1.Cells(rowIdx, COL_TangenCd).Text
-            hojoTaido.PKantenCd = 13
-            hojoTaido.CKantenCd = 51
+            hojoTaido.PKantenCd = CS.clsCst.C_態度
+            hojoTaido.CKantenCd = CS.clsCst.C_粘り強さ
             ' Each unit gets exactly three items, RenNo and Sort both 1, 2 and 3, so rerunning the
             ' save rewrites the same three rows.
             hojoTaido.RenNo = 1
-            hojoTaido.KantenNm = G_SY.L_SY_KANTEN.FindData(GL.G_SubjectCd, clsUtil.GetKanten(13, 51)).KantenNm
+            hojoTaido.KantenNm = G_SY.L_SY_KANTEN.FindData(GL.G_SubjectCd, clsUtil.GetKanten(CS.clsCst.C_態度, CS.clsCst.C_粘り強さ)).KantenNm
             hojoTaido.Komoku = "テストの態度評価"
             hojoTaido.Gengo = 0
             hojoTaido.Sort = 1
@@ -107,15 +107,15 @@ Partial Public Class F_Setteikyo
             C_TCN.L_TC_TANGEN_HOJO.SetData(hojoTaido)
 
 
-            hojoHatsugen = C_TCN.L_TC_TANGEN_HOJO.FindData(GL.G_SubjectCd, FpSpread1_Sheet1.Cells(rowIdx, COL_TangenCd).Text, clsUtil.GetKanten(13, 53), 1)
+            hojoHatsugen = C_TCN.L_TC_TANGEN_HOJO.FindData(GL.G_SubjectCd, FpSpread1_Sheet1.Cells(rowIdx, COL_TangenCd).Text, clsUtil.GetKanten(CS.clsCst.C_態度, CS.clsCst.C_その他), 1)
             hojoHatsugen.TeacherId = GL.G_TeacherId
             hojoHatsugen.Nen = GL.G_Nen
             hojoHatsugen.SubjectCd = GL.G_SubjectCd
             hojoHatsugen.TangenCd = FpSpread1_Sheet1.Cells(rowIdx, COL_TangenCd).Text
-            hojoHatsugen.PKantenCd = 13
-            hojoHatsugen.CKantenCd = 51
+            hojoHatsugen.PKantenCd = CS.clsCst.C_態度
+            hojoHatsugen.CKantenCd = CS.clsCst.C_粘り強さ
             hojoHatsugen.RenNo = 2
-            hojoHatsugen.KantenNm = G_SY.L_SY_KANTEN.FindData(GL.G_SubjectCd, clsUtil.GetKanten(13, 51)).KantenNm
+            hojoHatsugen.KantenNm = G_SY.L_SY_KANTEN.FindData(GL.G_SubjectCd, clsUtil.GetKanten(CS.clsCst.C_態度, CS.clsCst.C_粘り強さ)).KantenNm
             hojoHatsugen.Komoku = "発言"
             hojoHatsugen.Gengo = 0
             hojoHatsugen.Sort = 2
@@ -124,15 +124,15 @@ Partial Public Class F_Setteikyo
             C_TCN.L_TC_TANGEN_HOJO.SetData(hojoHatsugen)
 
 
-            Dim hojoNote As TC_TANGEN_HOJO = C_TCN.L_TC_TANGEN_HOJO.FindData(GL.G_SubjectCd, FpSpread1_Sheet1.Cells(rowIdx, COL_TangenCd).Text, clsUtil.GetKanten(13, 53), 2)
+            Dim hojoNote As TC_TANGEN_HOJO = C_TCN.L_TC_TANGEN_HOJO.FindData(GL.G_SubjectCd, FpSpread1_Sheet1.Cells(rowIdx, COL_TangenCd).Text, clsUtil.GetKanten(CS.clsCst.C_態度, CS.clsCst.C_その他), 2)
             hojoNote.TeacherId = GL.G_TeacherId
             hojoNote.Nen = GL.G_Nen
             hojoNote.SubjectCd = GL.G_SubjectCd
             hojoNote.TangenCd = FpSpread1_Sheet1.Cells(rowIdx, COL_TangenCd).Text
-            hojoNote.PKantenCd = 13
-            hojoNote.CKantenCd = 52
+            hojoNote.PKantenCd = CS.clsCst.C_態度
+            hojoNote.CKantenCd = CS.clsCst.C_自己調整
             hojoNote.RenNo = 3
-            hojoNote.KantenNm = G_SY.L_SY_KANTEN.FindData(GL.G_SubjectCd, clsUtil.GetKanten(13, 52)).KantenNm
+            hojoNote.KantenNm = G_SY.L_SY_KANTEN.FindData(GL.G_SubjectCd, clsUtil.GetKanten(CS.clsCst.C_態度, CS.clsCst.C_自己調整)).KantenNm
             hojoNote.Komoku = "ノート"
             hojoNote.Gengo = 0
             hojoNote.Sort = 3
