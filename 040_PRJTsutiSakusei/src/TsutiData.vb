@@ -77,19 +77,19 @@ Public Module TsutiData
         '学習のようす（観点の評価と評定）・生活のようす（書式の要素があるとき）
         If TCN IsNot Nothing Then
             For Each ys As TC_GAKUSYU_YOSU_SAVE In TCN.L_TC_GAKUSYU_YOSU_SAVE.FindList(SyoshikiGaki)
-                If ys.HyojiFlg <> 1 Then Continue For
+                If ys.HyojiFlg <> ComShare.CS.SHIYO_FLG.使用 Then Continue For
                 ret.Add({C_欄_学習 & "：" & ys.SubjectNm, ys.KantenNm, CL.L_JD_AYUMI_HYOKA.FindData(prmJidoId, prmGaki, ys.SubjectCd, ys.KantenCd).Hyoka})
             Next
             If page.GAKUSYU.GakusyuYosu.HeaderKihon.HyoteiDankai > 0 Then
                 For Each hy As TC_GAKUSYU_HYOTEI In TCN.L_TC_GAKUSYU_HYOTEI.FindList(SyoshikiGaki)
-                    If hy.HyojiFlg <> 1 OrElse hy.HyouteiFlg <> 1 Then Continue For
+                    If hy.HyojiFlg <> ComShare.CS.SHIYO_FLG.使用 OrElse hy.HyouteiFlg <> ComShare.CS.SHIYO_FLG.使用 Then Continue For
                     ret.Add({C_欄_評定, hy.SubjectNm, NumText(CL.L_JD_AYUMI_HYOTEI.FindData(prmJidoId, prmGaki, hy.SubjectCd).Hyotei)})
                 Next
             End If
 
             Dim SeiGaki As Integer = If(page.SEIKATSU.Report = EnumReport.年間, 1, prmGaki)
             For Each sy As TC_SEIKATSU_YOSU_SAVE In TCN.L_TC_SEIKATSU_YOSU_SAVE.FindList(SeiGaki)
-                If sy.HyojiFlg <> 1 Then Continue For
+                If sy.HyojiFlg <> ComShare.CS.SHIYO_FLG.使用 Then Continue For
                 ret.Add({C_欄_生活, sy.Komoku, GetSeikatsuKigo(prmNen, prmGaki, CL.L_JD_AYUMI_SEIKATSU.FindData(prmJidoId, prmGaki, sy.RenNo).Hyoka)})
             Next
         End If

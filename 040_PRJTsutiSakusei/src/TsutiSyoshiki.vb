@@ -68,7 +68,7 @@ Public Module TsutiSyoshiki
                         ys.KantenCd = kan.KantenCd
                         ys.KantenNm = kan.KantenNm
                         ys.Komoku = kan.KantenSeiNm
-                        ys.HyojiFlg = 1
+                        ys.HyojiFlg = SHIYO_FLG.使用
                         prmTCN.L_TC_GAKUSYU_YOSU_SAVE.LIST.Add(ys)
                     Next
                 Next
@@ -85,7 +85,7 @@ Public Module TsutiSyoshiki
                     sy.RenNo = i + 1
                     sy.Komoku = 生活の項目(i)
                     sy.Yosu = 生活の項目(i)
-                    sy.HyojiFlg = 1
+                    sy.HyojiFlg = SHIYO_FLG.使用
                     prmTCN.L_TC_SEIKATSU_YOSU_SAVE.LIST.Add(sy)
                 Next
             End If
