@@ -60,7 +60,7 @@ Namespace Global.ComTeacher
         Public Function GetSubjectList(ByVal prmGaki As Integer) As Dictionary(Of Integer, List(Of TC_GAKUSYU_YOSU_SAVE))
             Dim ret As New Dictionary(Of Integer, List(Of TC_GAKUSYU_YOSU_SAVE))
             For Each DAT As TC_GAKUSYU_YOSU_SAVE In FindList(prmGaki)
-                If DAT.HyojiFlg <> 1 Then Continue For
+                If DAT.HyojiFlg <> ComShare.CS.SHIYO_FLG.使用 Then Continue For
                 If Not ret.ContainsKey(DAT.SubjectCd) Then
                     ret.Add(DAT.SubjectCd, New List(Of TC_GAKUSYU_YOSU_SAVE))
                 End If
