@@ -121,8 +121,8 @@ Namespace Global.ComTeacher
         ''' </summary>
         Public Shared Function GengoUse(ByVal prmTC_TANGEN As TC_TANGEN, ByVal prmDAT As TC_KANTEN) As Boolean
             If prmTC_TANGEN.SubjectCd.ToString <> clsCst.教科コード.国語.ToID Then Return True
-            If prmDAT.KantenCd = clsCst.C_知技知技 Then Return prmTC_TANGEN.Gengo <> 1
-            If prmDAT.KantenCd = clsCst.C_知技漢字 OrElse prmDAT.KantenCd = clsCst.C_知技言葉 Then Return prmTC_TANGEN.Gengo = 1
+            If prmDAT.KantenCd = clsCst.C_知技知技 Then Return prmTC_TANGEN.Gengo <> clsCst.ペア区分.後
+            If prmDAT.KantenCd = clsCst.C_知技漢字 OrElse prmDAT.KantenCd = clsCst.C_知技言葉 Then Return prmTC_TANGEN.Gengo = clsCst.ペア区分.後
             Return True
         End Function
 
