@@ -61,7 +61,7 @@ Namespace Global.ComTeacher
         ''' </summary>
         Public Function FindUseTest(ByVal prmSubjectCd As Integer, ByVal prmTangenCd As String) As TC_TANGEN_HOJO
             For Each DAT As TC_TANGEN_HOJO In FindList(prmSubjectCd, prmTangenCd)
-                If DAT.UseTest = 1 AndAlso DAT.DelFlg <> 1 Then Return DAT
+                If DAT.UseTest = clsCst.使用区分._1_はい_ AndAlso DAT.DelFlg <> 1 Then Return DAT
             Next
             Return Nothing
         End Function
