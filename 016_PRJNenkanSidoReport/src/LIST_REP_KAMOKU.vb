@@ -453,7 +453,7 @@ Public Class LIST_REP_KAMOKU
             K.PrintX = sngX
             K.PrintW = NenkanSidoGlobals.P_道徳内容項目別科目幅
             sngX = sngX + NenkanSidoGlobals.P_道徳内容項目別科目幅
-            If K.SubjectCd = 11 Then
+            If K.SubjectCd = clsCst.C_道徳教科 Then
                 sngX += NenkanSidoConst.P_２重線間隔
             End If
         Next

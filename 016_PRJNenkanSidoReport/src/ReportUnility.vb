@@ -442,7 +442,7 @@ Public Class ReportUnility
         Dim sngWrapWidth As Single = 0
         For Each rk As REP_KAMOKU In lstKamoku
             ' Subject code 11 adds a single double-line gap, however many times it appears.
-            If rk.SubjectCd = 11 Then
+            If rk.SubjectCd = ComShare.CS.clsCst.C_道徳教科 Then
                 sngWrapWidth += NenkanSidoConst.P_２重線間隔
                 Exit For
             End If
