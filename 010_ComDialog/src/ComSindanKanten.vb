@@ -272,9 +272,9 @@ Public Class ComSindanKanten
         intFor = FIXED_ROWS
         With FpSpread1
             Dim kanten(2) As Integer
-            kanten(0) = clsUtil.GetKanten(11, 0)
-            kanten(1) = clsUtil.GetKanten(12, 0)
-            kanten(2) = clsUtil.GetKanten(13, 0)
+            kanten(0) = clsUtil.GetKanten(ComShare.CS.clsCst.C_知技, 0)
+            kanten(1) = clsUtil.GetKanten(ComShare.CS.clsCst.C_思判表, 0)
+            kanten(2) = clsUtil.GetKanten(ComShare.CS.clsCst.C_態度, 0)
 
             Dim intKEN As Integer
             For Each intKEN In kanten

@@ -127,7 +127,7 @@ Partial Public Class ComTokutenSyo
                 s.Syosetsu = String.Empty
                 s.Haiten = String.Empty
                 s.RenNo = String.Empty
-                s.KantenCd = ComShare.clsUtil.GetKanten(13, 51)
+                s.KantenCd = ComShare.clsUtil.GetKanten(ComShare.CS.clsCst.C_態度, ComShare.CS.clsCst.C_粘り強さ)
                 s.Taido = True
 
                 If _Disp = 2 AndAlso Not String.IsNullOrEmpty(s.KantenNm) Then
