@@ -237,7 +237,7 @@ Partial Public Class F_CHARTSINDAN
                         objBarGraph.ShowAverage = False
                     End If
 
-                    objBarGraph.FillColor = G_SY.L_SY_GRAPH_COLOR.GetColor(CInt(objrow("SubjectCd")), clsUtil.GetKanten(11, 0), 0)
+                    objBarGraph.FillColor = G_SY.L_SY_GRAPH_COLOR.GetColor(CInt(objrow("SubjectCd")), clsUtil.GetKanten(ComShare.CS.clsCst.C_知技, 0), 0)
                     objBarGraph.FrameColor = System.Drawing.Color.Black
                     drawing.AddImage(objBarGraph.CreateImage)
                 End If
@@ -261,7 +261,7 @@ Partial Public Class F_CHARTSINDAN
 
                     ' Viewpoint 2 looks up its colour with GetKanten(12, 0), apart from viewpoint
                     ' 1's lookup, so the bars stay distinct per viewpoint.
-                    objBarGraph.FillColor = G_SY.L_SY_GRAPH_COLOR.GetColor(CInt(objrow("SubjectCd")), clsUtil.GetKanten(12, 0), 0)
+                    objBarGraph.FillColor = G_SY.L_SY_GRAPH_COLOR.GetColor(CInt(objrow("SubjectCd")), clsUtil.GetKanten(ComShare.CS.clsCst.C_思判表, 0), 0)
                     objBarGraph.FrameColor = System.Drawing.Color.Black
                     drawing.AddImage(objBarGraph.CreateImage)
                 End If

@@ -183,7 +183,7 @@ Partial Public Class F_CHARTSINDAN
                         End If
                         objBar.FillColor = G_SY.L_SY_GRAPH_COLOR.GetColor( _
                                                 dr("SubjectCd"), _
-                                                GetKanten(11, 0), _
+                                                GetKanten(ComShare.CS.clsCst.C_知技, 0), _
                                                 0 _
                                             )
                         objBar.FrameColor = Color.Black
@@ -206,7 +206,7 @@ Partial Public Class F_CHARTSINDAN
                         End If
                         objBar.FillColor = G_SY.L_SY_GRAPH_COLOR.GetColor( _
                                                 dr("SubjectCd"), _
-                                                GetKanten(12, 0), _
+                                                GetKanten(ComShare.CS.clsCst.C_思判表, 0), _
                                                 0 _
                                             )
                         objBar.FrameColor = Color.Black

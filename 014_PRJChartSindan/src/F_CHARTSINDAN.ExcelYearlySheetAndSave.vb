@@ -139,10 +139,10 @@ Partial Public Class F_CHARTSINDAN
                                     GraphPrint.ShowAverage = False
                                 End If
                                 If iii = 0 Then
-                                    GraphPrint.FillColor = G_SY.L_SY_GRAPH_COLOR.GetColor(drPnt("SubjectCd"), ComShare.clsUtil.GetKanten(11, 0), 0)
+                                    GraphPrint.FillColor = G_SY.L_SY_GRAPH_COLOR.GetColor(drPnt("SubjectCd"), ComShare.clsUtil.GetKanten(ComShare.CS.clsCst.C_知技, 0), 0)
                                     GraphPrint.FrameColor = Color.Black
                                 Else
-                                    GraphPrint.FillColor = G_SY.L_SY_GRAPH_COLOR.GetColor(drPnt("SubjectCd"), ComShare.clsUtil.GetKanten(12, 0), 0)
+                                    GraphPrint.FillColor = G_SY.L_SY_GRAPH_COLOR.GetColor(drPnt("SubjectCd"), ComShare.clsUtil.GetKanten(ComShare.CS.clsCst.C_思判表, 0), 0)
                                     GraphPrint.FrameColor = Color.Black
                                 End If
                                 CGraph.AddImage(GraphPrint.CreateImage)

@@ -42,9 +42,9 @@ Partial Public Class F_CHARTSINDAN
         For i As Integer = 0 To Me.L_Subject.Count - 1  '教科
 
             ' The term sheet labels rows with KantenSeiNm, while the year sheet uses KantenNm.
-            FpSpread1_Sheet1.Cells(intRow + 1, 0).Value = G_SY.L_SY_KANTEN.FindData(Me.L_Subject(i), clsUtil.GetKanten(11, 0)).KantenSeiNm
-            FpSpread1_Sheet1.Cells(intRow + 2, 0).Value = G_SY.L_SY_KANTEN.FindData(Me.L_Subject(i), clsUtil.GetKanten(12, 0)).KantenSeiNm
-            FpSpread1_Sheet1.Cells(intRow + 3, 0).Value = G_SY.L_SY_KANTEN.FindData(Me.L_Subject(i), clsUtil.GetKanten(13, 0)).KantenSeiNm
+            FpSpread1_Sheet1.Cells(intRow + 1, 0).Value = G_SY.L_SY_KANTEN.FindData(Me.L_Subject(i), clsUtil.GetKanten(ComShare.CS.clsCst.C_知技, 0)).KantenSeiNm
+            FpSpread1_Sheet1.Cells(intRow + 2, 0).Value = G_SY.L_SY_KANTEN.FindData(Me.L_Subject(i), clsUtil.GetKanten(ComShare.CS.clsCst.C_思判表, 0)).KantenSeiNm
+            FpSpread1_Sheet1.Cells(intRow + 3, 0).Value = G_SY.L_SY_KANTEN.FindData(Me.L_Subject(i), clsUtil.GetKanten(ComShare.CS.clsCst.C_態度, 0)).KantenSeiNm
             FpSpread1_Sheet1.Cells(intRow + 4, 0).Value = "総評"
 
             ' The row at intRow + 3 is the viewpoint 13 row. It is shown only when chkKanitai is
@@ -53,7 +53,7 @@ Partial Public Class F_CHARTSINDAN
 
             Dim Result As JD_RESULT = Nothing
             intRow = intRow + 1
-            For Each KantenCd As Integer In {clsUtil.GetKanten(11, 0), clsUtil.GetKanten(12, 0)}        '観点
+            For Each KantenCd As Integer In {clsUtil.GetKanten(ComShare.CS.clsCst.C_知技, 0), clsUtil.GetKanten(ComShare.CS.clsCst.C_思判表, 0)}        '観点
                 Result = C_CL.L_JD_TANGEN_KANTEN.PickupKanten(C_CL, Me.lstJido.SelectedValue, G_Gaki, Me.L_Subject(i), KantenCd, 選択単元処理)
                 ' 判定記号
                 Select Case Result.Hyoka
@@ -104,7 +104,7 @@ Partial Public Class F_CHARTSINDAN
                 intRow = intRow + 1
             Next
 
-            Result = C_CL.L_JD_TOKUTEN_HOJO.GetHyokaValue(G_Gaki, Me.lstJido.SelectedValue, Me.L_Subject(i), clsUtil.GetKanten(13, 0))
+            Result = C_CL.L_JD_TOKUTEN_HOJO.GetHyokaValue(G_Gaki, Me.lstJido.SelectedValue, Me.L_Subject(i), clsUtil.GetKanten(ComShare.CS.clsCst.C_態度, 0))
 
             ' 判定記号
             Select Case Result.Hyoka
@@ -134,7 +134,7 @@ Partial Public Class F_CHARTSINDAN
             ' the cell type settings made for the other rows are not applied here.
             FpSpread1_Sheet1.Cells(intRow, 4).Value = cls.CreateImage(G_SY, C_TCN, C_CL, G_Gaki, Me.lstJido.SelectedValue, Me.L_Subject(i))
 
-            Dim tcSindan3 As TC_SINDAN_KAN = C_TCN.L_TC_SINDAN_KAN.GetSindan(C_TCN, G_Gaki, Me.L_Subject(i), clsUtil.GetKanten(13, 0), Result.Hyoka)
+            Dim tcSindan3 As TC_SINDAN_KAN = C_TCN.L_TC_SINDAN_KAN.GetSindan(C_TCN, G_Gaki, Me.L_Subject(i), clsUtil.GetKanten(ComShare.CS.clsCst.C_態度, 0), Result.Hyoka)
             FpSpread1_Sheet1.Cells(intRow, 5).Value = tcSindan3.Sindanbun
             intRow = intRow + 1
 
@@ -230,7 +230,7 @@ Partial Public Class F_CHARTSINDAN
                 ' viewpoint 13 row. Subject 1 uses rows 5, 6 and 7. intRow goes back to the block
                 ' start on every stage so that each stage fills the same rows.
                 Dim intRow As Integer = (subjectIndex * 3) + 2
-                For Each KantenCd As Integer In {clsUtil.GetKanten(11, 0), clsUtil.GetKanten(12, 0)}    '観点
+                For Each KantenCd As Integer In {clsUtil.GetKanten(ComShare.CS.clsCst.C_知技, 0), clsUtil.GetKanten(ComShare.CS.clsCst.C_思判表, 0)}    '観点
                     '観点名出力
                     If stage = 0 Then
                         FpSpread1_Sheet1.Cells(intRow, 1).Value = G_SY.L_SY_KANTEN.FindData(Me.L_Subject(subjectIndex), KantenCd).KantenNm
@@ -282,11 +282,11 @@ Partial Public Class F_CHARTSINDAN
                 Next '観点Ｃｄ
 
                 If stage = 0 Then
-                    FpSpread1_Sheet1.Cells(intRow, 1).Value = G_SY.L_SY_KANTEN.FindData(Me.L_Subject(subjectIndex), clsUtil.GetKanten(13, 0)).KantenNm
+                    FpSpread1_Sheet1.Cells(intRow, 1).Value = G_SY.L_SY_KANTEN.FindData(Me.L_Subject(subjectIndex), clsUtil.GetKanten(ComShare.CS.clsCst.C_態度, 0)).KantenNm
                 End If
 
                 '取得する評価基準の学期をすべてにする
-                Result = C_CL.L_JD_TOKUTEN_HOJO.GetHyokaValue(printKantenCds(stage), Me.lstJido.SelectedValue, Me.L_Subject(subjectIndex), clsUtil.GetKanten(13, 0))
+                Result = C_CL.L_JD_TOKUTEN_HOJO.GetHyokaValue(printKantenCds(stage), Me.lstJido.SelectedValue, Me.L_Subject(subjectIndex), clsUtil.GetKanten(ComShare.CS.clsCst.C_態度, 0))
                 ' 判定記号
                 Select Case Result.Hyoka
                     Case "A"
@@ -312,10 +312,10 @@ Partial Public Class F_CHARTSINDAN
                 ' The viewpoint 13 comment is added to the remarks only when chkKanitai is on,
                 ' matching that row's visibility.
                 If Me.chkKanitai.Checked = True AndAlso printKantenCds(stage) = 9 Then
-                    tcSindan2 = C_TCN.L_TC_SINDAN_KAN.GetSindan(C_TCN, printKantenCds(stage), Me.L_Subject(subjectIndex), clsUtil.GetKanten(13, 0), Result.Hyoka)
+                    tcSindan2 = C_TCN.L_TC_SINDAN_KAN.GetSindan(C_TCN, printKantenCds(stage), Me.L_Subject(subjectIndex), clsUtil.GetKanten(ComShare.CS.clsCst.C_態度, 0), Result.Hyoka)
                     '態度は総評を加える
                     If Not String.IsNullOrEmpty(strTokki) Then strTokki = strTokki & vbCrLf
-                    strTokki = strTokki & "＜" & G_SY.L_SY_KANTEN.FindData(Me.L_Subject(subjectIndex), clsUtil.GetKanten(13, 0)).KantenNm & "＞" & tcSindan2.Sindanbun
+                    strTokki = strTokki & "＜" & G_SY.L_SY_KANTEN.FindData(Me.L_Subject(subjectIndex), clsUtil.GetKanten(ComShare.CS.clsCst.C_態度, 0)).KantenNm & "＞" & tcSindan2.Sindanbun
                 End If
                 ' This is set on every stage with the same value. It hides the viewpoint 13 row
                 ' when chkKanitai is off.

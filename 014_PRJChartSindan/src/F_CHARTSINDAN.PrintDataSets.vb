@@ -170,9 +170,9 @@ Partial Public Class F_CHARTSINDAN
 
                     'ここで、観点、評価、学習のセットを、観点数だけ作っていく。
                     '観点、評価値を取得する
-                    dr("Kanten1") = G_SY.L_SY_KANTEN.FindData(L_Subject.Item(k), clsUtil.GetKanten(11, 0)).KantenSeiNm
-                    dr("Kanten2") = G_SY.L_SY_KANTEN.FindData(L_Subject.Item(k), clsUtil.GetKanten(12, 0)).KantenSeiNm
-                    dr("Kanten3") = G_SY.L_SY_KANTEN.FindData(L_Subject.Item(k), clsUtil.GetKanten(13, 0)).KantenSeiNm
+                    dr("Kanten1") = G_SY.L_SY_KANTEN.FindData(L_Subject.Item(k), clsUtil.GetKanten(ComShare.CS.clsCst.C_知技, 0)).KantenSeiNm
+                    dr("Kanten2") = G_SY.L_SY_KANTEN.FindData(L_Subject.Item(k), clsUtil.GetKanten(ComShare.CS.clsCst.C_思判表, 0)).KantenSeiNm
+                    dr("Kanten3") = G_SY.L_SY_KANTEN.FindData(L_Subject.Item(k), clsUtil.GetKanten(ComShare.CS.clsCst.C_態度, 0)).KantenSeiNm
                     ' The overall group has no viewpoint record, so its heading is this fixed
                     ' text.
                     dr("Kanten4") = "総評"
@@ -181,7 +181,7 @@ Partial Public Class F_CHARTSINDAN
                     ' so it fills groups 1 and 2.
                     Dim j As Integer = 1
 
-                    For Each l_Kan As Integer In {clsUtil.GetKanten(11, 0), clsUtil.GetKanten(12, 0)}
+                    For Each l_Kan As Integer In {clsUtil.GetKanten(ComShare.CS.clsCst.C_知技, 0), clsUtil.GetKanten(ComShare.CS.clsCst.C_思判表, 0)}
                         '総括を取得する
                         r_result = C_CL.L_JD_TANGEN_KANTEN.PickupKanten(C_CL, _
                                                                         r_Base.JidoId, _
@@ -229,7 +229,7 @@ Partial Public Class F_CHARTSINDAN
                     Next
 
                     '特殊項目は、最後の評価と、学習だけ取得すればよい。
-                    r_result = C_CL.L_JD_TOKUTEN_HOJO.GetHyokaValue(G_Gaki, r_Base.JidoId, L_Subject(k), clsUtil.GetKanten(13, 0))
+                    r_result = C_CL.L_JD_TOKUTEN_HOJO.GetHyokaValue(G_Gaki, r_Base.JidoId, L_Subject(k), clsUtil.GetKanten(ComShare.CS.clsCst.C_態度, 0))
                     ' The special viewpoint comes from a different source and sets only grade and
                     ' diagnosis; Totatsu3 and Average3 stay DBNull.
                     If objFrm.PrintHyoka Then
@@ -238,7 +238,7 @@ Partial Public Class F_CHARTSINDAN
                         dr("Hyoka3") = String.Empty
                     End If
 
-                    c_kan = C_TCN.L_TC_SINDAN_KAN.GetSindan(C_TCN, G_Gaki, L_Subject(k), clsUtil.GetKanten(13, 0), r_result.Hyoka)
+                    c_kan = C_TCN.L_TC_SINDAN_KAN.GetSindan(C_TCN, G_Gaki, L_Subject(k), clsUtil.GetKanten(ComShare.CS.clsCst.C_態度, 0), r_result.Hyoka)
                     dr("Gakusyu3") = c_kan.Sindanbun
 
                     '総評点数を取得する。
@@ -449,14 +449,14 @@ Partial Public Class F_CHARTSINDAN
 
                     'ここで、観点、評価、学習のセットを、観点数だけ作っていく。
                     '観点、評価値を取得する
-                    drSub("Kanten1") = G_SY.L_SY_KANTEN.FindData(L_Subject.Item(k), clsUtil.GetKanten(11, 0)).KantenSeiNm
-                    drSub("Kanten2") = G_SY.L_SY_KANTEN.FindData(L_Subject.Item(k), clsUtil.GetKanten(12, 0)).KantenSeiNm
-                    drSub("Kanten3") = G_SY.L_SY_KANTEN.FindData(L_Subject.Item(k), clsUtil.GetKanten(13, 0)).KantenSeiNm
+                    drSub("Kanten1") = G_SY.L_SY_KANTEN.FindData(L_Subject.Item(k), clsUtil.GetKanten(ComShare.CS.clsCst.C_知技, 0)).KantenSeiNm
+                    drSub("Kanten2") = G_SY.L_SY_KANTEN.FindData(L_Subject.Item(k), clsUtil.GetKanten(ComShare.CS.clsCst.C_思判表, 0)).KantenSeiNm
+                    drSub("Kanten3") = G_SY.L_SY_KANTEN.FindData(L_Subject.Item(k), clsUtil.GetKanten(ComShare.CS.clsCst.C_態度, 0)).KantenSeiNm
                     drSub("Kanten4") = "総評"
 
                     Dim j As Integer = 1
 
-                    For Each l_Kan As Integer In {clsUtil.GetKanten(11, 0), clsUtil.GetKanten(12, 0)}
+                    For Each l_Kan As Integer In {clsUtil.GetKanten(ComShare.CS.clsCst.C_知技, 0), clsUtil.GetKanten(ComShare.CS.clsCst.C_思判表, 0)}
                         '総括を取得する
                         r_result = C_CL.L_JD_TANGEN_KANTEN.PickupKanten(C_CL, _
                                                                         r_Base.JidoId, _
@@ -500,14 +500,14 @@ Partial Public Class F_CHARTSINDAN
                     Next
 
                     '特殊項目は、最後の評価と、学習だけ取得すればよい。
-                    r_result = C_CL.L_JD_TOKUTEN_HOJO.GetHyokaValue(G_Gaki, r_Base.JidoId, L_Subject(k), clsUtil.GetKanten(13, 0))
+                    r_result = C_CL.L_JD_TOKUTEN_HOJO.GetHyokaValue(G_Gaki, r_Base.JidoId, L_Subject(k), clsUtil.GetKanten(ComShare.CS.clsCst.C_態度, 0))
                     If objFrm.PrintHyoka Then
                         drSub("Hyoka3") = r_result.Hyoka
                     Else
                         drSub("Hyoka3") = String.Empty
                     End If
 
-                    c_kan = C_TCN.L_TC_SINDAN_KAN.GetSindan(C_TCN, G_Gaki, L_Subject(k), clsUtil.GetKanten(13, 0), r_result.Hyoka)
+                    c_kan = C_TCN.L_TC_SINDAN_KAN.GetSindan(C_TCN, G_Gaki, L_Subject(k), clsUtil.GetKanten(ComShare.CS.clsCst.C_態度, 0), r_result.Hyoka)
                     drSub("Gakusyu3") = c_kan.Sindanbun
 
                     '総評点数を取得する。
@@ -748,7 +748,7 @@ Partial Public Class F_CHARTSINDAN
                         Dim iKan As Integer = 1
 
                         '総括値を取得する
-                        For Each l_Kan As Integer In {clsUtil.GetKanten(11, 0), clsUtil.GetKanten(12, 0)}
+                        For Each l_Kan As Integer In {clsUtil.GetKanten(ComShare.CS.clsCst.C_知技, 0), clsUtil.GetKanten(ComShare.CS.clsCst.C_思判表, 0)}
 
                             '観点、評価値を取得する
                             If j = 1 Then
@@ -801,23 +801,23 @@ Partial Public Class F_CHARTSINDAN
 
                         '特殊項目は、最後の評価、診断欄だけ設定を行う
                         If j = 1 Then
-                            drNew("Kanten3") = G_SY.L_SY_KANTEN.FindData(L_Subject.Item(k), clsUtil.GetKanten(13, 0)).KantenNm
+                            drNew("Kanten3") = G_SY.L_SY_KANTEN.FindData(L_Subject.Item(k), clsUtil.GetKanten(ComShare.CS.clsCst.C_態度, 0)).KantenNm
                         End If
                         ' For the special viewpoint only the grade is set per term, with no
                         ' PrintHyoka check; Totatsu3x and Average3x stay DBNull.
-                        r_result = C_CL.L_JD_TOKUTEN_HOJO.GetHyokaValue(j, r_Base.JidoId, L_Subject(k), clsUtil.GetKanten(13, 0))
+                        r_result = C_CL.L_JD_TOKUTEN_HOJO.GetHyokaValue(j, r_Base.JidoId, L_Subject(k), clsUtil.GetKanten(ComShare.CS.clsCst.C_態度, 0))
                         drNew("Hyoka3" & j.ToString) = r_result.Hyoka
 
 
                         '学習を取得する
                         If j = 9 Then
-                            c_kan = C_TCN.L_TC_SINDAN_KAN.GetSindan(C_TCN, j, L_Subject.Item(k), clsUtil.GetKanten(13, 0), r_result.Hyoka)
+                            c_kan = C_TCN.L_TC_SINDAN_KAN.GetSindan(C_TCN, j, L_Subject.Item(k), clsUtil.GetKanten(ComShare.CS.clsCst.C_態度, 0), r_result.Hyoka)
 
                             If Not String.IsNullOrEmpty(strSindan) Then
                                 strSindan += vbCrLf
                             End If
 
-                            strSindan = String.Concat(strSindan, "＜", G_SY.L_SY_KANTEN.FindData(L_Subject.Item(k), clsUtil.GetKanten(13, 0)).KantenNm, "＞", c_kan.Sindanbun)
+                            strSindan = String.Concat(strSindan, "＜", G_SY.L_SY_KANTEN.FindData(L_Subject.Item(k), clsUtil.GetKanten(ComShare.CS.clsCst.C_態度, 0)).KantenNm, "＞", c_kan.Sindanbun)
                         End If
 
 
