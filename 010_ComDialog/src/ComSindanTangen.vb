@@ -507,11 +507,11 @@ Public Class ComSindanTangen
         ' Five viewpoint ids, one per column from COL_KANTEN1 to COL_KANTEN5 in this order.
         Dim KantenCols(4) As Integer
 
-        KantenCols(0) = clsUtil.GetKanten(11, 0)
-        KantenCols(1) = clsUtil.GetKanten(12, 0)
-        KantenCols(2) = clsUtil.GetKanten(0, 51)
-        KantenCols(3) = clsUtil.GetKanten(0, 52)
-        KantenCols(4) = clsUtil.GetKanten(0, 53)
+        KantenCols(0) = clsUtil.GetKanten(ComShare.CS.clsCst.C_知技, 0)
+        KantenCols(1) = clsUtil.GetKanten(ComShare.CS.clsCst.C_思判表, 0)
+        KantenCols(2) = clsUtil.GetKanten(0, ComShare.CS.clsCst.C_粘り強さ)
+        KantenCols(3) = clsUtil.GetKanten(0, ComShare.CS.clsCst.C_自己調整)
+        KantenCols(4) = clsUtil.GetKanten(0, ComShare.CS.clsCst.C_その他)
 
         Dim idx As Integer = COL_KANTEN1
         For Each kantenid As Integer In KantenCols
