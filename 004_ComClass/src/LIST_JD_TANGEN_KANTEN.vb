@@ -1397,8 +1397,8 @@ Public Class LIST_JD_TANGEN_KANTEN
 
             ' hyoka_k joins only non-empty ratings, so it holds 0 to 2 letters, for example "AB"
             ' or "A".
-            For Each KantenBase In {ComShare.clsUtil.GetKanten(11, 0), _
-                                    ComShare.clsUtil.GetKanten(12, 0)}
+            For Each KantenBase In {ComShare.clsUtil.GetKanten(C_知技, 0), _
+                                    ComShare.clsUtil.GetKanten(C_思判表, 0)}
 
                 rec2 = prmCL.L_JD_TANGEN_KANTEN.GetKantenInfo(prmCL, prmJidoId, prmGaki, prmSubjectCd, prmTC_TANGEN.TangenCd, KantenBase)
                 If String.IsNullOrEmpty(rec2.Hyoka) = False Then
@@ -1409,9 +1409,9 @@ Public Class LIST_JD_TANGEN_KANTEN
 
             ' hyoka_t always has three characters, with "-" for a missing rating, for example
             ' "A-B", so each position keeps its kanten.
-            For Each TokukiKanten As Integer In {ComShare.clsUtil.GetKanten(0, 51), _
-                                                 ComShare.clsUtil.GetKanten(0, 52), _
-                                                 ComShare.clsUtil.GetKanten(0, 53)}
+            For Each TokukiKanten As Integer In {ComShare.clsUtil.GetKanten(0, C_粘り強さ), _
+                                                 ComShare.clsUtil.GetKanten(0, C_自己調整), _
+                                                 ComShare.clsUtil.GetKanten(0, C_その他)}
 
                 rec2 = prmCL.L_JD_TOKUTEN_HOJO.GetHyokaValue(prmGaki, prmJidoId, prmSubjectCd, prmTC_TANGEN.TangenCd, TokukiKanten)
                 If String.IsNullOrEmpty(rec2.Hyoka) = False Then
@@ -1487,8 +1487,8 @@ Public Class LIST_JD_TANGEN_KANTEN
             Dim hyoka_k As String = String.Empty
             Dim hyoka_t As String = String.Empty
 
-            For Each KantenBase In {ComShare.clsUtil.GetKanten(11, 0), _
-                                    ComShare.clsUtil.GetKanten(12, 0)}
+            For Each KantenBase In {ComShare.clsUtil.GetKanten(C_知技, 0), _
+                                    ComShare.clsUtil.GetKanten(C_思判表, 0)}
 
                 rec2 = prmCL.L_JD_TANGEN_KANTEN.GetKantenInfo(prmCL, prmJidoId, prmGaki, prmSubjectCd, prmTC_TANGEN.TangenCd, KantenBase)
                 If String.IsNullOrEmpty(rec2.Hyoka) = False Then
@@ -1497,9 +1497,9 @@ Public Class LIST_JD_TANGEN_KANTEN
 
             Next
 
-            For Each TokukiKanten As Integer In {ComShare.clsUtil.GetKanten(0, 51), _
-                                                 ComShare.clsUtil.GetKanten(0, 52), _
-                                                 ComShare.clsUtil.GetKanten(0, 53)}
+            For Each TokukiKanten As Integer In {ComShare.clsUtil.GetKanten(0, C_粘り強さ), _
+                                                 ComShare.clsUtil.GetKanten(0, C_自己調整), _
+                                                 ComShare.clsUtil.GetKanten(0, C_その他)}
 
                 rec2 = prmCL.L_JD_TOKUTEN_HOJO.GetHyokaValue(prmGaki, prmJidoId, prmSubjectCd, prmTC_TANGEN.TangenCd, TokukiKanten)
                 If String.IsNullOrEmpty(rec2.Hyoka) = False Then
@@ -2074,10 +2074,10 @@ Public Class LIST_JD_TANGEN_KANTEN
         For Each REC_TANGEN As ComTeacher.TC_TANGEN In prmL_TC_TANGEN
 
             If prmSubjectCd.ToString = clsCst.教科コード.国語.ToID Then
-                If prmKantenCd = ComShare.clsUtil.GetKanten(0, 11) AndAlso REC_TANGEN.Gengo = 1 Then
+                If prmKantenCd = ComShare.clsUtil.GetKanten(0, C_知技) AndAlso REC_TANGEN.Gengo = 1 Then
                     Continue For
-                ElseIf (prmKantenCd = ComShare.clsUtil.GetKanten(0, 14) OrElse _
-                        prmKantenCd = ComShare.clsUtil.GetKanten(0, 15)) AndAlso REC_TANGEN.Gengo = 0 Then
+                ElseIf (prmKantenCd = ComShare.clsUtil.GetKanten(0, C_漢字) OrElse _
+                        prmKantenCd = ComShare.clsUtil.GetKanten(0, C_言葉)) AndAlso REC_TANGEN.Gengo = 0 Then
                     Continue For
                 End If
             End If

@@ -399,7 +399,7 @@ Public Class LIST_JD_TOKUTEN_HOJO
                             If x.RenNo = Me._FindStructure.RenNo OrElse Me._FindStructure.RenNo = -1 Then
                                 If Me._FindStructure.KantenCd = -1 Then
                                     Return True
-                                ElseIf Me._FindStructure.KantenCd = GetKanten(11, 0) Then
+                                ElseIf Me._FindStructure.KantenCd = GetKanten(C_知技, 0) Then
                                     If x.KantenCd = C_知技漢字 OrElse x.KantenCd = C_知技言葉 Then
                                         Return True
                                     Else
@@ -441,7 +441,7 @@ Public Class LIST_JD_TOKUTEN_HOJO
             ' For Japanese, the viewpoint from GetKanten(11, 0) also covers the 漢字 and 言葉
             ' viewpoints. Every other case goes through MatchKanten.
             If prmSubjectCd.ToString = InputCharTypeExtend.ToID(教科コード.国語) Then
-                If prmKantenCd = GetKanten(11, 0) Then
+                If prmKantenCd = GetKanten(C_知技, 0) Then
                     If x.KantenCd = C_知技知技 OrElse x.KantenCd = C_知技漢字 OrElse x.KantenCd = C_知技言葉 Then
                     Else
                         Continue For
