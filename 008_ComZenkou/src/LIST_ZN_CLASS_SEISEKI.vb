@@ -459,7 +459,7 @@ Public Class LIST_ZN_CLASS_SEISEKI
                 ' From year 2020 the viewpoint codes come from GetKanten. Earlier years use codes
                 ' 1 to 3, or 1 to 4 when the requested subject is こくご.
                 If prmNendo >= 2020 Then
-                    nKantenCdList = {ComShare.clsUtil.GetKanten(11, 0), ComShare.clsUtil.GetKanten(12, 0)}
+                    nKantenCdList = {ComShare.clsUtil.GetKanten(ComShare.CS.clsCst.C_知技, 0), ComShare.clsUtil.GetKanten(ComShare.CS.clsCst.C_思判表, 0)}
                 Else
                     If prmSubjectCd.ToString = ComShare.CS.clsCst.教科コード.こくご.ToID Then
                         nKantenCdList = {1, 2, 3, 4}

@@ -474,7 +474,7 @@ Public Class LIST_ZN_JIDO_SEISEKI
                 ' From 2020 on the viewpoints come from GetKanten. Earlier years use fixed codes,
                 ' four for 国語 and three for the other subjects.
                 If prmNendo >= 2020 Then
-                    KantenCheckList = New Integer() {GetKanten(11, 0), GetKanten(12, 0)}
+                    KantenCheckList = New Integer() {GetKanten(clsCst.C_知技, 0), GetKanten(clsCst.C_思判表, 0)}
                 Else
                     If SyokiCode.ToString = clsCst.教科コード.国語.ToID Then
                         KantenCheckList = New Integer() {1, 2, 3, 4}

@@ -402,7 +402,7 @@ Public Class LIST_ZN_NEN_SEISEKI
                 Dim W_KANTEN As Integer()
 
                 If prmNendo >= 2020 Then
-                    W_KANTEN = New Integer() {GetKanten(11, 0), GetKanten(12, 0)}
+                    W_KANTEN = New Integer() {GetKanten(clsCst.C_知技, 0), GetKanten(clsCst.C_思判表, 0)}
                 Else
                     ' This test reads prmSubjectCd, not the loop's Subject, so when
                     ' prmSubjectCd is 0 every subject uses viewpoints 1 to 3.
