@@ -690,7 +690,7 @@ Public Class F_PowerupPrint
     ''' </summary>
     Private Sub KantenNameSet()
         Dim col As Integer = COL_Kanten1
-        Dim k() As Integer = {GetKanten(11, 0), GetKanten(12, 0)}
+        Dim k() As Integer = {GetKanten(clsCst.C_知技, 0), GetKanten(clsCst.C_思判表, 0)}
 
         For Each kan As Integer In k
             Dim sk As SY_KANTEN = G_SY.L_SY_KANTEN.FindData(G_SubjectCd, kan)
