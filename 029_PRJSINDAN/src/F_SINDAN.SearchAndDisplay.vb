@@ -347,9 +347,9 @@ Partial Public Class F_SINDAN
             If l_SY_Kanten(I_Kanten).Is態度 Then
                 '■観点コード「13-0」を入力。
                 If G_Gaki = 0 Then
-                    Hyouka = C_CL.L_JD_TOKUTEN_HOJO.GetHyokaValueEx(-1, prmJidoId, prmSubjectCd, l_TC_Tangen, GetKanten(13, 0))
+                    Hyouka = C_CL.L_JD_TOKUTEN_HOJO.GetHyokaValueEx(-1, prmJidoId, prmSubjectCd, l_TC_Tangen, GetKanten(CS.clsCst.C_態度, 0))
                 Else
-                    Hyouka = C_CL.L_JD_TOKUTEN_HOJO.GetHyokaValue(G_Gaki, prmJidoId, prmSubjectCd, GetKanten(13, 0))
+                    Hyouka = C_CL.L_JD_TOKUTEN_HOJO.GetHyokaValue(G_Gaki, prmJidoId, prmSubjectCd, GetKanten(CS.clsCst.C_態度, 0))
                 End If
             Else
                 'UPGRADE_WARNING: SY_KANTEN プロパティ l_SY_Kanten().KantenCd には既定値があります。詳細については、'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6BA9B8D2-2A32-4B6E-8D36-44949974A5B4"' をクリックしてください。
@@ -397,7 +397,7 @@ Partial Public Class F_SINDAN
             'UPGRADE_WARNING: SY_KANTEN プロパティ l_SY_Kanten().Is態度 には既定値があります。詳細については、'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6BA9B8D2-2A32-4B6E-8D36-44949974A5B4"' をクリックしてください。
             If l_SY_Kanten(I_Kanten).Is態度 Then
                 '■観点コード「13-0」を入力。
-                Hyouka = C_CL.L_JD_TOKUTEN_HOJO.GetHyokaValue(prmGaki, prmJidoId, prmSubjectCd, GetKanten(13, 0))
+                Hyouka = C_CL.L_JD_TOKUTEN_HOJO.GetHyokaValue(prmGaki, prmJidoId, prmSubjectCd, GetKanten(CS.clsCst.C_態度, 0))
             Else
                 'UPGRADE_WARNING: SY_KANTEN プロパティ l_SY_Kanten().KantenCd には既定値があります。詳細については、'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6BA9B8D2-2A32-4B6E-8D36-44949974A5B4"' をクリックしてください。
                 Hyouka = C_CL.L_JD_TANGEN_KANTEN.PickupKanten(C_CL, prmJidoId, prmGaki, prmSubjectCd, l_SY_Kanten(I_Kanten).KantenCd, Kaki_Flg)
@@ -464,7 +464,7 @@ Partial Public Class F_SINDAN
             Next
 
             '体育科目用機能（ＴＣ修正項目）　create 2010/09/14 ------------->>>>>
-            jdResult = C_CL.L_JD_TOKUTEN_HOJO.GetHyokaValue(info.TC_TANGEN.Gaki, prmJidoId, prmSubjectCd, info.TC_TANGEN.TangenCd, GetKanten(13, 0))
+            jdResult = C_CL.L_JD_TOKUTEN_HOJO.GetHyokaValue(info.TC_TANGEN.Gaki, prmJidoId, prmSubjectCd, info.TC_TANGEN.TangenCd, GetKanten(CS.clsCst.C_態度, 0))
             ' When chkKanitai is off, TAIDO is -1, and this value is passed to the bar graph.
             If chkKanitai.Checked Then
                 info.TAIDO = jdResult.BaseTotatuRitu
