@@ -281,7 +281,7 @@ Public Class LIST_SY_KANTEN
             If clsKanten.PKantenCd = 0 OrElse clsKanten.CKantenCd = 0 Then
                 Continue For
             End If
-            If clsKanten.PKantenCd = 13 Then
+            If clsKanten.PKantenCd = ComShare.CS.clsCst.C_態度 Then
                 'テストは問題集と被る部分があるため、問題集のデータは除外する
                 Continue For
             End If
@@ -434,8 +434,8 @@ Public Class LIST_SY_KANTEN
     Public Function GetPKanten(ByVal prmSubjectCd As Integer, ByVal intCKantenCd As Integer) As Integer
         ' These three codes map to 13 without a lookup. FindTestKanten drops every row with
         ' PKantenCd 13, so this is the only way 13 is returned.
-        If intCKantenCd = 51 OrElse intCKantenCd = 52 OrElse intCKantenCd = 53 Then
-            Return 13
+        If intCKantenCd = ComShare.CS.clsCst.C_粘り強さ OrElse intCKantenCd = ComShare.CS.clsCst.C_自己調整 OrElse intCKantenCd = ComShare.CS.clsCst.C_その他 Then
+            Return ComShare.CS.clsCst.C_態度
         End If
         ' The first test row with this CKantenCd wins. -1 means the subject has no such row.
         For Each clsKanten As SY_KANTEN In FindTestKanten(prmSubjectCd)

@@ -25,8 +25,8 @@ Public Class SY_KANTEN
 
     Public ReadOnly Property Is態度() As Boolean
         Get
-            If PKantenCd = 13 OrElse CKantenCd = 13 OrElse CKantenCd = 51 _
-                OrElse CKantenCd = 52 OrElse CKantenCd = 53 Then
+            If PKantenCd = ComShare.CS.clsCst.C_態度 OrElse CKantenCd = ComShare.CS.clsCst.C_態度 OrElse CKantenCd = ComShare.CS.clsCst.C_粘り強さ _
+                OrElse CKantenCd = ComShare.CS.clsCst.C_自己調整 OrElse CKantenCd = ComShare.CS.clsCst.C_その他 Then
 
                 Return True
             End If
