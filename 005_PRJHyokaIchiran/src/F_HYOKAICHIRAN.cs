@@ -404,7 +404,7 @@ namespace PRJ_HyokaIchiran {
                         // L_JD_TOKUTEN_HOJO. All others are picked from the unit viewpoint
                         // results. The Excel output uses kanten.Is態度 for the same choice, so the
                         // two tests have to agree or screen and file will differ.
-                        if (13 == clsUtil.GetPKanten(kanten.KantenCd) || 51 == clsUtil.GetCKanten(kanten.KantenCd) || 52 == clsUtil.GetCKanten(kanten.KantenCd) || 53 == clsUtil.GetCKanten(kanten.KantenCd)) {
+                        if (clsCst.C_態度 == clsUtil.GetPKanten(kanten.KantenCd) || clsCst.C_粘り強さ == clsUtil.GetCKanten(kanten.KantenCd) || clsCst.C_自己調整 == clsUtil.GetCKanten(kanten.KantenCd) || clsCst.C_その他 == clsUtil.GetCKanten(kanten.KantenCd)) {
                             result = C_CL.L_JD_TOKUTEN_HOJO.GetHyokaValue(G_Gaki, jdBase.JidoId, subjectCd, kanten.KantenCd);
                         } else {
                             result = C_CL.L_JD_TANGEN_KANTEN.PickupKanten(C_CL, jdBase.JidoId, G_Gaki, subjectCd, kanten.KantenCd, false);
@@ -413,7 +413,7 @@ namespace PRJ_HyokaIchiran {
                         if (true == rdbDisp1.Checked) { // 到達率
                             // These viewpoints have no attainment rate, so the rate view shows "-"
                             // for them.
-                            if (13 == clsUtil.GetPKanten(kanten.KantenCd) || 51 == clsUtil.GetCKanten(kanten.KantenCd) || 52 == clsUtil.GetCKanten(kanten.KantenCd) || 53 == clsUtil.GetCKanten(kanten.KantenCd)) { //(態度)
+                            if (clsCst.C_態度 == clsUtil.GetPKanten(kanten.KantenCd) || clsCst.C_粘り強さ == clsUtil.GetCKanten(kanten.KantenCd) || clsCst.C_自己調整 == clsUtil.GetCKanten(kanten.KantenCd) || clsCst.C_その他 == clsUtil.GetCKanten(kanten.KantenCd)) { //(態度)
                                 CellSetValue(GetKantenPos(subjectCd, kanten.KantenCd), prmCol, "-");
                             } else {
                                 // result is used without a null check. PickupKanten has to return
