@@ -558,7 +558,7 @@ Public Class ExcelReadWrite
                     col.Add(colT)
                 End If
 
-            ElseIf skanten.CKantenCd = 51 Then 'C2-1
+            ElseIf skanten.CKantenCd = clsCst.C_粘り強さ Then 'C2-1
 
                 '態度の時
                 Dim lstTan As New List(Of TC_TANGEN)

@@ -181,7 +181,7 @@ Partial Public Class F_TokutenS
                     _ColList.Add(info)
                 End If
 
-            ElseIf syKanten.CKantenCd = 51 Then
+            ElseIf syKanten.CKantenCd = ComShare.CS.clsCst.C_粘り強さ Then
 
                 Dim bolFirstTc As Boolean
 
