@@ -204,7 +204,7 @@ namespace PRJ_HyokaIchiran
 
                             // Only criteria whose PKantenCd is 13 are centred in numeric mode. All
                             // others are right-aligned like numbers.
-                            if (kanten.PKantenCd == 13)
+                            if (kanten.PKantenCd == clsCst.C_態度)
                             {
                                 lblControl.Alignment = TextAlignment.Center;
                             }
