@@ -369,7 +369,7 @@ Partial Public Class ComTenkey
                         _L_Tokuten(0).BackColor = CLR_Input
                         ' Only a GetPKanten result of 13 gets letter colours. Any other result
                         ' always uses Color_評価C.
-                        If clsUtil.GetPKanten(_KantenList(0).KantenCd) = 13 Then
+                        If clsUtil.GetPKanten(_KantenList(0).KantenCd) = C_態度 Then
                             Select Case _L_Tokuten(0).Text
                                 Case "A"
                                     _L_Tokuten(0).ForeColor = Color_評価A
