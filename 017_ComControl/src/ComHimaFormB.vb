@@ -1732,8 +1732,8 @@ Public Class ComHimaFormB
 
         Dim CTC As ComTeacher.TC_CLASS
         Dim nenkanFlg As Boolean
-        Dim widthFlg As Boolean
-        Dim tyouFlg As Boolean
+        Dim sogoFlg As Boolean
+        Dim sentakuFlg As Boolean
         Dim shuuFlg As Boolean
         Dim kimatuFlg As Boolean
 
@@ -1884,15 +1884,15 @@ Public Class ComHimaFormB
 
                 ' 学期コンボをセットする
                 If (_GakiComboType <> 学期種類.なし) Then
-                    ' Flag mapping: 年間あり gives nenkan; 組合せ設定あり gives nenkan and tyou; 週案年間あり gives
-                    ' nenkan and shuu; 総合あり gives width; 選択単元あり gives tyou; 週案 gives shuu; 現学期 gives
+                    ' Flag mapping: 年間あり gives nenkan; 組合せ設定あり gives nenkan and sentaku; 週案年間あり gives
+                    ' nenkan and shuu; 総合あり gives sogo; 選択単元あり gives sentaku; 週案 gives shuu; 現学期 gives
                     ' kimatu; 学期のみ sets none.
                     nenkanFlg = (_GakiComboType = 学期種類.年間あり OrElse _GakiComboType = 学期種類.組合せ設定あり OrElse _GakiComboType = 学期種類.週案年間あり)
-                    widthFlg = (_GakiComboType = 学期種類.総合あり)
-                    tyouFlg = (_GakiComboType = 学期種類.選択単元あり OrElse _GakiComboType = 学期種類.組合せ設定あり)
+                    sogoFlg = (_GakiComboType = 学期種類.総合あり)
+                    sentakuFlg = (_GakiComboType = 学期種類.選択単元あり OrElse _GakiComboType = 学期種類.組合せ設定あり)
                     shuuFlg = (_GakiComboType = 学期種類.週案 OrElse _GakiComboType = 学期種類.週案年間あり)
                     kimatuFlg = (_GakiComboType = 学期種類.現学期)
-                    cmbGaki.Initialize(DBGlobal.G_TC, nenkanFlg, widthFlg, tyouFlg, shuuFlg, C_TCN.L_TC_PERIOD, kimatuFlg)
+                    cmbGaki.Initialize(DBGlobal.G_TC, nenkanFlg, sogoFlg, sentakuFlg, shuuFlg, C_TCN.L_TC_PERIOD, kimatuFlg)
                 End If
 
                 ' 学級クラスの設定
