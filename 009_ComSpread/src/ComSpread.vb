@@ -279,14 +279,14 @@ Partial Public Class ComSpread
             Dim textType As CustomTextCellType
             textType = CType(Me.ActiveSheet.ActiveCell.CellType, CustomTextCellType)
             If textType.LengtnAsByte Then
-                Dim dug As FarPoint.Win.Spread.CellType.GeneralEditor
-                dug = CType(Me.EditingControl, FarPoint.Win.Spread.CellType.GeneralEditor)
+                Dim editor As FarPoint.Win.Spread.CellType.GeneralEditor
+                editor = CType(Me.EditingControl, FarPoint.Win.Spread.CellType.GeneralEditor)
                 Dim content_length As Integer = 0
 
                 ' Selected text is replaced by the typed char, so its bytes are subtracted from
                 ' the total.
-                If Not dug.SelectionLength = 0 Then
-                    content_length = clsUtil.LenB(dug.Text.Substring(dug.SelectionStart, dug.SelectionLength))
+                If Not editor.SelectionLength = 0 Then
+                    content_length = clsUtil.LenB(editor.Text.Substring(editor.SelectionStart, editor.SelectionLength))
                 End If
 
                 ' Backspace is never rejected, so a cell already at the limit can still be
@@ -295,7 +295,7 @@ Partial Public Class ComSpread
                     ' Rejects the key when the result would exceed MaxLength in bytes as counted
                     ' by LenB. Example: 9 bytes of text, 2 of them selected, and a key char of 2
                     ' bytes gives 9 + 2 - 2 = 9, which is allowed when MaxLength is 10.
-                    If clsUtil.LenB(dug.Text) + CInt(clsUtil.LenB(e.KeyChar.ToString)) - content_length > textType.MaxLength Then
+                    If clsUtil.LenB(editor.Text) + CInt(clsUtil.LenB(e.KeyChar.ToString)) - content_length > textType.MaxLength Then
                         e.Handled = True
                         Exit Sub
 
