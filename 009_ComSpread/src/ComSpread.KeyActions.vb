@@ -101,9 +101,9 @@ Public Class CustomActionNext : Inherits FarPoint.Win.Spread.Action
             Else
                 Select Case MoveCellAction
                     Case ComSpread.カーソル方向.右
-                        SetNextCell1(spread, sheet, row, col)
+                        SetNextCellRight(spread, sheet, row, col)
                     Case ComSpread.カーソル方向.下
-                        SetNextCell2(spread, sheet, row, col)
+                        SetNextCellDown(spread, sheet, row, col)
                 End Select
             End If
         End If
@@ -225,7 +225,7 @@ Public Class CustomActionNext : Inherits FarPoint.Win.Spread.Action
     ''' Rightward move: the rest of the current row after Col, then following rows from rowStartCol.
     ''' Without block wrapping the range is the full sheet width, and finding no cell means no move.
     ''' </summary>
-    Private Sub SetNextCell1(spread As SpreadView, sheet As SheetView, Row As Integer, Col As Integer)
+    Private Sub SetNextCellRight(spread As SpreadView, sheet As SheetView, Row As Integer, Col As Integer)
         Dim rowStartCol As Integer = 0
         Dim rowEndCol As Integer = sheet.ColumnCount - 1
         Dim rowNo As Integer = 0
@@ -315,7 +315,7 @@ Public Class CustomActionNext : Inherits FarPoint.Win.Spread.Action
     ''' Downward move: the rest of the current column below Row, then later columns from row 0.
     ''' TangenWordWrap is not consulted, and there is no wrap back to the first column.
     ''' </summary>
-    Private Sub SetNextCell2(spread As SpreadView, sheet As SheetView, Row As Integer, Col As Integer)
+    Private Sub SetNextCellDown(spread As SpreadView, sheet As SheetView, Row As Integer, Col As Integer)
         Dim colstart As Integer = Col
         For colIdx As Integer = colstart To sheet.ColumnCount - 1 Step 1
             Dim rowstart As Integer = 0
