@@ -261,7 +261,7 @@ Partial Public Class F_SINDAN
     '　引数：(i)基本エリアの児童id、学期、教科コードを受け取る。
     '　戻値：観点別情報リスト
     '-------------------------------------------------------------
-    Public Function GetKantenInfo1(ByVal prmJidoId As String, ByVal prmGaki As Integer, ByVal prmSubjectCd As Integer) As List(Of KantenInfo)
+    Public Function GetKantenHyokaInfo(ByVal prmJidoId As String, ByVal prmGaki As Integer, ByVal prmSubjectCd As Integer) As List(Of KantenInfo)
 
         '画面表示用の辞書作成
         Dim info As KantenInfo
@@ -368,7 +368,7 @@ Partial Public Class F_SINDAN
 
     End Function
 
-    Private Function GetKantenInfo2(ByVal prmJidoId As String, ByVal prmGaki As Integer, ByVal prmSubjectCd As Integer) As List(Of KantenInfo)
+    Private Function GetKantenSindanbunInfo(ByVal prmJidoId As String, ByVal prmGaki As Integer, ByVal prmSubjectCd As Integer) As List(Of KantenInfo)
         '画面表示用の辞書作成
         Dim info As KantenInfo
         Dim l_Kanten_Info As New List(Of KantenInfo)
@@ -624,7 +624,7 @@ Partial Public Class F_SINDAN
         Dim vKantenInfo As List(Of KantenInfo)
 
         '観点別所見3項目
-        vKantenInfo = GetKantenInfo1(lstJido.SelectedValue, G_Gaki, G_SubjectCd)
+        vKantenInfo = GetKantenHyokaInfo(lstJido.SelectedValue, G_Gaki, G_SubjectCd)
 
 
         ' L_Kanten and L_Hyoka hold 8 labels, so vKantenInfo must not have more than 8 entries.
@@ -652,7 +652,7 @@ Partial Public Class F_SINDAN
         Next
 
         '総評所見3項目
-        vKantenInfo = GetKantenInfo2(lstJido.SelectedValue, G_Gaki, G_SubjectCd)
+        vKantenInfo = GetKantenSindanbunInfo(lstJido.SelectedValue, G_Gaki, G_SubjectCd)
 
         For idx As Integer = 0 To vKantenInfo.Count - 1
             L_Title(idx).Text = vKantenInfo(idx).KantenNm

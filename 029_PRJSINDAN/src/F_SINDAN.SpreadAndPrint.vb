@@ -598,7 +598,7 @@ Partial Public Class F_SINDAN
                         ' The arguments do not depend on the unit, so every row of one term and
                         ' subject gets the same observation list. These columns are numbered from
                         ' 0.
-                        Dim listYousu As List(Of KantenInfo) = GetKantenInfo2(objJd.JidoId, objSyGaki.Gaki, SelectedSubjectCd)
+                        Dim listYousu As List(Of KantenInfo) = GetKantenSindanbunInfo(objJd.JidoId, objSyGaki.Gaki, SelectedSubjectCd)
 
                         Dim yousuCounter As Integer = 0
                         For Each infoYousu In listYousu

@@ -274,7 +274,7 @@ Partial Public Class F_SINDAN
     '評価観点の出力
     Private Sub WriteKantenInfo(ByVal intCopySource As Integer, ByVal prmJidoId As String, ByVal prmGaki As Integer, ByVal prmSubjectCd As Integer, ByVal intRow As Integer)
 
-        Dim LS_Kanten As List(Of KantenInfo) = GetKantenInfo2(prmJidoId, prmGaki, prmSubjectCd)
+        Dim LS_Kanten As List(Of KantenInfo) = GetKantenSindanbunInfo(prmJidoId, prmGaki, prmSubjectCd)
         Dim ThisKanten As KantenInfo
 
         With XlsCreator1
