@@ -122,7 +122,7 @@ Partial Public Class F_CHARTSINDAN
         Dim objCl_Info As ComClass.CL_INFO = C_CL.L_CL_INFO.FindData(Me.cmbClass.SelectedValue)
 
         XlsCreator1.AppParams = New Object() {TC_FNC, objFrm}
-        AddHandler XlsCreator1.UpdateWorkbook, AddressOf AdjustObject1
+        AddHandler XlsCreator1.UpdateWorkbook, AddressOf AdjustObjectsGakkiGakusyu
         XlsCreator1.OpenBook(strExcelName, "")
 
         Dim intRow As Integer, jidoId As String
@@ -344,7 +344,7 @@ Partial Public Class F_CHARTSINDAN
         '***********************************************************************
 
         XlsCreator1.CloseBook(True)
-        RemoveHandler XlsCreator1.UpdateWorkbook, AddressOf AdjustObject1
+        RemoveHandler XlsCreator1.UpdateWorkbook, AddressOf AdjustObjectsGakkiGakusyu
 
     End Sub
 

@@ -49,7 +49,7 @@ Partial Public Class F_CHARTSINDAN
         With Me.XlsCreator1
             ' Passes the caller's settings into the Excel control along with the workbook.
             .AppParams = New Object() {TC_FNC, objFrm}
-            AddHandler XlsCreator1.UpdateWorkbook, AddressOf AdjustObject2
+            AddHandler XlsCreator1.UpdateWorkbook, AddressOf AdjustObjectsGakkiTwoColumns
 
             '出力ファイル設定（テンプレート）
             .OpenBook(strExcelName, String.Empty)
@@ -297,7 +297,7 @@ Partial Public Class F_CHARTSINDAN
             'アクティブシートを戻す
             .ActiveSheet = 0
             .CloseBook(True)
-            RemoveHandler XlsCreator1.UpdateWorkbook, AddressOf AdjustObject2
+            RemoveHandler XlsCreator1.UpdateWorkbook, AddressOf AdjustObjectsGakkiTwoColumns
         End With
 
     End Sub

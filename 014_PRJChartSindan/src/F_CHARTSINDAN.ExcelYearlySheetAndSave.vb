@@ -18,7 +18,7 @@ Partial Public Class F_CHARTSINDAN
         With XlsCreator1
             'AppSpread出力パラメーターを設定
             .AppParams = New Object() {TC_FNC, objFrm}
-            AddHandler XlsCreator1.UpdateWorkbook, AddressOf AdjustObject3
+            AddHandler XlsCreator1.UpdateWorkbook, AddressOf AdjustObjectsNenkan
             'エクセルを開く
             .OpenBook(strExcelName, "")
 
@@ -184,13 +184,13 @@ Partial Public Class F_CHARTSINDAN
             .DeleteSheet(.SheetNo2("雛形"), 1)
             .ActiveSheet = 0
             .CloseBook(True)
-            RemoveHandler XlsCreator1.UpdateWorkbook, AddressOf AdjustObject3
+            RemoveHandler XlsCreator1.UpdateWorkbook, AddressOf AdjustObjectsNenkan
         End With
 
 
     End Sub
 
-    Private Sub AdjustObject1(ByVal xlsBook As Microsoft.Office.Interop.Excel.Workbook, ByVal AppParams() As Object)
+    Private Sub AdjustObjectsGakkiGakusyu(ByVal xlsBook As Microsoft.Office.Interop.Excel.Workbook, ByVal AppParams() As Object)
 
         Dim xlsSheets As Microsoft.Office.Interop.Excel.Sheets = Nothing
 
@@ -219,7 +219,7 @@ Partial Public Class F_CHARTSINDAN
         xlsSheets = Nothing
 
     End Sub
-    Private Sub AdjustObject2(ByVal xlsBook As Microsoft.Office.Interop.Excel.Workbook, ByVal AppParams() As Object)
+    Private Sub AdjustObjectsGakkiTwoColumns(ByVal xlsBook As Microsoft.Office.Interop.Excel.Workbook, ByVal AppParams() As Object)
 
         Dim xlsSheets As Microsoft.Office.Interop.Excel.Sheets = Nothing
 
@@ -249,7 +249,7 @@ Partial Public Class F_CHARTSINDAN
 
     End Sub
 
-    Private Sub AdjustObject3(ByVal xlsBook As Microsoft.Office.Interop.Excel.Workbook, ByVal AppParams() As Object)
+    Private Sub AdjustObjectsNenkan(ByVal xlsBook As Microsoft.Office.Interop.Excel.Workbook, ByVal AppParams() As Object)
 
         Dim xlsSheets As Microsoft.Office.Interop.Excel.Sheets = Nothing
 
