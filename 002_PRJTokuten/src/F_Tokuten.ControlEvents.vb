@@ -235,7 +235,7 @@ Partial Public Class F_Tokuten
 
                 ' The message depends on the stored Gengo and Status, not on the new checkbox
                 ' state.
-                If _TC_TANGEN.Gengo = 1 Then
+                If _TC_TANGEN.Gengo = clsCst.ペア区分.後 Then
 
                     'メッセージID
                     Dim MsgID As メッセージID
@@ -260,7 +260,7 @@ Partial Public Class F_Tokuten
                             _LoadFlag = True
 
                             '「いいえ」が選択された場合、チェック状態を元に戻す
-                            chkGengo.Checked = (_TC_TANGEN.Gengo = 1)
+                            chkGengo.Checked = (_TC_TANGEN.Gengo = clsCst.ペア区分.後)
 
                         Finally
                             _LoadFlag = False
@@ -299,7 +299,7 @@ Partial Public Class F_Tokuten
                             _LoadFlag = True
 
                             '「いいえ」が選択された場合、チェック状態を元に戻す
-                            chkGengo.Checked = (_TC_TANGEN.Gengo = 1)
+                            chkGengo.Checked = (_TC_TANGEN.Gengo = clsCst.ペア区分.後)
 
                         Finally
                             _LoadFlag = False

@@ -464,7 +464,7 @@ Partial Public Class F_Tokuten
 
     Private Sub SetTangenInfo()
         ' Only Gengo = 1 checks the box; any other value clears it.
-        chkGengo.Checked = _TC_TANGEN.Gengo = 1
+        chkGengo.Checked = _TC_TANGEN.Gengo = clsCst.ペア区分.後
     End Sub
 
     Private Sub ControlSubject()

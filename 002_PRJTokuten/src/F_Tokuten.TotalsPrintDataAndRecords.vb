@@ -534,7 +534,7 @@ Partial Public Class F_Tokuten : Inherits ComControl.ComHimaFormC
 
         ' Stores 1 or 0 from the checkbox. SetJD_TEST branches on this value.
         If Me.chkGengo.Checked Then
-            Me._TC_TANGEN.Gengo = 1
+            Me._TC_TANGEN.Gengo = ComShare.CS.clsCst.ペア区分.後
         Else
             Me._TC_TANGEN.Gengo = 0
         End If
@@ -683,7 +683,7 @@ Partial Public Class F_Tokuten : Inherits ComControl.ComHimaFormC
                 End If
                 ' Gengo decides whether kanji/word scores are moved into knowledge/skill or
                 ' deleted. Its value at the time this runs is what counts.
-                If Me._TC_TANGEN.Gengo = 1 Then
+                If Me._TC_TANGEN.Gengo = ComShare.CS.clsCst.ペア区分.後 Then
                     '漢字・言葉は知技へ
                     If Me._TC_TANGEN.Status <> 1 Then
                         C_CL.L_JD_TEST.KanjiKotobaToChigi(Me.C_TCN, strJidoId, ComShare.GL.clsGlobal.G_Gaki, ComShare.GL.clsGlobal.G_SubjectCd, Me._TangenCd, Me._TC_TANGEN.Status)

@@ -585,7 +585,7 @@ Public Class LIST_CL_AVERAGE
         If prmSubjectCd.ToString = CS.ToID(CS.clsCst.教科コード.国語) Then
             For intIndex As Integer = L_CL_AVERAGE.Count - 1 To 0 Step -1
                 Dim TC_TANGEN = prmCL.TCN.L_TC_TANGEN.FindData(L_CL_AVERAGE.Item(intIndex).Gaki, L_CL_AVERAGE.Item(intIndex).SubjectCd, L_CL_AVERAGE.Item(intIndex).TangenCd)
-                If TC_TANGEN.Gengo = 1 Then
+                If TC_TANGEN.Gengo = clsCst.ペア区分.後 Then
                     If L_CL_AVERAGE.Item(intIndex).KantenCd = clsCst.C_知技知技 Then
                         L_CL_AVERAGE.RemoveAt(intIndex)
                     End If

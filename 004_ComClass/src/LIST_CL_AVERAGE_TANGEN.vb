@@ -965,7 +965,7 @@ Public Class LIST_CL_AVERAGE_TANGEN
 
             '国語は知技知技を観点別得点に含めない
             If prmSubjectCd.ToString() = InputCharTypeExtend.ToID(clsCst.教科コード.Kokugo) AndAlso _
-               TcTangen.Gengo = 1 Then
+               TcTangen.Gengo = clsCst.ペア区分.後 Then
                 ' For Kokugo units with Gengo = 1, C_知技知技 rows are removed before the rows are
                 ' added, so they never reach the rate.
                 For i As Integer = L_CL_AVERAGE1.Count - 1 To 0 Step -1

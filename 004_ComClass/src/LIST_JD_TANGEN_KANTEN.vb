@@ -564,7 +564,7 @@ Public Class LIST_JD_TANGEN_KANTEN
                     ' The unit is looked up by Gaki, subject and unit code only, without teacher
                     ' or Nen.
                     Dim rec As ComTeacher.TC_TANGEN = Me.P_TC_TANGEN.FindData(x.Gaki, x.SubjectCd, x.TangenCd)
-                    If rec.Gengo = 1 Then
+                    If rec.Gengo = clsCst.ペア区分.後 Then
                         If x.KantenCd = C_知技漢字 OrElse x.KantenCd = C_知技言葉 Then
                             Return True
                         ElseIf x.KantenCd = C_知技知技 Then
@@ -622,7 +622,7 @@ Public Class LIST_JD_TANGEN_KANTEN
                 ' A 国語 unit keeps either 知技知技 (Gengo other than 1) or 漢字 and 言葉 (Gengo 1), never
                 ' both. Find applies the same rule when reading.
                 If TC_TANGEN.SubjectCd.ToString = clsCst.教科コード.国語.ToID Then
-                    If TC_TANGEN.Gengo = 1 Then
+                    If TC_TANGEN.Gengo = clsCst.ペア区分.後 Then
                         If TC_KANTEN.KantenCd = C_知技知技 Then Continue For
                     Else
                         If TC_KANTEN.KantenCd = C_知技漢字 OrElse _
@@ -2074,7 +2074,7 @@ Public Class LIST_JD_TANGEN_KANTEN
         For Each REC_TANGEN As ComTeacher.TC_TANGEN In prmL_TC_TANGEN
 
             If prmSubjectCd.ToString = clsCst.教科コード.国語.ToID Then
-                If prmKantenCd = ComShare.clsUtil.GetKanten(0, C_知技) AndAlso REC_TANGEN.Gengo = 1 Then
+                If prmKantenCd = ComShare.clsUtil.GetKanten(0, C_知技) AndAlso REC_TANGEN.Gengo = clsCst.ペア区分.後 Then
                     Continue For
                 ElseIf (prmKantenCd = ComShare.clsUtil.GetKanten(0, C_漢字) OrElse _
                         prmKantenCd = ComShare.clsUtil.GetKanten(0, C_言葉)) AndAlso REC_TANGEN.Gengo = 0 Then
@@ -3335,12 +3335,12 @@ Public Class LIST_JD_TANGEN_KANTEN
                         End If
                     End If
                     If blnKanten = False AndAlso prmKantenCd = 99 Then
-                        If REC_TC_TANGEN.Gengo = 1 Then
+                        If REC_TC_TANGEN.Gengo = clsCst.ペア区分.後 Then
                             If REC_TC_KANTEN.KantenCd = C_知技知技 Then Continue For
                         End If
                     End If
                     If prmKantenCd = 11 Then
-                        If REC_TC_TANGEN.Gengo = 1 Then
+                        If REC_TC_TANGEN.Gengo = clsCst.ペア区分.後 Then
                             If REC_TC_KANTEN.KantenCd = C_知技知技 Then Continue For
                         End If
                     End If

@@ -389,7 +389,7 @@ Public Class ExcelReadWrite
                 ' combined 知技 viewpoint and keeps 漢字 and 言葉. Any other unit drops 漢字 and 言葉 and
                 ' keeps the combined one, so a unit never shows both.
                 If prmSubject.ToString = ComShare.CS.InputCharTypeExtend.ToID(clsCst.教科コード.国語) Then
-                    If tcTan.Gengo = 1 Then
+                    If tcTan.Gengo = clsCst.ペア区分.後 Then
                         If tcKanten.KantenCd = clsCst.C_知技知技 Then Continue For
                     Else
                         If tcKanten.KantenCd = clsCst.C_知技漢字 OrElse _

@@ -243,7 +243,7 @@ Partial Public Class F_SINDAN
             ' For Japanese with rdbKanten2 checked, the value is recomputed for every unit: 5 when
             ' Gengo is 1, otherwise 4. Each TangenInfo gets the value of its own unit.
             If intSubjectCd = CS.InputCharTypeExtend.ToNo(CS.clsCst.教科コード.国語) AndAlso rdbKanten2.Checked Then
-                If tn.Gengo = 1 AndAlso KantenSyukei <> 3 Then
+                If tn.Gengo = CS.clsCst.ペア区分.後 AndAlso KantenSyukei <> 3 Then
                     KantenSyukei = 5
                 Else
                     KantenSyukei = 4

@@ -50,7 +50,7 @@ Partial Public Class F_SINDAN
 
                     '国語かつ表記、ことばの特となる単元コードリストの中に
                     '該当する単元名が存在する場合は観点知技知技（99）を除外する（平均表記）
-                    If info.TC_TANGEN.SubjectCd.ToString() = CS.InputCharTypeExtend.ToID(ComShare.CS.clsCst.教科コード.国語) AndAlso info.TC_TANGEN.Gengo = 1 Then
+                    If info.TC_TANGEN.SubjectCd.ToString() = CS.InputCharTypeExtend.ToID(ComShare.CS.clsCst.教科コード.国語) AndAlso info.TC_TANGEN.Gengo = ComShare.CS.clsCst.ペア区分.後 Then
 
                         ' Walk backwards so RemoveAt does not shift entries that have not been
                         ' checked yet.

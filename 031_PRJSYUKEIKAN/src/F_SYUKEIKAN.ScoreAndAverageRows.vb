@@ -239,7 +239,7 @@ Partial Public Class F_SYUKEIKAN
             ' In Japanese, units with Gengo 1 drop C_知技知技, and other units drop C_知技漢字 and C_知技言葉.
             ' The loops run backwards so RemoveAt does not skip the next item.
             If G_SubjectCd.ToString = InputCharTypeExtend.ToID(clsCst.教科コード.国語) Then
-                If Tangen.Gengo = 1 Then
+                If Tangen.Gengo = clsCst.ペア区分.後 Then
                     'ことば
                     For j As Integer = KantenList.Count - 1 To 0 Step -1
 
@@ -355,7 +355,7 @@ Partial Public Class F_SYUKEIKAN
                         If G_SubjectCd.ToString = InputCharTypeExtend.ToID(clsCst.教科コード.国語) Then
                             For j As Integer = dat2.Count - 1 To 0 Step -1
                                 Dim tango As TC_TANGEN = C_TCN.L_TC_TANGEN.FindData(dat2(j).Gaki, dat2(j).SubjectCd, dat2(j).TangenCd)
-                                If tango.Gengo = 1 AndAlso dat2(j).KantenCd = C_知技知技 Then
+                                If tango.Gengo = clsCst.ペア区分.後 AndAlso dat2(j).KantenCd = C_知技知技 Then
                                     dat2.RemoveAt(j)
                                 End If
                             Next

@@ -321,7 +321,7 @@ Partial Public Class F_SYUKEITAN
                     If GL.G_SubjectCd.ToString = InputCharTypeExtend.ToID(clsCst.教科コード.国語) Then
                         '国語は、１年の漢字、言葉は取り消し
                         '２年の知識、知技は消す
-                        If CL_TANGEN.Gengo = 1 Then
+                        If CL_TANGEN.Gengo = clsCst.ペア区分.後 Then
                             ' The loop walks backwards so that RemoveAt does not shift entries
                             ' that have not been checked yet.
                             For n As Integer = view.Count - 1 To 0 Step -1
@@ -351,7 +351,7 @@ Partial Public Class F_SYUKEITAN
                 If GL.G_SubjectCd.ToString = InputCharTypeExtend.ToID(clsCst.教科コード.国語) Then
                     '国語は、１年の漢字、言葉は取り消し
                     '２年の知識、知技は消す
-                    If CL_TANGEN.Gengo = 1 Then
+                    If CL_TANGEN.Gengo = clsCst.ペア区分.後 Then
                         For n As Integer = view.Count - 1 To 0 Step -1
                             If view(n).KantenCd = clsCst.C_知技知技 Then
                                 view.RemoveAt(n)

@@ -347,7 +347,7 @@ Partial Public Class F_TokutenS
         ' those with the 知技 viewpoint.
         For Each stcTangen As TC_TANGEN In C_TCN.L_TC_TANGEN.PickupTangen(C_TCN, GL.clsGlobal.G_Gaki, GL.clsGlobal.G_SubjectCd)
             If chkGengo.Checked = True Then
-                stcTangen.Gengo = 1
+                stcTangen.Gengo = CST.ペア区分.後
             Else
                 stcTangen.Gengo = 0
             End If

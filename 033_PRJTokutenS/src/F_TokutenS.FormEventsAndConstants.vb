@@ -245,7 +245,7 @@ Partial Public Class F_TokutenS
             If OffFlg OrElse OnFlg Then
                 ' Gengo = 1 picks the Western-era messages; any other value picks the Japanese-era
                 ' messages.
-                If Gengo = 1 Then
+                If Gengo = CS.clsCst.ペア区分.後 Then
                     Dim MsgID As clsMsg.メッセージID = Nothing
                     ' The "no data" message is shown whenever an ON unit was found or no OFF unit
                     ' was found. The "cannot update" message is shown only when OFF units were
@@ -265,7 +265,7 @@ Partial Public Class F_TokutenS
                             ' _LoadFlag makes the CheckedChanged raised by this assignment return
                             ' at once instead of running this handler again.
                             _LoadFlag = True
-                            Me.chkGengo.Checked = (Gengo = 1)
+                            Me.chkGengo.Checked = (Gengo = CS.clsCst.ペア区分.後)
                         Finally
                             _LoadFlag = False
                         End Try
@@ -284,7 +284,7 @@ Partial Public Class F_TokutenS
                         '元の状態に戻す
                         Try
                             _LoadFlag = True
-                            Me.chkGengo.Checked = (Gengo = 1)
+                            Me.chkGengo.Checked = (Gengo = CS.clsCst.ペア区分.後)
                         Finally
                             _LoadFlag = False
                         End Try
@@ -299,7 +299,7 @@ Partial Public Class F_TokutenS
                 ' When input is still being registered, the checkbox goes back to the stored era
                 ' and nothing is converted or searched.
                 Me._LoadFlag = True
-                Me.chkGengo.Checked = (Gengo = 1)
+                Me.chkGengo.Checked = (Gengo = CS.clsCst.ペア区分.後)
                 Me._LoadFlag = False
                 Exit Sub
             End If
