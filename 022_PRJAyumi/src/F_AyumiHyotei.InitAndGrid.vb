@@ -180,7 +180,7 @@ Partial Public Class F_AyumiHyotei
         If _ExecMode = 起動モード.通知表 Then
             intGaki = GetSyoshikiGaki(PRJ_TsutiSakusei.mdlDefine.EnumPage.学習)
         End If
-        Return C_TCN.L_TC_GAKUSYU_YOSU_SAVE.FindList(intGaki, prmSubjectCd).FindAll(Function(x) x.HyojiFlg = 1).Count
+        Return C_TCN.L_TC_GAKUSYU_YOSU_SAVE.FindList(intGaki, prmSubjectCd).FindAll(Function(x) x.HyojiFlg = ComShare.CS.SHIYO_FLG.使用).Count
 
     End Function
 

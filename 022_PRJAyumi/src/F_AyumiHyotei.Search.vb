@@ -48,7 +48,7 @@ Partial Public Class F_AyumiHyotei
                     ' Stops at the first subject that is shown, graded and passes the
                     ' class-teacher filter with AutoFlg = 1, which checks rdbHyotei2. One such
                     ' subject is enough.
-                    If oKBN.HyojiFlg = 1 AndAlso oKBN.HyouteiFlg = 1 Then
+                    If oKBN.HyojiFlg = CS.SHIYO_FLG.使用 AndAlso oKBN.HyouteiFlg = CS.SHIYO_FLG.使用 Then
                         If Flag = True Then
                             AyumiHyotei = C_TCN.L_TC_AYUMI_HYOTEI.FindData(G_Gaki, oKBN.SubjectCd)
                             If AyumiHyotei.AutoFlg = 1 Then
@@ -157,7 +157,7 @@ Partial Public Class F_AyumiHyotei
                     ' (0) throws if no control of that name exists, so the form needs one
                     ' FpSpreadSub per listed subject.
                     spd = DirectCast(Me.Controls.Find("FpSpreadSub" & CntLine.ToString, True)(0), ComSpread.ComSpread)
-                    If oKBN.HyojiFlg = 1 AndAlso oKBN.HyouteiFlg = 1 Then
+                    If oKBN.HyojiFlg = CS.SHIYO_FLG.使用 AndAlso oKBN.HyouteiFlg = CS.SHIYO_FLG.使用 Then
                         If Flag = True Then
                             Dim Kanten As Integer = GetKantenCount(oKBN.SubjectCd)
                             ' The border range is read after SetSimulation, so it covers whatever
@@ -181,7 +181,7 @@ Partial Public Class F_AyumiHyotei
                         'クラス担任の場合は、教科担当していない教科を表示しない
                         Flag = Not String.IsNullOrEmpty(DBGlobal.G_TC.L_TC_SENKA.FindData(G_Nen, oKBN.SubjectCd).TeacherId)
                     End If
-                    If oKBN.HyojiFlg = 1 AndAlso oKBN.HyouteiFlg = 1 Then
+                    If oKBN.HyojiFlg = CS.SHIYO_FLG.使用 AndAlso oKBN.HyouteiFlg = CS.SHIYO_FLG.使用 Then
                         If Flag = True Then
                             Dim KoumuAyumi As TC_AYUMI_HYOTEI = C_TCN.L_TC_AYUMI_HYOTEI.FindData(G_Gaki, oKBN.SubjectCd)
                             If KoumuAyumi.AutoFlg = 1 Then
@@ -218,7 +218,7 @@ Partial Public Class F_AyumiHyotei
                     ' grading flags plus the class-teacher filter. Only the four ratio columns are
                     ' touched.
                     For Colmn As Integer = COL_HYO_Hyotei2 To COL_HYO_Hyotei5
-                        If oKbn.HyojiFlg = 1 AndAlso oKbn.HyouteiFlg = 1 AndAlso Flag = True Then
+                        If oKbn.HyojiFlg = CS.SHIYO_FLG.使用 AndAlso oKbn.HyouteiFlg = CS.SHIYO_FLG.使用 AndAlso Flag = True Then
                             Me.ControlCell(Me.FpSpreadHyo, CntRow, Colmn, True)                         '入力セルに変更
                             FpSpreadHyo.ActiveSheet.Cells(CntRow, Colmn).Tag = "1"
                         Else
@@ -271,7 +271,7 @@ Partial Public Class F_AyumiHyotei
                     End If
 
                     spd = DirectCast(Me.Controls.Find("FpSpreadSub" & CntLine.ToString, True)(0), ComSpread.ComSpread)
-                    If oKBN.HyojiFlg = 1 AndAlso oKBN.HyouteiFlg = 1 Then
+                    If oKBN.HyojiFlg = CS.SHIYO_FLG.使用 AndAlso oKBN.HyouteiFlg = CS.SHIYO_FLG.使用 Then
                         If Flag = True Then
                             Dim Kanten As Integer = GetKantenCount(oKBN.SubjectCd)
                             SetSimulation(spd, Kanten)

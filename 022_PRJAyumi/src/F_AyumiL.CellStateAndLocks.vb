@@ -49,7 +49,7 @@ Partial Public Class F_AyumiL
                     Case 観点の位置.左側
                         ' The empty Then branch is intended. It sends the case on to read the
                         ' checkbox below.
-                        If TC_GAKUSYU_HYOTEI.HyouteiFlg = 1 AndAlso Not _HyoteiAutoFlg Then
+                        If TC_GAKUSYU_HYOTEI.HyouteiFlg = SHIYO_FLG.使用 AndAlso Not _HyoteiAutoFlg Then
                         Else
                             If GetHyokaHyotei(intRow, COL_Title2) <> HYOKA_KBN Then
                                 rtn = True
@@ -60,7 +60,7 @@ Partial Public Class F_AyumiL
                         End If
                         rtn = CType(FpSpreadGak.ActiveSheet.Cells(intRow, COL_Title2).Value, Boolean)
                     Case 観点の位置.上側
-                        If TC_GAKUSYU_HYOTEI.HyouteiFlg = 1 AndAlso Not _HyoteiAutoFlg Then
+                        If TC_GAKUSYU_HYOTEI.HyouteiFlg = SHIYO_FLG.使用 AndAlso Not _HyoteiAutoFlg Then
                         Else
                             If GetHyokaHyotei(ROW_Title2, intCol) <> HYOKA_KBN Then
                                 rtn = True

@@ -551,7 +551,7 @@ Partial Public Class F_AyumiL
                                     ' Only viewpoints that have a TeacherId and HyojiFlg 1 receive
                                     ' the bulk value.
                                     If String.IsNullOrEmpty(TC_GAKUSYU_YOSU_SAVE.TeacherId) = False AndAlso _
-                                       TC_GAKUSYU_YOSU_SAVE.HyojiFlg = 1 Then
+                                       TC_GAKUSYU_YOSU_SAVE.HyojiFlg = SHIYO_FLG.使用 Then
                                         Dim JD_AYUMI_HYOKA As ComClass.JD_AYUMI_HYOKA = C_CL.L_JD_AYUMI_HYOKA.FindData(JD.JidoId, G_Gaki, SY_SUBJECT.SubjectCd, TC_GAKUSYU_YOSU_SAVE.KantenCd)
                                         ' Entries with KakuteiFlg 1 are left as they are. Every
                                         ' entry written here gets KakuteiFlg 0 and the chosen

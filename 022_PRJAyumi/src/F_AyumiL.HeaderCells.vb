@@ -56,7 +56,7 @@ Partial Public Class F_AyumiL
                 Dim syoshiki As Integer = GetSyoshikiGaki(EnumPage.Gaku)
                 For Each row As TC_GAKUSYU_YOSU_SAVE In C_TCN.L_TC_GAKUSYU_YOSU_SAVE.FindList(syoshiki)
                     '表示しないなら飛ばす
-                    If row.HyojiFlg <> 1 Then
+                    If row.HyojiFlg <> CS.SHIYO_FLG.使用 Then
                         Continue For
                     End If
 
@@ -188,7 +188,7 @@ Partial Public Class F_AyumiL
                         Dim syoshiki As Integer = GetSyoshikiGaki(EnumPage.Gaku)
                         For Each row As TC_GAKUSYU_YOSU_SAVE In C_TCN.L_TC_GAKUSYU_YOSU_SAVE.FindList(syoshiki)
                             '表示しないなら飛ばす
-                            If row.HyojiFlg <> 1 Then
+                            If row.HyojiFlg <> CS.SHIYO_FLG.使用 Then
                                 Continue For
                             End If
 
@@ -473,7 +473,7 @@ Partial Public Class F_AyumiL
                         For Each row As TC_GAKUSYU_YOSU_SAVE In C_TCN.L_TC_GAKUSYU_YOSU_SAVE.FindList(syoshiki)
 
                             '表示しないなら飛ばす
-                            If row.HyojiFlg <> 1 Then
+                            If row.HyojiFlg <> CS.SHIYO_FLG.使用 Then
                                 Continue For
                             End If
 
