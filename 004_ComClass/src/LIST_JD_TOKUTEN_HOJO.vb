@@ -682,7 +682,7 @@ Public Class LIST_JD_TOKUTEN_HOJO
             Next
             '技能科目の場合、使用テストがチェックしている場合のみダミー単元の評価を使用する。
             For I As Integer = lstTangenTokutenHojo.Count - 1 To 0 Step -1
-                If lstTangenTokutenHojo.Item(I).RenNo = 1 AndAlso lstTangenTokutenHojo.Item(I).UseTest <> 1 Then
+                If lstTangenTokutenHojo.Item(I).RenNo = 1 AndAlso lstTangenTokutenHojo.Item(I).UseTest <> clsCst.使用区分._1_はい_ Then
                     lstTangenTokutenHojo.RemoveAt(I)
                 End If
             Next
@@ -922,7 +922,7 @@ Public Class LIST_JD_TOKUTEN_HOJO
             Next
             '技能科目の場合、使用テストがチェックしている場合のみダミー単元の評価を使用する。
             For I As Integer = lstTangenTokutenHojo.Count - 1 To 0 Step -1
-                If lstTangenTokutenHojo.Item(I).RenNo = 1 AndAlso lstTangenTokutenHojo.Item(I).UseTest <> 1 Then
+                If lstTangenTokutenHojo.Item(I).RenNo = 1 AndAlso lstTangenTokutenHojo.Item(I).UseTest <> clsCst.使用区分._1_はい_ Then
                     lstTangenTokutenHojo.RemoveAt(I)
                 End If
             Next
@@ -991,7 +991,7 @@ Public Class LIST_JD_TOKUTEN_HOJO
         For Each JD_TOKUTEN_HOJO As JD_TOKUTEN_HOJO In prmL_JD_TOKUTEN_HOJO
             ' An entry with RenNo 1 counts only when its unit has UseTest 1. Every other RenNo
             ' always counts.
-            If JD_TOKUTEN_HOJO.RenNo <> 1 OrElse JD_TOKUTEN_HOJO.UseTest = 1 Then
+            If JD_TOKUTEN_HOJO.RenNo <> 1 OrElse JD_TOKUTEN_HOJO.UseTest = clsCst.使用区分._1_はい_ Then
             Else
                 Continue For
             End If

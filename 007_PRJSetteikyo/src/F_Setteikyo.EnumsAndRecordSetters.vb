@@ -102,7 +102,7 @@ Partial Public Class F_Setteikyo
             hojoTaido.UseTest = 0
             '2016/02追加　テストを利用する場合にテスト態度評価を利用する（デフォルト１）
             If tangenRow.JisakuFlg <> 1 Then
-                If tangenRow.TaidoFlg = 1 Then hojoTaido.UseTest = 1
+                If tangenRow.TaidoFlg = 1 Then hojoTaido.UseTest = CS.clsCst.使用区分._1_はい_
             End If
             C_TCN.L_TC_TANGEN_HOJO.SetData(hojoTaido)
 

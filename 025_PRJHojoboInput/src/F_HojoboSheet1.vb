@@ -567,7 +567,7 @@ Public Class F_HojoboSheet1
         For i As Integer = 0 To lstTC_TANGEN_HOJO.Count - 1
             Dim tgh As TC_TANGEN_HOJO = lstTC_TANGEN_HOJO(i)
             ' Items with RenNo 1 are kept only when UseTest is 1.
-            If tgh.RenNo <> 1 OrElse tgh.UseTest = 1 Then
+            If tgh.RenNo <> 1 OrElse tgh.UseTest = clsCst.使用区分._1_はい_ Then
                 ' With "entered units only", an item is skipped when the lookup finds no JidoId.
                 If cmbHyouka.SelectedIndex = 1 Then
                     Dim wk As JD_TOKUTEN_HOJO = C_CL.L_JD_TOKUTEN_HOJO.FindData(G_Gaki, String.Empty, G_SubjectCd, prmTC_TANGEN.TangenCd, tgh.RenNo)
@@ -719,7 +719,7 @@ Public Class F_HojoboSheet1
         Dim st As SY_KANTEN = G_SY.L_SY_KANTEN.FindData(G_SubjectCd, prmKantenCd)
         For i As Integer = 0 To prmL_TC_TANGEN_HOJO.Count - 1
             Dim pnh As TC_TANGEN_HOJO = prmL_TC_TANGEN_HOJO(i)
-            If pnh.RenNo <> 1 OrElse pnh.UseTest = 1 Then
+            If pnh.RenNo <> 1 OrElse pnh.UseTest = clsCst.使用区分._1_はい_ Then
                 '単元が参照できない場合。
                 Dim pt As TC_TANGEN = C_TCN.L_TC_TANGEN.FindData(G_Gaki, G_SubjectCd, pnh.TangenCd)
                 If String.IsNullOrEmpty(pt.TangenCd) Then

@@ -570,7 +570,7 @@ Public Class F_HojoboSheet2
         For Each objTangenHojo As TC_TANGEN_HOJO In arrTangenHojo
 
             ' An item with RenNo 1 is listed only when UseTest is 1.
-            If (Not objTangenHojo.RenNo = 1) OrElse (objTangenHojo.UseTest = 1) Then
+            If (Not objTangenHojo.RenNo = 1) OrElse (objTangenHojo.UseTest = clsCst.使用区分._1_はい_) Then
                 ' In the "entered only" mode, an item is dropped when the lookup returns a record
                 ' with an empty JidoId.
                 If cmbHyouka.SelectedIndex = 1 Then
@@ -588,7 +588,7 @@ Public Class F_HojoboSheet2
         For ii = 0 To NewTangenHojo.Count - 1 Step 1
             Dim objTangenHojo As TC_TANGEN_HOJO = NewTangenHojo.Item(ii)
 
-            If (Not objTangenHojo.RenNo = 1) OrElse (objTangenHojo.UseTest = 1) Then
+            If (Not objTangenHojo.RenNo = 1) OrElse (objTangenHojo.UseTest = clsCst.使用区分._1_はい_) Then
                 ' Only the last item column gets the right border line.
                 If ii = NewTangenHojo.Count - 1 Then
                     intColPos = AddHojoboColumn(False, False, True)

@@ -284,7 +284,7 @@ Partial Public Class F_SetteiHojobo
 
         If chkUseTest.Checked Then
             FpSpread1_Sheet1.Rows(FIXED_ROWS).Visible = True
-            t.UseTest = 1
+            t.UseTest = ComShare.CS.clsCst.使用区分._1_はい_
         Else
             FpSpread1_Sheet1.Rows(FIXED_ROWS).Visible = False
             t.UseTest = 0
@@ -468,7 +468,7 @@ Partial Public Class F_SetteiHojobo
                 FpSpread1_Sheet1.Cells(rowIndex, 0).Value = G_SY.L_SY_KANTEN.FindData(G_SubjectCd, objTcTangenHojo.KantenCd).KantenNm
                 FpSpread1_Sheet1.Cells(rowIndex, 1).Value = objTcTangenHojo.Komoku
 
-                If objTcTangenHojo.UseTest <> 1 Then
+                If objTcTangenHojo.UseTest <> ComShare.CS.clsCst.使用区分._1_はい_ Then
                     FpSpread1_Sheet1.Rows(rowIndex).Visible = False
                     _LoadFlag = True
                     ' The checkbox follows the RenNo 1 item's UseTest. The load flag stops the
