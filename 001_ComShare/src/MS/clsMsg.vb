@@ -1649,7 +1649,7 @@ Namespace MS
         Public Function ShowMessageEx(ByVal f As Form, ByVal e As メッセージID, ByVal ParamArray m As String()) As DialogResult
             ' This overload always shows a single OK button with the Exclamation icon, whatever
             ' the ID. It does not consult the per-ID button table in ShowMessage.
-            ShowMessageEx(f, e, MessageBoxButtons.OK, MessageBoxIcon.Exclamation, m)
+            Return ShowMessageEx(f, e, MessageBoxButtons.OK, MessageBoxIcon.Exclamation, m)
         End Function
         ''' <summary>
         ''' Here the caller chooses buttons and icon, and the per-ID table in ShowMessage is not
