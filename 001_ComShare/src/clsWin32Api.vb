@@ -22,7 +22,7 @@ Public Class clsWin32Api ' Lớp xử lý win32api ; clsWin32Api.vb
         Dim lngBottom As Integer
     End Structure
 
-    Public Declare Function GetWindowRect Lib "user32" (ByVal hWnd As Integer, lpRect As RECT) As Integer
+    Public Declare Function GetWindowRect Lib "user32" (ByVal hWnd As Integer, ByRef lpRect As RECT) As Integer
     Public Declare Function GetDriveType Lib "kernel32" Alias "GetDriveTypeA" (ByVal nDrive As String) As Integer
     'To hide and show window
     Public Declare Function ShowWindow Lib "user32" (ByVal hWnd As Integer, ByVal nCmdShow As Integer) As Integer
@@ -70,7 +70,7 @@ Public Class clsWin32Api ' Lớp xử lý win32api ; clsWin32Api.vb
     Public Const SPI_GETWORKAREA = 48
     'For shell execute
     Public Declare Function GetDesktopWindow Lib "user32" () As Integer
-    Public Declare Function ShellExecute Lib "Shell32" Alias "ShellExecuteA" (ByVal hWnd As Long, ByVal lpOperation As String, ByVal lpFile As String, ByVal lpParameters As String, ByVal lpDirectory As String, ByVal nShowCmd As Long) As Integer
+    Public Declare Function ShellExecute Lib "Shell32" Alias "ShellExecuteA" (ByVal hWnd As Integer, ByVal lpOperation As String, ByVal lpFile As String, ByVal lpParameters As String, ByVal lpDirectory As String, ByVal nShowCmd As Integer) As Integer
     Public Const SEE_MASK_FLAG_NO_UI = &H400
     Public Const SEE_MASK_NOCLOSEPROCESS = &H40
     'For typing
@@ -81,10 +81,10 @@ Public Class clsWin32Api ' Lớp xử lý win32api ; clsWin32Api.vb
     ''' A simulated keystroke needs two calls, one with KEYEVENTF_KEYDOWN and one with
     ''' KEYEVENTF_KEYUP; without the second the key stays pressed.
     ''' </summary>
-    Declare Sub keybd_event Lib "user32" (ByVal bVk As Byte, ByVal bScan As Byte, ByVal dwFlags As Long, ByVal dwExtraInfo As Long)
+    Declare Sub keybd_event Lib "user32" (ByVal bVk As Byte, ByVal bScan As Byte, ByVal dwFlags As Integer, ByVal dwExtraInfo As Integer)
 
     'For simple backup. ( For XML )
-    Declare Function CopyFile Lib "kernel32" Alias "CopyFileA" (ByVal lpExistingFileName As String, ByVal lpNewFileName As String, ByVal bFailIfExists As Long) As Long
+    Declare Function CopyFile Lib "kernel32" Alias "CopyFileA" (ByVal lpExistingFileName As String, ByVal lpNewFileName As String, ByVal bFailIfExists As Integer) As Integer
 #End Region
 
     Public Shared Sub SimpleBackup(myPath As String, myBack As String)
