@@ -98,13 +98,14 @@ Partial Public Class F_Tokuten
             tfParser.TextFieldType = Microsoft.VisualBasic.FileIO.FieldType.Delimited
             tfParser.SetDelimiters(",")
             tfParser.HasFieldsEnclosedInQuotes = True
+            Try
 
             Dim line() As String = tfParser.ReadFields()
 
             ' The first line must reach field 121 for the index loops below. Data rows are indexed
             ' to field 121 as well (122 with the leading field), and a shorter row fails when it
             ' is read.
-            If line.Length < 122 Then
+            If line Is Nothing OrElse line.Length < 122 Then
                 ShowMessage(Me, メッセージID.Msg0552, "CLIP採点システム出力データではありません。")
                 tfParser.Close()
                 Exit Sub
@@ -412,6 +413,10 @@ Partial Public Class F_Tokuten
                 Throw
             Finally
                 DBGlobal.G_DB.DisConnect(True)
+            End Try
+
+            Finally
+                tfParser.Close()
             End Try
 
         End Using
@@ -779,6 +784,9 @@ Partial Public Class F_Tokuten
                     SetKetsu(fp, e.PasteRow, e.PasteCol, False)
                 End If
             End If
+
+            '現在得点の表示
+            SetGengo(fp, e.PasteRow)
 
             'クラス平均の表示
             SetClassAvg()
