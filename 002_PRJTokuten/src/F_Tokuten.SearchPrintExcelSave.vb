@@ -215,7 +215,7 @@ Partial Public Class F_Tokuten
             chkInputT.Left = chkInput5.Left + 44
             ' Fewer than five viewpoints leaves the fifth box hidden so it cannot toggle an empty
             ' column.
-            If _KantenSu < 5 Then
+            If _KantenSu < 5 OrElse _TC_HOJOBO IsNot Nothing Then
                 chkInput5.Visible = False
             Else
                 chkInput5.Visible = True
