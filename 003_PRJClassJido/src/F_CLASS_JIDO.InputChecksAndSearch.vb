@@ -103,6 +103,10 @@ Partial Public Class F_CLASS_JIDO
         '描画する
         e.Graphics.FillRectangle(back, e.Bounds)
         e.Graphics.DrawString(txt, e.Font, fore, e.Bounds, sf)
+        sf.Dispose()
+        If back IsNot Brushes.Gainsboro Then
+            back.Dispose()
+        End If
 
     End Sub
 
@@ -191,7 +195,8 @@ Partial Public Class F_CLASS_JIDO
 
         If String.IsNullOrEmpty(SyusekiNo) = False Then
             ' Allowed range is 1 to 99 inclusive. "0" and "100" are both rejected.
-            If CInt(SyusekiNo) < 1 OrElse CInt(SyusekiNo) > 99 Then
+            Dim intNo As Integer
+            If Not Integer.TryParse(SyusekiNo, intNo) OrElse intNo < 1 OrElse intNo > 99 Then
                 '任意番号は「1」から「99」の範囲で入力してください。
                 clsMsg.ShowMessage(Me, clsMsg.メッセージID.指定範囲属性エラー, "任意番号")
                 Return False
@@ -626,7 +631,7 @@ Partial Public Class F_CLASS_JIDO
                 '初期表示
                 Dim blnDat As Boolean = False
                 ' This only asks whether at least one undeleted pupil exists. The fill loop below
-                ' then writes every record in the list.
+                ' then writes every undeleted record in the list.
                 For Each d_jd_base As JD_BASE In Me.DIC_C_CL.Item(_ClassId).L_JD_BASE.LIST
                     '削除は表示対象外(削除順にソートされている)
                     If d_jd_base.DelFlg <> 1 Then
@@ -647,6 +652,9 @@ Partial Public Class F_CLASS_JIDO
                 Else
 
                     For Each d_jd_base As JD_BASE In Me.DIC_C_CL.Item(_ClassId).L_JD_BASE.LIST
+                        If d_jd_base.DelFlg = 1 Then
+                            Continue For
+                        End If
 
                         ' The sheet row is taken from the stored MeiboNo minus ROW_Title, so each
                         ' pupil goes back to the row matching its roster number. A MeiboNo outside
