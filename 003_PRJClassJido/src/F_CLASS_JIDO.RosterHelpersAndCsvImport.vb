@@ -361,6 +361,7 @@ Partial Public Class F_CLASS_JIDO
 
         '読み込むファイルを開く
         tfp = New TextFieldParser(strReadPath, enc)
+        Try
         aryDt = CreateCsvDataTable()
         tfp.TrimWhiteSpace = False
         tfp.Delimiters = New String() {","}
@@ -411,7 +412,7 @@ Partial Public Class F_CLASS_JIDO
                         If Not String.IsNullOrEmpty(tfpLine(intCol)) Then
 
                             '数字で保持する1桁、2桁、3桁が0埋めで結合するため弾く
-                            If intCol = 7 OrElse intCol = 8 OrElse intCol = 9 OrElse intCol = intMaxLen10 OrElse intCol = 11 OrElse intCol = 12 OrElse intCol = 33 Then
+                            If intCol = 7 OrElse intCol = 8 OrElse intCol = 9 OrElse intCol = intMaxLen10 OrElse intCol = 11 OrElse intCol = 12 OrElse (intCol = 33 AndAlso Integer.TryParse(tfpLine(intCol), Nothing)) Then
                                 tfpLine(intCol) = CInt(tfpLine(intCol)).ToString
                             End If
 
@@ -438,9 +439,11 @@ Partial Public Class F_CLASS_JIDO
 
         End While
 
+        Finally
         'オブジェクト開放
         tfp.Close()
         tfp.Dispose()
+        End Try
 
         Return aryDt
 
