@@ -175,6 +175,8 @@ Public Class F_CLASS_JIDOU_CHOICE
             End If
         Next
 
+        ControlSpread()
+
     End Sub
 
     ' ==========================================================================================
@@ -801,6 +803,7 @@ Public Class F_CLASS_JIDOU_CHOICE
             ' This clears the drag state so the next mouse down does not reuse this selection.
             _DragSpread = Nothing
             _Selection = Nothing
+            _DragOverRow = -1
             Exit Sub
         End If
 
