@@ -687,9 +687,11 @@ Public Class F_CLASS_JIDOU_MANAGEMENT
                 ' 3) and a record not yet taken. The whole list is searched, not just the combo
                 ' selection. Setting Status to 1 means two pupils with the same name take the
                 ' first two matching records in list order.
-                If JidoBase.Name = JidouManagement.Name AndAlso _
+                If JidoBase.DelFlg <> 1 AndAlso _
+                   JidoBase.Name = JidouManagement.Name AndAlso _
                    JidoBase.Nen = JidouManagement.Nen + 1 AndAlso _
-                   JidouManagement.Status <> 1 Then
+                   JidouManagement.Status <> 1 AndAlso _
+                   JidouManagement.Status <> 2 Then
                     '対象児童を見つけた
                     JidoBase.NewManagementNo = JidouManagement.ManagementNo
                     JidouManagement.Status = 1
@@ -846,6 +848,7 @@ Public Class F_CLASS_JIDOU_MANAGEMENT
         FpSpread3.FocusRenderer = New FarPoint.Win.Spread.DefaultFocusIndicatorRenderer(0)
         FpSpread3.InterfaceRenderer = Nothing
 
+        If FpSpread2_Sheet1.RowCount > 0 Then
         FpSpread2_Sheet1.Cells(0, 0, FpSpread2_Sheet1.RowCount - 1, FpSpread2_Sheet1.ColumnCount - 1).Locked = True
         FpSpread3_Sheet1.Cells(0, 0, FpSpread3_Sheet1.RowCount - 1, FpSpread3_Sheet1.ColumnCount - 1).Locked = True
 
@@ -857,6 +860,7 @@ Public Class F_CLASS_JIDOU_MANAGEMENT
 
         FpSpread3_Sheet1.Cells(0, 0, FpSpread3_Sheet1.RowCount - 1, FpSpread3_Sheet1.ColumnCount - 1).ResetBorder()
         FpSpread3.CustomCellSetLineOnly(FpSpread3_Sheet1.RowCount - 1, 0, FpSpread3_Sheet1.RowCount - 1, FpSpread3_Sheet1.ColumnCount - 1, Color.Black, 1, False, False, False, True)
+        End If
 
         '年度、学年、組を表示
         lblKonnendo.Text = ComShare.GL.clsGlobal.G_Nendo.ToString & " 年度 " & P_Nen.ToString & " 年 " & P_Kumi & " 組 "
@@ -896,9 +900,8 @@ Public Class F_CLASS_JIDOU_MANAGEMENT
                 End Select
 
                 FpSpread2_Sheet1.Cells(I, C_COL_ManagementNo).Value = JidoManagement.ManagementNo
+                FpSpread2_Sheet1.Cells(I, C_COL_Arrow).Value = "→"
             End If
-
-            FpSpread2_Sheet1.Cells(I, C_COL_Arrow).Value = "→"
 
         Next
 
