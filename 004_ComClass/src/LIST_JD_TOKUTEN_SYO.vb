@@ -587,6 +587,8 @@ Public Class LIST_JD_TOKUTEN_SYO
 
             dat = prmL_FX_TANGEN_GAKUTORE.FindData(clsGlobal.G_Nendo, clsGlobal.G_Nen, code)
 
+            If String.IsNullOrEmpty(dat.TangenCd) Then Continue For
+
             Dim tmp As Integer = GetKantenTokuten(prmJidoId, code, dat.TangenCd, prmKantenCd)
 
             ' A subject returning -1 has no counted score and adds nothing. The total is -1 only
