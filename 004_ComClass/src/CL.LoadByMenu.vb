@@ -134,7 +134,7 @@ Partial Public Class CL
                     L_JD_TANGEN_KANTEN = New LIST_JD_TANGEN_KANTEN(_DB, Me)        '単元観点
                     L_JD_TOKUTEN_MINI = New LIST_JD_TOKUTEN_MINI(_DB, Me, "")            'ミニテスト
                     L_CL_AVERAGE = New LIST_CL_AVERAGE(_DB, Me.TCN, Me)                 '平均
-                    L_JD_TOKUTEN_HOJO = New LIST_JD_TOKUTEN_HOJO(_DB, Me, prmClassId)         '特定・補助
+                    L_JD_TOKUTEN_HOJO = New LIST_JD_TOKUTEN_HOJO(_DB, Me, "")         '特定・補助
                 Case メニューNO.判定_所見表設定.ToID
                     L_JD_BASE = New LIST_JD_BASE(_DB, TC, prmClassId, True)     '基本
                     L_JD_INFO = New LIST_JD_INFO(_DB, prmClassId)                '個人情報（仮）
