@@ -65,7 +65,7 @@ Partial Public Class CL
                     Me.L_JD_SYUUAN = New LIST_JD_SYUUAN(_DB, G_TeacherId, LIST_JD_SYUUAN.Enum週案種別.クラス単位, prmClassId)
                     Me.L_JD_SYUUAN_SAVE = New LIST_JD_SYUUAN_SAVE(_DB, G_TeacherId, LIST_JD_SYUUAN_SAVE.Enum週案種別.クラス単位, prmClassId)
                     Me.L_JD_JISUU = New LIST_JD_JISUU(_DB, G_TeacherId, LIST_JD_JISUU.Enum週案種別.クラス単位, G_Nen, prmClassId)
-                    Me.L_JD_JIKANWARI = New LIST_JD_JIKANWARI(_DB, G_TeacherId, LIST_JD_JIKANWARI.Enum週案種別.クラス単位, G_ClassId)
+                    Me.L_JD_JIKANWARI = New LIST_JD_JIKANWARI(_DB, G_TeacherId, LIST_JD_JIKANWARI.Enum週案種別.クラス単位, prmClassId)
                     Me.L_JD_JIKANWARI_NAME = New LIST_JD_JIKANWARI_NAME(_DB, G_TeacherId, LIST_JD_JIKANWARI_NAME.Enum週案種別.クラス単位, prmClassId)
                     Me.L_JD_JIKANWARI_KOMA = New LIST_JD_JIKANWARI_KOMA(_DB, G_TeacherId, LIST_JD_JIKANWARI_KOMA.Enum週案種別.クラス単位, prmClassId)
                     Me.L_JD_SYUUAN_KOMA = New LIST_JD_SYUUAN_KOMA(_DB, G_TeacherId, LIST_JD_SYUUAN_KOMA.Enum週案種別.クラス単位, prmClassId)
@@ -655,9 +655,9 @@ Partial Public Class CL
 
         Next
 
-        ' -1 means no unit had usable national data. Callers must keep this apart from a real rate
-        ' of 0.
-        If Not ikitatta Then Return -1
+        ' -1 means no unit had usable national data, or the weighted maximum is 0. Callers must
+        ' keep this apart from a real rate of 0.
+        If Not ikitatta OrElse HaitenGoukei = 0 Then Return -1
 
         ' Both totals are rounded down per unit before they are summed, so the rate is the
         ' weighted national average as a percentage of the weighted maximum. Example: one unit
