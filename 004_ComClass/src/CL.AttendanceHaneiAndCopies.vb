@@ -297,6 +297,14 @@ Partial Public Class CL
                 L_JD_JIKANWARI_KOMA.Add(DA)
             End If
         Next
+        For Each DA As JD_JISUU In ZENKO_JD_JISUU.LIST
+            If DA.Nen = GL.G_Nen Then
+                DA.TeacherId = GL.G_TeacherId
+                DA.Nendo = GL.G_Nendo
+                DA.ClassId = GL.G_ClassId
+                L_JD_JISUU.LIST.Add(DA)
+            End If
+        Next
 
     End Sub
 
