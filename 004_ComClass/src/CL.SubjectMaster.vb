@@ -62,10 +62,8 @@ Partial Public Class CL
                     x.OldSubjectSeqNo = x.SubjectSeqNo
                     x.SubjectSeqNo = pFind.SubjectSeqNo
                 End If
-                ' A parent that has children keeps whatever flag the first loop gave it.
-                If x.GetSubKamokuCount = 0 Then
-                    pFind.DelFlg = 0
-                End If
+                ' A parent still in the list is in use, with or without children.
+                pFind.DelFlg = 0
             Else
                 x.OldSubjectSeqNo = x.SubjectSeqNo
                 x.SubjectSeqNo = nSeqNo
@@ -98,8 +96,8 @@ Partial Public Class CL
                     End If
                 Else
                     '変更対象
-                    If x.OldSubjectSeqNo > 0 AndAlso x.OldSubjectSeqNo <> x.SubjectSeqNo Then
-                        ' Dictionary.Add throws if the same old number was already added.
+                    If x.OldSubjectSeqNo > 0 AndAlso x.OldSubjectSeqNo <> x.SubjectSeqNo AndAlso pChanged.ContainsKey(x.OldSubjectSeqNo) = False Then
+                        ' The first mapping of an old number is kept.
                         pChanged.Add(x.OldSubjectSeqNo, x.SubjectSeqNo)
                     End If
                 End If
@@ -263,15 +261,14 @@ Partial Public Class CL
             Dim findMaster As JD_MSUBJECT_MASTER = L_JD_MSUBJECT_MASTER.FindData(prmNen, JD_MSUBJECT_MASTER.科目区分.親科目, x.SubjectCd, x.SubjectNm)
             If findMaster IsNot Nothing Then
                 ' The lookup uses the old number, so it must run before x.SubjectSeqNo is
-                ' overwritten. Every subject needs a matching record, because the result is used
-                ' without a Nothing check.
-                Dim cur As JD_JISUU = L_JISUU.FindData(prmNen, x.SubjectSeqNo)
-                cur.NewSubjectSeqNo = findMaster.SubjectSeqNo
+                ' overwritten. A subject without a matching record adds no hour count.
+                Dim cur As JD_JISUU = L_JISUU.FindData(prmNen, ComShare.clsUtil.科目連番変換(x.SubjectCd, x.SubjectSeqNo, x.BaseFlg))
+                If cur IsNot Nothing Then cur.NewSubjectSeqNo = findMaster.SubjectSeqNo
                 x.SubjectSeqNo = findMaster.SubjectSeqNo
             Else
                 '実数ファイル
-                Dim cur As JD_JISUU = L_JISUU.FindData(prmNen, x.SubjectSeqNo)
-                cur.NewSubjectSeqNo = nSeqNo
+                Dim cur As JD_JISUU = L_JISUU.FindData(prmNen, ComShare.clsUtil.科目連番変換(x.SubjectCd, x.SubjectSeqNo, x.BaseFlg))
+                If cur IsNot Nothing Then cur.NewSubjectSeqNo = nSeqNo
 
                 findMaster = New JD_MSUBJECT_MASTER
                 findMaster.Nen = x.Nen
@@ -287,13 +284,14 @@ Partial Public Class CL
             L_JD_MSUBJECT.LIST.Add(x)
             For Each y As JD_MSUBJECT In x.SubKamoku
                 Dim findMaster2 As JD_MSUBJECT_MASTER = L_JD_MSUBJECT_MASTER.FindData(prmNen, JD_MSUBJECT_MASTER.科目区分.子科目, y.SubjectCd, y.SubjectNm)
+                y.ParentSeqNo = x.SubjectSeqNo
                 If findMaster2 IsNot Nothing Then
-                    Dim cur As JD_JISUU = L_JISUU.FindData(prmNen, y.SubjectSeqNo)
-                    cur.NewSubjectSeqNo = findMaster2.SubjectSeqNo
+                    Dim cur As JD_JISUU = L_JISUU.FindData(prmNen, ComShare.clsUtil.科目連番変換(y.SubjectCd, y.SubjectSeqNo, y.BaseFlg))
+                    If cur IsNot Nothing Then cur.NewSubjectSeqNo = findMaster2.SubjectSeqNo
                     y.SubjectSeqNo = findMaster2.SubjectSeqNo
                 Else
-                    Dim cur As JD_JISUU = L_JISUU.FindData(prmNen, y.SubjectSeqNo)
-                    cur.NewSubjectSeqNo = nSeqNo
+                    Dim cur As JD_JISUU = L_JISUU.FindData(prmNen, ComShare.clsUtil.科目連番変換(y.SubjectCd, y.SubjectSeqNo, y.BaseFlg))
+                    If cur IsNot Nothing Then cur.NewSubjectSeqNo = nSeqNo
                     findMaster2 = New JD_MSUBJECT_MASTER
                     ' A new child master takes Nen and Kumi from its parent, not from the child.
                     findMaster2.Nen = x.Nen
