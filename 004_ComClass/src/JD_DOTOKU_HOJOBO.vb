@@ -190,12 +190,13 @@ Public Class JD_DOTOKU_HOJOBO
     ''' </summary>
     Public Sub updateD_DOTOKU_HOJOBO(ByVal prmDB As clsDB)
         Try
+            Dim blnDel As Boolean = (Me.DelFlg = 1)
             '全てのチェックポイントがフォールスだったら削除
             If String.IsNullOrEmpty(Me.CheckPoint) OrElse Me.CheckPoint = "0000000000" Then
-                Me.DelFlg = 1
+                blnDel = True
             End If
 
-            If Me.DelFlg = 1 Then
+            If blnDel Then
                 'デリートフラグが立っていて追加フラグが立ってない場合は削除
                 If Me.AddFlg <> 1 Then
                     Me.DeleteData(prmDB)
@@ -208,9 +209,9 @@ Public Class JD_DOTOKU_HOJOBO
                 Me.UpdateData(prmDB)
             End If
 
-            ' The flags are cleared only after success. DelFlg stays 1, so later calls keep taking
-            ' the delete branch even if checkpoints are set again.
-            Me.AddFlg = 0
+            ' The flags are cleared only after success. After the delete branch the row is absent,
+            ' so AddFlg stays set and a later save with checkpoints set inserts it.
+            Me.AddFlg = If(blnDel, 1, 0)
             Me.ModFlg = 0
 
         Catch ex As Exception
