@@ -17,7 +17,7 @@ Public Class JD_DOTOKU_MEMO
     Private _Jyugyobi As String = String.Empty
     ''' <summary>
     ''' A new instance counts as an insert until updateD_DOTOKU_MEMO has run once, which sets
-    ''' AddFlg and ModFlg to 0.
+    ''' AddFlg and ModFlg to 0; after a delete AddFlg goes back to 1.
     ''' </summary>
     Public Property AddFlg As Integer = 1
     Public Property ModFlg As Integer = -1
@@ -34,6 +34,7 @@ Public Class JD_DOTOKU_MEMO
             Else
                 _Memo = value
                 ModFlg = 1
+                DelFlg = -1
             End If
         End Set
     End Property
@@ -102,7 +103,7 @@ Public Class JD_DOTOKU_MEMO
             End If
             ' Reached only when the statement succeeded; after a failure the flags stay and
             ' the next call repeats the same action. DelFlg is never cleared here.
-            Me.AddFlg = 0
+            Me.AddFlg = If(Me.DelFlg = 1, 1, 0)
             Me.ModFlg = 0
 
         Catch ex As Exception
