@@ -1313,6 +1313,7 @@ Public Class JD_INFO
         Me.GKatsudo = prmDAT.GKatsudo
         Me.GKanten = prmDAT.GKanten
         Me.GHyouka = prmDAT.GHyouka
+        Me.GSyoken = prmDAT.GSyoken
         Me.Hight = prmDAT.Hight
         Me.Weight = prmDAT.Weight
         Me.Zako = prmDAT.Zako
