@@ -18,7 +18,7 @@ Public Class JD_RESULT
             Return clsUtil.GetKanten(PKantenCd, CKantenCd)
         End Get
         Set(value As Integer)
-            PKantenCd = CInt(value / 1000)
+            PKantenCd = value \ 1000
             CKantenCd = value Mod 1000
         End Set
     End Property
