@@ -407,9 +407,8 @@ Public Class LIST_JD_SYUUAN_MEMO
             _DB = prmDB
             _SyuuanType = prmType
             _Option = prmOption
-            ' A teacher-level memo is stored with a single space as its ClassId. Loading adds
-            ' no ClassId condition for this type, but update and insert write this value as
-            ' the key.
+            ' A teacher-level memo is stored with a single space as its ClassId. Loading,
+            ' update and insert all use this value as the key.
             If prmType = Enum週案種別.先生単位 Then _Option = " "
             SelectList(prmTeacherId, prmType, _Option)
         Catch ex As Exception
@@ -487,6 +486,10 @@ Public Class LIST_JD_SYUUAN_MEMO
             Case Enum週案種別.児童単位
                 sb.AppendLine(" AND ")
                 sb.AppendLine(" JidoId = " & gfncNullCnvStr(prmOption))
+
+            Case Enum週案種別.先生単位
+                sb.AppendLine(" AND ")
+                sb.AppendLine(" ClassId = " & gfncNullCnvStr(prmOption))
 
         End Select
         sb.AppendLine(" ORDER BY ")
@@ -580,8 +583,8 @@ Public Class LIST_JD_SYUUAN_MEMO
 
 
     ''' <summary>
-    ''' For the teacher-level type no ClassId condition is added, so any memo with the same
-    ''' teacher, year and date counts as existing.
+    ''' For the teacher-level type the single-space ClassId is used as the condition, so only
+    ''' the teacher memo with the same teacher, year and date counts as existing.
     ''' </summary>
     Private Function ExistData(ByVal prmDAT As JD_SYUUAN_MEMO) As Boolean
         Dim sql As New ComLib.StringBuilderEx
@@ -598,7 +601,7 @@ Public Class LIST_JD_SYUUAN_MEMO
             .AppendLine("    0 = 0")
             .AppendLine("AND TeacherId = {0}", prmDAT.TeacherId)
             .AppendLine("AND Nendo = {0}", ComShare.GL.clsGlobal.G_Nendo)
-            If _SyuuanType = Enum週案種別.クラス単位 Then
+            If _SyuuanType = Enum週案種別.クラス単位 OrElse _SyuuanType = Enum週案種別.先生単位 Then
                 .AppendLine(" AND ClassId = {0}", _Option)
             ElseIf _SyuuanType = Enum週案種別.児童単位 Then
                 .AppendLine(" AND JidoId = {0}", _Option)
