@@ -102,7 +102,7 @@ Public Class JD_TOKUTEN_HOJO
             ElseIf Me.ModFlg = 1 Then
                 Call Me.UpdateData(prmDB)
             End If
-            Me.AddFlg = 0
+            Me.AddFlg = If(Me.DelFlg = 1, 1, 0)
             Me.ModFlg = 0
         Catch ex As Exception
             Throw
