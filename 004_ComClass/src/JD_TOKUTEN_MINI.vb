@@ -110,7 +110,7 @@ Public Class JD_TOKUTEN_MINI
             ElseIf Me.ModFlg = 1 Then
                 Call Me.UpdateData(prmDB)
             End If
-            Me.AddFlg = 0
+            Me.AddFlg = Me.DelFlg
             Me.ModFlg = 0
         Catch ex As Exception
             Throw
