@@ -67,11 +67,11 @@ Public Class JISUU_STRING
 		' Number of decimal digits in the input, e.g. 10.5 gives 1; used to scale the remainder up
 		' to a whole numerator.
 		Dim decScale As Decimal = GetScale(decValue)
-		Dim clsValue As Integer = Convert.ToInt32(decValue)
+		Dim clsValue As Integer = Convert.ToInt32(Decimal.Truncate(decValue))
 		Dim bolMinus As Boolean = False
 
 
-		If clsValue < 0 Then
+		If decValue < 0 Then
 			decValue = -decValue
 			clsValue = -clsValue
 			bolMinus = True
