@@ -198,7 +198,7 @@ Public Class LIST_CL_AVERAGE
             sbSQL.AppendLine("     ,SUM(E.HyokaB) AS HyokaB ")
             ' In this branch score and weight are cast to int, so any fraction of OmomiRitsu is
             ' dropped and /100 is integer division. For example, 7*150/100 gives 10, not 10.5.
-            If _DB.IsCE Then
+            If DB.IsCE Then
                 sbSQL.AppendLine("     ,SUM(FLOOR(CONVERT(int, F.Tokuten) * CONVERT(int, G.OmomiRitsu) / 100)) AS TokutenEx ")
                 sbSQL.AppendLine("     ,SUM(FLOOR(CONVERT(int, E.Haiten)  * CONVERT(int, G.OmomiRitsu) / 100)) AS HaitenEx ")
             Else
@@ -282,6 +282,8 @@ Public Class LIST_CL_AVERAGE
             sbSQL.AppendLine(" M_TANGEN ")
             sbSQL.AppendLine(" WHERE ")
             sbSQL.AppendLine(" TeacherId = " & clsUtil.gfncNullCnvStr(GL.clsGlobal.G_TeacherId))
+            sbSQL.AppendLine(" AND Nendo = " & clsUtil.gfncNullCnvInt(GL.clsGlobal.G_Nendo.ToString))
+            sbSQL.AppendLine(" AND Nen = " & clsUtil.gfncNullCnvInt(prmNen.ToString))
             sbSQL.AppendLine(" ) G ")
             sbSQL.AppendLine(" ON ")
             sbSQL.AppendLine("     F.TangenCd = G.TangenCd ")
@@ -392,10 +394,10 @@ Public Class LIST_CL_AVERAGE
             sbSQL.AppendLine("     C.Nen = " & clsUtil.gfncNullCnvInt(prmNen.ToString))
             sbSQL.AppendLine(" AND ")
             sbSQL.AppendLine("     C.Nendo = " & clsUtil.gfncNullCnvInt(GL.clsGlobal.G_Nendo.ToString))
-            ' prmAll True applies no teacher filter. False keeps only the current teacher.
+            ' prmAll True applies no teacher filter. False excludes the current teacher.
             If prmAll = False Then
                 sbSQL.AppendLine(" AND ")
-                sbSQL.AppendLine("     C.TeacherId = " & clsUtil.gfncNullCnvStr(GL.clsGlobal.G_TeacherId))
+                sbSQL.AppendLine("     C.TeacherId <> " & clsUtil.gfncNullCnvStr(GL.clsGlobal.G_TeacherId))
             End If
             ' Mini rows are summed across all mini units: one row per grade, subject, KantenCd and
             ' RyoikiCd.
