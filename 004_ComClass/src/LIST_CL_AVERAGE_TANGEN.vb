@@ -443,6 +443,10 @@ Public Class LIST_CL_AVERAGE_TANGEN
                     stb.AppendLine("     C.Nen = " & gfncNullCnvInt(prmNen.ToString))
                     stb.AppendLine(" AND ")
                     stb.AppendLine("     C.Nendo = " & gfncNullCnvInt(G_Nendo.ToString))
+                    If prmAll = False Then
+                        stb.AppendLine(" AND ")
+                        stb.AppendLine("     C.TeacherId <> " & gfncNullCnvStr(G_TeacherId))
+                    End If
                 Else
                     stb.AppendLine(" AND ")
                     ' Lecturer classes filter on G, the class from D_JIDO_CLASS. They use G_Nen
@@ -915,9 +919,9 @@ Public Class LIST_CL_AVERAGE_TANGEN
 
         List = GetTokutenAve(prmCL, List)
         For Each dto As ComTeacher.TC_TANGEN In ftangenlist
-            List.AddRange(FindList(dto.Gaki, _
+            List.AddRange(GetTokutenAve(prmCL, FindList(dto.Gaki, _
                                    dto.SubjectCd, _
-                                   dto.TangenCd))
+                                   dto.TangenCd)))
 
             ' Print units also add their mini units' rows, which setKokusanPrint recasts as "31"
             ' rows.
