@@ -147,6 +147,8 @@ Public Class LIST_JD_AYUMI_SEIKATSU
             strSQL.AppendLine(" WHERE ")
             ' 0 = 0 lets every following condition start with AND, whichever branch adds it.
             strSQL.AppendLine("     0 = 0 ")
+            strSQL.AppendLine(" AND ")
+            strSQL.AppendLine("     B.Nendo = " & gfncNullCnvInt(G_Nendo.ToString()))
 
             If Not String.IsNullOrEmpty(prmClassId) Then
                 strSQL.AppendLine(" AND ")
@@ -598,6 +600,8 @@ Public Class LIST_JD_AYUMI_TOKUGAKU
 
             strSQL.AppendLine(" WHERE ")
             strSQL.AppendLine("     0 = 0 ")
+            strSQL.AppendLine(" AND ")
+            strSQL.AppendLine("     B.Nendo = " & gfncNullCnvInt(G_Nendo.ToString()))
 
             If Not String.IsNullOrEmpty(prmClassId) Then
                 strSQL.AppendLine(" AND ")
