@@ -162,12 +162,14 @@ Public Class LIST_JD_BASE
                         dat.SyusekiNoSave = gfncNullDefInt(dr.Item("SyusekiNo").ToString())
                     End If
                     ' SyusekiNoSave is the value InsertDataClass and UpdateDataClass write to
-                    ' SyusekiNo. After this block it holds HonsekiSyusekiNo, or HonsekiMeiboNo
-                    ' when that is -1.
-                    If gfncNullDefInt(dr.Item("HonsekiSyusekiNo").ToString()) = -1 Then
-                        dat.SyusekiNoSave = gfncNullDefInt(dr.Item("HonsekiMeiboNo").ToString())
-                    Else
-                        dat.SyusekiNoSave = gfncNullDefInt(dr.Item("HonsekiSyusekiNo").ToString())
+                    ' SyusekiNo. For a home-class row it holds HonsekiSyusekiNo, or
+                    ' HonsekiMeiboNo when that is -1.
+                    If dat.ClassId = dat.ClassIdJido Then
+                        If gfncNullDefInt(dr.Item("HonsekiSyusekiNo").ToString()) = -1 Then
+                            dat.SyusekiNoSave = gfncNullDefInt(dr.Item("HonsekiMeiboNo").ToString())
+                        Else
+                            dat.SyusekiNoSave = gfncNullDefInt(dr.Item("HonsekiSyusekiNo").ToString())
+                        End If
                     End If
 
                     dat.Name = dr.Item("Name").ToString()
@@ -447,12 +449,14 @@ Public Class LIST_JD_BASE
                         dat.SyusekiNoSave = gfncNullDefInt(dr.Item("SyusekiNo").ToString())
                     End If
                     ' SyusekiNoSave is the value written to SyusekiNo by InsertDataClass and
-                    ' UpdateDataClass. After this block it holds HonsekiSyusekiNo, or
+                    ' UpdateDataClass. For a home-class row it holds HonsekiSyusekiNo, or
                     ' HonsekiMeiboNo when that is -1.
-                    If gfncNullDefInt(dr.Item("HonsekiSyusekiNo").ToString()) = -1 Then
-                        dat.SyusekiNoSave = gfncNullDefInt(dr.Item("HonsekiMeiboNo").ToString())
-                    Else
-                        dat.SyusekiNoSave = gfncNullDefInt(dr.Item("HonsekiSyusekiNo").ToString())
+                    If dat.ClassId = dat.ClassIdJido Then
+                        If gfncNullDefInt(dr.Item("HonsekiSyusekiNo").ToString()) = -1 Then
+                            dat.SyusekiNoSave = gfncNullDefInt(dr.Item("HonsekiMeiboNo").ToString())
+                        Else
+                            dat.SyusekiNoSave = gfncNullDefInt(dr.Item("HonsekiSyusekiNo").ToString())
+                        End If
                     End If
 
                     ' マスク処理
@@ -1213,9 +1217,9 @@ Public Class LIST_JD_BASE
     Private Function fncMask(ByVal prmString As String) As String
 
         Dim wString As String = ""
-        ' The length is taken from the trimmed string, but characters are read from the start
-        ' of prmString.
-        Dim wLen As Integer = Trim(prmString).Length
+        ' The length excludes trailing spaces, and characters are read from the start of
+        ' prmString.
+        Dim wLen As Integer = RTrim(prmString).Length
 
         If wLen = 0 Then Return wString
 
