@@ -396,6 +396,9 @@ Public Class LIST_JD_GAKUTORE
         For Each subjectCd As Integer In aryCode
             '2020.09.24 「A」50％＋「B」50％換算の総合点得点取得処理修正ここまで
             Dim FX_TANGEN As FX_TANGEN_GAKUTORE = prmL_FX_TANGEN_GAKUTORE.FindData(GL.clsGlobal.G_Nendo, CInt(GL.clsGlobal.G_Nen), subjectCd)
+            If String.IsNullOrEmpty(FX_TANGEN.TangenCd) Then
+                Continue For
+            End If
             '習熟度を取得する
             Dim TC_SYOSETSU As TC_SYOSETSU_GAKUTORE = prmTCN.L_TC_SYOSETSU_GAKUTORE.FindData(subjectCd, FX_TANGEN.TangenCd)
             ' A Status of -1 is read as level 0, so only level-0 rows are counted.
