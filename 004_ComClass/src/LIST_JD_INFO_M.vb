@@ -98,6 +98,8 @@ Public Class LIST_JD_INFO_M
             sb.AppendLine("     D_JIDO_INFO_M C ")
             sb.AppendLine(" ON ")
             sb.AppendLine("     B.JidoId = C.JidoId ")
+            sb.AppendLine(" AND ")
+            sb.AppendLine("     C.Nendo = " & clsUtil.gfncNullCnvInt(GL.clsGlobal.G_Nendo.ToString))
             '***************************************************************************************
             '   小百合「CASE 2 : TC・TM個人モードでの月音分担」に対応
             '   2013.07.30
