@@ -205,8 +205,8 @@ Public Class LIST_JD_JIKANWARI
     End Function
 
     ''' <summary>
-    ''' -1 for weekday or time means any value. The Nen criterion is never set in this class and
-    ''' stays 0, so only slots with Nen 0 match.
+    ''' -1 for weekday or time means any value. The Nen criterion is 0 here (SetData sets it only
+    ''' for its own search), so only slots with Nen 0 match.
     ''' </summary>
     Public Function FindList(ByVal prmRenNo As Integer, _
                              Optional ByVal prmWeekDay As Integer = -1, _
@@ -361,11 +361,13 @@ Public Class LIST_JD_JIKANWARI
     Public Sub SetData(ByVal prmDAT As JD_JIKANWARI)
 
         '対象レコードを探す
+        _FindStructure.Nen = If(_SyuuanType = Enum週案種別.全校, prmDAT.Nen, 0)
         _FindStructure.RenNo = prmDAT.RenNo
         _FindStructure.Weekday = prmDAT.Weekday
         _FindStructure.Time = prmDAT.Time
         _FindStructure.SubjectSeqNo = -1
         Dim lstFind As List(Of JD_JIKANWARI) = LIST.FindAll(AddressOf Find)
+        _FindStructure.Nen = 0
 
         If lstFind.Count = 0 Then
             Me.LIST.Add(prmDAT)
@@ -375,10 +377,12 @@ Public Class LIST_JD_JIKANWARI
     End Sub
 
     Public Function GetTableName() As String
-        If _SyuuanType = Enum週案種別.クラス単位 OrElse _SyuuanType = Enum週案種別.先生単位 Then
-            Return "M_JIKANWARI"
-        Else
+        If _SyuuanType = Enum週案種別.全校 Then
+            Return "M_JIKANWARI_ZENKO"
+        ElseIf _SyuuanType = Enum週案種別.児童単位 OrElse _SyuuanType = Enum週案種別.児童書き出しデータ読込 Then
             Return "M_JIKANWARI_JIDO"
+        Else
+            Return "M_JIKANWARI"
         End If
     End Function
 
@@ -435,7 +439,7 @@ Public Class LIST_JD_JIKANWARI
                     Continue For
                 End If
             End If
-            If dat.Modules(0).SubjectSeqNo = prmSubjectSeqNo Then
+            If dat.Modules.Count > 0 AndAlso dat.Modules(0).SubjectSeqNo = prmSubjectSeqNo Then
                 Me.LIST.RemoveAt(ii)
             End If
         Next
@@ -531,6 +535,7 @@ Public Class LIST_JD_JIKANWARI
 
             For Each DAT As JD_MODULE In JD_JIKANWARI.Modules
                 Dim MODULE_DATA As New JD_MODULE
+                MODULE_DATA.SubjectCd = DAT.SubjectCd
                 MODULE_DATA.SubjectSeqNo = DAT.SubjectSeqNo
                 MODULE_DATA.Minutes = DAT.Minutes
 
@@ -595,7 +600,7 @@ Public Class LIST_JD_JIKANWARI
             If _SyuuanType = Enum週案種別.全校 Then
                 '全校を更新する場合
                 sb.AppendLine("DELETE FROM M_JIKANWARI_ZENKO")
-            ElseIf _SyuuanType <> Enum週案種別.児童単位 Then
+            ElseIf _SyuuanType <> Enum週案種別.児童単位 AndAlso _SyuuanType <> Enum週案種別.児童書き出しデータ読込 Then
                 sb.AppendLine("DELETE FROM M_JIKANWARI")
             Else
                 '各クラス（児童）更新の場合
@@ -643,7 +648,7 @@ Public Class LIST_JD_JIKANWARI
                         sm.Add("TeacherId", prmTeacherId)
                         sm.Add("Nendo", G_Nendo)
 
-                        If _SyuuanType <> Enum週案種別.児童単位 Then
+                        If _SyuuanType <> Enum週案種別.児童単位 AndAlso _SyuuanType <> Enum週案種別.児童書き出しデータ読込 Then
                             sm.Add("ClassId", _Option)
                         Else
                             sm.Add("JidoId", _Option)
@@ -662,7 +667,7 @@ Public Class LIST_JD_JIKANWARI
                     If _SyuuanType = Enum週案種別.全校 Then
                         '全校時間割
                         _DB.Execute(sm.InsertSql("M_JIKANWARI_ZENKO"), False)
-                    ElseIf _SyuuanType <> Enum週案種別.児童単位 Then
+                    ElseIf _SyuuanType <> Enum週案種別.児童単位 AndAlso _SyuuanType <> Enum週案種別.児童書き出しデータ読込 Then
                         '各クラス単位時間割作成
                         _DB.Execute(sm.InsertSql("M_JIKANWARI"), False)
                     Else
