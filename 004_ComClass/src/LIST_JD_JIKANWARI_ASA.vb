@@ -199,7 +199,7 @@ Public Class LIST_JD_JIKANWARI_ASA
 
             'DBからデータを取得
             StrSql.AppendLine(" SELECT ")
-            StrSql.AppendLine("     Nendo ")
+            StrSql.AppendLine("     MAX(Nendo) AS Nendo ")
             StrSql.AppendLine(" FROM ")
             'クラス単位の場合
             If (prmType <> Enum週案種別.児童単位 AndAlso prmType <> Enum週案種別.児童書き出しデータ読込) Then
@@ -251,8 +251,8 @@ Public Class LIST_JD_JIKANWARI_ASA
                 StrSql.AppendLine("     ,RangeF ")
                 StrSql.AppendLine("     ,RangeT ")
             End If
-            ' The year check reads only the first row the unfiltered query above returns. If that
-            ' table is empty or its year is below 2019, JikanwariNm is selected as NULL, so the
+            ' The year check reads the newest year the unfiltered query above returns. If that
+            ' table is empty or its newest year is below 2019, JikanwariNm is selected as NULL, so the
             ' DR("JikanwariNm") read in SelectList still finds a column.
             If dttemp.Rows.Count > 0 AndAlso ComShare.clsUtil.gfncNullDefInt(dttemp.Rows(0)("Nendo").ToString) >= 2019 Then
                 StrSql.AppendLine("     ,JikanwariNm ")
@@ -464,6 +464,7 @@ Public Class LIST_JD_JIKANWARI_ASA
         ' Only the slots and YobiNm are cleared. HyojiFlg, FixFlg, the ranges and JikanwariNm keep
         ' their values.
         Dim DAT As JD_JIKANWARI_ASA = FindData(prmRenNo)
+        DAT.RenNo = prmRenNo
 
         DAT.Mon1 = 0
         DAT.Mon2 = 0
@@ -546,9 +547,12 @@ Public Class LIST_JD_JIKANWARI_ASA
         StrSql.AppendLine("     TeacherId = " & ComShare.clsUtil.gfncNullCnvStr(prmTeacherId))
         StrSql.AppendLine(" AND ")
         StrSql.AppendLine("     Nendo =  " & ComShare.clsUtil.gfncNullCnvInt(ComShare.GL.clsGlobal.G_Nendo.ToString))
-        ' 先生単位 and the export types add no ClassId or JidoId condition. For them this deletes
+        ' The export types add no ClassId or JidoId condition. For them this deletes
         ' every row of the teacher and year in the table.
         Select Case _SyuuanType
+            Case Enum週案種別.先生単位
+                StrSql.AppendLine(" AND ")
+                StrSql.AppendLine("     ClassId = " & ComShare.clsUtil.gfncNullCnvStr(" "))
             Case Enum週案種別.クラス単位
                 StrSql.AppendLine(" AND ")
                 StrSql.AppendLine("     ClassId = " & ComShare.clsUtil.gfncNullCnvStr(_Option))
@@ -628,7 +632,7 @@ Public Class LIST_JD_JIKANWARI_ASA
             strSql.AppendLine("         " & ComShare.clsUtil.gfncNullCnvStr(DAT.TeacherId))
             strSql.AppendLine("         ," & ComShare.clsUtil.gfncNullCnvInt(DAT.Nendo.ToString))
             Select Case _SyuuanType
-                ' The key comes from _Option, not from the row's own ClassId or JidoId, so
+                ' For the first three types the key comes from _Option, not from the row's own ClassId or JidoId, so
                 ' changing those on a row does not change where it is stored.
                 Case Enum週案種別.先生単位
                     strSql.AppendLine("         ," & ComShare.clsUtil.gfncNullCnvStr(" "))
@@ -636,6 +640,8 @@ Public Class LIST_JD_JIKANWARI_ASA
                     strSql.AppendLine("         ," & ComShare.clsUtil.gfncNullCnvStr(_Option))
                 Case Enum週案種別.児童単位
                     strSql.AppendLine("         ," & ComShare.clsUtil.gfncNullCnvStr(_Option))
+                Case Enum週案種別.書き出しデータ読込, Enum週案種別.児童書き出しデータ読込
+                    strSql.AppendLine("         ," & ComShare.clsUtil.gfncNullCnvStr(DAT.ClassId))
             End Select
             strSql.AppendLine("         ," & ComShare.clsUtil.gfncNullCnvInt(DAT.RenNo.ToString))
             strSql.AppendLine("         ," & ComShare.clsUtil.gfncNullCnvInt(DAT.Mon1.ToString))
@@ -729,7 +735,11 @@ Public Class LIST_JD_JIKANWARI_ASA
             ' for this teacher and year.
             For Each setStr In {"Mon1", "Mon2", "Mon3", "Tue1", "Tue2", "Tue3", "Wed1", "Wed2", "Wed3", "Thurs1", "Thurs2", "Thurs3", "Fri1", "Fri2", "Fri3"}
                 strSql.Length = 0
-                strSql.AppendLine(" UPDATE M_JIKANWARI_ASA")
+                If _SyuuanType = Enum週案種別.児童単位 Then
+                    strSql.AppendLine(" UPDATE M_JIKANWARI_ASA_JIDO")
+                Else
+                    strSql.AppendLine(" UPDATE M_JIKANWARI_ASA")
+                End If
                 strSql.AppendLine(" SET")
                 strSql.AppendLine("        " & setStr & " = " & prmTo.ToString)
                 strSql.AppendLine(" WHERE")
