@@ -195,6 +195,8 @@ Public Class LIST_JD_JIKANWARI_KOMA
                         Case Enum週案種別.児童単位
                             Call .AppendLine("AND ")
                             Call .AppendLine("    JidoId = {0}", prmOption)
+                        Case Enum週案種別.先生単位
+                            Call .AppendLine("AND ClassId = ''")
                     End Select
             End Select
 
@@ -442,12 +444,13 @@ Public Class LIST_JD_JIKANWARI_KOMA
         Else
             srcData = L_JD_JIKANWARI_KOMA.FindList(prmNen, prmSrcRenNo)
         End If
-        ' Copied rows keep Nen, Time, name, minutes and use flag and take the new RenNo. Rows
+        ' Copied rows keep Nen (the requested grade for the default day), Time, name, minutes
+        ' and use flag and take the new RenNo. Rows
         ' already stored under prmDstRenNo are not removed, so the copies are added alongside
         ' them.
         For Each data As JD_JIKANWARI_KOMA In srcData
             Dim ele As New JD_JIKANWARI_KOMA
-            ele.Nen = data.Nen
+            ele.Nen = If(prmSrcRenNo = -1, prmNen, data.Nen)
             ele.RenNo = prmDstRenNo
             ele.UseFlg = data.UseFlg
             ele.Name = data.Name
@@ -477,9 +480,12 @@ Public Class LIST_JD_JIKANWARI_KOMA
             sb.AppendLine("DELETE FROM M_JIKANWARI_KOMA")
             sb.AppendLine("WHERE")
             sb.AppendLine("    TeacherId = {0}", Me._TeacherId)
+            sb.AppendLine("AND Nendo = {0}", G_Nendo)
 
             If Me._SyuuanType = Enum週案種別.クラス単位 Then
                 sb.AppendLine("AND ClassId = {0}", Me._Option)
+            Else
+                sb.AppendLine("AND ClassId = ''")
             End If
 
 
@@ -487,6 +493,7 @@ Public Class LIST_JD_JIKANWARI_KOMA
             sb.AppendLine("DELETE FROM M_JIKANWARI_KOMA_JIDO")
             sb.AppendLine("WHERE")
             sb.AppendLine("    TeacherId = {0}", Me._TeacherId)
+            sb.AppendLine("AND Nendo = {0}", G_Nendo)
             sb.AppendLine("AND JidoId = {0}", Me._Option)
 
         End If
