@@ -146,6 +146,9 @@ Public Class LIST_JD_JIKANWARI_NAME
                         Case Enum週案種別.児童単位
                             .AppendLine("AND ")
                             .AppendLine("    JidoId = {0}", prmOption)
+                        Case Enum週案種別.先生単位
+                            .AppendLine("AND ")
+                            .AppendLine("    (ClassId = '' OR ClassId IS NULL)")
                     End Select
             End Select
             If prmType = Enum週案種別.全校 Then
@@ -313,8 +316,11 @@ Public Class LIST_JD_JIKANWARI_NAME
                     .AppendLine("DELETE FROM M_JIKANWARI_NAME")
                     .AppendLine("WHERE")
                     .AppendLine("    TeacherId = {0}", _TeacherId)
+                    .AppendLine("AND Nendo = {0}", ComShare.GL.clsGlobal.G_Nendo)
                     If Me._SyuuanType = Enum週案種別.クラス単位 Then
                         .AppendLine("AND ClassId = {0}", _Option)
+                    Else
+                        .AppendLine("AND (ClassId = '' OR ClassId IS NULL)")
                     End If
                 End With
             ElseIf Me._SyuuanType = Enum週案種別.児童単位 Then
@@ -322,6 +328,7 @@ Public Class LIST_JD_JIKANWARI_NAME
                     .AppendLine("DELETE FROM M_JIKANWARI_NAME_JIDO")
                     .AppendLine("WHERE")
                     .AppendLine("    TeacherId = {0}", _TeacherId)
+                    .AppendLine("AND Nendo = {0}", ComShare.GL.clsGlobal.G_Nendo)
                     .AppendLine("AND JidoId = {0}", _Option)
                 End With
             End If
