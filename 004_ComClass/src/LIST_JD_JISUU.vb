@@ -712,7 +712,9 @@ Public Class LIST_JD_JISUU
                 Throw ex
             End Try
         Finally
-            dt.Dispose()
+            If dt IsNot Nothing Then
+                dt.Dispose()
+            End If
             dt = Nothing
         End Try
 
@@ -816,7 +818,11 @@ Public Class LIST_JD_JISUU
         Try
             Dim SQL As New ComLib.StringBuilderEx
 
-            SQL.AppendLine(" DELETE FROM M_JISUU ")
+            If _SyuuanType <> Enum週案種別.児童単位 Then
+                SQL.AppendLine(" DELETE FROM M_JISUU ")
+            Else
+                SQL.AppendLine(" DELETE FROM M_JISUU_JIDO ")
+            End If
             SQL.AppendLine(" WHERE ")
             SQL.AppendLine("     0 = 0 ")
             SQL.AppendLine(" AND ")
@@ -923,7 +929,9 @@ Public Class LIST_JD_JISUU
                     sql2.AppendLine(" WHERE ")
                     sql2.AppendLine("     TeacherId = {0}", prmTeacherId)
                     sql2.AppendLine(" AND Nendo = {0}", ComShare.GL.clsGlobal.G_Nendo)
-                    sql2.AppendLine(" AND Nen = {0}", prmNen)
+                    If prmNen > 0 Then
+                        sql2.AppendLine(" AND Nen = {0}", prmNen)
+                    End If
                     sql2.AppendLine(" AND JidoId = {0}", d.JidoId)
                     sql2.AppendLine(" AND SubjectSeqNo = {0}", prmSubjectSeqNo)
                     _DB.Execute(sql2.ToString)
