@@ -6,7 +6,7 @@ Imports ComLib.DB
 
 ''' <summary>
 ''' In-memory copy of the whole D_JIDO_MANAGEMENT table, read once in the constructor. LIST is
-''' what a full save writes back. KEY1, KEY2 and Nendo are filled only by SelectList.
+''' what a full save writes back. KEY1 and Nendo are filled only by SelectList; KEY2 also by SetData.
 ''' </summary>
 Public Class LIST_JD_MANAGEMENT
     ''' <summary>テーブルの一覧</summary>
@@ -228,7 +228,7 @@ Public Class LIST_JD_MANAGEMENT
         End Try
     End Function
     ''' <summary>
-    ''' Replaces or appends a record in LIST only. When the number already exists, the stored
+    ''' Replaces or appends a record in LIST and KEY2 only. When the number already exists, the stored
     ''' Status always wins over the incoming one. A new record is added at the end.
     ''' </summary>
     Public Sub SetData(ByVal prmDAT As JD_MANAGEMENT)
@@ -239,6 +239,7 @@ Public Class LIST_JD_MANAGEMENT
             Me.LIST.Remove(hDAT)
         End If
         Me.LIST.Add(prmDAT)
+        Me.KEY2.Item(prmDAT.ManagementNo) = prmDAT
 
     End Sub
     ''' <summary>項目を更新します。</summary>
