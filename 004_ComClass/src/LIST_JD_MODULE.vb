@@ -75,10 +75,13 @@ Public Class LIST_JD_MODULE
         Dim strResult As String = String.Empty
 
         For Each r As JD_MODULE In Me
+            Dim dat As JD_MSUBJECT_MASTER = prmCL.L_JD_MSUBJECT_MASTER.FindData(-1, r.SubjectSeqNo)
+            If dat Is Nothing Then
+                Continue For
+            End If
             If Not String.IsNullOrEmpty(strResult) Then
                 strResult &= "  "
             End If
-            Dim dat As JD_MSUBJECT_MASTER = prmCL.L_JD_MSUBJECT_MASTER.FindData(-1, r.SubjectSeqNo)
             strResult &= dat.Nen.ToString & "-" & dat.Kumi
         Next
 
