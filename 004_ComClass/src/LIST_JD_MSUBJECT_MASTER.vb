@@ -246,10 +246,15 @@ Public Class LIST_JD_MSUBJECT_MASTER
                 .Add("SubjectSeqNo", tmp.SubjectSeqNo)
                 .Add("Kumi", tmp.Kumi)
                 .Add("ChildFlg", tmp.ChildFlg)
-                ' An empty ClassId is stored as a single space. A later SelectList with an empty
-                ' ClassId still finds these rows because it drops the ClassId filter.
+                ' With no loaded ClassId each row keeps its own, and an empty one is stored as a
+                ' single space. A later SelectList with an empty ClassId still finds these rows
+                ' because it drops the ClassId filter.
                 If String.IsNullOrEmpty(_ClassId) Then
-                    .Add("ClassId", " ")
+                    If String.IsNullOrEmpty(tmp.ClassId) Then
+                        .Add("ClassId", " ")
+                    Else
+                        .Add("ClassId", tmp.ClassId)
+                    End If
                 Else
                     .Add("ClassId", _ClassId)
                 End If
