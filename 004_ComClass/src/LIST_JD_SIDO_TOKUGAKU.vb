@@ -125,6 +125,8 @@ Public Class LIST_JD_SIDO_TOKUGAKU
             SQL.AppendLine("     D_SIDO_TOKUGAKU B ")
             SQL.AppendLine(" ON ")
             SQL.AppendLine("     A.JidoId = B.JidoId ")
+            SQL.AppendLine(" AND ")
+            SQL.AppendLine("     B.Nendo = " & clsUtil.gfncNullCnvInt(GL.clsGlobal.G_Nendo.ToString))
             ' M_CLASS is joined only when no class is given, because the C filters and the C
             ' ordering are used only then.
             If String.IsNullOrEmpty(prmClassId) Then
