@@ -51,8 +51,8 @@ Public Class LIST_JD_SJISUU_NG
             If prmType = Enum週案種別.先生単位 Then
                 prmNen = 0
                 ' Teacher-level records are keyed with a single space as ClassId. insertM_SJISUU
-                ' writes _Option into ClassId and ExistData filters on it, while SelectData and
-                ' updateM_SJISUU apply no ClassId filter in this mode.
+                ' writes _Option into ClassId and ExistData and updateM_SJISUU filter on it, while
+                ' SelectData applies no ClassId filter in this mode.
                 _Option = " "
             End If
             SelectList(prmTeacherId, prmType, prmNen, _Option)
@@ -571,6 +571,8 @@ Public Class LIST_JD_SJISUU_NG
                     sql.AppendLine(" AND ")
                     sql.AppendLine("     JidoId = " & clsUtil.gfncNullCnvStr(_Option))
                 Case Enum週案種別.先生単位
+                    sql.AppendLine(" AND ")
+                    sql.AppendLine("     ClassId = " & clsUtil.gfncNullCnvStr(_Option))
             End Select
             sql.AppendLine(" AND ")
             sql.AppendLine("     Gaki = " & clsUtil.gfncNullCnvInt(prmDAT.Gaki.ToString))
