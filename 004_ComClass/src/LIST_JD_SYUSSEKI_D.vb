@@ -139,6 +139,8 @@ Public Class LIST_JD_SYUSSEKI_D
             SQL.AppendLine(" WHERE ")
             ' 0 = 0 lets every following condition start with AND.
             SQL.AppendLine("     0 = 0 ")
+            SQL.AppendLine(" AND ")
+            SQL.AppendLine("     B.Nendo = " & gfncNullCnvInt(G_Nendo.ToString))
             '
             If Not String.IsNullOrEmpty(prmClassId) Then
                 SQL.AppendLine(" AND ")
