@@ -114,6 +114,8 @@ Public Class LIST_JD_SYUSSEKI_M
             StrSQL.AppendLine(" WHERE ")
             ' The always-true condition lets every filter that follows begin with AND.
             StrSQL.AppendLine("     0 = 0 ")
+            StrSQL.AppendLine(" AND ")
+            StrSQL.AppendLine("     B.Nendo = " & gfncNullCnvInt(GL.clsGlobal.G_Nendo.ToString))
             If Not String.IsNullOrEmpty(prmClassId) Then
                 StrSQL.AppendLine(" AND ")
                 StrSQL.AppendLine("     A.ClassId = " & gfncNullCnvStr(prmClassId))
