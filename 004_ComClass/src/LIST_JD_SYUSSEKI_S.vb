@@ -141,6 +141,8 @@ Public Class LIST_JD_SYUSSEKI_S
             sql.AppendLine(" WHERE ")
             ' The always-true condition lets every following filter start with AND.
             sql.AppendLine("     0 = 0 ")
+            sql.AppendLine(" AND ")
+            sql.AppendLine("     B.Nendo = " & ComShare.clsUtil.gfncNullCnvInt(ComShare.GL.clsGlobal.G_Nendo.ToString))
             If Not String.IsNullOrEmpty(prmClassId) Then
                 '１クラスを対象とする
                 sql.AppendLine(" AND ")
