@@ -1377,9 +1377,10 @@ Public Class LIST_JD_SYUUAN
             For Each MDL As JD_MODULE In JS.Modules
                 If MDL.TangenCd = "MI" Then
                     Dim TMPKEY As String = GetKey(MDL, -1)
-                    ' Every hand-entered key must have been counted in a kept pass; a missing
-                    ' key makes the Dictionary indexer throw.
-                    MDL.Jisu = dic2(TMPKEY)
+                    ' A hand-entered key that was counted in no kept pass gets Jisu 0.
+                    Dim CNT As Integer = 0
+                    dic2.TryGetValue(TMPKEY, CNT)
+                    MDL.Jisu = CNT
                 End If
             Next
         Next
