@@ -188,8 +188,8 @@ Public Class LIST_JD_SYUUAN_JUNKYO
         For Each DAT In Z_JD_SYUUAN_JUNKYO
             If lstNen.Contains(DAT.Nen) Then
                 Dim COPY As JD_SYUUAN_JUNKYO = DAT.Copy
-                DAT.TeacherId = G_TeacherId
-                DAT.AddFlg = 1
+                COPY.TeacherId = G_TeacherId
+                COPY.AddFlg = 1
                 Me.Add(COPY)
             End If
         Next
@@ -204,8 +204,8 @@ Public Class LIST_JD_SYUUAN_JUNKYO
         For Each DAT In Z_JD_SYUUAN_JUNKYO
             If DAT.Nen = intNen Then
                 Dim COPY As JD_SYUUAN_JUNKYO = DAT.Copy
-                DAT.TeacherId = G_TeacherId
-                DAT.AddFlg = 1
+                COPY.TeacherId = G_TeacherId
+                COPY.AddFlg = 1
                 Me.Add(COPY)
             End If
         Next
@@ -223,8 +223,8 @@ Public Class LIST_JD_SYUUAN_JUNKYO
         For Each DAT In Z_JD_SYUUAN_JUNKYO
             If DAT.Nen <> intNen Then
                 Dim COPY As JD_SYUUAN_JUNKYO = DAT.Copy
-                DAT.TeacherId = G_TeacherId
-                DAT.AddFlg = 1
+                COPY.TeacherId = G_TeacherId
+                COPY.AddFlg = 1
                 Me.Add(COPY)
             End If
         Next
@@ -251,6 +251,8 @@ Public Class LIST_JD_SYUUAN_JUNKYO
 
             If Current Is Nothing OrElse String.IsNullOrEmpty(Current.JunkyoCd) Then
                 Dim ZOTH As JD_SYUUAN_JUNKYO = Z_JD_SYUUAN_JUNKYO.Pickup(TC_SENKA.Nen, TC_SENKA.SubjectCd)
+                If ZOTH Is Nothing Then Continue For
+                Dim IsNew As Boolean = (Current Is Nothing)
 
                 ' With no entry here, the source set's own object is taken, so both lists then
                 ' hold the same instance.
@@ -266,6 +268,16 @@ Public Class LIST_JD_SYUUAN_JUNKYO
                 Current.TeacherId = G_TeacherId
                 Current.AddFlg = 1
 
+                If Not IsNew Then
+                    Dim SBD As New ComLib.StringBuilderEx
+                    SBD.AppendLine("DELETE FROM M_SYUUAN_JUNKYO")
+                    SBD.AppendLine("WHERE")
+                    SBD.AppendLine("    TeacherId = {0}", G_TeacherId)
+                    SBD.AppendLine("AND Nen = {0}", Current.Nen)
+                    SBD.AppendLine("AND SubjectCd = {0}", Current.SubjectCd)
+                    DB.Execute(SBD.ToString)
+                End If
+
                 Dim SS As New ComLib.SqlSupporter
                 ' AddFlg and ModFlg are kept out of the insert. Nendo comes from the current
                 ' year rather than the entry.
@@ -273,7 +285,7 @@ Public Class LIST_JD_SYUUAN_JUNKYO
                 SS.Add("Nendo", G_Nendo)
                 DB.Execute(SS.InsertSql("M_SYUUAN_JUNKYO"))
 
-                Me.Add(Current)
+                If IsNew Then Me.Add(Current)
             End If
         Next
 
@@ -355,7 +367,7 @@ Public Class LIST_JD_SYUUAN_JUNKYO
                 If DAT.Nen = TC_SENKA.Nen AndAlso _
                    DAT.SubjectCd = TC_SENKA.SubjectCd Then
                     If String.IsNullOrEmpty(DAT.JunkyoCd) Then
-                        Return False
+                        Return True
                     Else
                         ret = True
                         Exit For
