@@ -41,7 +41,7 @@ Public Class LIST_JD_SYUUAN_SAVE
             _SyuuanType = prmType
             _Option = prmOption
             ' Teacher-level entries are inserted with a single space as ClassId. Reads, updates
-            ' and existence checks for this type add no ClassId condition.
+            ' and existence checks match that ClassId.
             If prmType = Enum週案種別.先生単位 Then _Option = " "
 
             SelectList(prmTeacherId, prmType, _Option)
@@ -150,6 +150,8 @@ Public Class LIST_JD_SYUUAN_SAVE
                     sql.AppendLine(" JidoId = " & ComShare.clsUtil.gfncNullCnvStr(prmOption))
 
                 Case Enum週案種別.先生単位
+                    sql.AppendLine(" AND ")
+                    sql.AppendLine(" ClassId = " & ComShare.clsUtil.gfncNullCnvStr(prmOption))
             End Select
 
             sql.AppendLine(" ORDER BY ")
@@ -379,7 +381,7 @@ Public Class LIST_JD_SYUUAN_SAVE
             sql.AppendLine("     Nendo = " & ComShare.clsUtil.gfncNullCnvInt(G_Nendo.ToString))
 
             Select Case _SyuuanType
-                Case Enum週案種別.クラス単位
+                Case Enum週案種別.クラス単位, Enum週案種別.先生単位
                     sql.AppendLine(" AND ")
                     sql.AppendLine("     ClassId = " & ComShare.clsUtil.gfncNullCnvStr(_Option))
 
@@ -428,7 +430,7 @@ Public Class LIST_JD_SYUUAN_SAVE
 
             Select Case _SyuuanType
 
-                Case Enum週案種別.クラス単位
+                Case Enum週案種別.クラス単位, Enum週案種別.先生単位
                     sql.AppendLine(" AND ")
                     sql.AppendLine("     ClassId = " & ComShare.clsUtil.gfncNullCnvStr(_Option))
 
@@ -497,7 +499,7 @@ Public Class LIST_JD_SYUUAN_SAVE
                 ' prmDAT.Monday is used as given here, with no slashes removed on either database.
                 .AppendLine("AND Monday = {0}", prmDAT.Monday)
                 Select Case _SyuuanType
-                    Case Enum週案種別.クラス単位
+                    Case Enum週案種別.クラス単位, Enum週案種別.先生単位
                         .AppendLine("AND ClassId = {0}", _Option)
                     Case Enum週案種別.児童単位
                         .AppendLine("AND JidoId = {0}", _Option)
