@@ -626,7 +626,11 @@ Public Class LIST_JD_TEST
         TestData.TokutenEx = TestData.Tokuten * prmTC_TANGEN.OmomiRitsu / 100
         ' This rate uses the raw Tokuten and Haiten and truncates. For example, 30 * 100 / 40 =
         ' 75.
-        TestData.Ritu = clsUtil.ToRoundDown(TestData.Tokuten * 100 / prmTC_KANTEN.Haiten, 0)
+        If prmTC_KANTEN.Haiten = 0 Then
+            TestData.Ritu = -1
+        Else
+            TestData.Ritu = clsUtil.ToRoundDown(TestData.Tokuten * 100 / prmTC_KANTEN.Haiten, 0)
+        End If
         TestData.AddFlg = 1
 
         _FindStructure.Gaki = prmDAT.Gaki
@@ -651,6 +655,7 @@ Public Class LIST_JD_TEST
             Return
 
         ElseIf ListTEST(0).Ketsu = 1 AndAlso TestData.Ketsu = 0 Then
+            ListTEST(0).Ketsu = 0
             ListTEST(0).Tokuten = TestData.Tokuten
             ListTEST(0).TokutenEx = TestData.TokutenEx
             Return
@@ -878,11 +883,12 @@ Public Class LIST_JD_TEST
                    _CL_JD_TOKUTEN_Syotoku.DelFlg = 1 Then
                 Else
 
-                    ' An absent source row makes the total absent. Present rows add their score.
+                    ' An absent source row makes the total absent. Present rows add their score
+                    ' unless an absent row has already been seen.
                     If _CL_JD_TOKUTEN_Syotoku.Ketsu = 1 Then
                         TOKUTEN.Ketsu = 1
                         TOKUTEN.Tokuten = -1
-                    Else
+                    ElseIf TOKUTEN.Tokuten <> -1 Then
                         TOKUTEN.Ketsu = 0
                         TOKUTEN.Tokuten += _CL_JD_TOKUTEN_Syotoku.Tokuten
                     End If
