@@ -400,7 +400,7 @@ Public Class LIST_JD_TOKUTEN_HOJO
                                 If Me._FindStructure.KantenCd = -1 Then
                                     Return True
                                 ElseIf Me._FindStructure.KantenCd = GetKanten(C_知技, 0) Then
-                                    If x.KantenCd = C_知技漢字 OrElse x.KantenCd = C_知技言葉 Then
+                                    If x.KantenCd = C_知技知技 OrElse x.KantenCd = C_知技漢字 OrElse x.KantenCd = C_知技言葉 Then
                                         Return True
                                     Else
                                         Return False
@@ -1327,7 +1327,7 @@ Public Class LIST_JD_TOKUTEN_HOJO
         For Each JD_TOKUTEN_HOJO As JD_TOKUTEN_HOJO In lstData
             ' Entries with Tokuten -1 keep their mark.
             If JD_TOKUTEN_HOJO.Tokuten <> -1 Then
-                Dim saiyo As TC_SAIYOKANTEN = Me.P_TC_SAIYOKANTEN.FindData(prmGaki, prmSubjectCd, 2, JD_TOKUTEN_HOJO.KantenCd)
+                Dim saiyo As TC_SAIYOKANTEN = Me.P_TC_SAIYOKANTEN.FindData(prmGaki, prmSubjectCd, 2, GetPKanten(JD_TOKUTEN_HOJO.KantenCd))
                 ' Thresholds are taken from the full score and rounded up. Example: Manten 10
                 ' with RitsuA 80 and RitsuB 55 gives 8 and 6.
                 gokakuA = CInt(ToRoundUp(TC_SAIYO.Manten * saiyo.RitsuA / 100, 0))
