@@ -198,8 +198,8 @@ Public Class LIST_JD_ZASEKI
         'LISTに対象データが存在するかを検索する
         Me._FindStructure.ClassId = prmDAT.ClassId
 
-        ' With an empty ClassId every row matches, so the first row would be overwritten.
-        Dim _LIST As List(Of JD_ZASEKI) = Me.LIST.FindAll(AddressOf Find)
+        ' An empty ClassId matches no existing row, so the layout is added.
+        Dim _LIST As List(Of JD_ZASEKI) = If(String.IsNullOrEmpty(prmDAT.ClassId), New List(Of JD_ZASEKI), Me.LIST.FindAll(AddressOf Find))
         If (_LIST.Count = 0) Then
             '対象データが存在しない場合、LISTに追加する
             prmDAT.AddFlg = 1
