@@ -28,19 +28,22 @@ Public Class M_SYUUAN_LOCK
                 .AppendLine("    A.TeacherId <> " & clsUtil.gfncNullCnvStr(prmTeacherId))
             End With
 
+            G_DB.BeginTransaction()
+
             '共有中データが存在する場合、共有中の先生名を返す。
             Using dt As DataTable = G_DB.Fill(sb.ToString)
                 If 0 < dt.Rows.Count Then
+                    G_DB.RollBack()
                     Return dt.Rows(0)("TeacherNm").ToString() 'ロック失敗
                 End If
             End Using
-
-            G_DB.BeginTransaction()
 
             '共有中ロックテーブル用にロックデータを準備
             With sb
                 .Clear()
                 .AppendLine("DELETE FROM M_SYUUAN_LOCK")
+                .AppendLine("WHERE")
+                .AppendLine("    TeacherId = " & clsUtil.gfncNullCnvStr(prmTeacherId))
             End With
 
             G_DB.Execute(sb.ToString, False)
