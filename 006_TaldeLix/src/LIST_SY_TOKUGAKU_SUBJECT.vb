@@ -33,7 +33,6 @@ Public Class LIST_SY_TOKUGAKU_SUBJECT
                     Dim dat As New SY_TOKUGAKU_SUBJECT
                     dat.Nen = ComShare.clsUtil.gfncNullDefInt(row.Item("Nen").ToString)
                     dat.Gaki = ComShare.clsUtil.gfncNullDefInt(row.Item("Gaki").ToString)
-                    dat.SubjectCd = ComShare.clsUtil.gfncNullDefInt(row.Item("SubjectCd").ToString)
                     dat.Yobi1 = row.Item("Yobi1").ToString
                     Me.LIST.Add(dat)
                 Next
