@@ -248,6 +248,7 @@ Public Class SY
             _L_SY_GAKI = New LIST_SY_GAKI(prmDB)
             _L_SY_SUBJECT = New LIST_SY_SUBJECT(prmDB)
             _L_SY_KANTEN = New LIST_SY_KANTEN(prmDB)
+            _L_SY_KANTEN_ENGLISH = New LIST_SY_KANTEN_ENGLISH(prmDB)
             _L_SY_SECRET = New LIST_SY_SECRET(prmDB)
             _L_SY_MAKER = New LIST_SY_MAKER(prmDB)
             _L_SY_JUNKYO = New LIST_SY_JUNKYO(prmDB)
