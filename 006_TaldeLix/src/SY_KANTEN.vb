@@ -13,7 +13,7 @@ Public Class SY_KANTEN
         End Get
         Set(ByVal value As Integer)
             ' Splits the packed code back, so 2013 gives parent 2 and child 13.
-            PKantenCd = value / 1000
+            PKantenCd = value \ 1000
             CKantenCd = value Mod 1000
         End Set
     End Property
