@@ -423,6 +423,7 @@ Public Class F_SetteiHozon
 
         Finally
             saveDBExport.DisConnect(True)
+            DBGlobal.G_DB.DisConnect(True)
         End Try
 
 
@@ -653,7 +654,7 @@ Public Class F_SetteiHozon
                     If gakiFlg(gaki - 1) = False Then
                         Continue For
                     End If
-                    Me.C_CL.L_JD_SINDAN_TAN.Delete(DBGlobal.G_TC, Me.C_TCN, Me.C_CL, gaki, GL.clsGlobal.G_SubjectCd)
+                    Me.C_CL.L_JD_SINDAN_TAN.Delete(DBGlobal.G_TC, Me.C_TCN, Me.C_CL, gaki, subject.SubjectCd)
 
                 Next
 
