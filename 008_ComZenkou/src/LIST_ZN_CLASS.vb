@@ -173,7 +173,7 @@ Public Class LIST_ZN_CLASS
         Try
             ' A Nen of -1 in the criteria matches every grade, and an empty or Nothing Kumi
             ' matches every class.
-            If (x.Nendo = Me._FindStructure.Nendo OrElse Me._FindStructure.Nendo = 1) AndAlso _
+            If (x.Nendo = Me._FindStructure.Nendo OrElse Me._FindStructure.Nendo = -1) AndAlso _
                     (x.Nen = Me._FindStructure.Nen OrElse Me._FindStructure.Nen = -1) AndAlso _
                     (x.Kumi = Me._FindStructure.Kumi OrElse String.IsNullOrEmpty(Me._FindStructure.Kumi)) Then
                 Return True
