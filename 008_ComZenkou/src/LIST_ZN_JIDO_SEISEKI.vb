@@ -222,7 +222,7 @@ Public Class LIST_ZN_JIDO_SEISEKI
             ' mapping used when loading.
             strSQL.AppendLine("     ," & gfncNullCnvInt(prmDAT.PKantenCd.ToString))
             strSQL.AppendLine("     ," & gfncNullCnvInt(prmDAT.CKantenCd.ToString))
-            strSQL.AppendLine("     ," & gfncNullCnvInt(prmDAT.Totatsu.ToString))
+            strSQL.AppendLine("     ," & prmDAT.Totatsu.ToString(System.Globalization.CultureInfo.InvariantCulture))
             strSQL.AppendLine("     ," & gfncNullCnvInt(prmDAT.Tokuten.ToString))
             strSQL.AppendLine("     ," & gfncNullCnvInt(prmDAT.Haiten.ToString))
             strSQL.AppendLine(" ) ")
@@ -468,6 +468,7 @@ Public Class LIST_ZN_JIDO_SEISEKI
             Dim BaseTotatu As Decimal = 0
             Dim Ritsu_A As Integer = 0
             Dim Ritsu_B As Integer = 0
+            Dim HasSeiseki As Boolean = False
             For Each SyokiCode As Integer In SyokiCheckList
 
                 Dim KantenCheckList() As Integer = Nothing
@@ -490,6 +491,7 @@ Public Class LIST_ZN_JIDO_SEISEKI
                     If DAT_SEISEKI.Totatsu = -1 Then
                         Continue For
                     End If
+                    HasSeiseki = True
 
                     ' Rates are summed, not averaged, and compared with the summed RitsuA/RitsuB
                     ' of the same viewpoints; e.g. rates 85 and 70 give 155, and with A thresholds
@@ -503,7 +505,9 @@ Public Class LIST_ZN_JIDO_SEISEKI
             Next
 
             ' Checked from A downward with >=, so a sum equal to the A total already gives A.
-            If BaseTotatu >= Ritsu_A Then
+            ' With no stored viewpoint row, the grade from _ZN.GetHyoka stays.
+            If Not HasSeiseki Then
+            ElseIf BaseTotatu >= Ritsu_A Then
                 RET_JD_RESULT.Hyoka = "A"
             ElseIf BaseTotatu >= Ritsu_B Then
                 RET_JD_RESULT.Hyoka = "B"
