@@ -211,7 +211,9 @@ Public Class LIST_ZN_MANAGEMENT
             sql.AppendLine("     ,Family5 ")
             sql.AppendLine("     ,FKankei5 ")
             sql.AppendLine("     ,FMemo ")
-            sql.AppendLine("     ,RenkeiNo ")
+            If _DB.IsExistColumn("D_MANAGEMENT", "RenkeiNo") Then
+                sql.AppendLine("     ,RenkeiNo ")
+            End If
             sql.AppendLine(" ) VALUES ( ")
             sql.AppendLine("      " & gfncNullCnvStr(prmDAT.ManagementNo))
             sql.AppendLine("     ," & gfncNullCnvInt(prmDAT.Seinen.ToString()))
@@ -240,7 +242,9 @@ Public Class LIST_ZN_MANAGEMENT
             sql.AppendLine("     ," & gfncNullCnvStr(prmDAT.Family5))
             sql.AppendLine("     ," & gfncNullCnvStr(prmDAT.FKankei5))
             sql.AppendLine("     ," & gfncNullCnvStr(prmDAT.FMemo))
-            sql.AppendLine("     ," & gfncNullCnvStr(prmDAT.RenkeiNo))
+            If _DB.IsExistColumn("D_MANAGEMENT", "RenkeiNo") Then
+                sql.AppendLine("     ," & gfncNullCnvStr(prmDAT.RenkeiNo))
+            End If
             sql.AppendLine(" ) ")
 
             _DB.Execute(sql.ToString, False)
