@@ -170,17 +170,22 @@ Public Class LIST_ZN_NEN_SEISEKI
             W_SB.AppendLine("     ,Gaki")
             W_SB.AppendLine("     ,SubjectCd")
             W_SB.AppendLine("     ,KantenCd")
-            W_SB.AppendLine("     ,RyoikiCd")
+            Dim W_HasRyoiki As Boolean = _DB.IsExistColumn("D_NEN_SEISEKI", "RyoikiCd")
+            If W_HasRyoiki Then W_SB.AppendLine("     ,RyoikiCd")
             W_SB.AppendLine("     ,Totatsu")
             W_SB.AppendLine(" ) VALUES ( ")
             W_SB.AppendLine("      " & gfncNullCnvInt(prmDAT.Nendo.ToString()))
             W_SB.AppendLine("     ," & gfncNullCnvInt(prmDAT.Nen.ToString()))
             W_SB.AppendLine("     ," & gfncNullCnvInt(prmDAT.Gaki.ToString()))
             W_SB.AppendLine("     ," & gfncNullCnvInt(prmDAT.SubjectCd.ToString()))
-            ' PKantenCd goes to KantenCd and CKantenCd to RyoikiCd, mirroring the column
-            ' mapping used when loading.
-            W_SB.AppendLine("     ," & gfncNullCnvInt(prmDAT.PKantenCd.ToString()))
-            W_SB.AppendLine("     ," & gfncNullCnvInt(prmDAT.CKantenCd.ToString()))
+            ' PKantenCd goes to KantenCd and CKantenCd to RyoikiCd, or CKantenCd alone to
+            ' KantenCd when RyoikiCd is absent, mirroring the column mapping used when loading.
+            If W_HasRyoiki Then
+                W_SB.AppendLine("     ," & gfncNullCnvInt(prmDAT.PKantenCd.ToString()))
+                W_SB.AppendLine("     ," & gfncNullCnvInt(prmDAT.CKantenCd.ToString()))
+            Else
+                W_SB.AppendLine("     ," & gfncNullCnvInt(prmDAT.CKantenCd.ToString()))
+            End If
             W_SB.AppendLine("     ," & gfncNullCnvInt(prmDAT.Totatsu.ToString()))
             W_SB.AppendLine(" ) ")
 
@@ -404,9 +409,9 @@ Public Class LIST_ZN_NEN_SEISEKI
                 If prmNendo >= 2020 Then
                     W_KANTEN = New Integer() {GetKanten(clsCst.C_知技, 0), GetKanten(clsCst.C_思判表, 0)}
                 Else
-                    ' This test reads prmSubjectCd, not the loop's Subject, so when
-                    ' prmSubjectCd is 0 every subject uses viewpoints 1 to 3.
-                    If prmSubjectCd.ToString = clsCst.教科コード.国語.ToID Then
+                    ' This test reads the loop's Subject, so 国語 uses viewpoints 1 to 4
+                    ' and other subjects 1 to 3.
+                    If Subject.ToString = clsCst.教科コード.国語.ToID Then
                         W_KANTEN = New Integer() {1, 2, 3, 4}
                     Else
                         W_KANTEN = New Integer() {1, 2, 3}
