@@ -315,10 +315,10 @@ Partial Public Class ComSpread
             ' stored. As with コピーのみ, CustomMenu must already exist, because it is disposed first.
             If _SetContextMenu Then
                 CustomMenu.Dispose()
-                ' This rebuild reads only EditModePermanent and the new flag. The Excel paste item
-                ' shows only when both are True, and without permanent edit mode only Copy is
-                ' offered.
-                If EditModePermanent Then
+                ' This rebuild reads EditModePermanent, the copy-only setting and the new flag. The
+                ' Excel paste item shows only when both are True, and without permanent edit mode
+                ' or in copy-only mode only Copy is offered.
+                If EditModePermanent AndAlso Not _ContextMenuCopyOnly Then
                     If blnPasteFromExcel Then
                         CustomMenu = New ContextMenuStrip()
                         CustomMenu.Items.Add("切り取り", Nothing, New EventHandler(AddressOf ContextMenuCut))
