@@ -303,7 +303,7 @@ Partial Public Class ComSpread
             ' Ctrl+C copies the selection as text and leaves out hidden rows and columns.
             MyInputMap.Put(New FarPoint.Win.Spread.Keystroke(Keys.C, Keys.Control), FarPoint.Win.Spread.SpreadActions.ClipboardCopyAsStringSkipHidden)
             MyInputMap.Remove(New FarPoint.Win.Spread.Keystroke(Keys.Z, Keys.Control))
-            MyInputMap.Put(New FarPoint.Win.Spread.Keystroke(Keys.Z, Keys.Control), FarPoint.Win.Spread.SpreadActions.ClipboardCopyAsStringSkipHidden)
+            MyInputMap.Put(New FarPoint.Win.Spread.Keystroke(Keys.Z, Keys.Control), "CustomUndoAction")
             MyBase.InterfaceRenderer = Nothing              'spreadの凹凸の無効化
             MyBase.HorizontalScrollBar.Renderer = FarPoint.Win.Spread.DefaultScrollBarRenderer.Default
             MyBase.VerticalScrollBar.Renderer = FarPoint.Win.Spread.DefaultScrollBarRenderer.Default
