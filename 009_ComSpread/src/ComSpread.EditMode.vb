@@ -104,13 +104,15 @@ Partial Public Class ComSpread
 
                 Dim genaralType As FarPoint.Win.Spread.CellType.TextCellType
 
-                genaralType = DirectCast(ActiveSheet.ActiveCell.CellType, FarPoint.Win.Spread.CellType.TextCellType)
+                genaralType = TryCast(ActiveSheet.ActiveCell.CellType, FarPoint.Win.Spread.CellType.TextCellType)
 
-                generalEdit.TextOrientation = genaralType.TextOrientation
+                If genaralType IsNot Nothing Then
+                    generalEdit.TextOrientation = genaralType.TextOrientation
+                End If
 
                 ' Single-line editors stop taking arrow keys when a left or right move direction
                 ' is set and ControlArrowKey() returns True.
-                If (Not genaralType.Multiline) AndAlso (Me._LeftKeyAction <> 移動方向.なし OrElse Me._RightKeyAction <> 移動方向.なし) AndAlso ControlArrowKey() Then
+                If (genaralType Is Nothing OrElse Not genaralType.Multiline) AndAlso (Me._LeftKeyAction <> 移動方向.なし OrElse Me._RightKeyAction <> 移動方向.なし) AndAlso ControlArrowKey() Then
                     generalEdit.AcceptsArrowKeys = FarPoint.Win.SuperEdit.AcceptsArrowKeys.None
                 End If
 
@@ -139,7 +141,9 @@ Partial Public Class ComSpread
 
                 ' The existing F2 action is saved before being replaced, so later non-combo edits
                 ' can put it back.
-                _DefaultF2Action = m.Get(New Keystroke(Keys.F2, Keys.None))
+                If _DefaultF2Action Is Nothing Then
+                    _DefaultF2Action = m.Get(New Keystroke(Keys.F2, Keys.None))
+                End If
 
                 ' これをしておかないと、標準のF2キーの動き（数乗）が使えてしまため。
                 m.Put(New Keystroke(Keys.F2, Keys.None), FarPoint.Win.Spread.SpreadActions.None)
@@ -244,7 +248,7 @@ Partial Public Class ComSpread
         End Try
 
         Try
-            If _CellValue IsNot Nothing AndAlso _CellValue.Equals(ActiveSheet.ActiveCell.Value) Then
+            If Not Object.Equals(_CellValue, ActiveSheet.ActiveCell.Value) Then
                 _CellModified = True
             End If
 
@@ -348,7 +352,7 @@ Partial Public Class ComSpread
                         newVal = EditingControl.Text
                     End If
                     'edit 2011/03/05 START
-                    Dim iMoto As GeneralEditor = CType(EditingControl, GeneralEditor)
+                    Dim iMoto As GeneralEditor = TryCast(EditingControl, GeneralEditor)
                     Dim start As Integer = 0
                     Dim pos As Integer = 0
                     Dim oldMoto As String = String.Empty
@@ -364,7 +368,10 @@ Partial Public Class ComSpread
                     ' This records the range the edit touched. Insert "XY" into "abc" with the
                     ' caret ending at 4 ("abXYc"): start 2, pos 4. Delete "bc" from "abcd" with
                     ' the caret at 1: start 3, pos 1.
-                    If oldMoto.Length < newMoto.Length Then
+                    If iMoto Is Nothing Then
+                        start = -1
+                        pos = -1
+                    ElseIf oldMoto.Length < newMoto.Length Then
                         start = iMoto.SelectionStart - (newMoto.Length - oldMoto.Length)
                         pos = iMoto.SelectionStart
                     Else
