@@ -686,7 +686,7 @@ REPASTEEND:
 
             Me.DehilightHeader()
 
-            If TypeOf ActiveSheet.ActiveCell.CellType Is CustomCheckBoxCellType AndAlso CType(ActiveSheet.ActiveCell.CellType, CustomCheckBoxCellType).ChangeBackColor = False Then
+            If TypeOf ActiveSheet.Cells(intRow, intCol).CellType Is CustomCheckBoxCellType AndAlso CType(ActiveSheet.Cells(intRow, intCol).CellType, CustomCheckBoxCellType).ChangeBackColor = False Then
                 '何もしない
             Else
                 '新しいセルの背景を変える
@@ -787,9 +787,21 @@ REPASTEEND:
         '　ペアスプレッドも探す
         If Not _PairSpread Is Nothing Then
             ' If there is no match here, the pair spread is searched using the same column index.
-            Return _PairSpread.CustomSetActiveCell(intFindCol, strValue)
+            Return _PairSpread.CustomFindActiveCell(intFindCol, strValue)
         End If
 
+        Return False
+    End Function
+
+    'このスプレッド内だけで値を探しフォーカスをセットする
+    Private Function CustomFindActiveCell(ByVal intFindCol As Integer, ByVal strValue As String) As Boolean
+        Dim intCol As Integer = ActiveSheet.ActiveColumnIndex
+        For intRow As Integer = 0 To ActiveSheet.RowCount - 1
+            If ActiveSheet.Cells(intRow, intFindCol).Text = strValue Then
+                CustomSetActiveCell(intRow, intCol, False)
+                Return True
+            End If
+        Next
         Return False
     End Function
 
