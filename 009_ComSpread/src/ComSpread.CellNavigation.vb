@@ -66,7 +66,7 @@ Partial Public Class ComSpread
         TangenColMin = 0
         TangenColMax = ActiveSheet.ColumnCount - 1
         SubjectRowMin = 0
-        SubjectRowMax = ActiveSheet.ColumnCount - 1
+        SubjectRowMax = ActiveSheet.RowCount - 1
         RowLoopCount = 0
 
         WorkingRow = intRow
@@ -166,7 +166,7 @@ Partial Public Class ComSpread
                         End If
                         CheckGoto = False
                     ElseIf TangenColLimit < TestIndicator Then
-                        WorkingCol = TangenStartCol + 1
+                        WorkingCol = TangenStartCol - 1
                         If Not _TangenWordWrapStaColumn Is Nothing Then
                             If _TangenWordWrapStaColumn.Count > 0 Then TangenColMin = _TangenWordWrapStaColumn(0)
                         End If
