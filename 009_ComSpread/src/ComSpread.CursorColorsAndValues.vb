@@ -199,20 +199,20 @@ Partial Public Class ComSpread
     Public Sub CustomSetBackColor(ByVal Cell As FarPoint.Win.Spread.Cell)
 
         If Not Cell.Locked Then
-            If TypeOf ActiveSheet.ActiveCell.CellType Is CustomCheckBoxCellType Then
-                If CType(ActiveSheet.ActiveCell.CellType, CustomCheckBoxCellType).ChangeBackColor Then
-                    ActiveSheet.ActiveCell.BackColor = System.Drawing.Color.FromArgb(255, 255, 128)
+            If TypeOf Cell.CellType Is CustomCheckBoxCellType Then
+                If CType(Cell.CellType, CustomCheckBoxCellType).ChangeBackColor Then
+                    Cell.BackColor = System.Drawing.Color.FromArgb(255, 255, 128)
                 End If
-            ElseIf TypeOf ActiveSheet.ActiveCell.CellType Is CustomTextCellType Then
-                If Not CType(ActiveSheet.ActiveCell.CellType, CustomTextCellType).ReadOnly Then
-                    ActiveSheet.ActiveCell.BackColor = System.Drawing.Color.FromArgb(255, 255, 128)
+            ElseIf TypeOf Cell.CellType Is CustomTextCellType Then
+                If Not CType(Cell.CellType, CustomTextCellType).ReadOnly Then
+                    Cell.BackColor = System.Drawing.Color.FromArgb(255, 255, 128)
                 End If
-            ElseIf TypeOf ActiveSheet.ActiveCell.CellType Is CustomNumberCellType Then
-                If Not CType(ActiveSheet.ActiveCell.CellType, CustomNumberCellType).ReadOnly Then
-                    ActiveSheet.ActiveCell.BackColor = System.Drawing.Color.FromArgb(255, 255, 128)
+            ElseIf TypeOf Cell.CellType Is CustomNumberCellType Then
+                If Not CType(Cell.CellType, CustomNumberCellType).ReadOnly Then
+                    Cell.BackColor = System.Drawing.Color.FromArgb(255, 255, 128)
                 End If
             Else
-                ActiveSheet.ActiveCell.BackColor = System.Drawing.Color.FromArgb(255, 255, 128)
+                Cell.BackColor = System.Drawing.Color.FromArgb(255, 255, 128)
             End If
         End If
     End Sub
@@ -828,7 +828,7 @@ Partial Public Class ComSpread
 
             If intColIx > ActiveSheet.ColumnCount - 1 Then
                 intColIx = ActiveSheet.FrozenColumnCount
-                If intColIx = intCheckCol Then
+                If intColIx = intCheckCol OrElse intCheckCol < ActiveSheet.FrozenColumnCount Then
                     Return -1
                 End If
             End If
@@ -898,7 +898,7 @@ Partial Public Class ComSpread
 
 
                 ' The last argument marks a failed entry for the undo manager.
-                objUndoRedoManager.SetAfterEx(Me, strBefText, prmValue, ActiveSheet.ActiveRowIndex, ActiveSheet.ActiveColumnIndex, Not SetValueEx)
+                objUndoRedoManager.SetAfterEx(Me, strBefText, prmValue, prmRow, prmCol, Not SetValueEx)
             End If
         Catch ex As Exception
             '問題は無し
