@@ -256,7 +256,8 @@ Public Class CustomActionNext : Inherits FarPoint.Win.Spread.Action
                 End If
                 If _TangenWordWrapEndColumn IsNot Nothing Then
                     ' Takes the first listed end column at or after Col, reading from the front.
-                    ' If none qualifies, rowEndCol keeps its previous value.
+                    ' If none qualifies, the block runs to the last sheet column.
+                    rowEndCol = sheet.ColumnCount - 1
                     For index As Integer = 0 To _TangenWordWrapEndColumn.Count - 1 Step 1
                         If Col <= _TangenWordWrapEndColumn(index) Then
                             rowEndCol = _TangenWordWrapEndColumn(index)
