@@ -48,9 +48,10 @@ Public Class CustomComboBoxCellType : Inherits ComboBoxCellType
             End If
         Next
 
-        Dim sf As New StringFormat()
-        sf.Alignment = StringAlignment.Near
-        sf.LineAlignment = StringAlignment.Center
-        g.DrawString(strShow.ToString, appearance.Font, New SolidBrush(appearance.ForeColor), r, sf)
+        Using sf As New StringFormat(), foreBrush As New SolidBrush(appearance.ForeColor)
+            sf.Alignment = StringAlignment.Near
+            sf.LineAlignment = StringAlignment.Center
+            g.DrawString(strShow.ToString, appearance.Font, foreBrush, r, sf)
+        End Using
     End Sub
 End Class
