@@ -27,8 +27,8 @@ Public Class CustomNumberCellType : Inherits NumberCellType
         If Not IsNumeric(strValue) Then
             Return False
         End If
-        ' CInt rounds fractions before comparing, so "10.4" is checked as 10.
-        If CInt(strValue) < Me.MinimumValue OrElse Me.MaximumValue < CInt(strValue) Then
+        ' CDbl keeps fractions when comparing, so "10.4" is checked as 10.4.
+        If CDbl(strValue) < Me.MinimumValue OrElse Me.MaximumValue < CDbl(strValue) Then
             Return False
         End If
         Return True
