@@ -115,7 +115,9 @@ Public Class CustomTextCellType : Inherits TextCellType
                     currentLeft = r.Left + appearance.CellPadding.Left
                     currentTop += size.Height + 1
                 End If
-                g.DrawString(oneChar, appearance.Font, New SolidBrush(appearance.ForeColor), currentLeft, currentTop)
+                Using charBrush As New SolidBrush(appearance.ForeColor)
+                    g.DrawString(oneChar, appearance.Font, charBrush, currentLeft, currentTop)
+                End Using
                 ' A character 12 px wide with CharSpacing 2 puts the next one 14 px further right;
                 ' 0 means no extra gap.
                 currentLeft += size.Width + Me.CharSpacing
@@ -137,7 +139,9 @@ Public Class CustomTextCellType : Inherits TextCellType
             If strMea.Width <= r.Width OrElse fontNew.Size <= 6 Then
                 Exit While
             End If
-            fontNew = New Font(appearance.Font.Name, fontNew.Size - 0.5F, appearance.Font.Style)
+            Dim smallerSize As Single = fontNew.Size - 0.5F
+            fontNew.Dispose()
+            fontNew = New Font(appearance.Font.Name, smallerSize, appearance.Font.Style)
         End While
         Dim sf = New StringFormat()
         Select Case appearance.HorizontalAlignment
@@ -156,7 +160,11 @@ Public Class CustomTextCellType : Inherits TextCellType
             Case CellVerticalAlignment.Bottom
                 sf.LineAlignment = StringAlignment.Far
         End Select
-        g.DrawString(value.ToString, fontNew, New SolidBrush(appearance.ForeColor), r, sf)
+        Using textBrush As New SolidBrush(appearance.ForeColor)
+            g.DrawString(value.ToString, fontNew, textBrush, r, sf)
+        End Using
+        sf.Dispose()
+        fontNew.Dispose()
         '画外边框
         If Me.PaintFrame AndAlso Not Me.FrameColor.IsEmpty Then
             Me.DrawFrame(g, r)
@@ -202,13 +210,19 @@ Public Class CustomTextCellType : Inherits TextCellType
                 ' The outer shape is filled with FrameColor and the inner shape with black, then
                 ' black turns transparent, leaving a ring; a Color.Black FrameColor would vanish
                 ' as well.
-                g2d.FillPath(New SolidBrush(Me.FrameColor), gp)
-                g2d.DrawPath(New Pen(Me.FrameColor), gp)
+                Using frameBrush As New SolidBrush(Me.FrameColor), framePen As New Pen(Me.FrameColor)
+                    g2d.FillPath(frameBrush, gp)
+                    g2d.DrawPath(framePen, gp)
+                End Using
+                gp.Dispose()
                 ' A 100x20 cell with FrameWidth 2 gives a 200x40 bitmap and an inner shape at
                 ' (4,4) sized 192x32.
                 gp = Me.CreatePath(Me.FrameWidth * 2, Me.FrameWidth * 2, r.Width * 2 - Me.FrameWidth * 4, r.Height * 2 - Me.FrameWidth * 4)
-                g2d.FillPath(New SolidBrush(Color.Black), gp)
-                g2d.DrawPath(New Pen(Color.Black), gp)
+                Using innerBrush As New SolidBrush(Color.Black), innerPen As New Pen(Color.Black)
+                    g2d.FillPath(innerBrush, gp)
+                    g2d.DrawPath(innerPen, gp)
+                End Using
+                gp.Dispose()
             End Using
             bmp.MakeTransparent(Color.Black) '设置透明背景
             g.DrawImage(bmp, r.Left, r.Top, r.Width, r.Height) '绘制图片
