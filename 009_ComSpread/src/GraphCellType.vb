@@ -45,9 +45,13 @@ Public Class GraphCellType
     ''' triangle above the bar.
     ''' </summary>
     Public Overloads Overrides Sub PaintCell(ByVal g As Graphics, ByVal r As Rectangle, ByVal appearance As Appearance, ByVal value As Object, ByVal isSelected As Boolean, ByVal isLocked As Boolean, ByVal zoomFactor As Single)
-        g.FillRectangle(New SolidBrush(appearance.BackColor), r)
+        Using br As New SolidBrush(appearance.BackColor)
+            g.FillRectangle(br, r)
+        End Using
         Dim nxx As Integer = r.Left + CInt(r.Width / 2)
-        g.DrawLine(New Pen(Me.mclrLine, 1), nxx, r.Top, nxx, r.Bottom)
+        Using pn As New Pen(Me.mclrLine, 1)
+            g.DrawLine(pn, nxx, r.Top, nxx, r.Bottom)
+        End Using
         ' An empty string leaves only the background and the middle line, with no bar and no
         ' average marker.
         If TypeOf (value) Is String Then
@@ -61,7 +65,9 @@ Public Class GraphCellType
         ' A cell 200 px wide with value 75 gives a bar 150 px wide.
         Dim nWidth As Integer = CInt(r.Width * (CInt(value) / 100))
         Dim nHeigth As Integer = CInt(r.Height / 2)
-        g.FillRectangle(New SolidBrush(Me.mclrBar), New Rectangle(nleft, ntop, nWidth, nHeigth))
+        Using br As New SolidBrush(Me.mclrBar)
+            g.FillRectangle(br, New Rectangle(nleft, ntop, nWidth, nHeigth))
+        End Using
         ' A value of -1 hides the marker even when ShowClassAverage is set.
         If Me.ShowClassAverage AndAlso Me.ClassAverageValue <> -1 Then
             nWidth = CInt(r.Width * Me.ClassAverageValue / 100)
@@ -70,12 +76,17 @@ Public Class GraphCellType
             Dim ptLeft As New Point(r.Left + nWidth - Me.ClassMarkSize, ntop - Me.ClassMarkSize * 2 - 3)
             Dim ptRight As New Point(r.Left + nWidth + Me.ClassMarkSize, ntop - Me.ClassMarkSize * 2 - 3)
             Dim ptMiddle As New Point(r.Left + nWidth, ntop - 2)
-            Dim gp As New System.Drawing.Drawing2D.GraphicsPath
-            gp.AddLine(ptLeft, ptRight)
-            gp.AddLine(ptRight, ptMiddle)
-            gp.AddLine(ptMiddle, ptLeft)
-            g.FillPath(New SolidBrush(Me.ClassAverageColor), gp)
-            g.DrawPath(New Pen(Me.ClassAverageColor), gp)
+            Using gp As New System.Drawing.Drawing2D.GraphicsPath
+                gp.AddLine(ptLeft, ptRight)
+                gp.AddLine(ptRight, ptMiddle)
+                gp.AddLine(ptMiddle, ptLeft)
+                Using br As New SolidBrush(Me.ClassAverageColor)
+                    g.FillPath(br, gp)
+                End Using
+                Using pn As New Pen(Me.ClassAverageColor)
+                    g.DrawPath(pn, gp)
+                End Using
+            End Using
         End If
     End Sub
 End Class
