@@ -74,6 +74,8 @@ Public Class BunreiKomokuComboBox
             _NenCombo.文例ポイントコンボ.ItemSelect(0)
         Else
             _NenCombo.ItemSelect(0)
+            _NenCombo.文例ポイントコンボ.Initialize(dbKomoku.KomokuId, _NenCombo.SelectedNen.NEN)
+            _NenCombo.文例ポイントコンボ.ItemSelect(0)
         End If
 
         MyBase.OnSelectedIndexChanged(e)
