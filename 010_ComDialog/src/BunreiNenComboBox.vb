@@ -47,8 +47,8 @@ Public Class BunreiNenComboBox
                 cnt += 1
             Next
             ' If no year matches, the first item is chosen. This covers a year the new topic
-            ' lacks. An empty list makes this throw.
-            Me.SelectedIndex = 0
+            ' lacks. An empty list is left with no selection.
+            If Me.Items.Count > 0 Then Me.SelectedIndex = 0
         Finally
             ' Finally clears the flag on the early Exit Sub too.
             _LoadFlag = False
