@@ -66,9 +66,9 @@ Public Class BunreiPointConboBox
                 End If
                 cnt += 1
             Next
-            ' If no point matches, the first item is chosen. ItemSelect(0) ends here unless a
+            ' If no point matches, the first item, if any, is chosen. ItemSelect(0) ends here unless a
             ' point 0 exists.
-            Me.SelectedIndex = 0
+            If Me.Items.Count > 0 Then Me.SelectedIndex = 0
         Finally
             _LoadFlag = False
         End Try
