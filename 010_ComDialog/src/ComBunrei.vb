@@ -212,7 +212,7 @@ Public Class ComBunrei
 
     ''' <summary>
     ''' Pasting several Excel values fills consecutive rows starting at the receiving box, adding
-    ''' rows when they run out. A value over 4000 bytes or a duplicate is written as an empty
+    ''' rows when they run out. A value over MAX_LENGTH_TANGEN bytes or a duplicate is written as an empty
     ''' string, so the row is kept. If both happen, only the length message is shown.
     ''' </summary>
     Private Sub txtBunrei_PasteFromExcel(sender As Object, e As PasteFromExcelEventArgs)
@@ -230,10 +230,10 @@ Public Class ComBunrei
         Dim blnDuplicate As Boolean = False
 
         For Each val As String In e.PasteValue
-            If clsUtil.LenB(val) > 4000 Then
+            If clsUtil.LenB(val) > MAX_LENGTH_TANGEN Then
                 val = ""
                 blnLengthOver = True
-            ElseIf Not Me.CheckBunreiDuplicate(val) Then
+            ElseIf Not (tarIdx <= Me.L_Controls.Count - 1 AndAlso Trim(Me.L_Controls.Item(tarIdx).Bunrei.Text) = Trim(val)) AndAlso Not Me.CheckBunreiDuplicate(val) Then
                 val = ""
                 blnDuplicate = True
             End If
