@@ -174,11 +174,22 @@ Public Class ComJidoBunrei : Inherits ComControl.ComHimaSubFormA
     Private Sub btnUp_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnUp.Click
 
         ' The active row must be a body row, whose column 0 Tag is the block's top row as an
-        ' Integer. On a top row the Tag is the record, and this cast fails.
-        Dim nowRow As Integer = DirectCast(FpSpread1_Sheet1.Cells(FpSpread1_Sheet1.ActiveRowIndex, 0).Tag, Integer)
+        ' Integer. On a top row the Tag is the record, and nothing is moved.
+        Dim activeRow As Integer = FpSpread1_Sheet1.ActiveRowIndex
+        If activeRow < 0 OrElse activeRow >= FpSpread1_Sheet1.RowCount OrElse Not TypeOf FpSpread1_Sheet1.Cells(activeRow, 0).Tag Is Integer Then
+            Exit Sub
+        End If
+        Dim nowRow As Integer = DirectCast(FpSpread1_Sheet1.Cells(activeRow, 0).Tag, Integer)
+        Dim upRow As Integer = FindVisibleBlock(nowRow, -5)
+        If upRow < 0 OrElse Not FpSpread1_Sheet1.Rows(nowRow).Visible Then
+            Exit Sub
+        End If
 
         Dim tcBunrei As ComTeacher.TC_BUNREI = DirectCast(FpSpread1_Sheet1.Cells(nowRow, 0).Tag, ComTeacher.TC_BUNREI)
-        Dim upTCbunrei As ComTeacher.TC_BUNREI = DirectCast(FpSpread1_Sheet1.Cells(nowRow - 5, 0).Tag, ComTeacher.TC_BUNREI)
+        Dim upTCbunrei As ComTeacher.TC_BUNREI = DirectCast(FpSpread1_Sheet1.Cells(upRow, 0).Tag, ComTeacher.TC_BUNREI)
+        If tcBunrei.Fix <> 0 OrElse upTCbunrei.Fix <> 0 Then
+            Exit Sub
+        End If
 
         'ID入れ替え
 
@@ -201,7 +212,7 @@ Public Class ComJidoBunrei : Inherits ComControl.ComHimaSubFormA
 
             'ステージ上書き
             Me.SetBunrei(nowRow, upTCbunrei)
-            Me.SetBunrei(nowRow - 5, tcBunrei)
+            Me.SetBunrei(upRow, tcBunrei)
 
         Catch ex As Exception
             DBGlobal.G_DB.RollBack()
@@ -211,7 +222,7 @@ Public Class ComJidoBunrei : Inherits ComControl.ComHimaSubFormA
         End Try
 
         '画面のFocus設定
-        Me.FpSpread1_Sheet1.SetActiveCell(Me.FpSpread1_Sheet1.ActiveRowIndex - 5, 0)
+        Me.FpSpread1_Sheet1.SetActiveCell(Me.FpSpread1_Sheet1.ActiveRowIndex - (nowRow - upRow), 0)
         Me.FpSpread1.Focus()
 
         '上下ボタンの置き換え
@@ -228,10 +239,22 @@ Public Class ComJidoBunrei : Inherits ComControl.ComHimaSubFormA
     '/// <remarks></remarks>
     Private Sub btnDown_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnDown.Click
 
-        Dim nowRow As Integer = DirectCast(FpSpread1_Sheet1.Cells(FpSpread1_Sheet1.ActiveRowIndex, 0).Tag, Integer)
+        Dim activeRow As Integer = FpSpread1_Sheet1.ActiveRowIndex
+        If activeRow < 0 OrElse activeRow >= FpSpread1_Sheet1.RowCount OrElse Not TypeOf FpSpread1_Sheet1.Cells(activeRow, 0).Tag Is Integer Then
+            Exit Sub
+        End If
+        Dim nowRow As Integer = DirectCast(FpSpread1_Sheet1.Cells(activeRow, 0).Tag, Integer)
 
-        Dim downTCbunrei As ComTeacher.TC_BUNREI = DirectCast(FpSpread1_Sheet1.Cells(nowRow + 5, 0).Tag, ComTeacher.TC_BUNREI)
+        Dim downRow As Integer = FindVisibleBlock(nowRow, 5)
+        If downRow >= FpSpread1_Sheet1.RowCount OrElse Not FpSpread1_Sheet1.Rows(nowRow).Visible Then
+            Exit Sub
+        End If
+
+        Dim downTCbunrei As ComTeacher.TC_BUNREI = DirectCast(FpSpread1_Sheet1.Cells(downRow, 0).Tag, ComTeacher.TC_BUNREI)
         Dim tcBunrei As ComTeacher.TC_BUNREI = DirectCast(FpSpread1_Sheet1.Cells(nowRow, 0).Tag, ComTeacher.TC_BUNREI)
+        If tcBunrei.Fix <> 0 OrElse downTCbunrei.Fix <> 0 Then
+            Exit Sub
+        End If
 
         'ID入れ替え
 
@@ -251,7 +274,7 @@ Public Class ComJidoBunrei : Inherits ComControl.ComHimaSubFormA
 
             'ステージ上書き
             Me.SetBunrei(nowRow, downTCbunrei)
-            Me.SetBunrei(nowRow + 5, tcBunrei)
+            Me.SetBunrei(downRow, tcBunrei)
 
         Catch ex As Exception
             DBGlobal.G_DB.RollBack()
@@ -261,7 +284,7 @@ Public Class ComJidoBunrei : Inherits ComControl.ComHimaSubFormA
         End Try
 
         ' Focus follows the moved template to its new block.
-        Me.FpSpread1_Sheet1.SetActiveCell(Me.FpSpread1_Sheet1.ActiveRowIndex + 5, 0)
+        Me.FpSpread1_Sheet1.SetActiveCell(Me.FpSpread1_Sheet1.ActiveRowIndex + (downRow - nowRow), 0)
         Me.FpSpread1.Focus()
 
         '上下ボタンの置き換え
@@ -303,8 +326,19 @@ Public Class ComJidoBunrei : Inherits ComControl.ComHimaSubFormA
         Return True
     End Function
     Private Sub ConditionCombo_SelectedIndexChanged() Handles cmbKomoku.SelectedIndexChanged, cmbNen.SelectedIndexChanged, cmbPoint.SelectedIndexChanged
+        If _LoadFlg Then
+            Exit Sub
+        End If
         btnSearch_Click(btnSearch, EventArgs.Empty)
     End Sub
+
+    Private Function FindVisibleBlock(ByVal prmRow As Integer, ByVal prmStep As Integer) As Integer
+        Dim row As Integer = prmRow + prmStep
+        While row >= 0 AndAlso row < Me.FpSpread1_Sheet1.RowCount AndAlso Not Me.FpSpread1_Sheet1.Rows(row).Visible
+            row += prmStep
+        End While
+        Return row
+    End Function
 
     '新規20160510
     Private Sub CheckUpDown(prmRow As Integer)
@@ -325,14 +359,19 @@ Public Class ComJidoBunrei : Inherits ComControl.ComHimaSubFormA
             Me.btnUp.Enabled = False
             Me.btnDown.Enabled = False
 
-            If Jyoudan > 0 Then
-                Me.btnUp.Enabled = True
+            Dim upRow As Integer = FindVisibleBlock(Jyoudan, -5)
+            If upRow >= 0 Then
+                Dim upTCbunrei As ComTeacher.TC_BUNREI = DirectCast(FpSpread1_Sheet1.Cells(upRow, 0).Tag, ComTeacher.TC_BUNREI)
+                If upTCbunrei.Fix = 0 Then
+                    Me.btnUp.Enabled = True
+                End If
             End If
 
             ' Down needs a following block that is not fixed. With 3 templates (15 rows) and the
             ' block at 5, 10 < 14 enables it. With the block at 10, 15 < 14 does not.
-            If Jyoudan + 5 < Me.FpSpread1_Sheet1.RowCount - 1 Then
-                Dim downTCbunrei As ComTeacher.TC_BUNREI = DirectCast(FpSpread1_Sheet1.Cells(Jyoudan + 5, 0).Tag, ComTeacher.TC_BUNREI)
+            Dim downRow As Integer = FindVisibleBlock(Jyoudan, 5)
+            If downRow < Me.FpSpread1_Sheet1.RowCount - 1 Then
+                Dim downTCbunrei As ComTeacher.TC_BUNREI = DirectCast(FpSpread1_Sheet1.Cells(downRow, 0).Tag, ComTeacher.TC_BUNREI)
 
                 If downTCbunrei.Fix = 0 Then
                     Me.btnDown.Enabled = True
