@@ -251,7 +251,9 @@ Public Class ComSetRaderChart
         Next
 
         _PreviewChart.Size = picChart.Size
+        Dim oldImage As System.Drawing.Image = picChart.Image
         picChart.Image = _PreviewChart.CreateImage(kantens)
+        If oldImage IsNot Nothing Then oldImage.Dispose()
     End Sub
     ''' <summary>
     ''' Handlers are detached so that clearing and refilling does not run the duplicate swap or the
