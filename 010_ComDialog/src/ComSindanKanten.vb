@@ -341,6 +341,8 @@ Public Class ComSindanKanten
             intKanten = CInt(FpSpread1_Sheet1.Cells(i, COL_KEY).Value)
             ' Viewpoints with no master row are never stored.
             If intKanten = -1 Then Continue For
+            ' The overall texts are not loaded for the year total, so they are not stored either.
+            If intKanten = 99 AndAlso G_Gaki = 9 Then Continue For
             Dim strHyoka As String = FpSpread1_Sheet1.Cells(i, COL_HYOKA).Text
             Dim siTc As ComTeacher.TC_SINDAN_KAN = C_TCN.L_TC_SINDAN_KAN.FindData(strTestCd, G_SubjectCd, clsUtil.GetPKanten(intKanten), strHyoka)
 
