@@ -112,8 +112,8 @@ Public Class ComSindanTangen
 
         If _Bunrei IsNot Nothing Then
             ' Marked so OnPostSubjectChanged reopens the phrase window for the new subject.
-            _BunreiOpened = True
             _Bunrei.Close()
+            _BunreiOpened = True
         End If
 
         Return True
