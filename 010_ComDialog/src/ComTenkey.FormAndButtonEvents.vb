@@ -307,7 +307,9 @@ Partial Public Class ComTenkey
             If JD_BASE.TenFlg = 1 Then
 
                 Me._LoadFlg = True
-                Me.cmbJidoId.SelectedValue = Me._JidoData.JidoId
+                If Me._JidoData Is Nothing = False Then
+                    Me.cmbJidoId.SelectedValue = Me._JidoData.JidoId
+                End If
                 Me._LoadFlg = False
 
                 objFpSpread.Focus()
