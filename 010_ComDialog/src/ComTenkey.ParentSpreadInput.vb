@@ -334,7 +334,7 @@ Partial Public Class ComTenkey
                 移動する = False
                 For i As Integer = Me._OyaFpSpread1.ActiveSheet.FrozenRowCount To Me._OyaFpSpread1.ActiveSheet.RowCount - 1
                     For j As Integer = Me._OyaFpSpread1.ActiveSheet.FrozenColumnCount To Me._OyaFpSpread1.ActiveSheet.ColumnCount - 1
-                        If Me._OyaFpSpread1.ActiveSheet.Cells(intRow, intCol).Locked = False Then
+                        If Me._OyaFpSpread1.ActiveSheet.Cells(i, j).Locked = False Then
                             移動する = True
                             Exit For
                         End If
