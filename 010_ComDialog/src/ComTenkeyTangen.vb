@@ -256,7 +256,9 @@ Public Class ComTenkeyTangen
         ' student.
         If JidoData.TenFlg = 1 Then
             _LoadFlg = True
-            cmbJidoId.SelectedValue = _JidoData.JidoId
+            If _JidoData IsNot Nothing Then
+                cmbJidoId.SelectedValue = _JidoData.JidoId
+            End If
             _LoadFlg = False
             FpSpread.Focus()
             Exit Sub
@@ -446,7 +448,7 @@ Public Class ComTenkeyTangen
         _Decimal = False
         _Number = False
         ' The display keeps the result, and _OperationKey makes the next digit start a new number.
-        _SaveValue = 0D
+        _SaveValue = CDec(lblDisplay.Text)
     End Sub
 
     ''' <summary>
@@ -936,6 +938,9 @@ Public Class ComTenkeyTangen
     ''' </summary>
     ''' <remarks></remarks>
     Private Sub SetOyaHyokaEx(ByVal prmHyoka As String)
+        If Me.P_Status = 1 Then
+            Return
+        End If
         Dim FpSpread As ComSpread.ComSpread = _OyaFpSpread1.ActiveSpread
         Dim ActiveRowIndex As Integer = FpSpread.ActiveSheet.ActiveRowIndex
         Dim ActiveColumnIndex As Integer = FpSpread.ActiveSheet.ActiveColumnIndex
@@ -1070,7 +1075,7 @@ Public Class ComTenkeyTangen
                 EditableCellFind = False
                 For intBufRow As Integer = _OyaFpSpread1.ActiveSheet.FrozenRowCount To _OyaFpSpread1.ActiveSheet.RowCount - 1
                     For intBufCol As Integer = _OyaFpSpread1.ActiveSheet.FrozenColumnCount To _OyaFpSpread1.ActiveSheet.ColumnCount - 1
-                        If Not _OyaFpSpread1.ActiveSheet.Cells(intRow, intCol).Locked Then
+                        If Not _OyaFpSpread1.ActiveSheet.Cells(intBufRow, intBufCol).Locked Then
                             EditableCellFind = True
                             Exit For
                         End If
