@@ -205,7 +205,7 @@ Partial Public Class ComTokutenSyo
             FpSpread1.CustomSetLeftTopCell(True)
         Else
             If chkInput1.Checked = True OrElse chkInput2.Checked = True OrElse _
-                chkInput3.Checked = True OrElse chkInput4.Checked = True Then
+                chkInput3.Checked = True OrElse chkInput4.Checked = True OrElse chkInput5.Checked = True Then
                 FpSpread2.CustomSetActiveCell(FpSpread2.ActiveSheet.ActiveRowIndex, L_COL_Ketsu + 1, True)
             End If
         End If
