@@ -73,7 +73,7 @@ Partial Public Class ComTokutenSyo
                         ' the check.
                         blnFlg = Not String.IsNullOrEmpty(Tokuten)
                         If blnFlg Then
-                            blnFlg = Not Regex.IsMatch(Tokuten, "^[0-9]+$")
+                            blnFlg = Not Regex.IsMatch(Tokuten, "^[0-9]+$") OrElse Not Integer.TryParse(Tokuten, Nothing)
                             If blnFlg Then
                                 Call ShowMessage(Me, メッセージID.E001)
                                 isOk = False
@@ -182,7 +182,7 @@ Partial Public Class ComTokutenSyo
                     If isOk Then
                         blnFlg = Not String.IsNullOrEmpty(Tokuten)
                         If blnFlg Then
-                            blnFlg = Not Regex.IsMatch(Tokuten, "^[0-9]+$")
+                            blnFlg = Not Regex.IsMatch(Tokuten, "^[0-9]+$") OrElse Not Integer.TryParse(Tokuten, Nothing)
                             If blnFlg Then
                                 Call ShowMessage(Me, メッセージID.E001)
                                 isOk = False
