@@ -122,7 +122,7 @@ Partial Public Class ComTokutenSyo
         Next
 
         '単元補助がある場合 +1
-        If Not _TangenHojo Is Nothing Then LastPos = LastPos + 1
+        If Not _TangenHojo Is Nothing AndAlso LastPos <> -1 Then LastPos = LastPos + 1
 
         ' The border is drawn only on the single-student sheet.
         If _Disp = 1 AndAlso LastPos <> -1 Then
@@ -414,7 +414,7 @@ Partial Public Class ComTokutenSyo
                 End If
 
                 If IsSet = False Then
-                    Me.FpSpread2.ActiveSheet.SetActiveCell(P_ROW_Title + 1, L_COL_Ketsu + 1)
+                    Me.FpSpread2.ActiveSheet.SetActiveCell(L_ROW_KantenCd + 1, L_COL_Ketsu + 1)
                 End If
 
         End Select
