@@ -413,7 +413,7 @@ Partial Public Class ComTokutenSyo
 
 
                 ' A present pupil whose GetTokuten result is -1 gets the delete mark.
-                If Not blnKetsu AndAlso tmpNyujun = -1 Then tmpTest.DelFlg = 1
+                If Not blnKetsu AndAlso tmpNyujun = -1 Then tmpTest.DelFlg = 1 Else tmpTest.DelFlg = 0
 
                 C_CL.L_JD_TEST.SetData(tmpTest)
             Next
