@@ -839,7 +839,7 @@ Partial Public Class ComTokutenSyo
 
         For Ctr As Integer = L_COL_Ketsu + 1 To FpSpread2.ActiveSheet.ColumnCount - 1
             If String.IsNullOrEmpty(FpSpread2.ActiveSheet.Cells(L_ROW_RenNo, Ctr).Text) = False Then
-                If Not TypeOf FpSpread2.ActiveSheet.Cells(intRow, P_COL_Tokuten).CellType Is ComSpread.CustomHyokaCellType Then
+                If Not TypeOf FpSpread2.ActiveSheet.Cells(intRow, Ctr).CellType Is ComSpread.CustomHyokaCellType Then
                     ' Hidden question columns keep their existing values.
                     If FpSpread2.ActiveSheet.Columns(Ctr).Visible = True Then
                         FpSpread2.ActiveSheet.Cells(intRow, Ctr).Value = Value
