@@ -26,7 +26,7 @@ Module mdlPenTool
     Private Declare Function HCTUnregisterReceiver Lib "pegroute.dll" (ByVal rid As Integer) As Integer
     '戻る_End
     Private Declare Function HCTRemoveFocus Lib "pegroute.dll" (ByVal rid As Integer) As Integer
-    Private Declare Function HCTGetVersion Lib "pegroute.dll" (ByVal v As HCTVERSION) As Integer
+    Private Declare Function HCTGetVersion Lib "pegroute.dll" (ByRef v As HCTVERSION) As Integer
     Declare Sub SoxSetTriThreshold Lib "himsox8" (ByVal T As Double)
     Declare Function SoxOX Lib "himsox8" (ByRef AX As Integer, ByRef AY As Integer, ByVal cnt As Integer, ByVal mode As Integer) As Integer
 
@@ -222,6 +222,10 @@ openDevice_Err:
 
         If (Not openDevice()) Then
             isInitialized = True
+            If m_rid <> HCT_RID_INVALID Then
+                HCTUnregisterReceiver(m_rid)
+                m_rid = HCT_RID_INVALID
+            End If
             ' On failure the original procedure is put back and the form is released, so a later
             ' StartHCTNotify can subclass again.
             SetWindowLong(winCtrl.Handle.ToInt32, GWL_WNDPROC, OldWndProc)
@@ -342,9 +346,9 @@ StartHCTNotify_Err:
                 cy = K2 * cx + b2
                 Kuro = True
             ElseIf Not K1 = K2 Then
-                ' cx is a Long, so the crossing x is rounded before cy is computed from it.
+                ' cx is a Long, so cy is computed from the crossing x before it is rounded.
                 cx = (b2 - b1) / (K1 - K2)
-                cy = K2 * cx + b2
+                cy = K2 * ((b2 - b1) / (K1 - K2)) + b2
                 Kuro = True
             Else
                 '線分は平行
