@@ -428,7 +428,7 @@ Partial Public Class F_CLASS
                             ' The grade is made full-width for the message. For example, 3 gives
                             ' "３年の教科".
                             Call ShowMessage(Me, gMsgID_NotSelected, StrConv(intNen.ToString(), VbStrConv.Wide) & "年の教科")
-                            FpSpread1_Sheet1.SetActiveCell(ROW_KKG, COL_CHK_1)
+                            FpSpread1_Sheet1.SetActiveCell(ROW_KKG, intChkCol)
                             FpSpread1.Focus()
                             Return False
                         End If
