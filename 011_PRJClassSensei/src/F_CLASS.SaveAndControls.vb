@@ -85,15 +85,18 @@ Partial Public Class F_CLASS
 
         '1クラス先生(新規登録)
         If D_TC_INFO.TeacherKbn.ToString = InputCharTypeExtend.ToID(先生区分.一クラス担当) AndAlso rdbSingle.Checked = True Then
-            ' Unlike the subject-teacher path, the display names and HojoHyokaFlg are overwritten
-            ' here even when the record already exists.
+            ' As in the subject-teacher path, the display names and HojoHyokaFlg defaults are set
+            ' only when no record exists yet.
             Dim objFNC As ComTeacher.TC_FNC = C_TC.L_TC_FNC.FindData(D_TC_INFO.TeacherId, CType(cmbNen.SelectedValue, Integer))
+            Dim blnNewFnc As Boolean = String.IsNullOrEmpty(objFNC.TeacherId)
             objFNC.TeacherId = D_TC_INFO.TeacherId
             objFNC.Nen = CType(cmbNen.SelectedValue, Integer)
-            objFNC.AHyoji = "A"    '表示名称
-            objFNC.BHyoji = "B"    '表示名称
-            objFNC.CHyoji = "C"    '表示名称
-            objFNC.HojoHyokaFlg = 1
+            If blnNewFnc = True Then
+                objFNC.AHyoji = "A"    '表示名称
+                objFNC.BHyoji = "B"    '表示名称
+                objFNC.CHyoji = "C"    '表示名称
+                objFNC.HojoHyokaFlg = 1
+            End If
             objFNC.DelFlg = 0
             C_TC.L_TC_FNC.SetData(objFNC)
 
