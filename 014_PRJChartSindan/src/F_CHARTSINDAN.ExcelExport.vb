@@ -163,9 +163,9 @@ Partial Public Class F_CHARTSINDAN
 
                 XlsCreator1.Cell("A1").Value = objFrm.ReportName
 
-                ' This uses the global term G_Gaki rather than the combo value for the term name.
+                ' The term name is taken from the term chosen in the combo.
                 If Me.cmbGaki.SelectedValue <> 0 Then
-                    Dim sy_gaki As TaldeLix.SY_GAKI = G_SY.L_SY_GAKI.FindData(G_TC.D_TC_INFO.Gakisei, ComShare.GL.clsGlobal.G_Gaki)
+                    Dim sy_gaki As TaldeLix.SY_GAKI = G_SY.L_SY_GAKI.FindData(G_TC.D_TC_INFO.Gakisei, Me.cmbGaki.SelectedValue)
                     XlsCreator1.Cell("F1").Value = sy_gaki.NmGaki
                 End If
 
