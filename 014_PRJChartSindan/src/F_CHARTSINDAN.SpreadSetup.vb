@@ -231,7 +231,7 @@ Partial Public Class F_CHARTSINDAN
         With FpSpread1_Sheet1
 
             '年学統合用固定行数クリア
-            .FrozenRowCount = 1
+            .FrozenRowCount = 2
             '行数設定
             .RowCount = L_Subject.Count * 3 + 2
             ' Two header rows, then three rows per subject. For example, 4 subjects give 4*3 + 2 =
