@@ -172,7 +172,7 @@ Partial Public Class F_CHARTSINDAN
             Dim cell2 As ComSpread.GraphCellType = FpSpread1_Sheet1.Cells(intRow, 4).CellType
             cell2.mclrBar = G_SY.L_SY_GRAPH_COLOR.GetColor(Me.L_Subject(i), 99, 0)
             cell2.ShowClassAverage = Me.chkDisp3.Checked
-            If Result.TotatuRitu <> -1 Then
+            If Result.TotatuRitu <> -1 AndAlso avg2 <> -1 AndAlso Me.chkDisp3.Checked = True Then
                 FpSpread1_Sheet1.Cells(intRow, 3).Value = avg2
                 cell2.ClassAverageValue = avg2
             Else
