@@ -153,6 +153,7 @@ Public Class F_KantenInput
                     wTC_DOTOKU_KANTEN.KantenNm = l_ctxtKanten(i).Text
                 End If
 
+                wTC_DOTOKU_KANTEN.SortNo = wSortNo
                 wSortNo += 1
             Else
                 ' A cleared box with a loaded record is only flagged as deleted. Its aims are left
