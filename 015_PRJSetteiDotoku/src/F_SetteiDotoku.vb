@@ -326,7 +326,7 @@ Public Class F_SetteiDotoku
             ' A material leaving the unassigned block for a term loses its hold flag.
             If gakiTop = 4 Then
                 If gakiFrom <> 4 Then
-                    If tangenFrom.HoryuFlg = 1 Then
+                    If tangenFrom IsNot Nothing AndAlso tangenFrom.HoryuFlg = 1 Then
                         tangenFrom.HoryuFlg = 0
                     End If
                 End If
@@ -441,6 +441,10 @@ Public Class F_SetteiDotoku
     End Sub
 
     Private Sub btnKanten_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnKanten.Click
+        If Not ProcExecute() Then
+            Exit Sub
+        End If
+
         Using frmchild As New F_KantenInput
             frmchild.C_TCN = Me.C_TCN
             If frmchild.ShowDialog = Windows.Forms.DialogResult.OK Then
@@ -581,6 +585,11 @@ Public Class F_SetteiDotoku
         Dim intCol As Integer = FpSpread1_Sheet1.ActiveColumnIndex
 
         Dim tangen As TC_DOTOKU_TANGEN = FpSpread1_Sheet1.Cells(intRow, COL_Gaki).Tag
+
+        '学期行では教材を作成しない
+        If FpSpread1_Sheet1.Cells(intRow, COL_Kyozai).Tag = 0 Then
+            Exit Sub
+        End If
 
         If tangen Is Nothing Then
             Dim saiyoInfo As TC_DOTOKU_SAIYO = C_TCN.L_TC_DOTOKU_SAIYO.FindData
@@ -1042,11 +1051,12 @@ Public Class F_SetteiDotoku
                 ' Setting the textbook fires its change handler, which rebuilds the term-system
                 ' entries. The index set next therefore refers to the new list.
                 cmbMakerCd.SelectedItem = L_FX_DOTOKU.GetDotokuNm(saiyoList(0).MakerCd)
-                If saiyoList(0).GakiSei = 3 Then
-                    cmbGakisei.SelectedIndex = 0
-                Else
-                    cmbGakisei.SelectedIndex = 1
-                End If
+                Dim intSaiyoGakisei As Integer = If(saiyoList(0).GakiSei = 3, 3, 2)
+                For i As Integer = 0 To cmbGakisei.Items.Count - 1
+                    If DirectCast(cmbGakisei.Items(i), GakiseiData).Gakisei = intSaiyoGakisei Then
+                        cmbGakisei.SelectedIndex = i
+                    End If
+                Next
             Else
                 cmbMakerCd.SelectedIndex = -1
                 cmbGakisei.SelectedIndex = -1
@@ -1079,7 +1089,7 @@ Public Class F_SetteiDotoku
         If FpSpread1_Sheet1.Cells(intRow, intCol).Locked Then
             FpSpread1_Sheet1.SetActiveCell(intRow, intCol)
             FpSpread1_Sheet1.OperationMode = FarPoint.Win.Spread.OperationMode.SingleSelect
-            FpSpread1_Sheet1.AddSelection(intRow, 0, intRow, 5)
+            FpSpread1_Sheet1.AddSelection(intRow, 0, intRow, FpSpread1_Sheet1.ColumnCount - 1)
             FpSpread1.Focus()
         Else
             FpSpread1_Sheet1.OperationMode = FarPoint.Win.Spread.OperationMode.Normal
