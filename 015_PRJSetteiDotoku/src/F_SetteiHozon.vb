@@ -242,6 +242,7 @@ Public Class F_SetteiHozon
 
         Finally
             NewDB.DisConnect()
+            DBGlobal.G_DB.DisConnect()
         End Try
 
         ShowMessage(Me, ComShare.MS.clsMsg.メッセージID.処理が終了しました, "データの書き出し")
