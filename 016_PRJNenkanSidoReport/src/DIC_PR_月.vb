@@ -131,6 +131,7 @@ Public Class DIC_PR_月横
         If DAT.SeqNo1 = 0 Then
             _LineV(_LineV.Count - 2).Visible = False
         Else
+            _LineV(_LineV.Count - 2).Visible = True
             For Each lnK As Line In _LineK
                 lnK.Y2 = DAT.PrintH
             Next
