@@ -286,8 +286,8 @@ Public Class LIST_REP_KAMOKU
     End Function
 
     ''' <summary>
-    ''' Returns {actual, standard} for one month. For 全員 the standard hours are keyed on SeqNo1,
-    ''' otherwise on SeqNo2.
+    ''' Returns {actual, standard} for one month. The standard hours are keyed on SeqNo1 for every
+    ''' teacher type.
     ''' </summary>
     Public Function TotalJisuu(ByVal CL As CL, ByVal intMonth As Integer) As Decimal()
         Dim p1 As Decimal = 0
@@ -300,7 +300,7 @@ Public Class LIST_REP_KAMOKU
             If G_TeacherKbn.ToString = InputCharTypeExtend.ToID(clsCst.先生区分.全員) Then
                 p2 += CL.L_JD_JISUU.GetTukiJisuu(Kamoku.KMK.Nen, Kamoku.SeqNo1, intMonth)
             Else
-                p2 += CL.L_JD_JISUU.GetTukiJisuu(Kamoku.KMK.Nen, Kamoku.SeqNo2, intMonth)
+                p2 += CL.L_JD_JISUU.GetTukiJisuu(Kamoku.KMK.Nen, Kamoku.SeqNo1, intMonth)
             End If
         Next
         Return {p1, p2}
@@ -540,7 +540,7 @@ Public Class LIST_REP_KAMOKU
                     ' An odd line count is rounded up to even before comparing: 3 becomes 4.
                     If intYoteiLine Mod 2 = 1 Then intYoteiLine += 1
                     If intYoteiLine > max Then
-                        max = y.Count
+                        max = intYoteiLine
                     End If
                 End If
             Else
