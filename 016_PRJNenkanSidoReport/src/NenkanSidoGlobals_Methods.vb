@@ -410,9 +410,11 @@ Public Class ExcelUtility
 
 			Dim lastRow As List(Of String)
 
-			' Every column from 1 to intCols must have received at least one item, or this lookup
-			' throws. With 5 items in 4 columns, rows are 2 and column 4 stays empty. An empty
-			' list leaves every column empty.
+			' A column that received no item gets an empty list here. With 5 items in 4 columns,
+			' rows are 2 and column 4 stays empty. An empty list leaves every column empty.
+			If Not DicDotoku.ContainsKey(i) Then
+				DicDotoku.Add(i, New List(Of String))
+			End If
 			lastRow = DicDotoku(i)
 
 			strWordMax = 0
