@@ -117,11 +117,11 @@ Public Class PR_DATA
             Me.TangenNm.Left = Me.Dotoku.Left
             ' The schedule note spans the mark, unit and hours columns: it starts at the mark's
             ' left edge and takes the widths of the cells that exist.
-            Me.TangenNm.Width += Me.Dotoku.Width
+            Me.TangenNm.Width = Me.Dotoku.Width + P_TangenWidth
         End If
 
         If Me.Jisuu IsNot Nothing Then
-            Me.TangenNm.Width += Me.Jisuu.Width
+            Me.TangenNm.Width = Me.Jisuu.Left + Me.Jisuu.Width - Me.TangenNm.Left
         End If
 
         ' When the text is too tall, top alignment keeps its start visible.
@@ -144,9 +144,11 @@ Public Class PR_DATA
             Me.Dotoku.Top = sngY
             Me.Dotoku.Height = TAN.PrintHeight
             Me.Dotoku.Visible = True
+            Me.TangenNm.Left = Me.Dotoku.Left + Me.Dotoku.Width
         End If
 
         Me.TangenNm.Text = TAN.TangenNm
+        Me.TangenNm.Width = P_TangenWidth
         Me.TangenNm.Top = sngY
         Me.TangenNm.Height = TAN.PrintHeight
         Me.TangenNm.Font = TAN.PrintTangenFont
