@@ -499,7 +499,7 @@ Public Class REP_KAMOKU
 
             Dim yoteiData As WK_YOTEI = Me.YOTEI(intMonth)
             ' The plan rows for this month are written starting at intRow1.
-            yoteiData.OutputExcel2(xls, blnDotoku, intRow1, intRow1, intStartCol)
+            yoteiData.OutputExcel2(xls, blnDotoku, intRow1, intRow2, intStartCol)
         Else
             Dim tans As List(Of REP_TANGEN) = TangenInMonth(intMonth)
 
