@@ -101,7 +101,7 @@ Public Class ReportUnility
         ' The drawable width is 420 mm minus the margins, converted to inches, minus sngLeftWidth.
         ' It is then shared equally among the categories.
         Dim sngWidth As Single = (420 - P_左余白 - P_右余白) / 25.4 - sngLeftWidth
-        Dim sngX As Single = P_月横科目幅
+        Dim sngX As Single = sngLeftWidth
         sngWidth /= lstBunrui.Count
         ' Each legend cell is capped. For example, 10 inches over 4 categories gives 2.5 per cell,
         ' which is reduced to the cap.
