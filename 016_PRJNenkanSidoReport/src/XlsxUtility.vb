@@ -113,6 +113,8 @@ Public Class XlsxUtility
         Runtime.InteropServices.Marshal.ReleaseComObject(xlShapeHead2)
         Runtime.InteropServices.Marshal.ReleaseComObject(xlShapeSideHoriL)
         Runtime.InteropServices.Marshal.ReleaseComObject(xlShapeSideHoriR)
+        Runtime.InteropServices.Marshal.ReleaseComObject(xlShapeSideVer1)
+        Runtime.InteropServices.Marshal.ReleaseComObject(xlShapeSideVer2)
         For i As Integer = 0 To xlGroupShapes.Count - 1
             Runtime.InteropServices.Marshal.ReleaseComObject(xlGroupShapes(i))
         Next
@@ -153,6 +155,7 @@ Public Class XlsxUtility
         Dim xlShape道徳内容項目 As Excel.Shape = AddTextBox("◆ 道徳内容項目", stpSttX, stpSttY, intWid1, stpHeight)
         xlShape道徳内容項目.Line.Visible = Core.MsoTriState.msoFalse
         xlShape道徳内容項目.Line.Weight = 0
+        Runtime.InteropServices.Marshal.ReleaseComObject(xlShape道徳内容項目)
         stpSttY = stpSttY + stpHeight
         ' L_SY_DOTOKU_NERAI must hold at least four entries. Each aim box is as tall as its rows,
         ' 12 points per row counted by RowCount.
@@ -168,8 +171,6 @@ Public Class XlsxUtility
             ' cells.
             Dim objKResult As SY_DOTOKU_NAIYO_KOMOKU = SY.L_SY_DOTOKU_NAIYO_KOMOKU.Pickup(intNen, lst(i)(1))
             Dim objCResult As SY_DOTOKU_NAIYO_KOMOKU = SY.L_SY_DOTOKU_NAIYO_KOMOKU.Pickup(intNen, lst(i)(3))
-
-            XlShape左.Add(AddTextBox(lst(i)(1).ToString, stpSttX + intWid1, stpSttY, intWid2, stpHeight))
 
             If objKResult IsNot Nothing Then
                 Dim xlKNoShape As Excel.Shape = AddTextBox(lst(i)(1).ToString, stpSttX + intWid1, stpSttY, intWid2, stpHeight)
@@ -197,7 +198,7 @@ Public Class XlsxUtility
             stpSttY += stpHeight
         Next
 
-        ' Only shapes collected in XlShape左 and the four aim boxes are grouped and released.
+        ' Only shapes collected in XlShape左 and the four aim boxes are grouped.
         xlShape小中.Select()
         xlShape小高.Select(False)
         xlShape中中.Select(False)
