@@ -83,7 +83,7 @@ Public Class ComClassicComboBox : Inherits ComboBox
     End Sub
     Protected Overrides Sub OnSelectedIndexChanged(e As EventArgs)
         Try
-            Me.FindForm.Cursor = Cursors.WaitCursor
+            If Me.FindForm IsNot Nothing Then Me.FindForm.Cursor = Cursors.WaitCursor
 
             ' Changes while the control lacks focus, such as binding in CreateList, are not
             ' recorded.
@@ -110,7 +110,7 @@ Public Class ComClassicComboBox : Inherits ComboBox
             RaiseEvent CustomSelectedIndexChanged(Me, e)
 
         Finally
-            Me.FindForm.Cursor = Cursors.Default
+            If Me.FindForm IsNot Nothing Then Me.FindForm.Cursor = Cursors.Default
         End Try
     End Sub
 
