@@ -101,9 +101,8 @@ Public Class ComClassicComboBox2
                         Exit For
                     End If
                 Next
-
-                ImmReleaseContext((Me.Handle).ToInt32, hi)
             End If
+            ImmReleaseContext((Me.Handle).ToInt32, hi)
         End If
 
         ' Always passed on so the control still handles every message.
@@ -124,9 +123,10 @@ Public Class ComClassicComboBox2
     Public Event CustomSelectedIndexChanged As ComClassicComboBox2.CustomSelectedIndexChangedEventHandler
 
     Private Sub ComClassicComboBox_SelectedIndexChanged(sender As Object, e As EventArgs) Handles Me.SelectedIndexChanged
+        Dim cursorForm As Form = Me.FindForm
         Try
             ' The Finally block restores the cursor even if a handler throws.
-            Me.FindForm.Cursor = Cursors.WaitCursor
+            If cursorForm IsNot Nothing Then cursorForm.Cursor = Cursors.WaitCursor
 
             ' Only changes made while focused are recorded, so programmatic fills before entry are
             ' not.
@@ -153,7 +153,7 @@ Public Class ComClassicComboBox2
             RaiseEvent CustomSelectedIndexChanged(sender, e)
 
         Finally
-            Me.FindForm.Cursor = Cursors.Default
+            If cursorForm IsNot Nothing Then cursorForm.Cursor = Cursors.Default
         End Try
     End Sub
 
@@ -266,6 +266,7 @@ Public Class ComClassicComboBox2
                 ' Setting Text re-enters this method; the second pass is within the limit.
                 ' MaxLength 5, "abcdefg" becomes "abcde".
                 Me.Text = Me.Text.Substring(0, Me._MaxLength)
+                Exit Sub
             End If
         End If
 
