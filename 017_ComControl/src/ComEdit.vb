@@ -210,7 +210,8 @@ Public Class ComEdit
         End Get
         Set(value As Boolean)
             ' A read-only box gets a menu with Copy only. Setting False rebuilds the editing menu,
-            ' with the Excel item only when EnableFromExcel is on.
+            ' with the Excel item only when EnableFromExcel is on and the last-week item only when
+            ' EnableFromLastWeek is on.
             If value Then
                 If CustomMenu IsNot Nothing Then
                     CustomMenu.Dispose()
@@ -233,6 +234,9 @@ Public Class ComEdit
                 CustomMenu.Items.Add("クリア", Nothing, New EventHandler(AddressOf ContextMenuClear))
                 If mblnEnableFormExcel Then
                     CustomMenu.Items.Add("Excelから貼り付け", Nothing, New EventHandler(AddressOf ContextMenuExcel))
+                End If
+                If mblnEnableFormLastWeek Then
+                    CustomMenu.Items.Add("前週の貼り付け", Nothing, New EventHandler(AddressOf ContextMenuLastWeek))
                 End If
 
                 Me.ContextMenuStrip = CustomMenu
@@ -474,7 +478,9 @@ Public Class ComEdit
             If Me.Enabled Then
                 Me.BackColor = mclrOriginal
             Else
+                Dim clrKeep As Color = mclrOriginal
                 Me.BackColor = System.Drawing.Color.FromKnownColor(System.Drawing.KnownColor.Control)
+                mclrOriginal = clrKeep
             End If
         End If
 
@@ -516,7 +522,7 @@ Public Class ComEdit
                 Else
                     Dim sTemp As String = Me.Text
                     Dim iPos As Integer = Me.SelectionStart
-                    While ComShare.clsUtil.LenB(sTemp) > Me.MaxLength
+                    While ComShare.clsUtil.LenB(sTemp) > Me.MaxLength AndAlso iPos > 0
                         sTemp = sTemp.Remove(iPos - 1, 1)
                         iPos -= 1
                     End While
