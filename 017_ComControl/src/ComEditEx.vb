@@ -261,10 +261,11 @@ Public Partial Class ComEditEx
                 ' Drops characters just left of the caret until LenB fits, so the newest typed or
                 ' pasted characters go first. Example: caret at 7 and two characters over removes
                 ' indexes 6 and 5, leaving the caret at 5.
-                Do While clsUtil.LenB(s) > txtText.MaxLength
+                Do While clsUtil.LenB(s) > txtText.MaxLength AndAlso i > 0
                     s = s.Remove(i - 1, 1)
                     i = i - 1
                 Loop
+                If clsUtil.LenB(s) > txtText.MaxLength Then s = clsUtil.LeftB(s, txtText.MaxLength)
                 txtText.Text = s
                 ' Assigning Text moves the caret, so it is put back where the removed characters
                 ' ended.
@@ -372,6 +373,7 @@ Public Partial Class ComEditEx
     Private Sub CreateContextMenu()
         ' Rebuilt from the current ReadOnly, PasswordChar and Excel flags, so those properties can
         ' be set in any order.
+        If _Menu IsNot Nothing Then _Menu.Dispose()
         _Menu = New ContextMenuStrip
 
         '入力制御
@@ -396,6 +398,13 @@ Public Partial Class ComEditEx
         End If
 
         txtText.ContextMenuStrip = _Menu
+    End Sub
+
+    Private Sub ComEditEx_Disposed(sender As Object, e As EventArgs) Handles Me.Disposed
+        If _Menu IsNot Nothing Then
+            _Menu.Dispose()
+            _Menu = Nothing
+        End If
     End Sub
 
     ''' <summary>
@@ -454,7 +463,7 @@ Public Partial Class ComEditEx
 
         '貼り付けデータを取得
 
-        Dim strData As String = Clipboard.GetText().TrimEnd()
+        Dim strData As String = Clipboard.GetText().TrimEnd(ControlChars.Cr, ControlChars.Lf)
         strData = clsUtil.PasteTextHenkan(strData)
 
         ' Rows split only on CRLF; a lone LF stays inside its row as a line break within a cell
