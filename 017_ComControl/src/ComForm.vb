@@ -119,7 +119,13 @@ Public Class ComForm
         ' InitializeComponent() 呼び出しの後で初期化を追加します。
         AddHandler Application.ThreadException, AddressOf Application_ThreadException
         AddHandler System.Threading.Thread.GetDomain.UnhandledException, AddressOf Application_UnhandledException
+        AddHandler Me.Disposed, AddressOf ComForm_Disposed
 
+    End Sub
+
+    Private Sub ComForm_Disposed(ByVal sender As Object, ByVal e As System.EventArgs)
+        RemoveHandler Application.ThreadException, AddressOf Application_ThreadException
+        RemoveHandler System.Threading.Thread.GetDomain.UnhandledException, AddressOf Application_UnhandledException
     End Sub
 
     ''' <summary>
@@ -255,7 +261,7 @@ Public Class ComForm
     ''' Me.Close() is not affected.
     ''' </summary>
     Protected Overrides Sub WndProc(ByRef m As System.Windows.Forms.Message)
-        If m.Msg = &H112 And m.WParam.ToInt32 = &HF060 Then
+        If m.Msg = &H112 AndAlso m.WParam.ToInt32 = &HF060 Then
 
         Else
             MyBase.WndProc(m)
