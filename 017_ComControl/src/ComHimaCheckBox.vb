@@ -50,7 +50,7 @@ Public Class ComHimaCheckBox
             ' Either name is enough. The control takes the size of the joined image.
             If Not (String.IsNullOrEmpty(_BoxImageName)) OrElse Not (String.IsNullOrEmpty(_TextImageName)) Then
                 CreateImage()
-                Me.Size = _Image.Size
+                If Not (_Image Is Nothing) Then Me.Size = _Image.Size
 
             Else
                 If Not (_Image Is Nothing) Then _Image.Dispose()
@@ -74,7 +74,7 @@ Public Class ComHimaCheckBox
 
             If Not (String.IsNullOrEmpty(_BoxImageName)) OrElse Not (String.IsNullOrEmpty(_TextImageName)) Then
                 CreateImage()
-                Me.Size = _Image.Size
+                If Not (_Image Is Nothing) Then Me.Size = _Image.Size
 
             Else
                 If Not (_Image Is Nothing) Then _Image.Dispose()
@@ -182,6 +182,7 @@ Public Class ComHimaCheckBox
 
         If Not (_Image Is Nothing) Then
             _Image.Dispose()
+            _Image = Nothing
         End If
 
         If Not (BoxImage Is Nothing) OrElse Not (TextImage Is Nothing) Then
@@ -226,6 +227,9 @@ Public Class ComHimaCheckBox
             End Using
 
         End If
+
+        If Not (BoxImage Is Nothing) Then BoxImage.Dispose()
+        If Not (TextImage Is Nothing) Then TextImage.Dispose()
 
         Me.Invalidate()
 
