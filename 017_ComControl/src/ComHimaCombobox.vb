@@ -277,17 +277,21 @@ Public Class ComHimaCombobox
         Using g As Graphics = Graphics.FromImage(_Image)
             ' Black is made transparent at the end, so the corners outside the path vanish.
             ' Any pure black pixel in the text or border disappears too.
-            g.FillRectangle(New SolidBrush(Color.Black), Me.ClientRectangle)
+            Using blackBrush As New SolidBrush(Color.Black)
+                g.FillRectangle(blackBrush, Me.ClientRectangle)
+            End Using
             ' The border is the outer path filled in BorderColor with the inner path, inset by
             ' _BorderWidth, painted over it.
             If _BorderWidth <> 0 Then
-                Dim it_Path As Drawing2D.GraphicsPath = GetControlPath(0, False)
-                g.FillPath(New SolidBrush(_BorderColor), it_Path)
-                g.DrawPath(New Pen(_BorderColor, 1), it_Path)
+                Using it_Path As Drawing2D.GraphicsPath = GetControlPath(0, False), borderBrush As New SolidBrush(_BorderColor), borderPen As New Pen(_BorderColor, 1)
+                    g.FillPath(borderBrush, it_Path)
+                    g.DrawPath(borderPen, it_Path)
+                End Using
             End If
-            Dim Path As Drawing2D.GraphicsPath = GetControlPath(_BorderWidth, False)
-            g.FillPath(New SolidBrush(_InnerBackColor), Path)
-            g.DrawPath(New Pen(_InnerBackColor, 1), Path)
+            Using Path As Drawing2D.GraphicsPath = GetControlPath(_BorderWidth, False), innerBrush As New SolidBrush(_InnerBackColor), innerPen As New Pen(_InnerBackColor, 1)
+                g.FillPath(innerBrush, Path)
+                g.DrawPath(innerPen, Path)
+            End Using
             ' Example: width 200, radius 10 gives 180. A 20-pixel arrow is drawn at x = 200 -
             ' 20 - 10 = 170, and the text width drops by 30 to 150.
             _DispWidth = Me.ClientSize.Width - 2 * _Radius
@@ -295,25 +299,27 @@ Public Class ComHimaCombobox
                 If String.IsNullOrEmpty(_ButtonImage) = False Then
                     ' A missing resource returns Nothing and no arrow is drawn. A resource
                     ' that is not a Bitmap makes the CType throw.
-                    Dim bmp As Bitmap = CType(My.Resources.ResourceManager.GetObject(_ButtonImage, My.Resources.Culture), Bitmap)
-                    If bmp IsNot Nothing Then
-                        Dim x As Integer = CInt(Me.ClientSize.Width - 2 * _Radius - bmp.Width / 2)
-                        Dim y As Integer = CInt(Me.ClientSize.Height / 2 - bmp.Size.Height / 2)
-                        g.DrawImage(bmp, x, y)
-                        _DispWidth -= (2 * _Radius + CInt(bmp.Width / 2))
-                    End If
+                    Using bmp As Bitmap = CType(My.Resources.ResourceManager.GetObject(_ButtonImage, My.Resources.Culture), Bitmap)
+                        If bmp IsNot Nothing Then
+                            Dim x As Integer = CInt(Me.ClientSize.Width - 2 * _Radius - bmp.Width / 2)
+                            Dim y As Integer = CInt(Me.ClientSize.Height / 2 - bmp.Size.Height / 2)
+                            g.DrawImage(bmp, x, y)
+                            _DispWidth -= (2 * _Radius + CInt(bmp.Width / 2))
+                        End If
+                    End Using
                 End If
             End If
             If Me.SelectedItem IsNot Nothing Then
                 Dim h As Integer = CInt(Math.Ceiling(Me.Font.GetHeight))
                 Dim r As New Rectangle(_Radius, 0, _DispWidth, Me.ClientSize.Height)
-                Dim p As New Drawing2D.GraphicsPath
-                p.StartFigure()
-                p.AddRectangle(r)
-                p.CloseFigure()
-                ' Clipped so long text cannot run under the arrow.
-                g.SetClip(p)
-                g.DrawString(Me.SelectedItem.ToString, Me.Font, New SolidBrush(Me.ForeColor), _Radius, CInt(Me.ClientSize.Height / 2 - h / 2))
+                Using p As New Drawing2D.GraphicsPath, textBrush As New SolidBrush(Me.ForeColor)
+                    p.StartFigure()
+                    p.AddRectangle(r)
+                    p.CloseFigure()
+                    ' Clipped so long text cannot run under the arrow.
+                    g.SetClip(p)
+                    g.DrawString(Me.SelectedItem.ToString, Me.Font, textBrush, _Radius, CInt(Me.ClientSize.Height / 2 - h / 2))
+                End Using
             End If
         End Using
         _Image.MakeTransparent(Color.Black)
