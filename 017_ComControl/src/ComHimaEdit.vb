@@ -215,6 +215,7 @@ Public Class ComHimaEdit
 
         '新しいImageの生成
         Dim bitmap As Bitmap = My.Resources.Resources.ResourceManager.GetObject(_ImageName, My.Resources.Resources.Culture)
+        If bitmap Is Nothing Then Return
 
         'Imageの開放
         If Not _Image Is Nothing Then
@@ -224,6 +225,7 @@ Public Class ComHimaEdit
 
         'コントロールのサイズに合わせて新しい背景BMPの作成
         _Image = New Bitmap(bitmap)
+        bitmap.Dispose()
 
         'Captionの描画
         If Not String.IsNullOrEmpty(_Caption) AndAlso Not _TextBox.Visible Then
@@ -244,7 +246,9 @@ Public Class ComHimaEdit
             Using grp As Graphics = Graphics.FromImage(_Image)
                 Dim drawY As Integer = (_Image.Size.Height - fHeight) / 2
 
-                grp.DrawString(_Caption, Font, New SolidBrush(ForeColor), drawX, drawY)
+                Using brush As New SolidBrush(ForeColor)
+                    grp.DrawString(_Caption, Font, brush, drawX, drawY)
+                End Using
             End Using
 
         End If
