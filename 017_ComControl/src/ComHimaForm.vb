@@ -37,6 +37,7 @@ Public Class ComHimaForm
     ''' </summary>
     Protected _MenuNo As clsCst.メニューNO = Nothing
     Private _UseMaximumButton As Boolean = True
+    Private _CursorBeforeHide As Cursor = Nothing
 
     Protected _TitleKind As タイトル種類 = タイトル種類.ログイン
 
@@ -640,6 +641,7 @@ Public Class ComHimaForm
                 If g Is Nothing = False Then
                     g.Dispose()
                 End If
+                bmpTmp.Dispose()
             End Try
         End If
 
@@ -673,11 +675,13 @@ Public Class ComHimaForm
                 Dim iStartY As Integer = CInt((imgBack.Size.Height - imgHimawari.Size.Height) / 2) + icoTopMargin
                 g2.DrawImage(imgHimawari, icoTop, iStartY)
                 icoTop += imgHimawari.Size.Width + 10
+                imgHimawari.Dispose()
 
                 Dim imgLogo As Bitmap = My.Resources.ログインタイトルロゴ
                 iStartY = CInt((imgBack.Size.Height - imgLogo.Size.Height) / 2) + icoTopMargin
                 g2.DrawImage(imgLogo, icoTop, iStartY)
                 icoTop += imgLogo.Size.Width + 6
+                imgLogo.Dispose()
 
                 Dim imgNendo As Bitmap = My.Resources.ログインタイトル年度
                 iStartY = CInt((imgBack.Size.Height - imgNendo.Size.Height) / 2) + icoTopMargin
@@ -686,6 +690,7 @@ Public Class ComHimaForm
                 ' The year is written centred over the year plate just drawn, using the same
                 ' rectangle.
                 Dim rect As New Rectangle(icoTop, iStartY, imgNendo.Size.Width, imgNendo.Size.Height)
+                imgNendo.Dispose()
                 Dim sf As New StringFormat
                 sf.Alignment = StringAlignment.Center
                 sf.LineAlignment = StringAlignment.Center
@@ -751,6 +756,7 @@ Public Class ComHimaForm
                         Dim iIstartY As Integer = CInt((imgBack.Size.Height - imgIcon.Size.Height) / 2) + icoTopMargin
                         g2.DrawImage(imgIcon, icoTop, iIstartY)
                         icoTop += imgIcon.Size.Width + 10
+                        imgIcon.Dispose()
                     End If
                 End If
 
@@ -763,7 +769,7 @@ Public Class ComHimaForm
                     ' Centred on the font's line height, not on the measured text, so every title
                     ' sits at the same height whatever its characters.
                     Dim iStartY As Integer = CInt((imgBack.Size.Height - fontHeight) / 2) + icoTopMargin
-                    g2.DrawString(_Title, f, New SolidBrush(Color.White), icoTop, iStartY)
+                    g2.DrawString(_Title, f, Brushes.White, icoTop, iStartY)
                     ' The subtitle starts right after the measured title width, which includes
                     ' MeasureString's padding.
                     icoTop += CInt(Math.Ceiling(sizeTitle.Width))
@@ -772,10 +778,13 @@ Public Class ComHimaForm
                         Dim f3 As New System.Drawing.Font("メイリオ", 15, FontStyle.Bold)
                         Dim fontHeight3 As Integer = CInt(Math.Ceiling(f3.GetHeight()))
                         iStartY = CInt((imgBack.Size.Height - fontHeight3) / 2) + icoTopMargin
-                        g2.DrawString(_SubTitle, f3, New System.Drawing.SolidBrush(Color.White), icoTop, iStartY)
+                        g2.DrawString(_SubTitle, f3, Brushes.White, icoTop, iStartY)
+                        f3.Dispose()
                     End If
+                    f.Dispose()
                 End If
             End If
+            imgBack.Dispose()
 
         Finally
             If g2 Is Nothing = False Then
@@ -933,6 +942,7 @@ Public Class ComHimaForm
         ' reference use the base Show, and Opacity is then set only by OnShown.
         MyBase.Show()
         Me.Opacity = 1
+        Me.RestoreCursor()
     End Sub
 
     ''' <summary>
@@ -942,6 +952,7 @@ Public Class ComHimaForm
     Public Overloads Sub Show(ByVal owner As Form)
         MyBase.Show(owner)
         Me.Opacity = 1
+        Me.RestoreCursor()
     End Sub
 
     ''' <summary>
@@ -951,8 +962,16 @@ Public Class ComHimaForm
         ' Made transparent before hiding, so a later Show does not display a stale frame before
         ' Opacity returns to 1.
         Me.Opacity = 0
+        If _CursorBeforeHide Is Nothing Then _CursorBeforeHide = Me.Cursor
         Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
         MyBase.Hide()
+    End Sub
+
+    Private Sub RestoreCursor()
+        If _CursorBeforeHide Is Nothing = False Then
+            Me.Cursor = _CursorBeforeHide
+            _CursorBeforeHide = Nothing
+        End If
     End Sub
 
 
