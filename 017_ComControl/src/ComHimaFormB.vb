@@ -684,7 +684,7 @@ Public Class ComHimaFormB
     End Property
     Private _ZenkoKanri As Boolean = False
 
-    <DefaultValue(False)> _
+    <DefaultValue(True)> _
     Public Property 全校年度コンボ使用() As Boolean
         Get
             Return _UseNendoCombo
@@ -941,7 +941,9 @@ Public Class ComHimaFormB
             End If
 
             If (p_TitleSenseiNM = "") Then
-                Me.Text += " - " + DBGlobal.G_TC.D_TC_INFO.TeacherNm + " 先生"
+                If (DBGlobal.G_TC IsNot Nothing) Then
+                    Me.Text += " - " + DBGlobal.G_TC.D_TC_INFO.TeacherNm + " 先生"
+                End If
             Else
                 Me.Text += " - " + p_TitleSenseiNM + " 先生"
             End If
@@ -2191,7 +2193,9 @@ Public Class ComHimaFormB
                         DBGlobal.G_DB.Connect()
                         connected = False
                     End If
-                    C_CL.LoadData(G_TeacherId, G_ClassId)
+                    If (C_CL IsNot Nothing) Then
+                        C_CL.LoadData(G_TeacherId, G_ClassId)
+                    End If
                 Finally
                     If (connected = False) Then
                         DBGlobal.G_DB.DisConnect(True)
