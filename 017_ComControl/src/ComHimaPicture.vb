@@ -344,6 +344,7 @@ Public Class ComHimaPicture
                     g.SetClip(gp)
                     g.DrawImage(Center, _FrameSize, _FrameSize, _Image.Size.Width - 2 * _FrameSize, _Image.Height - 2 * _FrameSize)
                 Finally
+                    gp.Dispose()
                     If g IsNot Nothing Then
                         g.Dispose()
                     End If
@@ -372,7 +373,9 @@ Public Class ComHimaPicture
                         ' control width 100, text width 40 gives x = 30 + DisplayPositionX.
                         intX = CInt(Me.Size.Width / 2 - SF.Width / 2) + _DisplayPositionX
                         intY = CInt((Me.Size.Height / 2) - (f.GetHeight() / 2)) + _DisplayPositionY
-                        g2.DrawString(_Caption, f, New SolidBrush(_CaptionColor), intX, intY)
+                        Using br As New SolidBrush(_CaptionColor)
+                            g2.DrawString(_Caption, f, br, intX, intY)
+                        End Using
                     Finally
                         If f IsNot Nothing Then
                             f.Dispose()
@@ -399,6 +402,10 @@ Public Class ComHimaPicture
         Dim g As Graphics
 
         If _Image Is Nothing Then
+            Exit Sub
+        End If
+
+        If Me.ClientSize.Width <= 0 OrElse Me.ClientSize.Height <= 0 Then
             Exit Sub
         End If
 
@@ -435,6 +442,10 @@ Public Class ComHimaPicture
         If _Image IsNot Nothing Then
             _Image.Dispose()
             _Image = Nothing
+        End If
+        If _FullImage IsNot Nothing Then
+            _FullImage.Dispose()
+            _FullImage = Nothing
         End If
     End Sub
 End Class
