@@ -107,6 +107,7 @@ Public Class ComHimaSensei
         If Img IsNot Nothing Then
             ' Draw on a copy so the resource bitmap is not changed.
             _Image = New Bitmap(Img)
+            Img.Dispose()
 
             If _ShowIcon Then
                 'アイコン追加
@@ -180,10 +181,14 @@ Public Class ComHimaSensei
                     ' takes its family from Me.Font.
                     Do While True
                         Dim SZ As SizeF = g2.MeasureString(_ClassName, f, 1000)
-                        If Math.Round(SZ.Width) <= _MaximumCaptionSize Then
+                        If Math.Round(SZ.Width) <= _MaximumCaptionSize OrElse f.SizeInPoints <= 1 Then
                             Exit Do
                         End If
-                        f = New Font(Me.Font.FontFamily, f.SizeInPoints - 1, f.Style)
+                        Dim fSmall As New Font(Me.Font.FontFamily, f.SizeInPoints - 1, f.Style)
+                        If f IsNot _ClassFont Then
+                            f.Dispose()
+                        End If
+                        f = fSmall
                     Loop
                 End If
 
@@ -194,7 +199,12 @@ Public Class ComHimaSensei
 
                 'クラス名を表示
                 If _ShowClass AndAlso String.IsNullOrEmpty(_ClassName) = False Then
-                    g2.DrawString(_ClassName, f, New SolidBrush(Me.ForeColor), intSpace, intY)
+                    Using br As New SolidBrush(Me.ForeColor)
+                        g2.DrawString(_ClassName, f, br, intSpace, intY)
+                    End Using
+                End If
+                If f IsNot _ClassFont Then
+                    f.Dispose()
                 End If
 
                 ' The teacher font applies only when the class line is shown; otherwise the
@@ -210,10 +220,14 @@ Public Class ComHimaSensei
                 If _MaximumCaptionSize <> 0 Then
                     Do While True
                         Dim SZ As SizeF = g2.MeasureString(_Caption, f, 1000)
-                        If Math.Round(SZ.Width) <= _MaximumCaptionSize Then
+                        If Math.Round(SZ.Width) <= _MaximumCaptionSize OrElse f.SizeInPoints <= 1 Then
                             Exit Do
                         End If
-                        f = New Font(Me.Font.FontFamily, f.SizeInPoints - 1, f.Style)
+                        Dim fSmall As New Font(Me.Font.FontFamily, f.SizeInPoints - 1, f.Style)
+                        If f IsNot _SenseiFont AndAlso f IsNot Me.Font Then
+                            f.Dispose()
+                        End If
+                        f = fSmall
                     Loop
                 End If
 
@@ -227,7 +241,12 @@ Public Class ComHimaSensei
                     intY = CInt((_Image.Size.Height - intSizeH - 4 - intH) / 2) + intSizeH
                 End If
 
-                g2.DrawString(_Caption, f, New SolidBrush(Me.ForeColor), intSpace, intY)
+                Using br As New SolidBrush(Me.ForeColor)
+                    g2.DrawString(_Caption, f, br, intSpace, intY)
+                End Using
+                If f IsNot _SenseiFont AndAlso f IsNot Me.Font Then
+                    f.Dispose()
+                End If
             Finally
                 If g2 IsNot Nothing Then
                     g2.Dispose()
