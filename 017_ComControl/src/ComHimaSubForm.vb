@@ -413,9 +413,13 @@ Public Class ComHimaSubForm
 
 #Region "サイズを変更した時に実行する"
     Protected Overrides Sub OnSizeChanged(ByVal e As System.EventArgs)
+        MyBase.OnSizeChanged(e)
         ' With ImageUpdateMode off, the old bitmap is kept at its old size until a resize happens
         ' with the mode back on.
         If _ImageUpdateMode = False Then
+            Exit Sub
+        End If
+        If ClientSize.Width = 0 OrElse ClientSize.Height = 0 Then
             Exit Sub
         End If
         If Not _Image Is Nothing Then
@@ -429,6 +433,7 @@ Public Class ComHimaSubForm
 
 #Region "フォントを変更した時に実行する"
     Protected Overrides Sub OnFontChanged(ByVal e As System.EventArgs)
+        MyBase.OnFontChanged(e)
         CreateImage()
     End Sub
 #End Region
@@ -465,6 +470,19 @@ Public Class ComHimaSubForm
         GC.WaitForPendingFinalizers()
         GC.Collect()
     End Sub
+
+    Protected Overrides Sub OnVisibleChanged(e As EventArgs)
+        ' A form shown again after closing gets its handlers and bitmap back.
+        If Me.Visible AndAlso _Image Is Nothing Then
+            AddHandler Application.ThreadException, AddressOf Application_ThreadException
+            AddHandler System.Threading.Thread.GetDomain.UnhandledException, AddressOf Application_UnhandledException
+            If ClientSize.Width > 0 AndAlso ClientSize.Height > 0 Then
+                _Image = New Bitmap(ClientSize.Width, ClientSize.Height)
+                CreateImage()
+            End If
+        End If
+        MyBase.OnVisibleChanged(e)
+    End Sub
 #End Region
 
 #Region "パスの取得"
@@ -499,7 +517,7 @@ Public Class ComHimaSubForm
 
 #Region "画像の作成"
     Private Sub CreateImage()
-        If _ImageUpdateMode = False Then
+        If _ImageUpdateMode = False OrElse _Image Is Nothing Then
             Exit Sub
         End If
         ' Orange is used only for a value outside the listed colours.
@@ -524,10 +542,13 @@ Public Class ComHimaSubForm
             ' Order matters. Key colour first, then the whole rounded shape in the title colour,
             ' then the interior in BackColor. A BackColor equal to TransparencyKey would turn the
             ' interior see-through.
-            g.FillRectangle(New SolidBrush(TransparencyKey), Me.ClientRectangle) ' 背景色にする
-            Dim fp = GetFormPath() ' フォームパス取得
-            g.FillPath(New SolidBrush(col), fp)  ' タイトル色を塗る
-            g.DrawPath(New Pen(col, 1), fp) ' 枠線を付ける.
+            Using bk As New SolidBrush(TransparencyKey)
+                g.FillRectangle(bk, Me.ClientRectangle) ' 背景色にする
+            End Using
+            Using fp As System.Drawing.Drawing2D.GraphicsPath = GetFormPath(), tb As New SolidBrush(col), pn As New Pen(col, 1) ' フォームパス取得
+                g.FillPath(tb, fp)  ' タイトル色を塗る
+                g.DrawPath(pn, fp) ' 枠線を付ける.
+            End Using
 
             '内部を塗る
             Dim iB_LEFT As Integer = _BorderWidth
@@ -536,7 +557,9 @@ Public Class ComHimaSubForm
             ' with border 4 and title 38 gives an interior of (4, 38, 539, 342).
             Dim iB_WIDTH As Integer = ClientSize.Width - (2 * _BorderWidth)
             Dim iB_HEIGHT As Integer = ClientSize.Height - _TitleHeight - _BorderWidth
-            g.FillRectangle(New SolidBrush(Me.BackColor), New Rectangle(iB_LEFT, iB_TOP, iB_WIDTH, iB_HEIGHT))
+            Using ib As New SolidBrush(Me.BackColor)
+                g.FillRectangle(ib, New Rectangle(iB_LEFT, iB_TOP, iB_WIDTH, iB_HEIGHT))
+            End Using
 
             Dim fonty As Integer
             '文字位置設定
@@ -554,7 +577,9 @@ Public Class ComHimaSubForm
             '文字設定
             fonty = Math.Ceiling(Me.Font.GetHeight())
             ' Centres one text line in the bar. A 38 px bar and a 24 px line give y = 7.
-            g.DrawString(_TitleSring, Me.Font, New SolidBrush(_TitleForeColor), xPt, CInt((_TitleHeight - fonty) / 2))
+            Using fb As New SolidBrush(_TitleForeColor)
+                g.DrawString(_TitleSring, Me.Font, fb, xPt, CInt((_TitleHeight - fonty) / 2))
+            End Using
 
         End Using
         Invalidate()
@@ -566,7 +591,10 @@ Public Class ComHimaSubForm
         ' Below the title bar a press starts tracking only when a resize cursor is showing. In the
         ' bar it always starts a move.
         If e.Location.Y > _TitleHeight Then
-            If MyBase.Cursor = System.Windows.Forms.Cursors.Default Then Exit Sub
+            If MyBase.Cursor = System.Windows.Forms.Cursors.Default Then
+                MyBase.OnMouseDown(e)
+                Exit Sub
+            End If
         End If
         _DownFlag = True
         _DownPoint = PointToScreen(e.Location)
@@ -659,7 +687,7 @@ Public Class ComHimaSubForm
                 Case EnumResizeType.Left
                     ' The left edge follows the mouse and the width changes by the opposite
                     ' amount, so the right edge stays put.
-                    Me.Left = Me.Left + (p.X - _DownPoint.X)
+                    Dim iRight As Integer = Me.Right
 
                     'マウスの位置に合わせてフォーム幅を変更する
                     Me.Width = Me.Width + _DownPoint.X - p.X
@@ -667,6 +695,7 @@ Public Class ComHimaSubForm
                     '最小幅の制限
                     If Me.Width < _MinimumWidth Then Me.Width = _MinimumWidth
                     If Me.Width > _MaximumWidth Then Me.Width = _MaximumWidth
+                    Me.Left = iRight - Me.Width
 
                 Case EnumResizeType.Right
                     'マウスの位置に合わせてフォーム幅を変更する
