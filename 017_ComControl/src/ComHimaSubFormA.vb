@@ -181,7 +181,7 @@ Public Class ComHimaSubFormA
             btnClose.Location = New Point(iLeft, btnClose.Location.Y)
             ' The delete button is right-aligned with a 20 px margin.
             iLeft = pnlBottom.Width - btnDelete.Width - 20
-            btnDelete.Location = New Point(iLeft, btnOK.Top - CInt((btnOK.Height - btnDelete.Height) / 2))
+            btnDelete.Location = New Point(iLeft, btnOK.Top + CInt((btnOK.Height - btnDelete.Height) / 2))
         Else
             iLeft = CInt(pnlBottom.Size.Width / 2 - btnClose.Size.Width / 2)
             btnClose.Location = New Point(iLeft, btnClose.Location.Y)
