@@ -134,18 +134,18 @@ Public Class ComHimaSubPanel
             Case タイトルカラー.イエロー : TitleColor = Color.FromArgb(255, 240, 155)
             Case タイトルカラー.ブラウン : TitleColor = Color.FromArgb(110, 90, 70)
         End Select
-        Using g As Graphics = Graphics.FromImage(_Image)
+        Using g As Graphics = Graphics.FromImage(_Image), titleBrush As New SolidBrush(TitleColor), backBrush As New SolidBrush(BackColor)
             ' The whole area is filled in the title colour and then the inside is covered with
             ' BackColor, which leaves a frame. For example, 200x100 with a border of 2 gives an
             ' inner area of 196x96 at (2,2).
             If _BorderWidth > 0 Then
-                g.FillRectangle(New SolidBrush(TitleColor), ClientRectangle)
-                g.FillRectangle(New SolidBrush(BackColor), _BorderWidth, _BorderWidth, ClientSize.Width - (2 * _BorderWidth), ClientSize.Height - (2 * _BorderWidth))
+                g.FillRectangle(titleBrush, ClientRectangle)
+                g.FillRectangle(backBrush, _BorderWidth, _BorderWidth, ClientSize.Width - (2 * _BorderWidth), ClientSize.Height - (2 * _BorderWidth))
             Else
-                g.FillRectangle(New SolidBrush(BackColor), ClientRectangle)
+                g.FillRectangle(backBrush, ClientRectangle)
             End If
             If Not String.IsNullOrEmpty(_TitleString) Then
-                g.DrawString(_TitleString, Font, New SolidBrush(TitleColor), Padding.Left, Padding.Top)
+                g.DrawString(_TitleString, Font, titleBrush, Padding.Left, Padding.Top)
             End If
         End Using
         Invalidate()
