@@ -45,10 +45,10 @@ Public Class ComHimaSubjectCombo
         Set(ByVal value As Integer)
             If Not _Kamoku Then
 
-                ' The same mapping as in the getter is applied before the search. If no item
+                ' The getter's mapping is reversed before the search. If no item
                 ' matches, the selection and G_SubjectCd stay unchanged.
-                If value = CInt(ComShare.CS.InputCharTypeExtend.ToID(ComShare.CS.clsCst.教科コード.外国語)) Then
-                    value = 外国語教科変換コード
+                If value = 外国語教科変換コード Then
+                    value = CInt(ComShare.CS.InputCharTypeExtend.ToID(ComShare.CS.clsCst.教科コード.外国語))
                 End If
                 For i = 0 To Items.Count - 1
                     Dim sbj As TaldeLix.SY_SUBJECT = CType(Items(i), TaldeLix.SY_SUBJECT)
@@ -56,7 +56,7 @@ Public Class ComHimaSubjectCombo
                         SelectedIndex = i
                         ' The remembered global subject changes only when a match is found.
                         ' Initialize reads it to restore the last choice.
-                        ComShare.GL.clsGlobal.G_SubjectCd = value
+                        ComShare.GL.clsGlobal.G_SubjectCd = Me.SelectedValue
                         Exit For
                     End If
                 Next
@@ -183,7 +183,7 @@ Public Class ComHimaSubjectCombo
     End Sub
 
     Sub Initialize(ByVal prmCL As ComClass.CL)
-        Me.Width += 20
+        If Not _Kamoku Then Me.Width += 20
         ' From here on SelectedValue works with JD_MSUBJECT and SubjectSeqNo.
         _Kamoku = True
         Items.Clear()
@@ -217,7 +217,7 @@ Public Class ComHimaSubjectCombo
                 End If
             End If
         Next
-        SelectedIndex = 0
+        If Items.Count > 0 Then SelectedIndex = 0
     End Sub
 
     Sub Initialize(ByVal prmTC As ComTeacher.TC, ByVal prmNen As Integer)
