@@ -325,11 +325,15 @@ Public Class ComListJido
                 If e.Index Mod 2 = 1 Then
                     ' Odd indexes, that is the 2nd, 4th and so on, get a light stripe. Selected
                     ' rows keep the highlight painted by DrawBackground.
-                    e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(247, 247, 240)), New RectangleF(CType(e.Bounds.X, Single), CType(e.Bounds.Y, Single), CType(e.Bounds.Width, Single), CType(e.Bounds.Height, Single)))
+                    Using brStripe As New SolidBrush(Color.FromArgb(247, 247, 240))
+                        e.Graphics.FillRectangle(brStripe, New RectangleF(CType(e.Bounds.X, Single), CType(e.Bounds.Y, Single), CType(e.Bounds.Width, Single), CType(e.Bounds.Height, Single)))
+                    End Using
                 End If
             End If
             '描画する
-            e.Graphics.DrawString(text, e.Font, New SolidBrush(e.ForeColor), New RectangleF(CType(e.Bounds.X, Single), CType(e.Bounds.Y, Single), CType(e.Bounds.Width, Single), CType(e.Bounds.Height, Single)))
+            Using brText As New SolidBrush(e.ForeColor)
+                e.Graphics.DrawString(text, e.Font, brText, New RectangleF(CType(e.Bounds.X, Single), CType(e.Bounds.Y, Single), CType(e.Bounds.Width, Single), CType(e.Bounds.Height, Single)))
+            End Using
             'フォーカスのある項目はフォーカスを示す四角を描画
             e.DrawFocusRectangle()
         Catch ex As Exception
