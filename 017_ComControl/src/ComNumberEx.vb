@@ -88,8 +88,8 @@ Public Class ComNumberEx
     End Sub
     Protected Overrides Sub OnEnabledChanged(e As EventArgs)
         MyBase.OnEnabledChanged(e)
-        ' Setting BackColor here also fires OnBackColorChanged, which copies it to numEdit and
-        ' txtDummy.
+        ' Setting BackColor here also fires OnBackColorChanged, which copies it to numEdit, and to
+        ' txtDummy while enabled.
         If MyBase.Enabled = True Then
             MyBase.BackColor = txtDummy.BackColor
             numEdit.BackColor = txtDummy.BackColor
@@ -116,7 +116,9 @@ Public Class ComNumberEx
     Protected Overrides Sub OnBackColorChanged(e As EventArgs)
         MyBase.OnBackColorChanged(e)
         numEdit.BackColor = MyBase.BackColor
-        txtDummy.BackColor = MyBase.BackColor
+        If MyBase.Enabled Then
+            txtDummy.BackColor = MyBase.BackColor
+        End If
     End Sub
 
     Private Sub txtText_Enter() Handles numEdit.Enter
@@ -170,6 +172,9 @@ Public Class ComNumberEx
     '   コンテキストメニュー作成
     '----------------------------------------------------------------------
     Private Sub CreateContextMenu()
+        If _Menu IsNot Nothing Then
+            _Menu.Dispose()
+        End If
         _Menu = New ContextMenuStrip
 
         If _ReadOnly Then
@@ -196,8 +201,8 @@ Public Class ComNumberEx
         System.Windows.Forms.SendKeys.SendWait("^v")
     End Sub
     Private Sub ContextMenuClear(ByVal sender As Object, ByVal e As System.EventArgs)
-        ' Clear sets 0, not empty; 0 must lie within Minimum..Maximum or the assignment throws.
-        numEdit.Value = 0
+        ' Clear sets 0, not empty, kept within Minimum..Maximum.
+        numEdit.Value = Math.Max(numEdit.Minimum, Math.Min(numEdit.Maximum, 0D))
     End Sub
 
     Private Sub ComNumberEx_Load(sender As Object, e As EventArgs) Handles MyBase.Load
