@@ -86,6 +86,8 @@ Public Class ComRadioButton
     '////////////////////////////////////////////////////////
     '\\\\\\\\\\\\\\\\\\\\\\\\\\\\\\\\\\\\\\\\\\\\\\\\\\\\\\\\\\\\\\\
     Private _OriginalForeColor As System.Drawing.Color = Color.Empty
+    ' The last font this control created for itself; only this one is disposed on replacement.
+    Private _MadeFont As Font = Nothing
     '////////////////////////////////////////////////////////
     Protected Overrides Sub OnCheckedChanged(e As EventArgs)
         ' The wait cursor covers the base handler's CheckedChanged subscribers too. Finally sets
@@ -107,7 +109,10 @@ Public Class ComRadioButton
                     If _CheckedBold = True Then
                         ' Rebuilt from name and point size with Bold alone, so italic or underline
                         ' is dropped; unchecking restores Regular rather than the earlier style.
-                        MyBase.Font = New Font(MyBase.Font.Name, MyBase.Font.SizeInPoints, FontStyle.Bold)
+                        Dim oldFont As Font = _MadeFont
+                        _MadeFont = New Font(MyBase.Font.Name, MyBase.Font.SizeInPoints, FontStyle.Bold)
+                        MyBase.Font = _MadeFont
+                        If oldFont IsNot Nothing Then oldFont.Dispose()
                     End If
                 Else
                     ' Colour and font are restored only after at least one check with the option
@@ -116,7 +121,10 @@ Public Class ComRadioButton
                         MyBase.ForeColor = _OriginalForeColor
 
                         If _CheckedBold = True Then
-                            MyBase.Font = New Font(MyBase.Font.Name, MyBase.Font.SizeInPoints, FontStyle.Regular)
+                            Dim oldFont As Font = _MadeFont
+                            _MadeFont = New Font(MyBase.Font.Name, MyBase.Font.SizeInPoints, FontStyle.Regular)
+                            MyBase.Font = _MadeFont
+                            If oldFont IsNot Nothing Then oldFont.Dispose()
                         End If
                     End If
                 End If
