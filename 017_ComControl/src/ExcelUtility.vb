@@ -65,10 +65,10 @@ Public Class ExcelUtility
   ''' <param name="strName"></param>
   ''' <remarks></remarks>
   Public Sub CopySheet(ByVal strName As String)
-    _xlBook.Worksheets(_xlSheet.Name).Copy(After:=_xlSheet.Name)
-    ' The copy is inserted after the current sheet. The sheet at the last index is then selected
+    _xlBook.Worksheets(_xlSheet.Name).Copy(After:=_xlSheet)
+    ' The copy is inserted after the current sheet. The sheet at the next index is then selected
     ' and given strName.
-    Dim intIndex As Integer = _xlBook.Worksheets.Count
+    Dim intIndex As Integer = _xlSheet.Index + 1
     SelectSheet(intIndex)
     _xlSheet.Name = strName
   End Sub
@@ -103,7 +103,7 @@ Public Class ExcelUtility
   ''' <remarks></remarks>
   Public Sub AutoFontResize(ByVal strRange As String, ByVal strCell As String, ByVal sngMinSize As Single)
     ' Shrinks the font of strCell by 0.5 pt at a time until the wrapped text fits within 80% of
-    ' strRange's height, or the size equals sngMinSize. E.g. a 40 pt high range needs a measured
+    ' strRange's height, or another step would go below sngMinSize. E.g. a 40 pt high range needs a measured
     ' height of 32 pt or less. The cell value must not be Nothing.
     Dim fnt As System.Drawing.Font
     Dim sngSize As Single
@@ -120,13 +120,16 @@ Public Class ExcelUtility
           ' Width is fixed to the range and height allows four times the range, so wrapping
           ' decides the measured height.
           Dim sz As System.Drawing.SizeF = g.MeasureString(xlCell.Value.ToString, fnt, New System.Drawing.SizeF(CSng(xlRange.Width), CSng(xlRange.Height * 4)))
-          If sz.Height <= xlRange.Height * 0.8 OrElse fnt.Size = sngMinSize Then
+          If sz.Height <= xlRange.Height * 0.8 OrElse fnt.Size - 0.5 < sngMinSize Then
             Exit Do
           End If
-          fnt = New System.Drawing.Font(fnt.FontFamily, CSng(fnt.Size - 0.5))
+          Dim fntNext As New System.Drawing.Font(fnt.Name, CSng(fnt.Size - 0.5))
+          fnt.Dispose()
+          fnt = fntNext
         Loop
         ' Only strCell's font changes. strRange is just the area measured against.
         xlCell.Font.Size = fnt.Size
+        fnt.Dispose()
       End Using
     End Using
     If Marshal.IsComObject(xlRange) Then Marshal.ReleaseComObject(xlRange)
@@ -172,7 +175,7 @@ Public Class ExcelUtility
   Public Sub SetCharacterColor(ByVal strCell As String, ByVal intStart As Integer, ByVal intLength As Integer, ByVal c As System.Drawing.Color)
     Dim xlCell As Microsoft.Office.Interop.Excel.Range = DirectCast(_xlSheet, Microsoft.Office.Interop.Excel._Worksheet)(strCell)
     ' Characters uses a 1-based start position.
-    xlCell.Characters(intStart, intLength).Font.Color = c
+    xlCell.Characters(intStart, intLength).Font.Color = RGB(c.R, c.G, c.B)
     If Marshal.IsComObject(xlCell) Then Marshal.ReleaseComObject(xlCell)
   End Sub
 
@@ -374,6 +377,7 @@ Public Class ExcelUtility
     ' Left and Top are in points from the sheet's top-left corner.
     Dim xlCell As Microsoft.Office.Interop.Excel.Range = DirectCast(_xlSheet, Microsoft.Office.Interop.Excel._Worksheet)(strCell)
     Dim rc As New RectangleF(CSng(xlCell.Left), CSng(xlCell.Top), CSng(xlCell.Width), CSng(xlCell.Height))
+    If Marshal.IsComObject(xlCell) Then Marshal.ReleaseComObject(xlCell)
     Return rc
   End Function
 
@@ -441,7 +445,7 @@ Public Class ExcelUtility
   Public Sub SetFont(ByVal s As Microsoft.Office.Interop.Excel.Shape, ByVal f As System.Drawing.Font)
     ' Characters with no arguments covers the whole text.
     Dim xlFnt As Microsoft.Office.Interop.Excel.Font = s.TextFrame.Characters(, ).Font
-    xlFnt.Name = f.FontFamily.ToString
+    xlFnt.Name = f.Name
     xlFnt.Size = f.Size
     ' Bold is only ever turned on, never cleared.
     If f.Bold Then xlFnt.Bold = Microsoft.Office.Core.MsoTriState.msoTrue

@@ -66,6 +66,15 @@ Namespace Microsoft.Office.Interop.Excel
             End Set
         End Property
 
+        ''' <summary>
+        ''' 1-based position among the book's sheets.
+        ''' </summary>
+        Public ReadOnly Property Index As Integer
+            Get
+                Return WS.Position
+            End Get
+        End Property
+
         Public ReadOnly Property Cells As Range
             Get
                 Return New Range(Me, 1, 1, XLHelper.MaxRowNumber, XLHelper.MaxColumnNumber, RangeKind.Cells)
