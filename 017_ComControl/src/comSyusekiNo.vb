@@ -137,6 +137,8 @@ Public Class ComSyusekiNo
                 e.SuppressKeyPress = True
             End If
         End If
+
+        MyBase.OnKeyDown(e)
     End Sub
 
 End Class
