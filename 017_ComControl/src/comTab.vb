@@ -270,7 +270,7 @@ Partial Public Class comTab
         If Not (_SelectTab Is Nothing) Then
             ' A click on the tab that is already selected is ignored and does not raise this
             ' control's Click.
-            If _SelectTab.Name = btnSelected.Name Then
+            If _SelectTab Is btnSelected Then
                 Return
             End If
         End If
@@ -306,6 +306,9 @@ Partial Public Class comTab
     ''' and then colors and font are applied to every button present.
     ''' </summary>
     Private Sub MakeControl()
+        Dim strSelected As String = Nothing
+        If _SelectTab IsNot Nothing Then strSelected = CStr(_SelectTab.Tag)
+        _SelectTab = Nothing
         'コントロールの削除
         DelButtonControl()
         'ベースコントロールの設定
@@ -320,6 +323,15 @@ Partial Public Class comTab
 
             '色の設定
             ColorSetButtonControl()
+
+            If strSelected IsNot Nothing Then
+                For Each ctl As Control In Me.Controls
+                    If TypeOf ctl Is comBtn AndAlso CStr(ctl.Tag) = strSelected Then
+                        SelectTab(DirectCast(ctl, comBtn))
+                        Exit For
+                    End If
+                Next
+            End If
         End If
     End Sub
 
@@ -430,6 +442,8 @@ Partial Public Class comTab
                 'ボタンコントロールの場合
                 ctrButton = DirectCast(ctl, comControl.comBtn)
                 Me.Controls.Remove(ctrButton)
+                RemoveHandler ctrButton.Click, AddressOf Tab_Click
+                ctrButton.Dispose()
             Else
                 'ボタンコントロールではない場合
                 '次のコントロールへ
