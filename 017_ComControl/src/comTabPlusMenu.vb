@@ -437,6 +437,8 @@ Public Class comTabPlusMenu
 
                 'フォームから削除
                 Controls.Remove(udcTab)
+                RemoveHandler udcTab.Click, AddressOf Tab_Click
+                udcTab.Dispose()
             Else
                 ' Controls that are not comBtnMenu stay, so the index steps past them.
                 intCnt = intCnt + 1
