@@ -123,7 +123,7 @@ Public Class FX_KANTEN
         Set(ByVal Value As Integer)
             ' Splits a combined code back into its parts, so 2003 sets PKantenCd 2 and CKantenCd
             ' 3. No value is stored under KantenCd itself.
-            Me.PKantenCd = CInt(Value / 1000)
+            Me.PKantenCd = Value \ 1000
             ' Mod keeps the sign of Value, so setting the default -1001 gives back -1 and -1.
             Me.CKantenCd = (Value Mod 1000)
         End Set
