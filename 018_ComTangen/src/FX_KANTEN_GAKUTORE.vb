@@ -89,7 +89,7 @@ Public Class FX_KANTEN_GAKUTORE
 		Set(ByVal Value As Integer)
 			' Writes through to PKantenCd and CKantenCd with no separate field, so changing either
 			' part later also changes KantenCd.
-			Me.PKantenCd = CInt(Value / 1000)
+			Me.PKantenCd = Value \ 1000
 			Me.CKantenCd = (Value Mod 1000)
 		End Set
 	End Property
