@@ -84,7 +84,7 @@ Public Class FX_KANTEN_HOJO
 		End Get
 		Set(ByVal Value As Integer)
 			' Splits into the two part properties; nothing is kept under KantenCd itself.
-			Me.PKantenCd = CInt(Value / 1000)
+			Me.PKantenCd = Value \ 1000
 			Me.CKantenCd = (Value Mod 1000)
 		End Set
 	End Property
