@@ -71,7 +71,7 @@ Public Class LIST_FX_GAKUTORE_SUBJECT
 
                     Dim dicKantenCdA As New Dictionary(Of Integer, Integer)
                     Dim dicKantenCdB As New Dictionary(Of Integer, Integer)
-                    Dim dicKantenCd As New Dictionary(Of Integer, Integer)
+                    Dim dicKantenCd As New SortedDictionary(Of Integer, Integer)
 
                     Dim intHaitenA As Integer = 0
                     Dim intHaitenB As Integer = 0
@@ -158,8 +158,8 @@ Public Class LIST_FX_GAKUTORE_SUBJECT
                         wkData.KantenHaitenB.Add(dicKantenCdB(KantenCd))
                     Next
                     ' KantenCd is keyed and valued by the code itself and keeps codes
-                    ' ascending, while KantenHaiten is appended in the dictionary's
-                    ' enumeration order.
+                    ' ascending, and KantenHaiten is appended in the same ascending order
+                    ' of the sorted dictionary.
                     For Each KantenCd As Integer In dicKantenCd.Keys
                         wkData.KantenCd.Add(KantenCd, KantenCd)
                         wkData.KantenHaiten.Add(dicKantenCd(KantenCd))
