@@ -130,7 +130,7 @@ Public Class LIST_FX_SINDAN_KAN_COMENT
                 ' First branch: diagnosis IDs whose test code belongs to a test in S_TEST with
                 ' Nen equal to the grade.
                 SQL.AppendLine("     SindanId IN (SELECT SindanId FROM S_SINDAN_KAN_ID WHERE TestCd IN (SELECT TestCd FROM S_TEST WHERE Nen = " & gfncNullCnvInt(prmNen.ToString()) & "))")
-                SQL.AppendLine(" UNION ALL ")
+                SQL.AppendLine(" UNION ")
                 SQL.AppendLine(" SELECT ")
                 SQL.AppendLine("      Nendo")
                 SQL.AppendLine("     ,SindanId")
@@ -141,8 +141,8 @@ Public Class LIST_FX_SINDAN_KAN_COMENT
                 SQL.AppendLine("     0 = 0 ")
                 SQL.AppendLine(" AND ")
                 ' Second branch: test codes built from the grade text. For grade 3 the list is
-                ' '31'..'39', '310', '031'..'039' and '0310'. UNION ALL keeps duplicates, so a
-                ' row matched by both branches appears twice in LIST.
+                ' '31'..'39', '310', '031'..'039' and '0310'. UNION drops duplicates, so a
+                ' row matched by both branches appears once in LIST.
                 SQL.AppendLine("     SindanId IN (SELECT SindanId FROM S_SINDAN_KAN_ID WHERE TestCd IN ('" & prmNen.ToString() & "1','" & prmNen.ToString() & "2','" & prmNen.ToString() & "3','" & prmNen.ToString() & "4','" & prmNen.ToString() & "5','" & prmNen.ToString() & "6','" & prmNen.ToString() & "7','" & prmNen.ToString() & "8','" & prmNen.ToString() & "9','" & prmNen.ToString() & "10','0" & prmNen.ToString() & "1','0" & prmNen.ToString() & "2','0" & prmNen.ToString() & "3','0" & prmNen.ToString() & "4','0" & prmNen.ToString() & "5','0" & prmNen.ToString() & "6','0" & prmNen.ToString() & "7','0" & prmNen.ToString() & "8','0" & prmNen.ToString() & "9','0" & prmNen.ToString() & "10'))")
                 ' This ORDER BY sorts the combined result of both branches. FindData relies on
                 ' that order.
