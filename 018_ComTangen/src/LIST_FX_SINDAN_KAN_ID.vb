@@ -141,7 +141,7 @@ Public Class LIST_FX_SINDAN_KAN_ID
                 SQL.AppendLine(" AND ")
                 ' First branch: test codes that S_TEST lists under this grade (Nen).
                 SQL.AppendLine("     TestCd IN (SELECT TestCd FROM S_TEST WHERE Nen = " & gfncNullCnvInt(prmNen.ToString()) & ")")
-                SQL.AppendLine(" UNION ALL ")
+                SQL.AppendLine(" UNION ")
                 SQL.AppendLine(" SELECT ")
                 SQL.AppendLine("      Nendo")
                 SQL.AppendLine("     ,TestCd")
@@ -154,8 +154,8 @@ Public Class LIST_FX_SINDAN_KAN_ID
                 SQL.AppendLine("     0 = 0 ")
                 SQL.AppendLine(" AND ")
                 ' Second branch: test codes made from the grade text. Grade 2 gives
-                ' '21'..'29', '210', '021'..'029' and '0210'. UNION ALL does not remove rows
-                ' that both branches return, so such rows are loaded twice.
+                ' '21'..'29', '210', '021'..'029' and '0210'. UNION removes rows that both
+                ' branches return, so such rows are loaded once.
                 SQL.AppendLine("     TestCd IN ('" & prmNen.ToString() & "1','" & prmNen.ToString() & "2','" & prmNen.ToString() & "3','" & prmNen.ToString() & "4','" & prmNen.ToString() & "5','" & prmNen.ToString() & "6','" & prmNen.ToString() & "7','" & prmNen.ToString() & "8','" & prmNen.ToString() & "9','" & prmNen.ToString() & "10','0" & prmNen.ToString() & "1','0" & prmNen.ToString() & "2','0" & prmNen.ToString() & "3','0" & prmNen.ToString() & "4','0" & prmNen.ToString() & "5','0" & prmNen.ToString() & "6','0" & prmNen.ToString() & "7','0" & prmNen.ToString() & "8','0" & prmNen.ToString() & "9','0" & prmNen.ToString() & "10')")
                 ' This sorts the whole union. FindData returns the first match in this Nendo,
                 ' TestCd, KantenCd, Hyoka order.
