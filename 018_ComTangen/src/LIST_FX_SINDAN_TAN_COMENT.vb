@@ -134,7 +134,9 @@ Public Class LIST_FX_SINDAN_TAN_COMENT
             SQL.AppendLine("     B.TangenCd = T.TangenCd")
             SQL.AppendLine(" AND T.Nendo = {0}", GL.G_Nendo)
             ' The first test-code element is used here as the teacher ID in M_TANGEN.
-            SQL.AppendLine(" AND T.TeacherId = {0}", Long.Parse(prmTestCd(0), Globalization.CultureInfo.InvariantCulture))
+            If prmTestCd IsNot Nothing Then
+                SQL.AppendLine(" AND T.TeacherId = {0}", Long.Parse(prmTestCd(0), Globalization.CultureInfo.InvariantCulture))
+            End If
             SQL.AppendLine(" AND T.Nen = {0}", GL.G_Nen)
             ' Only units of these five subject codes are included.
             SQL.AppendLine(" AND T.SubjectCd IN ({0},{1},{2},{3},{4})", clsCst.教科コード.国語.ToID, clsCst.教科コード.算数_数学.ToID, clsCst.教科コード.英語.ToID, clsCst.教科コード.実力テスト.ToID, clsCst.教科コード.一科総合.ToID)
