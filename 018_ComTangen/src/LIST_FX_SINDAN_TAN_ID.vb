@@ -92,9 +92,11 @@ Public Class LIST_FX_SINDAN_TAN_ID
                 iBuilder.AppendLine(" ON")
                 iBuilder.AppendLine("     A.TangenCd = T.TangenCd")
                 iBuilder.AppendLine(" AND T.Nendo = {0}", ComShare.GL.clsGlobal.G_Nendo)
-                ' Only the first element is used as the teacher, so prmTestCd needs at least one
-                ' element.
-                iBuilder.AppendLine(" AND T.TeacherId = {0}", prmTestCd(0))
+                ' Only the first element is used as the teacher; when prmTestCd is Nothing no
+                ' teacher condition is added.
+                If prmTestCd IsNot Nothing Then
+                    iBuilder.AppendLine(" AND T.TeacherId = {0}", prmTestCd(0))
+                End If
                 iBuilder.AppendLine(" AND T.Nen = {0}", ComShare.GL.clsGlobal.G_Nen)
                 iBuilder.AppendLine(" AND T.SubjectCd IN ({0},{1},{2},{3},{4})", _
                                     ComShare.CS.InputCharTypeExtend.ToID(ComShare.CS.clsCst.教科コード.国語), _
