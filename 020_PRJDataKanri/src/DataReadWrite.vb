@@ -467,9 +467,8 @@ Public Class DataReadWrite
         Finally
             LocalDB.DisConnect(True)
             ServerDB.DisConnect(True)
+            _Progress = Nothing
         End Try
-
-        _Progress = Nothing
 
     End Sub
 
@@ -481,6 +480,17 @@ Public Class DataReadWrite
     ''' <history>
     ''' </history>
     Public Shared Function BackupData(ByVal prmTC As TC, Optional ByVal frmProgress As F_Progress = Nothing) As Boolean
+
+        ' The shared progress field is cleared on every exit, a failed copy or export included.
+        Try
+            Return BackupDataMain(prmTC, frmProgress)
+        Finally
+            _Progress = Nothing
+        End Try
+
+    End Function
+
+    Private Shared Function BackupDataMain(ByVal prmTC As TC, ByVal frmProgress As F_Progress) As Boolean
 
         'バックアップ処理(LAN DB → PC DB)
         If Not prmTC.D_TC_INFO.TeacherKbn.ToString = 先生区分.教頭.ToID AndAlso GL.Path.P_LanDBFlg AndAlso G_LocalCopyMode Then
@@ -518,9 +528,10 @@ Public Class DataReadWrite
                 LocalDB.RollBack()
                 PCDB.RollBack()
                 Throw
+            Finally
+                LocalDB.DisConnect(True)
+                PCDB.DisConnect(True)
             End Try
-            LocalDB.DisConnect(True)
-            PCDB.DisConnect(True)
 
             'フルバックアップ処理 LANDB→フルバックアップ
             If G_FullBackupFlag = 1 Then
@@ -549,20 +560,22 @@ Public Class DataReadWrite
             If Not frmProgress Is Nothing Then
                 frmProgress.Refresh()
                 If G_BackupFlag = 1 AndAlso G_FullBackupFlag = 1 Then
-                    ' Sum of the table lists counted for the teacher export, plus one step for
-                    ' the full backup.
-                    frmProgress.MaximumValue = CS.clsCst.C_Tables_Sensei.Length _
+                    ' Twice the total table count, as the export and the destination StepEnd
+                    ' event both advance the bar, plus one step for the full backup.
+                    frmProgress.MaximumValue = (CS.clsCst.C_Tables_Sensei.Length _
                                                 + CS.clsCst.C_Tables_Syuuan.Length _
+                                                + CS.clsCst.C_Tables_Syuuan_Jido.Length _
                                                 + CS.clsCst.C_Tables_Jido.Length _
                                                 + CS.clsCst.C_Tables_Class.Length _
-                                                + CS.clsCst.C_Tables_Tuchi.Length + 1
+                                                + CS.clsCst.C_Tables_Tuchi.Length) * 2 + 1
 
                 ElseIf G_BackupFlag = 1 Then
-                    frmProgress.MaximumValue = CS.clsCst.C_Tables_Sensei.Length _
+                    frmProgress.MaximumValue = (CS.clsCst.C_Tables_Sensei.Length _
                                                 + CS.clsCst.C_Tables_Syuuan.Length _
+                                                + CS.clsCst.C_Tables_Syuuan_Jido.Length _
                                                 + CS.clsCst.C_Tables_Jido.Length _
                                                 + CS.clsCst.C_Tables_Class.Length _
-                                                + CS.clsCst.C_Tables_Tuchi.Length
+                                                + CS.clsCst.C_Tables_Tuchi.Length) * 2
 
                 Else
                     frmProgress.MaximumValue = 1
@@ -678,19 +691,22 @@ Public Class DataReadWrite
         End If
 
         FullBackupPass = IO.Path.Combine(GL.Path.P_BackupPass, strHeader & Now.ToString("MMddHHmmss") & ".db")
-        If GL.Path.P_LanDBFlg Then
-            ' A CE file is locked before the file copy, and Unlock runs after either branch.
-            If clsUtil.FileIsCE(GL.Path.P_LanDBPass) Then    ' 20150609 ローカル情報追加
-                clsDB.Lock(GL.Path.P_LanDBPass)
+        Try
+            If GL.Path.P_LanDBFlg Then
+                ' A CE file is locked before the file copy, and Unlock runs after either branch.
+                If clsUtil.FileIsCE(GL.Path.P_LanDBPass) Then    ' 20150609 ローカル情報追加
+                    clsDB.Lock(GL.Path.P_LanDBPass)
+                End If
+                IO.File.Copy(GL.Path.P_LanDBPass, FullBackupPass, True)
+            Else
+                If clsUtil.FileIsCE(GL.Path.P_DBPass) Then   ' 20150609 ローカル情報追加
+                    clsDB.Lock(GL.Path.P_DBPass)
+                End If
+                IO.File.Copy(GL.Path.P_DBPass, FullBackupPass, True)
             End If
-            IO.File.Copy(GL.Path.P_LanDBPass, FullBackupPass, True)
-        Else
-            If clsUtil.FileIsCE(GL.Path.P_DBPass) Then   ' 20150609 ローカル情報追加
-                clsDB.Lock(GL.Path.P_DBPass)
-            End If
-            IO.File.Copy(GL.Path.P_DBPass, FullBackupPass, True)
-        End If
-        clsDB.Unlock()
+        Finally
+            clsDB.Unlock()
+        End Try
 
         Return FullBackupPass
 
