@@ -306,11 +306,12 @@ Public Class F_Write
                     End If
                 End If
 
-                G_DB.Commit()
                 DB_Export.Commit()
+                G_DB.Commit()
 
             Catch ex As Exception
                 DB_Export.RollBack()
+                G_DB.RollBack()
                 Throw
             End Try
 
