@@ -505,7 +505,9 @@ Partial Public Class F_AyumiL
             Using clsBmp As New Bitmap(rectPaint.Width, rectPaint.Height)
                 Using clsG As Graphics = Graphics.FromImage(clsBmp)
                     ' Text starts 20 px down, so the top 20 px of the image stay blank.
-                    clsG.DrawString(strHyoteiCaption, New Font("ＭＳ ゴシック", 9), Brushes.Black, New Point(1, 20))
+                    Using fntCaption As New Font("ＭＳ ゴシック", 9)
+                        clsG.DrawString(strHyoteiCaption, fntCaption, Brushes.Black, New Point(1, 20))
+                    End Using
                     ' The bitmap is cloned because clsBmp is disposed when its Using block ends,
                     ' so the picture must hold its own copy. The caption is cleared afterwards so
                     ' the text is not painted a second time over the image.
