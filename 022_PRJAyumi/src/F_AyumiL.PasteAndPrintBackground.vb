@@ -447,6 +447,8 @@ Partial Public Class F_AyumiL
                     ' vertical border.
                     KeninX -= KENIN_WIDTH
                 Next i
+                font.Dispose()
+                sf.Dispose()
             End If
         End If
 
