@@ -169,7 +169,7 @@ Public Class F_AyumiPaste1
             Dim flg As Boolean = False
 
             Dim chk As ComControl.ComCheckBox
-            For i As Integer = 0 To 7
+            For i As Integer = 0 To 10
                 ' Find searches child controls, because the boxes sit inside Panel3. The names
                 ' must stay chkKantenCd plus the index.
                 chk = CType(Controls.Find("chkKantenCd" & i.ToString, True)(0), ComControl.ComCheckBox)
