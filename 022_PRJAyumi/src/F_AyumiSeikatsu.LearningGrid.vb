@@ -11,9 +11,12 @@ Imports ComTeacher
 Partial Public Class F_AyumiSeikatsu
     Inherits ComControl.ComHimaFormC
 
+    Private _CheckPreviewDepth As Integer = 0
+
     Private Sub ControlCheckImagePreview(ByVal Ctl As Control)
 
         Try
+            _CheckPreviewDepth += 1
             _LoadFlag = True
 
             For Each obj As Control In Ctl.Controls
@@ -31,9 +34,12 @@ Partial Public Class F_AyumiSeikatsu
                 Call ControlCheckImagePreview(obj)
             Next obj
         Finally
-            ' The flag is cleared even when the loop throws, so handlers that check _LoadFlag do
-            ' not stay suppressed.
-            _LoadFlag = False
+            ' The outermost call clears the flag even when the loop throws, so handlers that check
+            ' _LoadFlag do not stay suppressed.
+            _CheckPreviewDepth -= 1
+            If _CheckPreviewDepth = 0 Then
+                _LoadFlag = False
+            End If
         End Try
 
     End Sub
