@@ -224,9 +224,10 @@ Partial Public Class F_AyumiSeikatsu
             blnKakutei = Me.FpSpreadHyo.ActiveSheet.Cells(Me.ROW_HYO_KakuteiFlg, i).Tag.ToString() = "1"
             blnEnabled = True
             ' For the 副担任 role a column is editable only when L_TC_SENKA holds a TeacherId for
-            ' G_Nen and that subject. Here the subject tag must hold a number, because CInt of an
-            ' empty string throws.
-            If G_TeacherKbn = InputCharTypeExtend.ToID(先生区分.副担任) Then
+            ' G_Nen and that subject. Columns with an empty subject tag are skipped here, because
+            ' CInt of an empty string throws.
+            If G_TeacherKbn = InputCharTypeExtend.ToID(先生区分.副担任) AndAlso
+               Not String.IsNullOrEmpty(Me.FpSpreadHyo.ActiveSheet.Cells(Me.ROW_HYO_SubjectNm, i).Tag.ToString()) Then
                 strSubjectCd = CInt(Me.FpSpreadHyo.ActiveSheet.Cells(Me.ROW_HYO_SubjectNm, i).Tag.ToString())
                 blnEnabled = Not String.IsNullOrEmpty(G_TC.L_TC_SENKA.FindData(G_Nen, strSubjectCd).TeacherId)
             End If
