@@ -210,7 +210,7 @@ Partial Public Class F_AyumiSeikatsu
         If GetGakDankai(G_Gaki) <= 3 AndAlso G_Page(G_Nen).GAKUSYU.GakusyuYosu.HeaderKihon.HyoteiDankai >= 3 Then
         Else
             For Each hy In C_TCN.L_TC_AYUMI_HYOTEI.LIST
-                If G_Page(G_Nen).GAKUSYU.Report = EnumReport.hokoku OrElse G_Page(G_Nen).GAKUSYU.Report = EnumReport.zyugyo AndAlso hy.Gaki = G_Gaki Then
+                If (G_Page(G_Nen).GAKUSYU.Report = EnumReport.hokoku OrElse G_Page(G_Nen).GAKUSYU.Report = EnumReport.zyugyo) AndAlso hy.Gaki = G_Gaki Then
                     hy.AutoFlg = 0
                 End If
             Next
