@@ -325,13 +325,14 @@ Partial Public Class F_AyumiSeikatsu
     Private Sub txtLanguage_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtLanguage1.Leave, _
             txtLkanten1.Leave, txtLHyouka1.Leave, _
             txtLanguage2.Leave, txtLkanten2.Leave, txtLHyouka2.Leave, _
-            txtLanguage3.Leave, txtLkanten3.Leave, txtLHyouka3.Leave
+            txtLanguage3.Leave, txtLkanten3.Leave, txtLHyouka3.Leave, _
+            txtLSyoken1.Leave, txtLSyoken2.Leave, txtLSyoken3.Leave
 
         ' 文例画面ボタンを押していない場合
         If Me.ActiveControl IsNot btnBunreiGai AndAlso Me.ActiveControl IsNot btnBunreiGaiAll AndAlso _
             Me.ActiveControl IsNot btnBunreiGaiSel Then
-            ' txtLSyoken fields are not in this Handles list, so leaving them keeps _ActiveControl
-            ' set.
+            ' txtLSyoken fields are also in this Handles list, so leaving them clears _ActiveControl
+            ' too.
             _ActiveControl = Nothing
         End If
 
