@@ -250,7 +250,7 @@ Partial Public Class F_AyumiSeikatsu
         If _JidoBunrei Is Nothing Then
             _JidoBunrei = New ComJidoBunrei
 
-            Dim ptBtn As Point = btnClose.PointToScreen(btnClose.Location)
+            Dim ptBtn As Point = btnClose.PointToScreen(Point.Empty)
             _JidoBunrei.StartPosition = FormStartPosition.Manual
             ' The window is placed against the right edge of the primary screen's working area and
             ' 10 pixels below the Y computed from the close button.
