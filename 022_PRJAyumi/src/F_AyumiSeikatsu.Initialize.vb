@@ -69,6 +69,7 @@ Partial Public Class F_AyumiSeikatsu
         If Not GetTsutiDatas(G_Nen, G_Gaki, G_SY, G_TC, C_TCN, C_CL) Then
             ShowMessage(Me, メッセージID.通知表データエラー)
             Me.Close()
+            Exit Sub
         End If
 
         lblSyoshiki.Text = _SyoshikiMei
@@ -138,9 +139,10 @@ Partial Public Class F_AyumiSeikatsu
             ' Neighbouring columns share a 1-pixel border, hence Width - 1. With lblLHojo0.Width =
             ' 60 and three viewpoints, Left = lblLHojo0.Left + 59 * 3 = lblLHojo0.Left + 177.
             lblLSyoken.Left = lblLHojo0.Left + (lblLHojo0.Width - 1) * G_SY.L_SY_KANTEN.FindTaidoRyoikiCd(InputCharTypeExtend.ToID(教科コード.外国語)).Count
-            ' The width always subtracts three columns from the 628-pixel band, whatever the
-            ' viewpoint count. With a 60-pixel column that gives 628 - 177 = 451.
-            lblLSyoken.Width = 628 - (lblLHojo0.Width - 1) * 3
+            ' The width subtracts the same offset from the 628-pixel band, so the column ends at
+            ' the band's right edge. With a 60-pixel column and three viewpoints that gives
+            ' 628 - 177 = 451.
+            lblLSyoken.Width = 628 - (lblLSyoken.Left - lblLHojo0.Left)
             Dim n As Integer = 0
             Dim sk As SY_KANTEN
             For Each sk In G_SY.L_SY_KANTEN.GetKantenRyoiki(InputCharTypeExtend.ToID(教科コード.外国語), False)
