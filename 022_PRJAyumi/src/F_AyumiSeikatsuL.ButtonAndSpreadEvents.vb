@@ -382,8 +382,7 @@ Partial Public Class F_AyumiSeikatsuL
         If CInt(TC_PrintDefault.S01) > 0 Then
             If e.PageNumber = 1 Then
                 Dim KeninX As Int32 = _KeninX
-                Dim Font As New Font("ＭＳ ゴシック", 7.75F, FontStyle.Regular, GraphicsUnit.Point)
-                Dim Sf As New StringFormat
+                Using Font As New Font("ＭＳ ゴシック", 7.75F, FontStyle.Regular, GraphicsUnit.Point), Sf As New StringFormat
                 Sf.Alignment = StringAlignment.Center
                 Sf.LineAlignment = StringAlignment.Center
                 ' Boxes are laid out right to left from _KeninX, with the highest index first. For
@@ -412,6 +411,7 @@ Partial Public Class F_AyumiSeikatsuL
                     e.Graphics.DrawString(Item, Font, Brushes.Black, RectF, Sf)
                     KeninX -= KENIN_WIDTH
                 Next
+                End Using
             End If
         End If
     End Sub
