@@ -76,6 +76,32 @@ Public Class ComSpreadTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub 選択中でないセルへSetValueExで入れた点は元に戻すでそのセルが戻る()
+        Using frm As New 元に戻す画面()
+            Dim spread As ComSpread.ComSpread = 得点グリッド(frm)
+            spread.ActiveSheet.Cells(0, 0).Value = "10"
+            spread.SetValueEx(2, 0, "30")
+            Assert.Equal("30", CStr(spread.ActiveSheet.Cells(2, 0).Value))
+
+            frm.Undo()
+
+            Assert.Equal(String.Empty, CStr(spread.ActiveSheet.Cells(2, 0).Value))
+            Assert.Equal("10", CStr(spread.ActiveSheet.Cells(0, 0).Value))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub 数値セルは上限を超える小数や大きすぎる数の貼り付けを通さない()
+        Dim cell As New ComSpread.CustomNumberCellType()
+        cell.MinimumValue = 0
+        cell.MaximumValue = 10
+
+        Assert.True(cell.CheckPasteString("10"))
+        Assert.False(cell.CheckPasteString("10.4"))
+        Assert.False(cell.CheckPasteString("3000000000"))
+    End Sub
+
     ''' <summary>画面の基底（ComHimaForm）と同じく UndoRedoManager を公開し、Undo で元に戻す画面。</summary>
     Private Class 元に戻す画面
         Inherits Form
