@@ -194,6 +194,9 @@ Partial Public Class ComTenkey
     End Sub
 
     Private Sub SetOyaHyokaEx(ByVal prmHyoka As String)
+        If Me.P_Status = 1 Then
+            Exit Sub
+        End If
         Dim fpsptmp As ComSpread.ComSpread = Me._OyaFpSpread1.ActiveSpread
         Dim intRow As Integer = fpsptmp.ActiveSheet.ActiveRowIndex
         Dim intCol As Integer = fpsptmp.ActiveSheet.ActiveColumnIndex
