@@ -582,12 +582,13 @@ Partial Public Class ComTenkey
         Me.SetOyaValueEx(ComShare.CS.clsCst.テンキーモード.得点, Me.lblDisplay.Text)
 
         ' The calculator is reset after writing, so the next digit starts a fresh number and no
-        ' operator is pending.
+        ' operator is pending. The stored value is the shown result, so an operator pressed next
+        ' works on it.
         Me._OperationMode = OperationMode.None
         Me._OperationKey = True
         Me._Decimal = False
         Me._Number = False
-        Me._SaveValue = 0
+        Me._SaveValue = CDec(Me.lblDisplay.Text)
     End Sub
 
     ''' <summary>
