@@ -616,6 +616,43 @@ Public Class AyumiTests
     End Sub
 
     ''' <summary>
+    ''' 文例集の並べ替え：２つめの文例の本文をクリックして「上へ」が使えるようになったあと、１つめの文例の見出しの行の
+    ''' 右の列を選んで「上へ」を押しても、画面は落ちず、文例の並びも変わらない
+    ''' </summary>
+    <Fact>
+    Public Sub 文例集の上へは見出しの行を選んだときは文例を動かさない()
+        ログイン()
+        Dim db As New clsDB
+        db.Connect(_DBFile, False)
+        db.ExecuteParams("INSERT INTO M_BUNREI (TeacherId, Nendo, KomokuId, NEN, Point, Id, Bunrei, Fix, InsertDate) VALUES ('T01', 2024, 6, 3, 1, 1, ?, 0, '20240401000000000')", "学習に意欲的に取り組みました。")
+        db.ExecuteParams("INSERT INTO M_BUNREI (TeacherId, Nendo, KomokuId, NEN, Point, Id, Bunrei, Fix, InsertDate) VALUES ('T01', 2024, 6, 3, 1, 2, ?, 0, '20240401000000000')", "進んで発表しました。")
+        db.DisConnect(True)
+
+        Using frm As New PRJ_Ayumi.F_AyumiSeikatsu()
+            frm.Show()
+            Application.DoEvents()
+            Find(Of TabControl)(frm, "TabControl1").SelectedTab = Find(Of TabPage)(frm, "tpgSkn")
+            Application.DoEvents()
+            Click(Find(Of Control)(frm, "btnBunrei"))
+            Dim dlg As ComDialog.ComJidoBunrei = Application.OpenForms.OfType(Of ComDialog.ComJidoBunrei)().Single()
+            Dim spr As FarPoint.Win.Spread.FpSpread = Find(Of FarPoint.Win.Spread.FpSpread)(dlg, "FpSpread1")
+            Dim cellClick As MethodInfo = GetType(FarPoint.Win.Spread.FpSpread).GetMethod("OnCellClick", BindingFlags.Instance Or BindingFlags.NonPublic)
+            Assert.Equal("進んで発表しました。", spr.ActiveSheet.Cells(6, 0).Text)
+            '２つめの文例の本文（7行目）の左の列をクリック
+            cellClick.Invoke(spr, {New FarPoint.Win.Spread.CellClickEventArgs(Nothing, 6, 0, 0, 0, MouseButtons.Left, False, False)})
+            spr.ActiveSheet.SetActiveCell(6, 0)
+            Assert.True(Find(Of Control)(dlg, "btnUp").Enabled)
+            '１つめの文例の見出しの行（1行目）の右の列をクリックして「上へ」
+            cellClick.Invoke(spr, {New FarPoint.Win.Spread.CellClickEventArgs(Nothing, 0, 1, 0, 0, MouseButtons.Left, False, False)})
+            spr.ActiveSheet.SetActiveCell(0, 1)
+            ClickButton(dlg, "btnUp")
+            Assert.True(ErrorLog() = String.Empty, ErrorLog())
+            Assert.Equal({"1|学習に意欲的に取り組みました。", "2|進んで発表しました。"}, Rows(_DBFile, "SELECT Id, Bunrei FROM M_BUNREI ORDER BY Id").ToArray())
+            dlg.Close()
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' 文例集の書き出しと読込：所見の「文例」の一覧で「閉じる」（Excel 出力）を押すと、保存先のブック（雛形の写し）に
     ''' 学年・ポイント・文例が書かれ、「登録」（文例集の読込）でそのブックを総合所見へ読み込むと同じ文例が登録される
     ''' </summary>
