@@ -516,7 +516,7 @@ Partial Public Class F_SyokenIchiran
         ' Only one dialog exists at a time. A click while it is open does nothing.
         If _JidoBunrei Is Nothing Then
             _JidoBunrei = New ComDialog.ComJidoBunrei
-            Dim pos As Point = btnClose.PointToScreen(btnClose.Location)
+            Dim pos As Point = btnClose.PointToScreen(Point.Empty)
             With _JidoBunrei
                 .StartPosition = FormStartPosition.Manual
                 ' The dialog is aligned to the right edge of the primary screen's working area.
