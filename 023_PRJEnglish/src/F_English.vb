@@ -401,7 +401,7 @@ Public Class F_English
 
             ' The library is placed at the right edge of the primary screen's work area, 10 pixels
             ' below the close button.
-            Dim pointSt As Point = Me.btnClose.PointToScreen(Me.btnClose.Location)
+            Dim pointSt As Point = Me.btnClose.PointToScreen(Point.Empty)
             _JidoBunrei.StartPosition = FormStartPosition.Manual
             _JidoBunrei.Left = System.Windows.Forms.Screen.PrimaryScreen.WorkingArea.Width - _JidoBunrei.Width
             _JidoBunrei.Top = pointSt.Y + Me.btnClose.Height + 10
