@@ -163,7 +163,7 @@ Partial Public Class F_SougouL
         ' even if the active column now differs.
         If _JidoBunrei Is Nothing Then
             _JidoBunrei = New ComDialog.ComJidoBunrei()
-            Dim pos As Point = Me.btnClose.PointToScreen(Me.btnClose.Location)
+            Dim pos As Point = Me.btnClose.PointToScreen(Point.Empty)
 
             _JidoBunrei.StartPosition = FormStartPosition.Manual
             ' The dialog's right edge is aligned with the primary screen's working area, and its
