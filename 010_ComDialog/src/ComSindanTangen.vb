@@ -126,7 +126,7 @@ Public Class ComSindanTangen
         ' Reopened at the same place as in btnBunreiSettei_Click, but without PasteEvent.
         If _BunreiOpened Then
 
-            Dim formPos As Point = btnClose.PointToScreen(btnClose.Location)
+            Dim formPos As Point = btnClose.PointToScreen(Point.Empty)
             _Bunrei = New ComJidoBunrei()
             _Bunrei.C_TCN = Me.C_TCN
             _Bunrei.P_TANGEN = True
@@ -236,7 +236,7 @@ Public Class ComSindanTangen
         If _Bunrei IsNot Nothing Then
             Exit Sub
         End If
-        Dim formPos As Point = Me.btnClose.PointToScreen(Me.btnClose.Location)
+        Dim formPos As Point = Me.btnClose.PointToScreen(Point.Empty)
 
         _Bunrei = New ComJidoBunrei
         _Bunrei.PasteEvent = True
