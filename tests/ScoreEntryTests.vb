@@ -330,6 +330,28 @@ Public Class ScoreEntryTests
     End Sub
 
     ''' <summary>
+    ''' CLIP採点の読込：空の CSV を選ぶと、エラーにならず（形式が違うと知らせて）何も保存しない
+    ''' </summary>
+    <Fact>
+    Public Sub CLIP採点の空のCSVはエラーにせず何も保存しない()
+        ログイン(1, "3010201", 0)
+        Dim file As String = Path.Combine(_Dir, "empty.csv")
+        IO.File.WriteAllText(file, String.Empty)
+
+        _Files.Enqueue(file)
+        Using frm As New PRJ_Tokuten.F_Tokuten()
+            frm.Show()
+            Application.DoEvents()
+            Find(Of ComControl.ComClassicComboBox)(frm, "cmbTangenCd").SelectedValue = "3010201"
+            Application.DoEvents()
+            ClickButton(frm, "btnReadClicp")
+            Assert.True(ErrorLog() = String.Empty, ErrorLog())
+        End Using
+
+        Assert.Empty(Rows(_DBFile, "SELECT Tokuten FROM D_TOKUTEN_SYO"))
+    End Sub
+
+    ''' <summary>
     ''' 小設問入力：教科書の単元「きつつきの商売」で開くと、見出しの下に小設問（観点・大設問・中設問・小設問・配点）が並ぶ
     ''' </summary>
     <Fact>
