@@ -277,6 +277,35 @@ Public Class ClassDataTests
     End Sub
 
     ''' <summary>
+    ''' クラス編成: 1クラス担当で学年の設定（評価の表示名と補助評価）がある先生が登録し直しても、その設定は変わらない
+    ''' </summary>
+    <Fact>
+    Public Sub クラス編成を1クラスで登録し直しても評価の表示名は変わらない()
+        ログイン(New Object() {"INSERT INTO M_SENSEI_FNC (TeacherId, Nendo, Nen, AHyoji, BHyoji, CHyoji, HojoHyokaFlg) VALUES (?, ?, ?, ?, ?, ?, ?)", "T01", 2024, 3, "よい", "ふつう", "がんばろう", 0})
+        ' 番号で終わるクラス ID（先生の登録が付けるのと同じ形）にする
+        Execute(_DBFile, "UPDATE M_CLASS SET ClassId = 'T01001'")
+        ComShare.GL.clsGlobal.G_ClassId = "T01001"
+        先生のデータを読む(_DBFile, "T01")
+        ComShare.GL.Path.P_FixPass = Path.Combine(_Dir, "2024fixdata.db")
+        TestSupport.NewDB(_Dir, "2024fixdata.db", "fix.sql").DisConnect(True)
+
+        Using frm As PRJ_ClassJido.F_CLASS_JIDO = OpenMeibo()
+            WithDialogs(Sub() Click(Find(Of Control)(frm, "btnClassHen")),
+                        Sub(f) f.BeginInvoke(New MethodInvoker(
+                            Sub()
+                                If TypeOf f Is PRJ_ClassSensei.F_CLASS Then
+                                    Find(Of RadioButton)(f, "rdbSingle").Checked = True
+                                    Find(Of ComControl.ComClassicComboBox)(f, "cmbNen").SelectedValue = "3"
+                                    Find(Of Control)(f, "txtKumi").Text = "1"
+                                    PressButton(Find(Of Control)(f, "btnOK"))
+                                End If
+                            End Sub)))
+        End Using
+
+        Assert.Equal({"よい|ふつう|がんばろう|0"}, Rows(_DBFile, "SELECT AHyoji, BHyoji, CHyoji, HojoHyokaFlg FROM M_SENSEI_FNC WHERE TeacherId = 'T01' AND Nen = 3").ToArray())
+    End Sub
+
+    ''' <summary>
     ''' クラス別成績一覧表: 全校管理データのクラスの到達率と評価、学年平均を出し、印刷では 5 つ目の観点まで
     ''' 出す（2019 年度の旧観点、算数）
     ''' </summary>
