@@ -206,6 +206,34 @@ Public Class ClassDataTests
         Assert.Equal({"佐藤 はると", "小野 さくら"}, SavedNames("T01C01"))
     End Sub
 
+    ''' <summary>一括インポート: 児童ID の列に ID の入った CSV を読むと、その児童が名簿に入る</summary>
+    <Fact>
+    Public Sub 児童IDの入ったCSVを読むと児童が名簿に入る()
+        ログイン()
+        Dim file As String = Path.Combine(_Dir, "meibo.csv")
+        Dim header As String = "年度,年,組,番号,氏名,ふりがな,性別,生年,生月,生日,転入年,転入月,転入日,保護者,児童との関係,郵便番号,住所,電話番号,携帯番号," & _
+                               "緊急連絡先１,緊急連絡先２,緊急連絡先との関係,家族氏名１,家族続柄１,家族氏名２,家族続柄２,家族氏名３,家族続柄３,家族氏名４,家族続柄４,家族氏名５,家族続柄５,メモ,児童ID"
+        IO.File.WriteAllText(file, header & vbCrLf & "2024,3,1,1,小野 さくら,おの さくら,女" & New String(","c, 26) & ",T010001" & vbCrLf, New Text.UTF8Encoding(False))
+        Dim files As New Queue(Of String)({file})
+
+        Using frm As PRJ_ClassJido.F_CLASS_JIDO = OpenMeibo()
+            WithDialogs(Sub() Click(Find(Of Control)(frm, "btnReadSido")),
+                        Sub(f) f.BeginInvoke(New MethodInvoker(
+                            Sub()
+                                If TypeOf f Is PRJ_ClassJido.F_SidoImport Then
+                                    Find(Of RadioButton)(f, "rdbType1").Checked = True
+                                    PressButton(Find(Of Control)(f, "btnOK"))
+                                ElseIf TypeOf f Is PRJ_ClassJido.F_CsvCheck Then
+                                    PressButton(Find(Of Control)(f, "btnOK"))
+                                ElseIf f.GetType().FullName = "System.Windows.Forms.CommonDialog+DialogForm" Then
+                                    AnswerFileDialog(f, files)
+                                End If
+                            End Sub)))
+            Assert.Equal("小野 さくら", MeiboSheet(frm).Cells(1, 2).Text)
+            Assert.Equal("女", MeiboSheet(frm).Cells(1, 4).Text)
+        End Using
+    End Sub
+
     ''' <summary>
     ''' 右の列と名簿の読み込みのボタンは、どれもその場所でクリックを受ける（画像の無いボタンが重ならない）。
     ''' 自動ふりがなの場所のクリックは、クラス編成ではなく自動ふりがなを切り替える。
