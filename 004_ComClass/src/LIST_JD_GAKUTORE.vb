@@ -463,6 +463,9 @@ Public Class LIST_JD_GAKUTORE
             Dim FX_GAKUTORE_SUBJECT As FX_GAKUTORE_SUBJECT = prmL_FX_GAKUTORE_SUBJECT.FindData(subjectCd)
             '担当単元データ
             Dim FX_TANGEN As FX_TANGEN_GAKUTORE = prmL_FX_TANGEN_GAKUTORE.FindData(GL.clsGlobal.G_Nendo, CInt(GL.clsGlobal.G_Nen), subjectCd)
+            If String.IsNullOrEmpty(FX_TANGEN.TangenCd) Then
+                Continue For
+            End If
             '習熟度を取得する
             Dim TC_SYOSETSU As TC_SYOSETSU_GAKUTORE = prmTCN.L_TC_SYOSETSU_GAKUTORE.FindData(subjectCd, FX_TANGEN.TangenCd)
             If TC_SYOSETSU.Status = -1 Then
@@ -561,6 +564,9 @@ Public Class LIST_JD_GAKUTORE
             Dim FX_GAKUTORE_SUBJECT As FX_GAKUTORE_SUBJECT = prmL_FX_GAKUTORE_SUBJECT.FindData(subjectCd)
             '担当単元データ
             Dim FX_TANGEN As FX_TANGEN_GAKUTORE = prmL_FX_TANGEN_GAKUTORE.FindData(GL.clsGlobal.G_Nendo, CInt(GL.clsGlobal.G_Nen), subjectCd)
+            If String.IsNullOrEmpty(FX_TANGEN.TangenCd) Then
+                Continue For
+            End If
             '習熟度を取得する
             Dim TC_SYOSETSU As TC_SYOSETSU_GAKUTORE = prmTCN.L_TC_SYOSETSU_GAKUTORE.FindData(subjectCd, FX_TANGEN.TangenCd)
             If TC_SYOSETSU.Status = -1 Then
@@ -684,8 +690,8 @@ Public Class LIST_JD_GAKUTORE
             Dim blnIsHaiten As Boolean = False
 
             Dim stcTangen As FX_TANGEN_GAKUTORE = prmL_FX_TANGEN_GAKUTORE.FindData(GL.clsGlobal.G_Nendo, CInt(GL.clsGlobal.G_Nen), intSubjectCd)
-            ' Subjects with no unit assigned for this year and grade are skipped entirely. The
-            ' overloads above do not skip them.
+            ' Subjects with no unit assigned for this year and grade are skipped entirely, as in
+            ' the overloads above.
             If String.IsNullOrEmpty(stcTangen.TangenCd) Then
                 Continue For
             End If
