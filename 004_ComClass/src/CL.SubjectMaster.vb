@@ -139,7 +139,7 @@ Partial Public Class CL
                     End If
                 Else
                     '変更対象
-                    If x2.OldSubjectSeqNo > 0 AndAlso x2.OldSubjectSeqNo <> x2.SubjectSeqNo Then
+                    If x2.OldSubjectSeqNo > 0 AndAlso x2.OldSubjectSeqNo <> x2.SubjectSeqNo AndAlso pChanged.ContainsKey(x2.OldSubjectSeqNo) = False Then
                         pChanged.Add(x2.OldSubjectSeqNo, x2.SubjectSeqNo)
                     End If
                 End If
