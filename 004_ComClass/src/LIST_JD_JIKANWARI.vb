@@ -454,6 +454,7 @@ Public Class LIST_JD_JIKANWARI
                 End If
             End If
 
+            If Me.LIST.Item(ii).Modules.Count = 0 Then Continue For
             Dim dat As JD_MSUBJECT = L_JD_MSUBJECT.FindData(Me.LIST.Item(ii).Modules(0).SubjectSeqNo)
             If dat.SubjectSeqNo <> Me.LIST.Item(ii).Modules(0).SubjectSeqNo Then
                 Me.LIST.RemoveAt(ii)
