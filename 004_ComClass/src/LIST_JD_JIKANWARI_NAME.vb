@@ -206,11 +206,12 @@ Public Class LIST_JD_JIKANWARI_NAME
     End Function
 
     Public Function GetTableName() As String
-        ' Every other type, school-wide included, gets the pupil table name.
-        If (Me._SyuuanType = Enum週案種別.クラス単位 OrElse Me._SyuuanType = Enum週案種別.先生単位) Then
-            Return "M_JIKANWARI_NAME"
+        ' School-wide and pupil types get their own tables, the rest the class table.
+        If Me._SyuuanType = Enum週案種別.全校 Then Return "M_JIKANWARI_NAME_ZENKO"
+        If (Me._SyuuanType = Enum週案種別.児童単位 OrElse Me._SyuuanType = Enum週案種別.児童書き出しデータ読込) Then
+            Return "M_JIKANWARI_NAME_JIDO"
         End If
-        Return "M_JIKANWARI_NAME_JIDO"
+        Return "M_JIKANWARI_NAME"
     End Function
 
     ''' <summary>
