@@ -383,13 +383,14 @@ Public Class LIST_JD_JIKANWARI_KOMA
     Private _Option As String = String.Empty
 
     Public Function GetTableName() As String
-        ' Only class and teacher modes map to M_JIKANWARI_KOMA. Every other mode gets the pupil
-        ' table.
-        If Me._SyuuanType = Enum週案種別.クラス単位 OrElse Me._SyuuanType = Enum週案種別.先生単位 Then
-
-            Return "M_JIKANWARI_KOMA"
-        Else
+        ' School-wide and pupil modes get their own tables. Every other mode gets
+        ' M_JIKANWARI_KOMA.
+        If Me._SyuuanType = Enum週案種別.全校 Then
+            Return "M_JIKANWARI_KOMA_ZENKO"
+        ElseIf Me._SyuuanType = Enum週案種別.児童単位 OrElse Me._SyuuanType = Enum週案種別.児童書き出しデータ読込 Then
             Return "M_JIKANWARI_KOMA_JIDO"
+        Else
+            Return "M_JIKANWARI_KOMA"
         End If
     End Function
 
