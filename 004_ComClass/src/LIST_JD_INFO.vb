@@ -313,6 +313,8 @@ Public Class LIST_JD_INFO
             strSQL.AppendLine("     D_JIDO_INFO C ")
             strSQL.AppendLine(" ON ")
             strSQL.AppendLine("     B.JidoId = C.JidoId ")
+            strSQL.AppendLine(" AND ")
+            strSQL.AppendLine("     C.Nendo = " & clsUtil.gfncNullCnvInt(clsGlobal.G_Nendo.ToString))
 
             ' クラス指定がない場合、マスタ出力順に並び変える
             If String.IsNullOrEmpty(prmClassId) Then
