@@ -79,4 +79,47 @@ Public Class DataLayer2Tests
         End Try
     End Sub
 
+    ''' <summary>生活の記録：前の年度の行があっても、読むのは今年度（G_Nendo）の評価だけ</summary>
+    <Fact>
+    Public Sub 生活の記録は今年度の評価だけを読む()
+        Dim db As clsDB = NewDB(_Dir, "data.db", "main.sql")
+        Try
+            db.ExecuteParams("INSERT INTO M_CLASS (Nendo, Nen, Kumi, ClassKbn, ClassId, TeacherId, ClassNo) VALUES (?, ?, ?, ?, ?, ?, ?)", 2024, 3, "1", 0, "T01C01", "T01", 1)
+            AddPupil(db, "T010001", 1, "小野 さくら")
+            db.ExecuteParams("INSERT INTO D_AYUMI_SEIKATSU (JidoId, Nendo, Gaki, RenNo, Hyoka) VALUES (?, ?, ?, ?, ?)", "T010001", 2023, 1, 1, "C")
+            db.ExecuteParams("INSERT INTO D_AYUMI_SEIKATSU (JidoId, Nendo, Gaki, RenNo, Hyoka) VALUES (?, ?, ?, ?, ?)", "T010001", 2024, 1, 1, "A")
+
+            Dim list As New ComClass.LIST_JD_AYUMI_SEIKATSU(db, "T01C01")
+            Assert.Equal({"A"}, list.LIST.Select(Function(x) x.Hyoka).ToArray())
+            Assert.Equal("A", list.FindData("T010001", 1, 1).Hyoka)
+        Finally
+            db.DisConnect(True)
+        End Try
+    End Sub
+
+    ''' <summary>週案メモ：同じ日に学級のメモがあっても、先生のメモには読み込まれず、新しく書いた先生のメモが保存される</summary>
+    <Fact>
+    Public Sub 先生の週案メモは学級のメモと同じ日でも保存される()
+        Dim db As clsDB = NewDB(_Dir, "data.db", "main.sql")
+        Try
+            db.ExecuteParams("INSERT INTO M_SYUUAN_MEMO (TeacherId, Nendo, ClassId, Date, YMemo, JMemo) VALUES (?, ?, ?, ?, ?, ?)", "T01", 2024, "T01C01", "20240510", "学級の予定", "学級の実施")
+
+            Dim list As New ComClass.LIST_JD_SYUUAN_MEMO(db, "T01", ComClass.LIST_JD_SYUUAN_MEMO.Enum週案種別.先生単位, "")
+            Assert.Empty(list.LIST)
+            Dim memo As ComClass.JD_SYUUAN_MEMO = list.FindData("20240510")
+            If String.IsNullOrEmpty(memo.TeacherId) Then
+                memo.TeacherId = "T01"
+                memo.Nendo = 2024
+                memo.Date = "20240510"
+                list.LIST.Add(memo)
+            End If
+            memo.YMemo = "先生の予定"
+            memo.JMemo = "先生の実施"
+            list.Save()
+        Finally
+            db.DisConnect(True)
+        End Try
+        Assert.Equal({" |先生の予定|先生の実施", "T01C01|学級の予定|学級の実施"}, Rows(Path.Combine(_Dir, "data.db"), "SELECT ClassId, YMemo, JMemo FROM M_SYUUAN_MEMO ORDER BY ClassId").ToArray())
+    End Sub
+
 End Class
