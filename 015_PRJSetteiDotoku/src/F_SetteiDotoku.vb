@@ -126,13 +126,14 @@ Public Class F_SetteiDotoku
                 _LoadFlag = True
                 Dim saiyoInfo As TC_DOTOKU_SAIYO = C_TCN.L_TC_DOTOKU_SAIYO.FindData
                 cmbMakerCd.Text = L_FX_DOTOKU.GetDotokuNm(saiyoInfo.MakerCd)
-                ' Index 0 is the three-term entry and index 1 the two-term entry, in the order
-                ' SetGakiseiCombo adds them.
-                If saiyoInfo.GakiSei = 3 Then
-                    cmbGakisei.SelectedIndex = 0
-                Else
-                    cmbGakisei.SelectedIndex = 1
-                End If
+                ' The entry whose term system matches the stored adoption is selected; the
+                ' textbook may offer only one of the two systems.
+                Dim intSaiyoGakisei As Integer = If(saiyoInfo.GakiSei = 3, 3, 2)
+                For i As Integer = 0 To cmbGakisei.Items.Count - 1
+                    If DirectCast(cmbGakisei.Items(i), GakiseiData).Gakisei = intSaiyoGakisei Then
+                        cmbGakisei.SelectedIndex = i
+                    End If
+                Next
                 _LoadFlag = False
                 Exit Sub
             Else
