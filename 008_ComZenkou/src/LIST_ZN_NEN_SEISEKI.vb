@@ -402,6 +402,7 @@ Public Class LIST_ZN_NEN_SEISEKI
             Dim TotatuRituEx As Decimal = 0
             Dim HighBorder As Integer = 0
             Dim LowBorder As Integer = 0
+            Dim HasSeiseki As Boolean = False
 
             For Each Subject As Integer In W_SUBJECT
                 Dim W_KANTEN As Integer()
@@ -423,6 +424,7 @@ Public Class LIST_ZN_NEN_SEISEKI
                     '   ★の場合は観点が出来てないので何もしない
                     If KantenData.Totatsu = -1 Then
                     Else
+                        HasSeiseki = True
                         TotatuRituEx += CInt(ToRoundDown(CDbl(KantenData.Totatsu), 0))
 
                         ' Borders are looked up by the parent viewpoint of Kanten.
@@ -434,8 +436,9 @@ Public Class LIST_ZN_NEN_SEISEKI
             Next
 
             ' For subject 0 or viewpoint 99, this replaces the rating that _ZN.GetHyoka gave
-            ' above.
-            If TotatuRituEx >= HighBorder Then
+            ' above. With no stored viewpoint row, the grade from _ZN.GetHyoka stays.
+            If Not HasSeiseki Then
+            ElseIf TotatuRituEx >= HighBorder Then
                 Result.Hyoka = "A"
             ElseIf TotatuRituEx >= LowBorder Then
                 Result.Hyoka = "B"
