@@ -452,6 +452,7 @@ Public Class LIST_ZN_CLASS_SEISEKI
             Dim nBaseTotatu As Decimal = 0
             Dim nBaseA As Integer = 0
             Dim nBaseB As Integer = 0
+            Dim blnHasSeiseki As Boolean = False
 
             For Each subj As Integer In nSubjectList
                 Dim nKantenCdList() As Integer
@@ -471,10 +472,11 @@ Public Class LIST_ZN_CLASS_SEISEKI
                 For Each kanten As Integer In nKantenCdList
                     Dim xDat As ZN_CLASS_SEISEKI = FindData(prmNendo, prmNen, prmKumi, prmGaki, subj, kanten)
                     ' A viewpoint with no rate adds nothing to the sum or to the thresholds. If no
-                    ' viewpoint has a rate, all three sums stay 0 and the result is A.
+                    ' viewpoint has a rate, the grade from _ZN.GetHyoka stays.
                     If xDat.Totatsu = -1 Then
                         '// データ未設定のため無視
                     Else
+                        blnHasSeiseki = True
                         nBaseTotatu += CInt(ComShare.clsUtil.ToRoundDown(CDbl(xDat.Totatsu), 0))
                         Dim pdat As ZN_SAIYOKANTEN = _ZN.L_ZN_SAIYOKANTEN.FindData(prmNendo, prmNen, prmGaki, subj, ComShare.clsUtil.GetPKanten(kanten))
                         nBaseA += pdat.RitsuA
@@ -483,7 +485,8 @@ Public Class LIST_ZN_CLASS_SEISEKI
                 Next
             Next
 
-            If nBaseTotatu >= nBaseA Then
+            If Not blnHasSeiseki Then
+            ElseIf nBaseTotatu >= nBaseA Then
                 d.Hyoka = "A"
             Else
                 If nBaseTotatu >= nBaseB Then
