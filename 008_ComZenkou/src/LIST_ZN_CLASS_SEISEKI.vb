@@ -458,11 +458,11 @@ Public Class LIST_ZN_CLASS_SEISEKI
                 Dim nKantenCdList() As Integer
 
                 ' From year 2020 the viewpoint codes come from GetKanten. Earlier years use codes
-                ' 1 to 3, or 1 to 4 when the requested subject is こくご.
+                ' 1 to 3, or 1 to 4 for こくご.
                 If prmNendo >= 2020 Then
                     nKantenCdList = {ComShare.clsUtil.GetKanten(ComShare.CS.clsCst.C_知技, 0), ComShare.clsUtil.GetKanten(ComShare.CS.clsCst.C_思判表, 0)}
                 Else
-                    If prmSubjectCd.ToString = ComShare.CS.clsCst.教科コード.こくご.ToID Then
+                    If subj.ToString = ComShare.CS.clsCst.教科コード.こくご.ToID Then
                         nKantenCdList = {1, 2, 3, 4}
                     Else
                         nKantenCdList = {1, 2, 3}
