@@ -840,6 +840,30 @@ Public Class SetteiTests
     End Sub
 
     ''' <summary>
+    ''' 道徳の基本観点の並び：観点 1・2 を保存したあと、観点 1 を消して観点 3 を入れると、残った観点の表示順（SortNo）は 1, 2 と振り直される
+    ''' </summary>
+    <Fact>
+    Public Sub 道徳の基本観点を消して足すと表示順が振り直される()
+        ログイン()
+        Using frm As PRJ_SetteiDotoku.F_SetteiDotoku = 道徳の設定を開いて教科書を選ぶ()
+            _Dialogs.Enqueue(Sub(f)
+                                 Find(Of Control)(f, "txtKanten1").Text = "思いやり"
+                                 Find(Of Control)(f, "txtKanten2").Text = "友情"
+                                 ClickButton(f, "btnOK")
+                             End Sub)
+            ClickButton(frm, "btnKanten")
+            _Dialogs.Enqueue(Sub(f)
+                                 Find(Of Control)(f, "txtKanten1").Text = String.Empty
+                                 Find(Of Control)(f, "txtKanten3").Text = "正直"
+                                 ClickButton(f, "btnOK")
+                             End Sub)
+            ClickButton(frm, "btnKanten")
+            Assert.True(ErrorLog() = String.Empty, ErrorLog())
+        End Using
+        Assert.Equal({"2|友情|1", "3|正直|2"}, Rows(_DBFile, "SELECT RenNo, KantenNm, SortNo FROM M_DOTOKU_KANTEN WHERE TeacherId = 'T01' ORDER BY RenNo").ToArray())
+    End Sub
+
+    ''' <summary>
     ''' 道徳の教材の並べ替え：教材を選んで下へ動かして閉じると、学期の中の並び（SortNo）が入れ替わって保存される
     ''' </summary>
     <Fact>
