@@ -185,18 +185,23 @@ Public Class LIST_ZN_CLASS_KANTEN
 			tmpSB.AppendLine("     ,Gaki")
 			tmpSB.AppendLine("     ,SubjectCd")
 			tmpSB.AppendLine("     ,KantenCd")
-			tmpSB.AppendLine("     ,RyoikiCd")
+			Dim tmpHasRyoiki As Boolean = _DB.IsExistColumn("D_CLASS_KANTEN", "RyoikiCd")
+			If tmpHasRyoiki Then tmpSB.AppendLine("     ,RyoikiCd")
 			tmpSB.AppendLine("     ,Totatsu")
 			tmpSB.AppendLine(" ) VALUES ( ")
-			' PKantenCd goes into KantenCd and CKantenCd into RyoikiCd, mirroring the read in
-			' SelectList.
+			' PKantenCd goes into KantenCd and CKantenCd into RyoikiCd, or CKantenCd alone into
+			' KantenCd when RyoikiCd is absent, mirroring the read in SelectList.
 			tmpSB.AppendLine("      " & clsUtil.gfncNullCnvInt(prmDAT.Nendo.ToString))
 			tmpSB.AppendLine("     ," & clsUtil.gfncNullCnvInt(prmDAT.Nen.ToString))
 			tmpSB.AppendLine("     ," & clsUtil.gfncNullCnvStr(prmDAT.Kumi))
 			tmpSB.AppendLine("     ," & clsUtil.gfncNullCnvInt(prmDAT.Gaki.ToString))
 			tmpSB.AppendLine("     ," & clsUtil.gfncNullCnvInt(prmDAT.SubjectCd.ToString))
-			tmpSB.AppendLine("     ," & clsUtil.gfncNullCnvInt(prmDAT.PKantenCd.ToString))
-			tmpSB.AppendLine("     ," & clsUtil.gfncNullCnvInt(prmDAT.CKantenCd.ToString))
+			If tmpHasRyoiki Then
+				tmpSB.AppendLine("     ," & clsUtil.gfncNullCnvInt(prmDAT.PKantenCd.ToString))
+				tmpSB.AppendLine("     ," & clsUtil.gfncNullCnvInt(prmDAT.CKantenCd.ToString))
+			Else
+				tmpSB.AppendLine("     ," & clsUtil.gfncNullCnvInt(prmDAT.CKantenCd.ToString))
+			End If
 			tmpSB.AppendLine("     ," & clsUtil.gfncNullCnvInt(prmDAT.Totatsu.ToString))
 			tmpSB.AppendLine(" ) ")
 
