@@ -207,7 +207,8 @@ Public Class LIST_ZN_JIDO_SEISEKI
             strSQL.AppendLine("     ,Gaki")
             strSQL.AppendLine("     ,SubjectCd")
             strSQL.AppendLine("     ,KantenCd")
-            strSQL.AppendLine("     ,RyoikiCd")
+            Dim blnHasRyoiki As Boolean = _DB.IsExistColumn("D_JIDO_SEISEKI", "RyoikiCd")
+            If blnHasRyoiki Then strSQL.AppendLine("     ,RyoikiCd")
             strSQL.AppendLine("     ,Totatsu")
             strSQL.AppendLine("     ,Tokuten")
             strSQL.AppendLine("     ,Haiten")
@@ -218,10 +219,14 @@ Public Class LIST_ZN_JIDO_SEISEKI
             strSQL.AppendLine("     ," & gfncNullCnvInt(prmDAT.MeiboNo.ToString))
             strSQL.AppendLine("     ," & gfncNullCnvInt(prmDAT.Gaki.ToString))
             strSQL.AppendLine("     ," & gfncNullCnvInt(prmDAT.SubjectCd.ToString))
-            ' PKantenCd goes to KantenCd and CKantenCd goes to RyoikiCd, the reverse of the
-            ' mapping used when loading.
-            strSQL.AppendLine("     ," & gfncNullCnvInt(prmDAT.PKantenCd.ToString))
-            strSQL.AppendLine("     ," & gfncNullCnvInt(prmDAT.CKantenCd.ToString))
+            ' PKantenCd goes to KantenCd and CKantenCd goes to RyoikiCd, or CKantenCd alone to
+            ' KantenCd when RyoikiCd is absent, the reverse of the mapping used when loading.
+            If blnHasRyoiki Then
+                strSQL.AppendLine("     ," & gfncNullCnvInt(prmDAT.PKantenCd.ToString))
+                strSQL.AppendLine("     ," & gfncNullCnvInt(prmDAT.CKantenCd.ToString))
+            Else
+                strSQL.AppendLine("     ," & gfncNullCnvInt(prmDAT.CKantenCd.ToString))
+            End If
             strSQL.AppendLine("     ," & prmDAT.Totatsu.ToString(System.Globalization.CultureInfo.InvariantCulture))
             strSQL.AppendLine("     ," & gfncNullCnvInt(prmDAT.Tokuten.ToString))
             strSQL.AppendLine("     ," & gfncNullCnvInt(prmDAT.Haiten.ToString))
