@@ -218,7 +218,8 @@ Public Class LIST_ZN_CLASS_SEISEKI
             vCmd.AppendLine("     ,Gaki")
             vCmd.AppendLine("     ,SubjectCd")
             vCmd.AppendLine("     ,KantenCd")
-            vCmd.AppendLine("     ,RyoikiCd")
+            Dim vHasRyoiki As Boolean = _DB.IsExistColumn("D_CLASS_SEISEKI", "RyoikiCd")
+            If vHasRyoiki Then vCmd.AppendLine("     ,RyoikiCd")
             vCmd.AppendLine("     ,Totatsu")
             vCmd.AppendLine(" ) VALUES ( ")
             vCmd.AppendLine("      " & ComShare.clsUtil.gfncNullCnvInt(prmDAT.Nendo.ToString))
@@ -226,10 +227,14 @@ Public Class LIST_ZN_CLASS_SEISEKI
             vCmd.AppendLine("     ," & ComShare.clsUtil.gfncNullCnvStr(prmDAT.Kumi))
             vCmd.AppendLine("     ," & ComShare.clsUtil.gfncNullCnvInt(prmDAT.Gaki.ToString))
             vCmd.AppendLine("     ," & ComShare.clsUtil.gfncNullCnvInt(prmDAT.SubjectCd.ToString))
-            ' PKantenCd is written to KantenCd and CKantenCd to RyoikiCd, the reverse of the
-            ' mapping in SelectList.
-            vCmd.AppendLine("     ," & ComShare.clsUtil.gfncNullCnvInt(prmDAT.PKantenCd.ToString))
-            vCmd.AppendLine("     ," & ComShare.clsUtil.gfncNullCnvInt(prmDAT.CKantenCd.ToString))
+            ' PKantenCd is written to KantenCd and CKantenCd to RyoikiCd, or CKantenCd alone to
+            ' KantenCd when RyoikiCd is absent, the reverse of the mapping in SelectList.
+            If vHasRyoiki Then
+                vCmd.AppendLine("     ," & ComShare.clsUtil.gfncNullCnvInt(prmDAT.PKantenCd.ToString))
+                vCmd.AppendLine("     ," & ComShare.clsUtil.gfncNullCnvInt(prmDAT.CKantenCd.ToString))
+            Else
+                vCmd.AppendLine("     ," & ComShare.clsUtil.gfncNullCnvInt(prmDAT.CKantenCd.ToString))
+            End If
             vCmd.AppendLine("     ," & ComShare.clsUtil.gfncNullCnvInt(prmDAT.Totatsu.ToString))
             vCmd.AppendLine(" ) ")
             _DB.Execute(vCmd.ToString, False)
