@@ -319,7 +319,7 @@ Public Class LIST_JD_MANAGEMENT
             SQL.AppendLine("     ,Family5 ")
             SQL.AppendLine("     ,FKankei5 ")
             SQL.AppendLine("     ,FMemo ")
-            SQL.AppendLine("     ,RenkeiNo ")
+            If _DB.IsExistColumn("D_JIDO_MANAGEMENT", "RenkeiNo") Then SQL.AppendLine("     ,RenkeiNo ")
             SQL.AppendLine("     ,Status ")
             SQL.AppendLine(" ) VALUES ( ")
             ' Values must stay in the same order as the column list above.
@@ -357,7 +357,7 @@ Public Class LIST_JD_MANAGEMENT
             SQL.AppendLine("     ," & gfncNullCnvStr(prmDAT.Family5))
             SQL.AppendLine("     ," & gfncNullCnvStr(prmDAT.FKankei5))
             SQL.AppendLine("     ," & gfncNullCnvStr(prmDAT.FMemo))
-            SQL.AppendLine("     ," & gfncNullCnvStr(prmDAT.RenkeiNo))
+            If _DB.IsExistColumn("D_JIDO_MANAGEMENT", "RenkeiNo") Then SQL.AppendLine("     ," & gfncNullCnvStr(prmDAT.RenkeiNo))
             SQL.AppendLine("     ," & gfncNullCnvInt(prmDAT.Status.ToString))
             SQL.AppendLine(" ) ")
 
