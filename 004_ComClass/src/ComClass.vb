@@ -368,6 +368,8 @@ Public Class LIST_JD_SYUSSEKI_BO
 
             sb.AppendLine(" WHERE ")
             sb.AppendLine("     0 = 0 ")
+            sb.AppendLine(" AND ")
+            sb.AppendLine("     B.Nendo = " + gfncNullCnvInt(G_Nendo.ToString()))
             If Not String.IsNullOrEmpty(prmClassId) Then
                 sb.AppendLine(" AND ")
                 sb.AppendLine("     A.ClassId = " + gfncNullCnvStr(prmClassId))
