@@ -84,6 +84,8 @@ Public Class LIST_JD_SIDO_HYOTEI
             If Not String.IsNullOrEmpty(prmClassId) Then
                 sql.AppendLine(" AND ")
                 sql.AppendLine("     A.ClassId = " & clsUtil.gfncNullCnvStr(prmClassId))
+                sql.AppendLine(" AND ")
+                sql.AppendLine("     B.Nendo = " & clsUtil.gfncNullCnvInt(GL.clsGlobal.G_Nendo.ToString))
             Else
                 sql.AppendLine(" AND ")
                 sql.AppendLine("     C.ClassKbn = " & clsUtil.gfncNullCnvInt(clsCst.クラス区分.基本クラス.ToID))
@@ -170,7 +172,7 @@ Public Class LIST_JD_SIDO_HYOTEI
             ' Keeps only rows whose ClassIdJido equals ClassId.
             sql.AppendLine("     A.ClassIdJido = A.ClassId")
             sql.AppendLine(" AND ")
-            ' Limited to the current G_Nendo. The single-class load has no Nendo condition.
+            ' Limited to the current G_Nendo. The single-class load has the same Nendo condition.
             sql.AppendLine("     B.Nendo = " & clsUtil.gfncNullCnvInt(GL.clsGlobal.G_Nendo.ToString))
             sql.AppendLine(" ORDER BY ")
             sql.AppendLine("      B.Gaki ")
