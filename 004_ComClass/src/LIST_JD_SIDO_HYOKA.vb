@@ -118,11 +118,18 @@ Public Class LIST_JD_SIDO_HYOKA
     End Function
 
     ''' <summary>
-    ''' Uses the given prmDB, not _DB, and leaves AddFlg and ModFlg at their defaults.
+    ''' Loads with the given prmDB, not _DB, and keeps prmDB for saving when _DB is unset.
+    ''' Leaves AddFlg and ModFlg at their defaults.
     ''' </summary>
     Public Sub SelectList(ByVal prmDB As DB.clsDB, ByVal lstClassId As List(Of String))
         Try
             LIST = New List(Of JD_SIDO_HYOKA)
+            If _DB Is Nothing Then
+                _DB = prmDB
+            End If
+            If lstClassId.Count = 0 Then
+                Exit Sub
+            End If
             Using tbl = SelectData(prmDB, lstClassId)
                 For Each dr As DataRow In tbl.Rows
                     Dim DAT As New JD_SIDO_HYOKA
