@@ -122,4 +122,43 @@ Public Class DataLayer2Tests
         Assert.Equal({" |先生の予定|先生の実施", "T01C01|学級の予定|学級の実施"}, Rows(Path.Combine(_Dir, "data.db"), "SELECT ClassId, YMemo, JMemo FROM M_SYUUAN_MEMO ORDER BY ClassId").ToArray())
     End Sub
 
+    ''' <summary>時間割のコマ：先生単位で保存しても、同じ先生のクラス単位のコマと前年度のコマは消えず、読み込むのは先生単位の今年度のコマだけ</summary>
+    <Fact>
+    Public Sub 先生単位のコマを保存してもクラスのコマと前年度のコマは残る()
+        Dim db As clsDB = NewDB(_Dir, "data.db", "main.sql")
+        Try
+            Dim sql As String = "INSERT INTO M_JIKANWARI_KOMA (TeacherId, ClassId, Nendo, RenNo, Time, Name, Minutes, UseFlg) VALUES (?, ?, ?, 1, 1, ?, 45, 1)"
+            db.ExecuteParams(sql, "T01", "", 2024, "先生")
+            db.ExecuteParams(sql, "T01", "T01C01", 2024, "クラス")
+            db.ExecuteParams(sql, "T01", "", 2023, "前年度")
+
+            Dim koma As New ComClass.LIST_JD_JIKANWARI_KOMA(db, "T01", ComClass.LIST_JD_JIKANWARI_KOMA.Enum週案種別.先生単位, "")
+            Assert.Equal({"先生"}, koma.Select(Function(x) x.Name).ToArray())
+            koma.Save()
+
+            Assert.Equal({"|2023|前年度", "|2024|先生", "T01C01|2024|クラス"},
+                         Rows(Path.Combine(_Dir, "data.db"), "SELECT ClassId, Nendo, Name FROM M_JIKANWARI_KOMA ORDER BY ClassId, Nendo").ToArray())
+        Finally
+            db.DisConnect(True)
+        End Try
+    End Sub
+
+    ''' <summary>月別の出席：前年度の行もある児童のクラスを読み込むと、今年度の行だけが入る</summary>
+    <Fact>
+    Public Sub 月別の出席は今年度の行だけを読み込む()
+        Dim db As clsDB = NewDB(_Dir, "data.db", "main.sql")
+        Try
+            db.ExecuteParams("INSERT INTO M_CLASS (Nendo, Nen, Kumi, ClassKbn, ClassId, TeacherId, ClassNo) VALUES (?, ?, ?, ?, ?, ?, ?)", 2024, 3, "1", 0, "T01C01", "T01", 1)
+            AddPupil(db, "T010001", 1, "小野 さくら")
+            Dim sql As String = "INSERT INTO D_SYUSSEKI_M (JidoId, Nendo, Gaki, Month, Jnichi) VALUES (?, ?, 1, 4, ?)"
+            db.ExecuteParams(sql, "T010001", 2023, 18)
+            db.ExecuteParams(sql, "T010001", 2024, 20)
+
+            Dim list As New ComClass.LIST_JD_SYUSSEKI_M(db, "T01C01")
+            Assert.Equal({20}, list.FindList("T010001").Select(Function(x) x.Jnichi).ToArray())
+        Finally
+            db.DisConnect(True)
+        End Try
+    End Sub
+
 End Class
