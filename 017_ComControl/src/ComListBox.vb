@@ -10,12 +10,11 @@ Public Class ComListBox
     ''' <remarks></remarks>
     Protected Overloads Overrides Sub OnSelectedIndexChanged(e As EventArgs)
         Try
-            ' Requires the list to sit on a form. Finally resets the cursor to Default even when a
-            ' handler throws.
-            Me.FindForm.Cursor = Cursors.WaitCursor
+            ' Finally resets the cursor to Default even when a handler throws.
+            If Me.FindForm IsNot Nothing Then Me.FindForm.Cursor = Cursors.WaitCursor
             MyBase.OnSelectedIndexChanged(e)
         Finally
-            Me.FindForm.Cursor = Cursors.Default
+            If Me.FindForm IsNot Nothing Then Me.FindForm.Cursor = Cursors.Default
         End Try
     End Sub
 
