@@ -340,9 +340,9 @@ Public Class ComEdit
 
     Private Sub ContextMenuExcel(ByVal sender As Object, ByVal e As EventArgs)
         If Clipboard.ContainsText Then
-            ' TrimEnd with an empty array trims trailing whitespace, including the final line
-            ' break, so no empty trailing row is passed on.
-            Dim sText As String = Clipboard.GetText().TrimEnd(New Char() {})
+            ' Only the trailing line breaks are trimmed, so no empty trailing row is passed on and
+            ' the empty cells at the end of the last row keep their tabs.
+            Dim sText As String = Clipboard.GetText().TrimEnd(ControlChars.Cr, ControlChars.Lf)
             sText = ComShare.clsUtil.PasteTextHenkan(sText)
             Dim parts() As String = sText.Split(New String() {vbCrLf}, StringSplitOptions.None)
             If parts.Length = 0 Then
