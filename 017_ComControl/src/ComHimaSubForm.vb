@@ -747,7 +747,7 @@ Public Class ComHimaSubForm
     Protected Overrides Sub WndProc(ByRef m As System.Windows.Forms.Message)
         ' Only a message matching both values is swallowed. Everything else must reach
         ' MyBase.WndProc for normal window behaviour.
-        If m.Msg = &H112 And m.WParam.ToInt32 = &HF030 Then
+        If m.Msg = &H112 AndAlso m.WParam.ToInt32 = &HF030 Then
             '何もしない
         Else
             MyBase.WndProc(m)
