@@ -995,7 +995,7 @@ Public Class ComHimaForm
     ''' <param name="m">ウィンドウメッセージ</param>
     Protected Overrides Sub WndProc(ByRef m As System.Windows.Forms.Message)
         'WM_SYSCOMMAND(閉じるメッセージがきた場合)
-        If (m.Msg = &H112) And (m.WParam.ToInt32 = &HF060) Then
+        If (m.Msg = &H112) AndAlso (m.WParam.ToInt32 = &HF060) Then
             'EndTaskで終了できるようにする
         Else
             ' Everything except SC_CLOSE from WM_SYSCOMMAND reaches the base handler. Close() from
