@@ -318,10 +318,11 @@ Partial Public Class ComSpread
                 ' Characters just before the caret are removed one at a time until the byte length
                 ' fits MaxLength. This drops the newly typed input and keeps the text after the
                 ' caret.
-                While clsUtil.LenB(gText) > ctte.MaxLength
+                While clsUtil.LenB(gText) > ctte.MaxLength AndAlso gLenth > 0
                     gText = gText.Remove(gLenth - 1, 1)
                     gLenth -= 1
                 End While
+                If clsUtil.LenB(gText) > ctte.MaxLength Then gText = clsUtil.LeftB(gText, ctte.MaxLength)
                 ' Assigning Text can raise TextChanged again. The nested call finds the length
                 ' within the limit and does not trim.
                 gEdit.Text = gText
