@@ -539,8 +539,8 @@ Public Class ReportUnility
     End Function
 
     ''' <summary>
-    ''' The font shrinks in 0.5-point steps until the measured height fits within h or the size
-    ''' equals sngMinSize. The returned font can still overflow at the minimum size. The layout
+    ''' The font shrinks in 0.5-point steps until the measured height fits within h or another
+    ''' step would go below sngMinSize. The returned font can still overflow at the minimum size. The layout
     ''' height is h * 4 so that overflow past h can be measured.
     ''' </summary>
     Public Shared Function GetFontSize(u As GraphicsUnit, strText As String, f As Font, w As Single, h As Single, Optional sngMinSize As Single = 6) As Font
@@ -554,7 +554,7 @@ Public Class ReportUnility
                     If sz.Height <= h Then
                         Exit Do
                     End If
-                    If f.Size = sngMinSize Then
+                    If f.Size - 0.5 < sngMinSize Then
                         Exit Do
                     End If
                     f = New Font(f.FontFamily, f.Size - 0.5)
@@ -608,7 +608,7 @@ Public Class ReportUnility
             If sz.Width <= w AndAlso sz.Height <= h Then
                 Exit Do
             End If
-            If f.Size = sngMinSize Then
+            If f.Size - 0.5 < sngMinSize Then
                 Exit Do
             End If
             f = New Font(f.FontFamily, f.Size - 0.5)
@@ -632,7 +632,7 @@ Public Class ReportUnility
             If sz.Width <= w AndAlso sz.Height <= h Then
                 Exit Do
             End If
-            If f.Size = sngMinSize Then
+            If f.Size - 0.5 < sngMinSize Then
                 Exit Do
             End If
             f = New Font(f.FontFamily, f.Size - 0.5)
