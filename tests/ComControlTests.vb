@@ -40,6 +40,49 @@ Public Class ComControlTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' ComClassicComboBox: フォームに置く前（ユーザーコントロールの作成中など）に選んでも、選択の変更が
+    ''' 通知される（例外で止まらない）。
+    ''' </summary>
+    <Fact>
+    Public Sub フォームに置く前のコンボで選んでも選択の変更が通知される()
+        Using cmb As New ComControl.ComClassicComboBox()
+            cmb.Items.AddRange(New Object() {"1学期", "2学期", "3学期"})
+            Dim changed As New List(Of Integer)
+            AddHandler cmb.CustomSelectedIndexChanged, Sub(s, e) changed.Add(cmb.SelectedIndex)
+            cmb.SelectedIndex = 1
+            Assert.Equal({1}, changed.ToArray())
+            Assert.Equal("2学期", cmb.Text)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' ComHimaSubjectCombo: 外国語を別のコード（画面の設定は 10）で返す設定では、その返したコードを
+    ''' 入れ直すと外国語が選ばれる（画面は前に選んだ教科をこのコードで選び直す）。
+    ''' </summary>
+    <Fact>
+    Public Sub 外国語の変換コードで選ぶと外国語が選ばれる()
+        Dim subjectCd As Integer = ComShare.GL.clsGlobal.G_SubjectCd
+        Try
+            Using cmb As New ComControl.ComHimaSubjectCombo With {.Size = New Size(200, 36), .外国語教科変換コード = 10}
+                cmb.Items.Add(New TaldeLix.SY_SUBJECT With {.SubjectCd = 1})
+                cmb.Items.Add(New TaldeLix.SY_SUBJECT With {.SubjectCd = 14})
+                cmb.SelectedIndex = 0
+
+                cmb.SelectedValue = 10
+                Assert.Equal(1, cmb.SelectedIndex)
+                Assert.Equal(10, cmb.SelectedValue)
+
+                cmb.SelectedIndex = 0
+                cmb.SelectedValue = 14
+                Assert.Equal(1, cmb.SelectedIndex)
+                Assert.Equal(10, ComShare.GL.clsGlobal.G_SubjectCd)
+            End Using
+        Finally
+            ComShare.GL.clsGlobal.G_SubjectCd = subjectCd
+        End Try
+    End Sub
+
     Private Shared Sub マウス(ByVal target As Control, ByVal method As String, ByVal x As Integer, ByVal y As Integer)
         target.GetType().GetMethod(method, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(target, New Object() {New MouseEventArgs(MouseButtons.Left, 1, x, y, 0)})
     End Sub
