@@ -774,16 +774,10 @@ REPASTEEND:
 
     '検索バーから呼ばれる　特定の列で値を探しフォーカスをセットする
     Public Function CustomSetActiveCell(ByVal intFindCol As Integer, ByVal strValue As String) As Boolean
-        ' The search matches the display Text in intFindCol from the top and keeps the current
-        ' column. The first match wins.
-        Dim intCol As Integer = ActiveSheet.ActiveColumnIndex
         '上から値を探す
-        For intRow As Integer = 0 To ActiveSheet.RowCount - 1
-            If ActiveSheet.Cells(intRow, intFindCol).Text = strValue Then
-                CustomSetActiveCell(intRow, intCol, False)
-                Return True
-            End If
-        Next
+        If CustomFindActiveCell(intFindCol, strValue) Then
+            Return True
+        End If
         '　ペアスプレッドも探す
         If Not _PairSpread Is Nothing Then
             ' If there is no match here, the pair spread is searched using the same column index.
@@ -795,6 +789,8 @@ REPASTEEND:
 
     'このスプレッド内だけで値を探しフォーカスをセットする
     Private Function CustomFindActiveCell(ByVal intFindCol As Integer, ByVal strValue As String) As Boolean
+        ' The search matches the display Text in intFindCol from the top and keeps the current
+        ' column. The first match wins.
         Dim intCol As Integer = ActiveSheet.ActiveColumnIndex
         For intRow As Integer = 0 To ActiveSheet.RowCount - 1
             If ActiveSheet.Cells(intRow, intFindCol).Text = strValue Then
