@@ -377,6 +377,7 @@ Partial Public Class F_AyumiSeikatsuL
                 ' Both name the third heading row, because RowDelete counts from 0 like RowInsert
                 ' and PrintArea.
                 XlsCreator1.RowDelete(ROW_Title3 + 1, 1)
+                endRowNo = endRowNo - 1
                 XlsCreator1.Cell(ComShare.clsUtil.ExlR1C1ToA1(ROW_Title2 + 2, COL_Title1 + 1)).RowHeight += rowH1
                 XlsCreator1.Cell(ComShare.clsUtil.ExlR1C1ToA1(ROW_Title2 + 2, COL_Title1 + 1, _
                                               ROW_Title2 + 2, FpSpreadGak.ActiveSheet.ColumnCount - 4 + _FooterHyoteiCount)).Attr.LineBottom(BorderStyle.Thin, xlColor.Black)
