@@ -258,6 +258,7 @@ Public Class F_C4Syuketu
 
         '項目チェック
         xls.OpenBook(ofDialog.FileName, String.Empty)
+        Try
         Dim chkItem() As String = {"生徒管理コード", "学年", "組", "番号", "氏名", "入力年度", "入力学期"}
         For i As Integer = 1 To 7 Step 1
             ' Row 1, columns 1–7 must hold exactly these headers. The Nothing test comes first so
@@ -424,7 +425,7 @@ Public Class F_C4Syuketu
                 Exit Sub
             End If
             'メインとなる学期の確認
-            Dim strGakiName As String = xls.CellEx(1, intBikoColNo).ToString()
+            Dim strGakiName As String = CType(xls.CellEx(1, intBikoColNo), String)
             If gakiInfo.NmGakiOmit2 <> strGakiName Then
                 clsMsg.ShowMessage(Me, clsMsg.メッセージID.汎用警告, "学期の設定が異なります。" & vbCrLf & "対象の学期のファイルを選択してください。")
                 Exit Sub
@@ -508,8 +509,10 @@ Public Class F_C4Syuketu
                 lstJdInfo.Add(JDInfo)
             Next
         End If
+        Finally
         ' The workbook is closed before errors are listed or data is stored.
         xls.CloseBook(False)
+        End Try
         xls = Nothing
 
 
