@@ -149,25 +149,35 @@ Public Class F_SisoKansan
         End If
 
         DBGlobal.G_DB.Connect()
+        ' Each written record with its previous S01 and S02 values.
+        Dim lstUpdated As New List(Of Tuple(Of ComTeacher.TC_PRINT_DEFAULT, String, String))
         Try
             DBGlobal.G_DB.BeginTransaction()
 
             Dim Row As Integer = 1
             Do While Row <= FpSpreadHyo_Sheet1.RowCount - 1
                 Dim TC As ComTeacher.TC_PRINT_DEFAULT = CType(FpSpreadHyo_Sheet1.Cells(Row, 3).Tag, ComTeacher.TC_PRINT_DEFAULT)
+                lstUpdated.Add(Tuple.Create(TC, TC.S01, TC.S02))
                 ' The displayed text is stored, not the cell value.
                 TC.S01 = FpSpreadHyo_Sheet1.Cells(Row, 3).Text
                 TC.S02 = FpSpreadHyo_Sheet1.Cells(Row, 4).Text
                 TC.updateM_PRINT_DEFAULT(DBGlobal.G_DB)
-                ' The cached record is replaced after its row is written to the database.
-                DBGlobal.G_TC.L_TC_PRINT_DEFAULT.SetData(TC)
                 Row += FpSpreadHyo_Sheet1.Cells(Row, 2).RowSpan
             Loop
 
             DBGlobal.G_DB.Commit()
+
+            ' The cached records are replaced after the batch is committed.
+            For Each item As Tuple(Of ComTeacher.TC_PRINT_DEFAULT, String, String) In lstUpdated
+                DBGlobal.G_TC.L_TC_PRINT_DEFAULT.SetData(item.Item1)
+            Next
         Catch ex As Exception
             ' The whole batch is rolled back, and the exception still reaches the caller.
             DBGlobal.G_DB.RollBack()
+            For Each item As Tuple(Of ComTeacher.TC_PRINT_DEFAULT, String, String) In lstUpdated
+                item.Item1.S01 = item.Item2
+                item.Item1.S02 = item.Item3
+            Next
             Throw
         Finally
             ' The connection is closed on every path, including a failure.
