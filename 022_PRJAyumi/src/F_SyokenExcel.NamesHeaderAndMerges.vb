@@ -333,9 +333,9 @@ Partial Public Class F_SyokenExcel
          .VerticalAlignment(4, ExcelColInfo.ColIndex) = CType(1, XC.VerticalAlignment)
 
          If ExcelColInfo.LastCol Then
-           .Right(5, ExcelColInfo.ColIndex, _LastRow, ExcelColInfo.ColIndex, CType(16777216, XC.BorderStyle))
+           .Right(4, ExcelColInfo.ColIndex, _LastRow, ExcelColInfo.ColIndex, CType(16777216, XC.BorderStyle))
          Else
-           .Right(5, ExcelColInfo.ColIndex, _LastRow, ExcelColInfo.ColIndex, CType(117440512, XC.BorderStyle))
+           .Right(4, ExcelColInfo.ColIndex, _LastRow, ExcelColInfo.ColIndex, CType(117440512, XC.BorderStyle))
          End If
 
 
