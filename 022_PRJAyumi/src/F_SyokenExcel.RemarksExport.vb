@@ -71,6 +71,8 @@ Partial Public Class F_SyokenExcel
 
             Dim ColEnd As Integer
             Dim m As Integer = 1
+            Dim bookClosed As Boolean = False
+            Try
 
             ' A positive top margin inserts a row above the title and moves everything down by
             ' one. m is the title row, m + 1 is the header row and data starts at m + 2.
@@ -407,7 +409,13 @@ Partial Public Class F_SyokenExcel
 
             ' The book is closed with saving before printing, because printing reopens the file
             ' from the saved path.
+            bookClosed = True
             excel.CloseBook(True)
+            Finally
+                ' CloseBook writes the work file over the chosen file even when given False, so a
+                ' book left open by an error is only dropped, with CloseBookSyoshiki.
+                If Not bookClosed Then excel.CloseBookSyoshiki(False)
+            End Try
 
             'エクセル（所見一覧）を印刷する
             ProcExcelKenin(strParent, cTCPrintDefault, ColEnd)
