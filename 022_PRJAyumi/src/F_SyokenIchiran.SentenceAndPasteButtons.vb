@@ -400,6 +400,8 @@ Partial Public Class F_SyokenIchiran
                                         JD_SIDO_TOKUGAKU.Hyoka5 = strHyoka
                                     Case 9
                                         JD_SIDO_TOKUGAKU.Hyoka6 = strHyoka
+                                    Case 11
+                                        JD_SIDO_TOKUGAKU.Hyoka7 = strHyoka
                                     Case 13
                                         JD_SIDO_TOKUGAKU.Hyoka8 = strHyoka
                                 End Select
