@@ -170,8 +170,10 @@ Partial Public Class F_SyokenIchiran
 
 
         Dim RowCnt As Integer
-        ' Every row from 1 to the last gets the same text in the active column.
+        ' Every row from 1 to the last, except read-only cells, gets the same text in the active column.
         For RowCnt = 1 To FpSpread1_Sheet1.RowCount - 1
+            If TypeOf FpSpread1_Sheet1.Cells(RowCnt, FpSpread1_Sheet1.ActiveColumnIndex).CellType Is ComSpread.CustomTextCellType _
+            AndAlso CType(FpSpread1_Sheet1.Cells(RowCnt, FpSpread1_Sheet1.ActiveColumnIndex).CellType, ComSpread.CustomTextCellType).ReadOnly Then Continue For
             FpSpread1_Sheet1.Cells(RowCnt, FpSpread1_Sheet1.ActiveColumnIndex).Value = str
         Next RowCnt
 
