@@ -399,7 +399,7 @@ Partial Public Class F_SyokenIchiran
             If _ExecMode = 起動モード.特別支援 Then
                 If (OriginalRow - 1) Mod 2 = 0 Then
                     If CType(FpSpread1_Sheet1.Cells(OriginalRow, 2).CellType, FarPoint.Win.Spread.CellType.TextCellType).ReadOnly = True Then
-                        FpSpread1_Sheet1.Cells(OriginalRow, 3).BackColor = CLR_ReadOnly2
+                        FpSpread1_Sheet1.Cells(OriginalRow, 2).BackColor = CLR_ReadOnly2
                     End If
                     If CType(FpSpread1_Sheet1.Cells(OriginalRow, 3).CellType, FarPoint.Win.Spread.CellType.TextCellType).ReadOnly = True Then
                         FpSpread1_Sheet1.Cells(OriginalRow, 3).BackColor = CLR_ReadOnly2
