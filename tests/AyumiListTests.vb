@@ -324,7 +324,8 @@ Public Class AyumiListTests
         Assert.Equal({"F_SyokenIchiran", "ComKenin"}, _Seen.ToArray())
         Using wb As New ClosedXML.Excel.XLWorkbook(strFile)
             Dim ws As ClosedXML.Excel.IXLWorksheet = wb.Worksheets.Single()
-            Assert.Equal({"小野 さくら", "英語の歌を楽しく歌いました。"}, {ws.Cell("B3").GetString(), ws.Cell("E3").GetString()})
+            '所見は 3 つの観点の列（C～E）の後の F 列
+            Assert.Equal({"小野 さくら", "英語の歌を楽しく歌いました。"}, {ws.Cell("B3").GetString(), ws.Cell("F3").GetString()})
         End Using
     End Sub
 

@@ -107,7 +107,7 @@ Partial Public Class F_SyokenIchiran
                         colCnt = colCnt + 1
                     Next
 
-                    XlsCreator1.Cell(clsUtil.ExlR1C1ToA1(rowCnt, 5)).Value = r("HYOKA").ToString()
+                    XlsCreator1.Cell(clsUtil.ExlR1C1ToA1(rowCnt, 6)).Value = r("HYOKA").ToString()
 
                     Dim rowEndCol As Integer
                     ' rowCnt - 2 is the pupil's 1-based position. A thin line goes under every
