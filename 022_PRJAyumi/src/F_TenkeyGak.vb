@@ -510,7 +510,7 @@ Public Class F_TenkeyGak
     End Sub
     Public Sub SetStartPosition(ByVal objFrm As ComControl.ComHimaFormB)
         'フォームの位置を決定
-        Dim p As Point = Me.btnClose.PointToScreen(Me.btnClose.Location)
+        Dim p As Point = objFrm.btnClose.PointToScreen(Point.Empty)
         ' Manual makes the Left and Top set here take effect when the form is first shown. Left
         ' aligns the right edge with the primary screen's working area.
         Me.StartPosition = FormStartPosition.Manual
