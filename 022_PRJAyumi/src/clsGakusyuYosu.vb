@@ -242,6 +242,11 @@ Public Class clsGakusyuYosu
                                             Me.C_CL.L_JD_AYUMI_HYOKA.SetData(jd_ayumi_hyokaC)
                                         Case F_AyumiPaste1.評価.補助簿
                                             Dim jd_ayumi_hyokaC As ComClass.JD_AYUMI_HYOKA = Me.C_CL.L_JD_AYUMI_HYOKA.FindData(JD_BASE.JidoId, G_Gaki, SY_SUBJECT.SubjectCd, TC_GAKUSYU_YOSU_SAVEC.KantenCd)
+                                            If jd_ayumi_hyokaC.KakuteiFlg = 1 Then Continue For
+                                            jd_ayumi_hyokaC.JidoId = JD_BASE.JidoId
+                                            jd_ayumi_hyokaC.Gaki = G_Gaki
+                                            jd_ayumi_hyokaC.SubjectCd = SY_SUBJECT.SubjectCd
+                                            jd_ayumi_hyokaC.KantenCd = TC_GAKUSYU_YOSU_SAVEC.KantenCd
                                             If _HojoHyokaFlg = True Then
                                                 Dim Str As String
                                                 ' This total is read for G_Gaki, not for the
@@ -256,6 +261,7 @@ Public Class clsGakusyuYosu
                                                     jd_ayumi_hyokaC.Hyoka = res4
                                                 End If
                                             End If
+                                            Me.C_CL.L_JD_AYUMI_HYOKA.SetData(jd_ayumi_hyokaC)
                                     End Select
                                 End If
                             Next
@@ -368,6 +374,11 @@ Public Class clsGakusyuYosu
                                             Me.C_CL.L_JD_AYUMI_HYOKA.SetData(jd_ayumi_hyokaKOUMUEX)
                                         Case F_AyumiPaste1.評価.補助簿
                                             Dim jd_ayumi_hyokaKOUMUEX As ComClass.JD_AYUMI_HYOKA = Me.C_CL.L_JD_AYUMI_HYOKA.FindData(JD_BASE.JidoId, G_Gaki, SY_SUBJECT.SubjectCd, TC_GAKUSYU_YOSU_KOUMUEX.KantenCd)
+                                            If jd_ayumi_hyokaKOUMUEX.KakuteiFlg = 1 Then Continue For
+                                            jd_ayumi_hyokaKOUMUEX.JidoId = JD_BASE.JidoId
+                                            jd_ayumi_hyokaKOUMUEX.Gaki = G_Gaki
+                                            jd_ayumi_hyokaKOUMUEX.SubjectCd = SY_SUBJECT.SubjectCd
+                                            jd_ayumi_hyokaKOUMUEX.KantenCd = TC_GAKUSYU_YOSU_KOUMUEX.KantenCd
                                             If _HojoHyokaFlg = True Then
                                                 Dim Str As String
                                                 Str = Me.C_CL.L_JD_TOKUTEN_HOJO.GetTestHojoboHyoka(G_Gaki, JD_BASE.JidoId, SY_SUBJECT.SubjectCd, TangenOme)
@@ -380,6 +391,7 @@ Public Class clsGakusyuYosu
                                                     jd_ayumi_hyokaKOUMUEX.Hyoka = res4
                                                 End If
                                             End If
+                                            Me.C_CL.L_JD_AYUMI_HYOKA.SetData(jd_ayumi_hyokaKOUMUEX)
                                     End Select
                                 End If
                             Next
