@@ -234,7 +234,7 @@ Partial Public Class F_EnglishL
         If _JidoBunrei Is Nothing Then
             _JidoBunrei = New ComDialog.ComJidoBunrei
             'ﾌｫｰﾑの表示位置設定(右上)
-            Dim WorkClient As Point = btnClose.PointToScreen(btnClose.Location)
+            Dim WorkClient As Point = btnClose.PointToScreen(Point.Empty)
             _JidoBunrei.StartPosition = System.Windows.Forms.FormStartPosition.Manual
             ' Right-aligns the dialog to the primary screen's working area; with a 1920-pixel
             ' width and a 400-pixel dialog, Left is 1520.
