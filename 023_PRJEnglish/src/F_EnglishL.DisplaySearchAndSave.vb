@@ -212,13 +212,23 @@ Partial Public Class F_EnglishL
     Private Sub ResetCellBackColor(ByVal prmRowIndex As Integer, _
                                    ByVal prmColIndex As Integer)
 
-        ' Drops the direct colour on the cell, its row's number and name cells and its column
-        ' header, so they fall back to the sheet style. Acts only on cells that can take focus.
+        ' Drops the direct colour on the cell, its row's number, name and score cells and its
+        ' column header, so they fall back to the sheet style; below G_Nen 5 in AYUMI mode the
+        ' score cells 2, 4 and 6 get back their non-editable colour. Acts only on cells that can
+        ' take focus.
         With sprBody.ActiveSheet
             If .Cells(prmRowIndex, prmColIndex).CanFocus Then
                 .Cells(prmRowIndex, prmColIndex).ResetBackColor()
                 .Cells(prmRowIndex, 0).ResetBackColor()
                 .Cells(prmRowIndex, 1).ResetBackColor()
+                .Cells(prmRowIndex, 2).ResetBackColor()
+                .Cells(prmRowIndex, 4).ResetBackColor()
+                .Cells(prmRowIndex, 6).ResetBackColor()
+                If _KidoModeKbn = KidoMode.AYUMI AndAlso G_Nen < 5 Then
+                    .Cells(prmRowIndex, 2).BackColor = CS.clsCst.Color_編集不可
+                    .Cells(prmRowIndex, 4).BackColor = CS.clsCst.Color_編集不可
+                    .Cells(prmRowIndex, 6).BackColor = CS.clsCst.Color_編集不可
+                End If
                 .Cells(0, prmColIndex).ResetBackColor()
 
             End If
