@@ -337,9 +337,10 @@ Partial Public Class F_EnglishL
     '**********************************************************************
     Private Sub ControlCheckImagePreview(ByVal Ctl As Control)
 
+        Dim prevLoadFlag As Boolean = _LoadFlag
         Try
-            ' Held true while the check boxes are changed and reset in Finally even if an
-            ' exception is raised.
+            ' Held true while the check boxes are changed and restored to its previous value in
+            ' Finally even if an exception is raised.
             _LoadFlag = True
 
             '再帰呼び出し　下位コントロールを次々に見ていく
@@ -361,7 +362,7 @@ Partial Public Class F_EnglishL
                 ControlCheckImagePreview(col)
             Next
         Finally
-            _LoadFlag = False
+            _LoadFlag = prevLoadFlag
         End Try
 
     End Sub
