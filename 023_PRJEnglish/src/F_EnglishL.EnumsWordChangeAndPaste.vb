@@ -365,6 +365,10 @@ Partial Public Class F_EnglishL
     ''' <param name="e"></param>
     ''' <remarks></remarks>
     Private Sub btnGakiPaste_Click(sender As Object, e As EventArgs) Handles btnGakiPaste.Click
+        ' データがない場合は何もしない
+        If sprBody_Sheet1.Rows.Count = 0 Then
+            Exit Sub
+        End If
         Dim rslt As DialogResult = Windows.Forms.DialogResult.Cancel
         ' The pupil choice is copied out inside the Using block, because the dialog is disposed at
         ' End Using.
