@@ -2722,16 +2722,16 @@ Public Class ExcelReadWrite
         Select Case prmMode
 
             Case F_ReadWriteSelect.Enumデータ区分.テスト得点入力集計表
-                If Not HeaderBaseInfo.CheckDataHeader(f, xls, CL, prmGaki, "D01", "得点入力集計表") Then Return String.Empty
+                If Not HeaderBaseInfo.CheckDataHeader(f, xls, CL, prmGaki, "D01", "得点入力集計表") Then xls.CloseBook(False) : Return String.Empty
 
             Case F_ReadWriteSelect.Enumデータ区分.補助簿の入力
-                If Not HeaderBaseInfo.CheckDataHeader(f, xls, CL, prmGaki, "D02", "補助簿") Then Return String.Empty
+                If Not HeaderBaseInfo.CheckDataHeader(f, xls, CL, prmGaki, "D02", "補助簿") Then xls.CloseBook(False) : Return String.Empty
 
             Case F_ReadWriteSelect.Enumデータ区分.通知表の入力
-                If Not HeaderBaseInfo.CheckDataHeader(f, xls, CL, prmGaki, "D03", "通知表") Then Return String.Empty
+                If Not HeaderBaseInfo.CheckDataHeader(f, xls, CL, prmGaki, "D03", "通知表") Then xls.CloseBook(False) : Return String.Empty
 
             Case F_ReadWriteSelect.Enumデータ区分.指導要録の入力
-                If Not HeaderBaseInfo.CheckDataHeader(f, xls, CL, prmGaki, "D04", "指導要録") Then Return String.Empty
+                If Not HeaderBaseInfo.CheckDataHeader(f, xls, CL, prmGaki, "D04", "指導要録") Then xls.CloseBook(False) : Return String.Empty
 
         End Select
 
@@ -2758,10 +2758,10 @@ Public Class ExcelReadWrite
             .OpenBook(strFileName, String.Empty)
 
             '学期チェック
-            If Not HeaderBaseInfo.CheckGaki(f, xls, prmGaki) Then Return False
+            If Not HeaderBaseInfo.CheckGaki(f, xls, prmGaki) Then .CloseBook(False) : Return False
 
             'テストコードの整合性チェック
-            If Not .CheckTestCode(f, TCN, lstSheetNo) Then Return False
+            If Not .CheckTestCode(f, TCN, lstSheetNo) Then .CloseBook(False) : Return False
 
             'テスト単元のデータを追加する辞書
             Dim d As New TokutenTangenDic
@@ -2780,7 +2780,7 @@ Public Class ExcelReadWrite
                 Dim lst As List(Of JidoInfo) = .ReadJido(f, xls, CL, hi)
 
                 ' A sheet with no matched students stops the whole import.
-                If lst.Count = 0 Then Return False
+                If lst.Count = 0 Then .CloseBook(False) : Return False
 
                 For col As Integer = hi.DataCol To hi.LastCol
                     Dim data As New TokutenDataInfo
@@ -2882,10 +2882,10 @@ Public Class ExcelReadWrite
             .OpenBook(strFileName, String.Empty)
 
             '学期チェック
-            If Not HeaderBaseInfo.CheckGaki(f, xls, prmGaki) Then Return False
+            If Not HeaderBaseInfo.CheckGaki(f, xls, prmGaki) Then .CloseBook(False) : Return False
 
             'テストコードの整合性チェック
-            If Not .CheckTestCode(f, TCN, lstSheetNo) Then Return False
+            If Not .CheckTestCode(f, TCN, lstSheetNo) Then .CloseBook(False) : Return False
 
             'テスト単元のデータを追加する辞書
             Dim d As New HojoboTangenDic
@@ -2900,7 +2900,7 @@ Public Class ExcelReadWrite
                 '児童情報を取得
                 Dim lst As List(Of JidoInfo) = .ReadJido(f, xls, CL, hi)
 
-                If lst.Count = 0 Then Return False
+                If lst.Count = 0 Then .CloseBook(False) : Return False
 
                 For col As Integer = hi.DataCol To hi.LastCol
                     Dim data As New HojoboDataInfo
@@ -2975,7 +2975,7 @@ Public Class ExcelReadWrite
             .OpenBook(strFileName, String.Empty)
 
             '学期チェック
-            If Not HeaderBaseInfo.CheckGaki(f, xls, prmGaki) Then Return False
+            If Not HeaderBaseInfo.CheckGaki(f, xls, prmGaki) Then .CloseBook(False) : Return False
 
             ' Sheets are identified only by position. The Case numbers must match the sheet
             ' numbers passed in 通知表出力: 0 学習のようす, 1 生活, 2 特別活動, 3 総合, 4 外国語, 5 道徳, 6 総合所見, 7 教科別所見,
@@ -2990,51 +2990,51 @@ Public Class ExcelReadWrite
                         ' The header of sheet 0 is kept in hi for the automatic grading step
                         ' further down. It is read only when sheet 0 is among the selected sheets.
                         hi.ReadHeader(xls)
-                        If Not 学習のようす(f, xls, TCN, CL, lstData, lstError) Then Return False
+                        If Not 学習のようす(f, xls, TCN, CL, lstData, lstError) Then .CloseBook(False) : Return False
                         blnMoji = True
 
                     Case 1
-                        If Not 生活のようす(f, xls, CL, lstData, lstError) Then Return False
+                        If Not 生活のようす(f, xls, CL, lstData, lstError) Then .CloseBook(False) : Return False
                         blnSeikatsu = True
 
                     Case 2
-                        If Not 特別活動の記録(f, xls, CL, lstData, lstError) Then Return False
+                        If Not 特別活動の記録(f, xls, CL, lstData, lstError) Then .CloseBook(False) : Return False
                         blnTokubetsu = True
 
                     Case 3
-                        If Not 総合的な学習の時間の記録(f, xls, CL, lstData) Then Return False
+                        If Not 総合的な学習の時間の記録(f, xls, CL, lstData) Then .CloseBook(False) : Return False
                         blnHanudan = True
 
                     Case 4
-                        If Not 外国語活動の記録(f, xls, CL, lstData) Then Return False
+                        If Not 外国語活動の記録(f, xls, CL, lstData) Then .CloseBook(False) : Return False
                         blnHanudan = True
 
                     Case 5
-                        If Not 道徳(f, xls, CL, lstData) Then Return False
+                        If Not 道徳(f, xls, CL, lstData) Then .CloseBook(False) : Return False
                         blnHanudan = True
 
                     Case 6
-                        If Not 総合所見(f, xls, CL, lstData) Then Return False
+                        If Not 総合所見(f, xls, CL, lstData) Then .CloseBook(False) : Return False
                         blnHanudan = True
 
                     Case 7
-                        If Not 教科別所見(f, xls, CL, lstData) Then Return False
+                        If Not 教科別所見(f, xls, CL, lstData) Then .CloseBook(False) : Return False
                         blnTokugaku = True
 
                     Case 8
-                        If Not 交流学級担任からの所見(f, xls, CL, lstData) Then Return False
+                        If Not 交流学級担任からの所見(f, xls, CL, lstData) Then .CloseBook(False) : Return False
                         blnHanudan = True
 
                     Case 9
-                        If Not 予備項目小(f, xls, CL, lstData, lstError) Then Return False
+                        If Not 予備項目小(f, xls, CL, lstData, lstError) Then .CloseBook(False) : Return False
                         blnHanudan = True
 
                     Case 10
-                        If Not 予備項目記(f, xls, CL, lstData, lstError) Then Return False
+                        If Not 予備項目記(f, xls, CL, lstData, lstError) Then .CloseBook(False) : Return False
                         blnHanudan = True
 
                     Case 11
-                        If Not 学習所見(f, xls, CL, lstData) Then Return False
+                        If Not 学習所見(f, xls, CL, lstData) Then .CloseBook(False) : Return False
                         blnHanudan = True
 
                 End Select
@@ -3414,8 +3414,9 @@ Public Class ExcelReadWrite
             .OpenBook(strFileName, String.Empty)
 
             '指導要録の9（年間)のみファイルの場合年間の妨害が入力されていなければならない
-            If lstSheetNo.Count > 1 Then
-                If Not (HeaderBaseInfo.CheckGaki(f, xls, prmGaki) AndAlso (lstSheetNo.Count <> 1 OrElse lstSheetNo(0) = 6)) Then
+            If lstSheetNo.Count > 0 Then
+                If Not ((lstSheetNo.Count = 1 AndAlso lstSheetNo(0) = 6) OrElse HeaderBaseInfo.CheckGaki(f, xls, prmGaki)) Then
+                    .CloseBook(False)
                     Return False
                 End If
             End If
@@ -3427,30 +3428,30 @@ Public Class ExcelReadWrite
 
                 Select Case sheetNo
                     Case 0
-                        If Not 評価評定(f, xls, CL, lstData, lstError) Then Return False
+                        If Not 評価評定(f, xls, CL, lstData, lstError) Then .CloseBook(False) : Return False
                         blnHyoka = True
 
                     Case 1
-                        If Not 総合的な学習の時間の記録(f, xls, CL, lstData) Then Return False
+                        If Not 総合的な学習の時間の記録(f, xls, CL, lstData) Then .CloseBook(False) : Return False
                         blnHanudan = True
                     Case 2
-                        If Not 外国語活動の記録(f, xls, CL, lstData) Then Return False
+                        If Not 外国語活動の記録(f, xls, CL, lstData) Then .CloseBook(False) : Return False
                         blnHanudan = True
                     Case 3
-                        If Not 道徳(f, xls, CL, lstData) Then Return False
+                        If Not 道徳(f, xls, CL, lstData) Then .CloseBook(False) : Return False
                         blnHanudan = True
                     Case 4
-                        If Not 行動の記録(f, xls, CL, lstData, lstError) Then Return False
+                        If Not 行動の記録(f, xls, CL, lstData, lstError) Then .CloseBook(False) : Return False
                         blnHanudan = True
                     Case 5
-                        If Not 総合所見(f, xls, CL, lstData) Then Return False
+                        If Not 総合所見(f, xls, CL, lstData) Then .CloseBook(False) : Return False
                         blnHanudan = True
                     Case 6
-                        If Not 教科別所見(f, xls, CL, lstData) Then Return False
+                        If Not 教科別所見(f, xls, CL, lstData) Then .CloseBook(False) : Return False
                         blnTokugaku = True
 
                     Case 7
-                        If Not 特別活動の記録(f, xls, CL, lstData, lstError) Then Return False
+                        If Not 特別活動の記録(f, xls, CL, lstData, lstError) Then .CloseBook(False) : Return False
                         blnHanudan = True
                 End Select
             Next
