@@ -70,8 +70,8 @@ Public Class HeaderBaseInfo
         End If
 
         ' The length check above ensures field 1 exists before it is parsed.
-        Dim ocol As Integer = Integer.Parse(strArray(1))
-        If strArray.Length <> ocol Then
+        Dim ocol As Integer
+        If Not Integer.TryParse(strArray(1), ocol) OrElse strArray.Length <> ocol Then
             ComShare.MS.clsMsg.ShowMessageEx(frm, ComShare.MS.clsMsg.メッセージID.シートの内容が不正です, strDataName)
             Return False
         End If
