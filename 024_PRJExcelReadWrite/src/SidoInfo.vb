@@ -168,7 +168,7 @@ Public Class SidoInfo
             End If
             ' A blank cell passes this check, because IndexOf of an empty string returns 0. Its
             ' Hyoka stays empty, and no row is created for it later.
-            If "ABC".IndexOf(Me.Hyoka) = -1 Then
+            If Me.Hyoka.Length > 1 OrElse "ABC".IndexOf(Me.Hyoka) = -1 Then
                 ' Each error holds the sheet name, row, converted column and message.
                 lstError.Add(New Object() {code.SheetName, Me.Jido.Row, clsUtil.ExlC1toA(code.Col), "A、B、Cのいずれかを入力してください。"})
             End If
