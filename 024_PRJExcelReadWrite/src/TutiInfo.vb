@@ -37,15 +37,15 @@ Public Class TutiInfo
                 Case 1, 2, 3
                     ' IndexOf of an empty string returns 0, so a blank cell passes without an
                     ' error and is stored as empty.
-                    If "ABC".IndexOf(Hyoka) = -1 Then
+                    If Hyoka.Length > 1 OrElse "ABC".IndexOf(Hyoka) = -1 Then
                         lstError.Add(New Object() {code.SheetName, Jido.Row, clsUtil.ExlC1toA(code.Col), "A、B、Cのいずれかを入力してください。"})
                     End If
                 Case 4
-                    If "ABCD".IndexOf(Hyoka) = -1 Then
+                    If Hyoka.Length > 1 OrElse "ABCD".IndexOf(Hyoka) = -1 Then
                         lstError.Add(New Object() {code.SheetName, Jido.Row, clsUtil.ExlC1toA(code.Col), "A、B、C、Dのいずれかを入力してください。"})
                     End If
                 Case 5
-                    If "ABCDE".IndexOf(Hyoka) = -1 Then
+                    If Hyoka.Length > 1 OrElse "ABCDE".IndexOf(Hyoka) = -1 Then
                         lstError.Add(New Object() {code.SheetName, Jido.Row, clsUtil.ExlC1toA(code.Col), "A、B、C、D、Eのいずれかを入力してください。"})
                     End If
             End Select
@@ -137,6 +137,8 @@ Public Class TutiInfo
         ' stored. A value that matches no symbol is stored as empty, even after it has been
         ' reported as an error.
         Select Case strValue
+            Case ""
+                Me.Hyoka = String.Empty
             Case Header.HyokaKigo3
                 Me.Hyoka = "A"
             Case Header.HyokaKigo2
