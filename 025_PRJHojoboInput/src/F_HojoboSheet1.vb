@@ -456,7 +456,7 @@ Public Class F_HojoboSheet1
                 ' must match chkKanten11 to chkKanten13.
                 chk = DirectCast(Controls.Find("chkKanten" + intKantenCd.ToString(), True)(0), ComControl.ComCheckBox)
 
-                If chk.Checked Then
+                If chk.Checked AndAlso G_SY.L_SY_KANTEN.FindData(G_SubjectCd, ComShare.clsUtil.GetKanten(intKantenCd, 0)).KantenCd <> -1 Then
                     blnTest = True
 
                     n += 1
@@ -1158,7 +1158,7 @@ Public Class F_HojoboSheet1
 
                         ' In numeric display the record and test totals get no footer, although
                         ' JidoSet still fills them with A/B/C text.
-                        If (FpSpread1_Sheet1.Cells(3, intCol).Tag = TAG_学期補助簿 OrElse FpSpread1_Sheet1.Cells(3, intCol).Tag = TAG_学期テスト) AndAlso Me.rdbHyoji2.Checked = True Then
+                        If (FpSpread1_Sheet1.Cells(3, intCol).Tag = TAG_学期補助簿 OrElse FpSpread1_Sheet1.Cells(3, intCol).Tag = TAG_学期テスト) AndAlso _DispMode = 表示モード.数値 Then
                             Continue For
                         End If
 
