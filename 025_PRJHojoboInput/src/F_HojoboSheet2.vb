@@ -793,6 +793,9 @@ Public Class F_HojoboSheet2
             Me.FpSpread1_Sheet1.Cells(Row_Komoku, intColPos).Text = objKanten.KantenNm
             Me.FpSpread1_Sheet1.Cells(Row_Tangen, intColPos).Tag = prmTC_TANGEN
             Me.FpSpread1_Sheet1.Cells(Row_Kanten, intColPos).Tag = ArrKanten(ii)
+            If ArrKanten(ii) = 4 Then
+                prmGengo = True
+            End If
             Me.FpSpread1_Sheet1.Cells(Row_Komoku, intColPos).Tag = Nothing
             Me.FpSpread1_Sheet1.Cells(Row_Name, intColPos).Tag = TAG_観点補助簿
 
