@@ -266,7 +266,9 @@ Public Class F_KyotsuSettei
                 Me.cmbKanten.Items.Add(vSYKanten)
             End If
         Next
-        Me.cmbKanten.SelectedIndex = 0
+        If Me.cmbKanten.Items.Count > 0 Then
+            Me.cmbKanten.SelectedIndex = 0
+        End If
 
     End Sub
 
