@@ -207,8 +207,8 @@ Partial Public Class F_SetteiHojobo
         Dim objTcSaiyoZengaki As ComTeacher.TC_SAIYO = Me.C_TCN.L_TC_SAIYO.FindData(G_Gaki - 1, G_SubjectCd)
         Dim objTcSaiyo As ComTeacher.TC_SAIYO = Me.C_TCN.L_TC_SAIYO.FindData(G_Gaki, G_SubjectCd)
         objTcSaiyo.Omomi = objTcSaiyoZengaki.Omomi
-        ' Here only an Omomi of 0 selects rdbOmomi1, and any other value selects rdbOmomi2.
-        If objTcSaiyo.Omomi = 0 Then
+        ' As in ProcSearch, only an Omomi of 1 selects rdbOmomi2, and any other value selects rdbOmomi1.
+        If objTcSaiyo.Omomi <> 1 Then
             Me.rdbOmomi1.Checked = True
         Else
             Me.rdbOmomi2.Checked = True
@@ -278,9 +278,15 @@ Partial Public Class F_SetteiHojobo
         ' If saving fails, the checkbox change is not applied to the item.
         If Not Me.UpdateHojobo() Then Exit Sub
 
-        ' Row FIXED_ROWS holds the RenNo 1 item set by ProcSearch. Its UseTest is changed only
+        ' Row FIXED_ROWS holds the RenNo 1 item when ProcSearch placed it there. Its UseTest is changed only
         ' after pending edits were saved, and then the sheet is rebuilt.
         Dim t As ComTeacher.TC_TANGEN_HOJO = CType(FpSpread1_Sheet1.Cells(FIXED_ROWS, 0).Tag, ComTeacher.TC_TANGEN_HOJO)
+
+        ' Without the RenNo 1 item in that row, no item is changed and the sheet is rebuilt.
+        If t Is Nothing OrElse t.RenNo <> 1 Then
+            Me.ProcSearch(画面表示理由.初期画面表示)
+            Exit Sub
+        End If
 
         If chkUseTest.Checked Then
             FpSpread1_Sheet1.Rows(FIXED_ROWS).Visible = True
