@@ -575,10 +575,10 @@ Public Class F_SetteiHozon
 
                     End If
                 Next
-
-                C_TCN.L_TC_SAIYOKANTEN.updateM_SAIYO_KANTEN()
-                C_TCN.L_TC_SAIYO.updateM_SAIYO()
             End If
+
+            C_TCN.L_TC_SAIYOKANTEN.updateM_SAIYO_KANTEN()
+            C_TCN.L_TC_SAIYO.updateM_SAIYO()
 
             ' The supplementary score list is rebuilt from the committed data while G_DB is still
             ' connected.
