@@ -227,7 +227,7 @@ Partial Public Class F_JidouBody
 
                 Dim disp As String = CType(sender, ComControl.ComEdit).Text
 
-                disp = disp.Replace(CType(sender, ComControl.ComEdit).SelectedText, paste)
+                disp = disp.Remove(CType(sender, ComControl.ComEdit).SelectionStart, CType(sender, ComControl.ComEdit).SelectionLength).Insert(CType(sender, ComControl.ComEdit).SelectionStart, If(paste, String.Empty))
 
                 Dim wStr() As String = disp.Split(".")
 
