@@ -259,20 +259,23 @@ Partial Public Class F_JidouBody
             TabColor = Color_Tab2
         End If
 
-        e.Graphics.FillRectangle(New SolidBrush(TabColor), e.Bounds)
+        Using br As New SolidBrush(TabColor)
+            e.Graphics.FillRectangle(br, e.Bounds)
+        End Using
 
-        Dim sf As New StringFormat
-        sf.Alignment = StringAlignment.Center
-        sf.LineAlignment = StringAlignment.Center
-        sf.FormatFlags = StringFormatFlags.FitBlackBox
-        ' The text box starts 2 pixels below the tab top but keeps the full tab height, so the
-        ' caption is centred 2 pixels below the tab's true centre.
-        Dim rc As New Rectangle(e.Bounds.Left, e.Bounds.Top + 2, e.Bounds.Width, e.Bounds.Height)
-        e.Graphics.DrawString(TabControl1.TabPages.Item(e.Index).Text, _
-                              e.Font, _
-                              New SolidBrush(Color.Black), _
-                              rc, _
-                              sf)
+        Using sf As New StringFormat
+            sf.Alignment = StringAlignment.Center
+            sf.LineAlignment = StringAlignment.Center
+            sf.FormatFlags = StringFormatFlags.FitBlackBox
+            ' The text box starts 2 pixels below the tab top but keeps the full tab height, so the
+            ' caption is centred 2 pixels below the tab's true centre.
+            Dim rc As New Rectangle(e.Bounds.Left, e.Bounds.Top + 2, e.Bounds.Width, e.Bounds.Height)
+            e.Graphics.DrawString(TabControl1.TabPages.Item(e.Index).Text, _
+                                  e.Font, _
+                                  Brushes.Black, _
+                                  rc, _
+                                  sf)
+        End Using
     End Sub
 #End Region
 
