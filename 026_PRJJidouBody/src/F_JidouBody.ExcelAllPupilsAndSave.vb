@@ -63,6 +63,7 @@ Partial Public Class F_JidouBody
             'テンプレートBook OPEN
             XlsCreator1.OpenBook(LS_PATH_ERRMSG, String.Empty)
             '-------------------------------------------------------
+            Try
 
             'シートネームとタイトルは後で設定する
             XlsCreator1.SheetName = dt.Rows(0).Item("ClassName").ToString
@@ -178,6 +179,10 @@ Partial Public Class F_JidouBody
             XlsCreator1.Cell("N5:N" & rowIndex.ToString()).Attr.LineRight(AdvanceSoftware.ExcelCreator.BorderStyle.Thin, AdvanceSoftware.ExcelCreator.xlColor.Automatic)
             XlsCreator1.Cell("W5:W" & rowIndex.ToString()).Attr.LineRight(AdvanceSoftware.ExcelCreator.BorderStyle.Thin, AdvanceSoftware.ExcelCreator.xlColor.Automatic)
             XlsCreator1.Cell("AF5:AF" & rowIndex.ToString()).Attr.LineRight(AdvanceSoftware.ExcelCreator.BorderStyle.Thin, AdvanceSoftware.ExcelCreator.xlColor.Automatic)
+            Catch ex As Exception
+                XlsCreator1.CloseBook(False)
+                Throw
+            End Try
 
             'テンプレートBOOKを閉じる
             XlsCreator1.CloseBook(True)
