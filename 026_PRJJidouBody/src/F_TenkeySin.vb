@@ -587,7 +587,7 @@ Public Class F_TenkeySin
     ''' here. StartPosition Manual is needed for Left and Top to take effect when the form is shown.
     ''' </summary>
     Public Sub SetStartPosition(ByVal objFrm As ComHimaFormB)
-        Dim p As System.Drawing.Point = btnClose.PointToScreen(btnClose.Location)
+        Dim p As System.Drawing.Point = objFrm.btnClose.PointToScreen(New System.Drawing.Point(0, 0))
         Me.StartPosition = FormStartPosition.Manual
 
         Me.Left = Screen.PrimaryScreen.WorkingArea.Width - Me.Width
