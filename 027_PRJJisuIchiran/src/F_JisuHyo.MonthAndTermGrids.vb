@@ -212,16 +212,20 @@ Partial Public Class F_JisuHyo
             ' DrawBackground.
             If (e.State And DrawItemState.Selected) <> DrawItemState.Selected Then
                 If (e.Index Mod 2 = 1) Then
-                    e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(247, 247, 240)), _
-                                             New RectangleF(e.Bounds.X, e.Bounds.Y, e.Bounds.Width, e.Bounds.Height))
+                    Using brStripe As New SolidBrush(Color.FromArgb(247, 247, 240))
+                        e.Graphics.FillRectangle(brStripe, _
+                                                 New RectangleF(e.Bounds.X, e.Bounds.Y, e.Bounds.Width, e.Bounds.Height))
+                    End Using
                 End If
             End If
 
-            e.Graphics.DrawString( _
-                strItem, _
-                e.Font, _
-                New SolidBrush(e.ForeColor), _
-                New RectangleF(e.Bounds.X, e.Bounds.Y, e.Bounds.Width, CType(e.Bounds.Height, Single)))
+            Using brText As New SolidBrush(e.ForeColor)
+                e.Graphics.DrawString( _
+                    strItem, _
+                    e.Font, _
+                    brText, _
+                    New RectangleF(e.Bounds.X, e.Bounds.Y, e.Bounds.Width, CType(e.Bounds.Height, Single)))
+            End Using
 
             e.DrawFocusRectangle()
 
