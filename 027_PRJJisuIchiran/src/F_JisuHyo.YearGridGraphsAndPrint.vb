@@ -411,7 +411,9 @@ Partial Public Class F_JisuHyo
             For i As Integer = 0 To 39
                 Dim ftmpctem As Control() = Me.Controls.Find(strInitialName(intlblNumber - 1) & "lblglf" & i, True)
                 If ftmpctem.Length > 0 Then
-                    ftmpPanel.Controls.Remove(ftmpPanel.Controls(strInitialName(intlblNumber - 1) & "lblglf" & i))
+                    Dim ftmpLbl As Control = ftmpPanel.Controls(strInitialName(intlblNumber - 1) & "lblglf" & i)
+                    ftmpPanel.Controls.Remove(ftmpLbl)
+                    If ftmpLbl IsNot Nothing Then ftmpLbl.Dispose()
                 End If
             Next
         Catch
