@@ -186,7 +186,9 @@ Public Class DateLabel
 
         Using g As Graphics = Graphics.FromImage(_Image)
             ' Fixed fill colour, independent of BackColor.
-            g.FillRectangle(New SolidBrush(Color.FromArgb(200, 160, 110)), New Rectangle(New Point(0, 0), _Image.Size))
+            Using bb As New SolidBrush(Color.FromArgb(200, 160, 110))
+                g.FillRectangle(bb, New Rectangle(New Point(0, 0), _Image.Size))
+            End Using
 
             Dim X As Integer = 0, Y As Integer = 0
             Using f As New Font(MyBase.Font.FontFamily, _NenFontSize, FontStyle.Bold)
