@@ -32,12 +32,13 @@ Public Class F_AnnounceTangen
         G_DB.Connect()
         Try
             Dim tcn As New TCN(clsCst.メニューNO._それ以外, G_DB, G_SY, G_TC, GL.clsGlobal.G_TeacherId, -1, False, False)
-            Dim waiting As New F_Waiting()
+            Using waiting As New F_Waiting()
             waiting.Show()
             ' DoEvents lets the waiting form paint before AutoCreateTestData blocks the UI thread.
             Application.DoEvents()
             G_TC.AutoCreateTestData(G_DB, G_SY, tcn)
             waiting.Close()
+            End Using
         Catch ex As Exception
             Throw
         Finally
