@@ -118,7 +118,7 @@ Public Class F_Backup
             Dim dirInfo As System.IO.DirectoryInfo = New System.IO.DirectoryInfo(Me.txtFolder.Text)
             'ルートドライブを対象外とする
 
-            If dirInfo.FullName = "C:\" Then
+            If dirInfo.FullName.ToUpper() = "C:\" Then
                 clsMsg.ShowMessage(Me, clsMsg.メッセージID.バックアップフォルダ_ドライブ)
                 Me.txtFolder.Focus()
                 Return (False)
