@@ -75,8 +75,9 @@ Public Class F_ChangeStartAuth
         Dim rand As Int32
         getRandom = 0 '初期化
         Dim byteArray(3) As Byte
-        Dim p As New System.Security.Cryptography.RNGCryptoServiceProvider()
-        p.GetBytes(byteArray)
+        Using p As New System.Security.Cryptography.RNGCryptoServiceProvider()
+            p.GetBytes(byteArray)
+        End Using
         rand = BitConverter.ToInt32(byteArray, 0)
         '0-9の範囲で返す
         getRandom = System.Math.Abs(rand Mod 10)
