@@ -62,7 +62,7 @@ Public Class F_DBAdmin
             End If
 
             ''パスが現在の保存先と同じならば、エラーメッセージを呼ぶ
-            If Path.GetDirectoryName(GL.Path.P_DBPass) = di.FullName Then
+            If String.Equals(Path.GetFullPath(Path.GetDirectoryName(GL.Path.P_DBPass)).TrimEnd(Path.DirectorySeparatorChar), di.FullName.TrimEnd(Path.DirectorySeparatorChar), StringComparison.OrdinalIgnoreCase) Then
                 ComShare.MS.clsMsg.ShowMessage(Me, ComShare.MS.clsMsg.メッセージID.PRJ_LOGON_移動先が現在の保存先と同じ)
                 txtPath.Focus()
                 Return False
@@ -120,14 +120,12 @@ Public Class F_DBAdmin
 
                 'DBファイル、管理DBファイルファイルをコピー
                 File.Copy(GL.Path.P_DBPass, NewDbPass, True)
-                ' The original is deleted only after File.Copy returns, so a failed copy leaves
-                ' the database where it was.
-                File.Delete(GL.Path.P_DBPass)
+                ' The original is deleted only after every copy below has finished, so a failed
+                ' copy leaves the database where it was.
 
                 Dim newManage As String = Path.Combine(txtPath.Text, Path.GetFileName(GL.Path.P_ManagementPass))
                 If File.Exists(GL.Path.P_ManagementPass) Then
                     File.Copy(GL.Path.P_ManagementPass, newManage, True)
-                    File.Delete(GL.Path.P_ManagementPass)
                 End If
 
                 'イメージをコピー
@@ -137,8 +135,12 @@ Public Class F_DBAdmin
                 'AUTHをコピー
                 My.Computer.FileSystem.CopyDirectory(Path.Combine(Path.GetDirectoryName(GL.Path.P_ORIGINALDB), "AUTH"), Path.Combine(txtPath.Text, "AUTH"), True)
 
-                ' Source folders are removed only after all three CopyDirectory calls have
+                ' Source files and folders are removed only after all three CopyDirectory calls have
                 ' finished.
+                File.Delete(GL.Path.P_DBPass)
+                If File.Exists(GL.Path.P_ManagementPass) Then
+                    File.Delete(GL.Path.P_ManagementPass)
+                End If
                 My.Computer.FileSystem.DeleteDirectory(GL.Path.P_ImagePass, FileIO.DeleteDirectoryOption.DeleteAllContents)
                 My.Computer.FileSystem.DeleteDirectory(GL.Path.P_XmlPass, FileIO.DeleteDirectoryOption.DeleteAllContents)
                 ' The AUTH folder is found next to P_ORIGINALDB, so all AUTH work must happen
