@@ -27,7 +27,7 @@ Public Class F_IconSettei
     ''' </summary>
     Private Sub picIcon_Click(sender As Object, e As EventArgs) Handles picIcon.Click
 
-        Dim dialog = New OpenFileDialog()
+        Using dialog = New OpenFileDialog()
         dialog.InitialDirectory = ComShare.GL.Path.P_IconPass
         dialog.CheckFileExists = True
         dialog.Filter = "イメージファイル(*.gif;*.jpeg;*.jpg;*.bmp;*.png)|*.gif;*.jpeg;*.jpg;*.bmp;*.png"
@@ -36,6 +36,7 @@ Public Class F_IconSettei
             Exit Sub
         End If
         Me.picIcon.ImageFile = dialog.FileName
+        End Using
     End Sub
 
     ''' <summary>
