@@ -576,10 +576,13 @@ Public Class F_Login
 
     Private Sub Proc2024_1()
         DBGlobal.G_DB.Connect()
-        D_KYOUKASHO_TANGEN()
-        D_KYOKASHO_BUNRUI_KOMOKU()
-        D_KYOKASHO_DOTOKU_NAIYO_KOMOKU()
-        DBGlobal.G_DB.DisConnect(True)
+        Try
+            D_KYOUKASHO_TANGEN()
+            D_KYOKASHO_BUNRUI_KOMOKU()
+            D_KYOKASHO_DOTOKU_NAIYO_KOMOKU()
+        Finally
+            DBGlobal.G_DB.DisConnect(True)
+        End Try
     End Sub
 
     Private Sub D_KYOUKASHO_TANGEN()        '共有キーの見直し
