@@ -661,6 +661,8 @@ Partial Public Class F_Menu
             Call fm.ShowDialog(Me)
 
         End Using
+        '週案作成中は他のPCで起動している週案と年間を業務選択できないように問い合わせない。
+        ComClass.M_SYUUAN_LOCK.Unlock()
 
 
     End Sub
