@@ -44,12 +44,14 @@ Partial Public Class F_Menu
                 ' The copy into the local database runs in one transaction. If CopyTable throws,
                 ' Commit is skipped, the exception leaves Load, and P_CURRENTDB is not switched to
                 ' the local copy.
-                oDBLocal.BeginTransaction()
-                clsDB.CopyTable(oDBServer, oDBLocal, True)
-                oDBLocal.Commit()
-
-                oDBServer.DisConnect(True)
-                oDBLocal.DisConnect(True)
+                Try
+                    oDBLocal.BeginTransaction()
+                    clsDB.CopyTable(oDBServer, oDBLocal, True)
+                    oDBLocal.Commit()
+                Finally
+                    oDBServer.DisConnect(True)
+                    oDBLocal.DisConnect(True)
+                End Try
                 ' P_CURRENTDB is repointed only after the copy has committed and both connections
                 ' are closed.
                 Path.P_CURRENTDB = Path.P_LOCALDB
