@@ -140,8 +140,8 @@ Public Class F_OuputLog
 
         ' Refuses a target that is the application's own log folder, which is copied below. Both
         ' sides are lowercased, so differences in letter case still match.
-        If StrConv(strPath.Replace("ひまわり先生Log", ""), VbStrConv.Lowercase) = StrConv(System.IO.Path.GetDirectoryName(Path.P_LogPass), VbStrConv.Lowercase) _
-          OrElse StrConv(Me.txtFolder.Text, VbStrConv.Lowercase) = StrConv(System.IO.Path.GetDirectoryName(Path.P_LogPass), VbStrConv.Lowercase) Then
+        If String.IsNullOrEmpty(Path.P_LogPass) = False AndAlso (StrConv(strPath.Replace("ひまわり先生Log", ""), VbStrConv.Lowercase) = StrConv(System.IO.Path.GetDirectoryName(Path.P_LogPass), VbStrConv.Lowercase) _
+          OrElse StrConv(Me.txtFolder.Text, VbStrConv.Lowercase) = StrConv(System.IO.Path.GetDirectoryName(Path.P_LogPass), VbStrConv.Lowercase)) Then
             clsMsg.ShowMessage(Me, clsMsg.メッセージID.フォルダは指定できません, strPath)
             Me.txtFolder.Focus()
             Return False
@@ -503,7 +503,9 @@ Public Class F_OuputLog
                         'マイナーバージョン0
                         Case 0
                             vStr = "Windows 2000"
-                            If (osvi.wSuiteMask And VER_SUITE_DATACENTER) = _
+                            If (osvi.wProductType = VER_NT_WORKSTATION) Then
+                                vStr = vStr & " Professional"
+                            ElseIf (osvi.wSuiteMask And VER_SUITE_DATACENTER) = _
                                             VER_SUITE_DATACENTER Then
                                 vStr = vStr & " Datacenter Server"
                             ElseIf (osvi.wSuiteMask And VER_SUITE_ENTERPRISE) = _
