@@ -148,7 +148,7 @@ Public Class F_Syuan
             For Each Jyugyou As ComClass.JD_MODULE In Syuan.Modules
                 If Jyugyou.SubjectSeqNo <> 0 AndAlso Not String.IsNullOrEmpty(Jyugyou.TangenCd) Then
                     Dim syugyou As ComClass.JD_MSUBJECT = Me.L_JD_MSUBJECT.FindDataEx(G_Nen, Jyugyou.SubjectSeqNo)
-                    If Not String.IsNullOrEmpty(Me.lblTitle.Text) Then
+                    If Not String.IsNullOrEmpty(Me.lblComment.Text) Then
                         Me.lblComment.Text &= vbCrLf
                     End If
                     ' For unit code "MI" the module supplies the unit name itself instead of the
@@ -165,7 +165,7 @@ Public Class F_Syuan
                     End If
                 End If
                 If Not String.IsNullOrEmpty(Jyugyou.Comment) Then
-                    If Not String.IsNullOrEmpty(Me.lblTitle.Text) Then
+                    If Not String.IsNullOrEmpty(Me.lblComment.Text) Then
                         Me.lblComment.Text &= vbCrLf
                     End If
                     Me.lblComment.Text &= Jyugyou.Comment
@@ -187,7 +187,7 @@ Public Class F_Syuan
             For Each Jyugyou As ComClass.JD_MODULE In Syuan.Modules
                 If Jyugyou.SubjectSeqNo <> 0 AndAlso Not String.IsNullOrEmpty(Jyugyou.TangenCd) Then
                     Dim syugyou As ComClass.JD_MSUBJECT = Me.L_JD_MSUBJECT.FindData(Jyugyou.SubjectSeqNo)
-                    If Not String.IsNullOrEmpty(Me.lblTitle.Text) Then
+                    If Not String.IsNullOrEmpty(Me.lblComment.Text) Then
                         Me.lblComment.Text &= vbCrLf
                     End If
                     If Jyugyou.TangenCd <> "MI" Then
@@ -200,7 +200,7 @@ Public Class F_Syuan
                     End If
                 End If
                 If Not String.IsNullOrEmpty(Jyugyou.Comment) Then
-                    If Not String.IsNullOrEmpty(Me.lblTitle.Text) Then
+                    If Not String.IsNullOrEmpty(Me.lblComment.Text) Then
                         Me.lblComment.Text &= vbCrLf
                     End If
                     Me.lblComment.Text &= Jyugyou.Comment
