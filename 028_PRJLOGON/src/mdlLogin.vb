@@ -111,7 +111,7 @@ Module mdlLogin
             ' The TLS flags are ORed into the current setting rather than replacing it, because
             ' .NET Framework 4.5 does not enable TLS 1.1 or 1.2 by default.
             Net.ServicePointManager.SecurityProtocol = Net.ServicePointManager.SecurityProtocol Or Net.SecurityProtocolType.Tls Or Net.SecurityProtocolType.Tls11 Or Net.SecurityProtocolType.Tls12
-            Dim WebClient As New Net.WebClient()
+            Using WebClient As New Net.WebClient()
 
             'Webクライアントのエンコード設定
             WebClient.Encoding = System.Text.Encoding.GetEncoding("shift_jis")
@@ -138,6 +138,7 @@ Module mdlLogin
             Else
                 Return バージョン確認.取得失敗
             End If
+            End Using
         Catch ex As Exception
             ' Any exception is reported as a connection error, and the version screen treats it
             ' the same as 取得失敗.
