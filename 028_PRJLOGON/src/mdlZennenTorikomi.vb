@@ -57,7 +57,7 @@ Module mdlZennenTorikomi
                 Return False
             End If
         End If
-        Dim strZennenDB As String = String.Empty
+        Dim strZennenDB As String = (ComShare.GL.clsGlobal.G_Nendo - 1).ToString & "Management.sdf"
         Dim strFullPath As String = String.Empty
         '去年のデータベースを選択
         strFullPath = ComShare.clsUtil.SelectHimawari(objFrm, "Management")
@@ -78,11 +78,13 @@ Module mdlZennenTorikomi
         If ComShare.GL.clsGlobal.G_Nendo = 2016 Then
             '前年度データを読み込み
             If Not LoadZennenData2015(objFrm, strZennenDB, strFullPath, ZennenCopy) Then
+                objFrm.Cursor = System.Windows.Forms.Cursors.Default
                 Return False
             End If
         Else
             '前年度データを読み込み
             If Not LoadZennenData2016(objFrm, strFullPath, ZennenCopy) Then
+                objFrm.Cursor = System.Windows.Forms.Cursors.Default
                 Return False
             End If
         End If
@@ -232,6 +234,7 @@ Module mdlZennenTorikomi
             'ロールバック
             DB1.RollBack()
             DB2.RollBack()
+            Return False
         Finally
             DB1.DisConnect(True)
             DB2.DisConnect(True)
@@ -272,8 +275,12 @@ Module mdlZennenTorikomi
         End If
 
         DB1.Connect(str2016Data, False)
-        Dim ZN As New ComZenkou.ZN(DB1)
-        DB1.DisConnect(True)
+        Dim ZN As ComZenkou.ZN = Nothing
+        Try
+            ZN = New ComZenkou.ZN(DB1)
+        Finally
+            DB1.DisConnect(True)
+        End Try
 
         Dim returnFlag As Boolean '戻り値用フラグ
 
@@ -984,7 +991,7 @@ Module mdlZennenTorikomi
                         obj = True
                     End If
                 Next
-                If obj Then
+                If obj AndAlso Syuseki > 0 Then
                     '教科観点全体の観点
                     If Dr("strKumi").ToString = "\平均\" Then
                         ZN_NenSeiseki = New ComZenkou.ZN_NEN_SEISEKI
