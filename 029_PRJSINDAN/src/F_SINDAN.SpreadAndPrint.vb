@@ -488,6 +488,8 @@ Partial Public Class F_SINDAN
 
                     GetJidoInfo(TangenInfos, objJd.JidoId, objSyGaki.Gaki, SelectedSubjectCd)
 
+                    Dim lastTangenInfo As TangenInfo = TangenInfos.FindLast(Function(t) t.LS_KANTEN.Count > 0)
+
                     For Each TangenInfo As TangenInfo In TangenInfos
 
                         If TangenInfo.LS_KANTEN.Count = 0 Then Continue For
@@ -517,7 +519,7 @@ Partial Public Class F_SINDAN
                         objRow("strGakki") = objSyGaki.NmGaki
                         objRow("strGakkiNo") = objSyGaki.Gaki
                         '最終学期の最終単元か否かを表す項目追加
-                        If objSyGaki Is objSyGakiList(objSyGakiList.Count - 1) AndAlso TangenInfo Is TangenInfos(TangenInfos.Count - 1) Then
+                        If objSyGaki Is objSyGakiList(objSyGakiList.Count - 1) AndAlso TangenInfo Is lastTangenInfo Then
                             objRow("strLastGaki") = "1"
                         Else
                             objRow("strLastGaki") = "0"
@@ -531,7 +533,7 @@ Partial Public Class F_SINDAN
                         objRow("strSubjectCd") = Subject.SubjectCd
 
                         '単元の最終かを表す項目の追加
-                        If TangenInfo Is TangenInfos(TangenInfos.Count - 1) Then
+                        If TangenInfo Is lastTangenInfo Then
                             objRow("strLastData") = 1
                         Else
                             objRow("strLastData") = 0
