@@ -225,8 +225,8 @@ Partial Public Class F_SINDAN
             .Cell(ExlPos(intRow, "M")).Value = dtRow("strHeikinTitle")
 
             If chkDisp2.Checked = False Then
-                .Cell(ExlPos(intRow, "AT")).Value = ""
-                .Cell(ExlPos(intRow, "AY")).Value = ""
+                .Cell(ExlPos(intRow + 1, "AT")).Value = ""
+                .Cell(ExlPos(intRow + 1, "AY")).Value = ""
             ElseIf (cmbAvgType.SelectedValue = 0) Then
                 .Cell(ExlPos(intRow + 1, "AT")).Value = "▼"
                 ' The leading apostrophe keeps the "=" text from being read as a formula.
