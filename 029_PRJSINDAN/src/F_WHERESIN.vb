@@ -232,7 +232,7 @@ Public Class F_WHERESIN
                     chkSubject4.Checked = False
                     chkSubject4.Enabled = False
                 End If
-                If ComShare.GL.clsGlobal.G_SubjectCd.ToString <> ComShare.CS.InputCharTypeExtend.ToID(ComShare.CS.clsCst.教科コード.理科) Then
+                If ComShare.GL.clsGlobal.G_SubjectCd.ToString <> ComShare.CS.InputCharTypeExtend.ToID(ComShare.CS.clsCst.教科コード.人間科学_化学) Then
                     chkSubject5.Checked = False
                     chkSubject5.Enabled = False
                 End If
