@@ -200,6 +200,27 @@ Partial Public Class F_SougouL
 #End Region
 
 #Region " セル背景色設定之処理 "
+    ' The colours that SetCellBackColor covered, keyed by (column, row), so that
+    ' ResetCellBackColor puts back the title and greyed colours instead of the default.
+    Private _SavedBackColor As New Dictionary(Of Point, Color)
+
+    Private Sub SaveBackColor(ByVal prmRowIndex As Integer, ByVal prmColIndex As Integer)
+        Dim key As New Point(prmColIndex, prmRowIndex)
+        If Not _SavedBackColor.ContainsKey(key) Then
+            _SavedBackColor.Add(key, sprBody.ActiveSheet.Cells(prmRowIndex, prmColIndex).BackColor)
+        End If
+    End Sub
+
+    Private Sub RestoreBackColor(ByVal prmRowIndex As Integer, ByVal prmColIndex As Integer)
+        Dim key As New Point(prmColIndex, prmRowIndex)
+        If _SavedBackColor.ContainsKey(key) Then
+            sprBody.ActiveSheet.Cells(prmRowIndex, prmColIndex).BackColor = _SavedBackColor(key)
+            _SavedBackColor.Remove(key)
+        Else
+            sprBody.ActiveSheet.Cells(prmRowIndex, prmColIndex).ResetBackColor()
+        End If
+    End Sub
+
     ''' <summary>
     ''' Must mirror SetCellBackColor for the same cell so the highlight on the cell, its number and
     ''' name cells and its column header is fully removed.
@@ -209,11 +230,11 @@ Partial Public Class F_SougouL
         ' Cells that cannot take focus, such as locked ones, are never highlighted, so nothing has
         ' to be reset for them.
         If MySheet.Cells(prmRowIndex, prmColIndex).CanFocus Then
-            MySheet.Cells(prmRowIndex, prmColIndex).ResetBackColor()
-            MySheet.Cells(prmRowIndex, 0).ResetBackColor()
-            MySheet.Cells(prmRowIndex, 1).ResetBackColor()
+            RestoreBackColor(prmRowIndex, prmColIndex)
+            RestoreBackColor(prmRowIndex, 0)
+            RestoreBackColor(prmRowIndex, 1)
 
-            MySheet.Cells(0, prmColIndex).ResetBackColor()
+            RestoreBackColor(0, prmColIndex)
         End If
     End Sub
 
@@ -224,6 +245,10 @@ Partial Public Class F_SougouL
     Private Sub SetCellBackColor(ByVal prmRowIndex As Integer, ByVal prmColIndex As Integer)
         Dim MySheet As FarPoint.Win.Spread.SheetView = sprBody.ActiveSheet
         If MySheet.Cells(prmRowIndex, prmColIndex).CanFocus Then
+            SaveBackColor(prmRowIndex, prmColIndex)
+            SaveBackColor(prmRowIndex, 0)
+            SaveBackColor(prmRowIndex, 1)
+            SaveBackColor(0, prmColIndex)
             MySheet.Cells(prmRowIndex, prmColIndex).BackColor = Color.FromArgb(255, 255, 128)
             MySheet.Cells(prmRowIndex, 0).BackColor = Color.FromArgb(255, 255, 128)
             MySheet.Cells(prmRowIndex, 1).BackColor = Color.FromArgb(255, 255, 128)
@@ -261,6 +286,7 @@ Partial Public Class F_SougouL
         ' Reset wipes all values and styles, so the whole layout is rebuilt below on every
         ' display.
         sprBody_Sheet1.Reset()
+        _SavedBackColor.Clear()
         '//フォーカス矩形を表示しない
         sprBody.FocusRenderer = New FarPoint.Win.Spread.DefaultFocusIndicatorRenderer(0)
         'フォーカス入らないようにする()
