@@ -389,7 +389,7 @@ Partial Public Class F_SYUKEIKAN
 
                         bLoad = True
 
-                    ' The 全国平均, 関心意欲態度 and 学年平均 reasons neither re-sort nor reload, because the
+                    ' The 全国平均 and 学年平均 reasons neither re-sort nor reload, because the
                     ' row visibility below is applied on every pass anyway.
                     Case アプリケーション再表示理由.全国平均
 
@@ -399,9 +399,9 @@ Partial Public Class F_SYUKEIKAN
 
                     Case アプリケーション再表示理由.関心意欲態度
 
-                        bOrder = False
+                        bOrder = True
 
-                        bLoad = False
+                        bLoad = True
 
                     ' The viewpoint combo is refilled before re-sorting, because its entries give
                     ' the sort keys.
