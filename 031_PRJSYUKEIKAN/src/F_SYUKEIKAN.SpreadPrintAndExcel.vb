@@ -555,7 +555,7 @@ Partial Public Class F_SYUKEIKAN
                     CopySpreadDataToExcel(ii, aCol, ii + 2, I_Col, False)
 
                     If ii = 1 Then
-                        XlsCreator1.Cell(ComShare.clsUtil.ExlR1C1ToA1(ii + 2, I_Col + 1)).Attr.WrapText = True
+                        XlsCreator1.Cell(ComShare.clsUtil.ExlR1C1ToA1(ii + 2, I_Col)).Attr.WrapText = True
                     End If
                     I_Col += 1
                 End If
