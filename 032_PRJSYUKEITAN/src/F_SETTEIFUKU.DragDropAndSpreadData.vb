@@ -42,6 +42,7 @@ Partial Public Class F_SETTEIFUKU
 
         ' The data object is only a placeholder. The dragged units travel in _DragSpread and
         ' _Selection, which DragDrop reads.
+        _DragOverRow = -1
         FpSpread.DoDragDrop("", Windows.Forms.DragDropEffects.Copy Or Windows.Forms.DragDropEffects.Move)
 
     End Sub
