@@ -801,7 +801,7 @@ Partial Public Class F_SYUKEITAN
                     FpSpread1_Sheet1.Cells(intRow, colCnt).Value = String.Empty
                 End If
                 FpSpread1_Sheet1.Cells(intRow, colCnt).ColumnSpan = kantenInfo.ColSpan
-                total += haiten
+                If haiten <> -1 Then total += haiten
             Else
                 Dim haiten As Integer = kantenInfo.HaitenGoukei()
                 FpSpread1_Sheet1.Cells(intRow, colCnt).Value = haiten
