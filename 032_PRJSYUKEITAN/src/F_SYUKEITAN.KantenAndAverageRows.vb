@@ -173,6 +173,7 @@ Partial Public Class F_SYUKEITAN
                             SetCellValue(intRow, i, "-")
                             Continue For
                         End If
+                        val = 0
                     End If
 
                     SetCellValue(intRow, i, val)
