@@ -90,7 +90,7 @@ Partial Public Class F_SYUKEITAN
                                         SetCellValue(intRow, col, TEXT_KESSEKI)
                                         FpSpread1_Sheet1.Cells(intRow, col).HorizontalAlignment = FarPoint.Win.Spread.CellHorizontalAlignment.Center
                                     ElseIf rdbDisp1.Checked = True Then
-                                        SetCellValue(intRow, col, retK.Tokuten)
+                                        SetCellValue(intRow, col, retK.TokutenEx)
                                     Else
                                         SetCellValue(intRow, col, retK.Hyoka)
                                     End If
