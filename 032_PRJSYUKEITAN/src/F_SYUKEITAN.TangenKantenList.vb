@@ -268,7 +268,11 @@ Partial Public Class F_SYUKEITAN
                 Next
 
                 '単元合計
-                L_TANGEN_INFO.Add(New TangenKantenInfo(intTangenSyukei_No, CL_TC_FUKUNAME, L_TC_TANGEN, Nothing, Nothing, TangenKantenInfo.Enumデータ種別.単元合計))
+                Dim CL_TC_Syukei_Info_GOKEI As New TangenKantenInfo(intTangenSyukei_No, CL_TC_FUKUNAME, L_TC_TANGEN, Nothing, Nothing, TangenKantenInfo.Enumデータ種別.単元合計)
+                CL_TC_Syukei_Info_GOKEI.Break = blnBreak
+                CL_TC_Syukei_Info_GOKEI.ColSpan = intColspan
+
+                L_TANGEN_INFO.Add(CL_TC_Syukei_Info_GOKEI)
 
                 '単元到達率
                 L_TANGEN_INFO.Add(New TangenKantenInfo(intTangenSyukei_No, CL_TC_FUKUNAME, L_TC_TANGEN, Nothing, Nothing, TangenKantenInfo.Enumデータ種別.単元到達率))
