@@ -533,7 +533,7 @@ Partial Public Class F_TokutenS
         ' Visible columns are counted from the active column onward. For example, if the active
         ' column is 5, the last is 9 and column 7 is hidden, then 4 are visible and a paste 5
         ' columns wide is refused.
-        For i = Me._FpSpread.ActiveSheet.ActiveColumnIndex To Me.FpSpread1_Sheet1.ColumnCount - 1
+        For i = Me._FpSpread.ActiveSheet.ActiveColumnIndex To Me._FpSpread.ActiveSheet.ColumnCount - 1
             If Me._FpSpread.ActiveSheet.Columns(i).Visible = True Then
                 PasteEnabledCnt = PasteEnabledCnt + 1
             End If
