@@ -466,9 +466,9 @@ Partial Public Class F_TokutenS
         Finally
             ' Releases the COM wrappers in reverse order of acquisition. This is done in Finally
             ' so the references to Excel objects are freed even when setting the colour throws.
-            Call System.Runtime.InteropServices.Marshal.ReleaseComObject(font)
-            Call System.Runtime.InteropServices.Marshal.ReleaseComObject(characters)
-            Call System.Runtime.InteropServices.Marshal.ReleaseComObject(range)
+            If font IsNot Nothing Then Call System.Runtime.InteropServices.Marshal.ReleaseComObject(font)
+            If characters IsNot Nothing Then Call System.Runtime.InteropServices.Marshal.ReleaseComObject(characters)
+            If range IsNot Nothing Then Call System.Runtime.InteropServices.Marshal.ReleaseComObject(range)
         End Try
 
     End Sub
