@@ -356,12 +356,13 @@ Partial Public Class F_TokutenS
 
         If rdbTangen.Checked = True Then
 
-            ' Scans backward from the bottom-right cell. Unlike SetFirstCursol, hidden columns are
-            ' not skipped here.
+            ' Scans backward from the bottom-right cell. As in SetFirstCursol, hidden columns are
+            ' skipped here.
             For r As Int32 = FpSpread1_Sheet1.RowCount - 1 To _HeaderRows Step -1
                 For c As Int32 = FpSpread1_Sheet1.ColumnCount - 1 To _HeaderCols Step -1
 
-                    If FpSpread1_Sheet1.Cells(r, c).Locked = False Then
+                    If FpSpread1_Sheet1.Columns(c).Visible = True AndAlso _
+                        FpSpread1_Sheet1.Cells(r, c).Locked = False Then
 
                         FpSpread1_Sheet1.SetActiveCell(r, c)
                         blnReturn = True
