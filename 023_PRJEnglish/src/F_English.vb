@@ -332,8 +332,8 @@ Public Class F_English
                             If td.S01 = "0" Then
                                 soudata.GSyoken = _
                                     PasteAyumiInfo(soudata.GSyoken, soulanguage, soulanguage2, soulanguage3) & ControlChars.CrLf & _
-                                    PasteAyumiInfo(soudata.GSyoken, soulkanten, soulkanten2, soulkanten3) & ControlChars.CrLf & _
-                                    PasteAyumiInfo(soudata.GSyoken, souhyouka, souhyouka2, souhyouka3)
+                                    PasteAyumiInfo(String.Empty, soulkanten, soulkanten2, soulkanten3) & ControlChars.CrLf & _
+                                    PasteAyumiInfo(String.Empty, souhyouka, souhyouka2, souhyouka3)
                             Else
                                 soudata.GKatsudo = PasteAyumiInfo(soudata.GKatsudo, soulanguage, soulanguage2, soulanguage3)
                                 soudata.GKanten = PasteAyumiInfo(soudata.GKanten, soulkanten, soulkanten2, soulkanten3)
