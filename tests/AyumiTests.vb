@@ -553,6 +553,33 @@ Public Class AyumiTests
     End Sub
 
     ''' <summary>
+    ''' 校務支援の出欠の読み込み（月ごとの入力）：書き出したブックの備考の上の学期名を消して読み込むと、落ちずに学期が違うと
+    ''' 知らせ、出欠は入れない
+    ''' </summary>
+    <Fact>
+    Public Sub 校務支援の出欠の読み込みは備考の学期名が無いブックを学期違いとして入れない()
+        ログイン()
+        Execute(_DBFile, "INSERT INTO M_SENSEI_FNC (TeacherId, Nendo, Nen, Syuseki) VALUES ('T01', 2024, 3, 1)")
+        先生のデータを読む(_DBFile, "T01")
+        Dim strFile As String = Path.Combine(_Dir, "出欠席の記録.xlsx")
+        TabDialogOK(Of PRJ_Ayumi.F_C4Syuketu)("tpgSyu", "btnKomuSyu", "rdbWrite", strFile)
+        Using wb As New ClosedXML.Excel.XLWorkbook(strFile)
+            Dim ws As ClosedXML.Excel.IXLWorksheet = wb.Worksheet(1)
+            '雛形（C4出欠席の記録.xlsx）は空の置き換えなので、雛形にある児童の欄の見出しを入れる
+            Dim heads As String() = {"生徒管理コード", "学年", "組", "番号", "氏名", "入力年度", "入力学期"}
+            For i As Integer = 0 To heads.Length - 1
+                ws.Cell(1, i + 1).Value = heads(i)
+            Next
+            Dim biko As ClosedXML.Excel.IXLCell = ws.Row(2).CellsUsed().Single(Function(c) c.GetString() = "備考")
+            Assert.Equal("1", ws.Cell(1, biko.Address.ColumnNumber).GetString())
+            ws.Cell(1, biko.Address.ColumnNumber).Clear()
+            wb.Save()
+        End Using
+        TabDialogOK(Of PRJ_Ayumi.F_C4Syuketu)("tpgSyu", "btnKomuSyu", "rdbRead", strFile)
+        Assert.Empty(Rows(_DBFile, "SELECT JidoId FROM D_SYUSSEKI_M"))
+    End Sub
+
+    ''' <summary>
     ''' クラスを変える前に、表示中のクラスの入力を保存する
     ''' </summary>
     <Fact>
