@@ -92,7 +92,7 @@ Partial Public Class F_SyokenIchiran
 
                 '2行目
                 XlsCreator1.Cell("C1").Value = Space(20) & dt.Rows(0)("ClassName").ToString & "    " & DBGlobal.G_SY.L_SY_GAKI.FindData(DBGlobal.G_TC.D_TC_INFO.Gakisei, G_Gaki).NmGaki
-                XlsCreator1.Cell(clsUtil.ExlR1C1ToA1(2, 5)).Value = dt.Rows(0)("GakkiName").ToString
+                XlsCreator1.Cell(clsUtil.ExlR1C1ToA1(2, 6)).Value = dt.Rows(0)("GakkiName").ToString
 
                 Dim rowCnt As Integer = 3   '3行目から出力開始
                 For Each r As DataRow In dt.Rows
