@@ -13,6 +13,7 @@ Partial Public Class F_SyokenIchiran
     ''' </summary>
     Private Sub ControlCheckImagePreview(ByVal Ctl As Control)
 
+        Dim prevLoadFlag As Boolean = _LoadFlag
         Try
             _LoadFlag = True
 
@@ -23,7 +24,7 @@ Partial Public Class F_SyokenIchiran
                 Call ControlCheckImagePreview(obj)
             Next obj
         Finally
-            _LoadFlag = False
+            _LoadFlag = prevLoadFlag
         End Try
 
     End Sub
