@@ -237,9 +237,10 @@ Partial Public Class F_SougouL
 
     Private Sub ControlCheckImagePreview(ByVal Ctl As Control)
         Dim MyControl As Control
+        Dim prevLoadFlag As Boolean = _LoadFlag
         Try
-            ' _LoadFlag stays set while the boxes are changed, and Finally clears it even if a
-            ' step throws.
+            ' _LoadFlag stays set while the boxes are changed, and Finally restores its previous
+            ' value even if a step throws.
             _LoadFlag = True
             For Each MyControl In Ctl.Controls
                 ' Any control whose name matches is cast to ComCheckBox, so a control of another
@@ -258,7 +259,7 @@ Partial Public Class F_SougouL
             Next
 
         Finally
-            _LoadFlag = False
+            _LoadFlag = prevLoadFlag
         End Try
     End Sub
 
