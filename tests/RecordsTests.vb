@@ -496,6 +496,34 @@ Public Class RecordsTests
         Assert.Equal("友だちの発表を聞いた", Saved("D_JIDO_INFO", "GKanten", "T010002", 1))
     End Sub
 
+    ''' <summary>
+    ''' 外国語活動の記録（個人）の通知表評価の貼り付け：所見 1 つの形式で、通知表の 3 観点を年間へ貼ると、
+    ''' 年間の所見にあった文は 1 度だけ残り、その後に活動・観点・評価が続く
+    ''' </summary>
+    <Fact>
+    Public Sub 外国語活動の通知表評価の貼り付けは年間の所見を1度だけ残す()
+        ログイン(New Object() {"INSERT INTO D_AYUMI_JIDO (JidoId, Nendo, Gaki, Language, LKanten, LHyouka) VALUES (?, ?, ?, ?, ?, ?)", "T010001", 2024, 1, "英語の歌を歌った", "よく聞いた", "進んで発音した"},
+                New Object() {"INSERT INTO D_JIDO_INFO (JidoId, Nendo, Gaki, GSyoken) VALUES (?, ?, ?, ?)", "T010001", 2024, 9, "あいさつができた"})
+
+        Using frm As New PRJ_English.F_English
+            frm.Show()
+            Application.DoEvents()
+            CType(C(frm, "rdbGaiInput2"), RadioButton).Checked = True
+            ' 貼り付けの設定：3 観点形式で、年間だけへ
+            WithDialogs(Sub() Click(C(frm, "btnTsuuchihyoPaste")),
+                        Sub(dlg)
+                            CType(C(dlg, "rdbGaiInput1"), RadioButton).Checked = True
+                            For Each chk As String In {"chkGaki1", "chkGaki2", "chkGaki3"}
+                                CType(C(dlg, chk), CheckBox).Checked = False
+                            Next
+                            Click(C(dlg, "btnOK"))
+                        End Sub)
+            Click(frm.btnClose)
+        End Using
+
+        Assert.Equal(String.Join(vbCrLf, "あいさつができた", "英語の歌を歌った", "よく聞いた", "進んで発音した"), Saved("D_JIDO_INFO", "GSyoken", "T010001", 9))
+    End Sub
+
     ''' <summary>欄に文字を入れ、欄を離れたとき（Validated）と同じく記録に移す</summary>
     Private Shared Sub 入れて離れる(ByVal frm As Form, ByVal prmName As String, ByVal prmHandler As String, ByVal prmText As String)
         Dim txt As Control = Find(Of Control)(frm, prmName)
