@@ -495,4 +495,40 @@ Public Class AyumiListTests
         Assert.Equal({"T010001|1学期の所見" & vbCrLf & "2学期の所見" & vbCrLf & "3学期の所見"}, Rows(_DBFile, "SELECT JidoId, Syoken FROM D_JIDO_INFO WHERE Gaki = 9 AND Syoken <> ''").ToArray())
     End Sub
 
+    ''' <summary>
+    ''' 所見一覧（指導要録・特別支援の教科ごと）：教科の 7 つめ（_KYOUKACD 6、通知表の教科コード 11）で前回値の貼り付けをすると、
+    ''' 全児童の各学期の所見がその教科の欄（Hyoka7）に入り、閉じると保存する
+    ''' </summary>
+    <Fact>
+    Public Sub 指導要録特別支援の所見一覧は教科コード11の前回値を貼り付ける()
+        ログイン()
+        Execute(_DBFile, "INSERT INTO D_AYUMI_TOKUGAKU (JidoId, Nendo, Gaki, SubjectCd, Hyoka) VALUES (?, 2024, 1, 11, ?)", "T010001", "係の仕事をした")
+        ComDB.DBGlobal.G_DB.Connect()
+        Dim tcn As New ComTeacher.TCN(ComShare.CS.clsCst.メニューNO.通知表の作成, ComDB.DBGlobal.G_DB, ComDB.DBGlobal.G_SY, ComDB.DBGlobal.G_TC, "T01", 3, False, True)
+        '学級のデータは特別支援の通知表・指導要録の所見を読むメニューで
+        Dim cl As New ComClass.CL(ComDB.DBGlobal.G_DB, ComDB.DBGlobal.G_SY, ComDB.DBGlobal.G_TC, tcn, "T01", "T01C001", ComShare.CS.clsCst.メニューNO.クラス編集_特別活動_通知表)
+        ComDB.DBGlobal.G_DB.DisConnect(True)
+        '貼り付けの設定：全児童
+        _Dialogs.Enqueue(Sub(opt)
+                             Find(Of RadioButton)(opt, "rdbJido2").Checked = True
+                             Click(Find(Of Control)(opt, "btnOK"))
+                         End Sub)
+        Using frm As New PRJ_Ayumi.F_SyokenIchiran
+            frm.ExecMode = PRJ_Ayumi.F_SyokenIchiran.起動モード.指導要録特別支援
+            frm.C_TCN = tcn
+            frm.C_CL = cl
+            '教科は開く画面が渡す（7 つめ：0 から数えて 6）
+            frm._KYOUKACD = 6
+            frm.Show()
+            Application.DoEvents()
+            Find(Of RadioButton)(frm, "rdbKeisiki2").Checked = True
+            Click(Find(Of Control)(frm, "btnPasteAyumi"))
+            Click(Find(Of Control)(frm, "btnClose"))
+        End Using
+        Assert.True(_Errors.Count = 0, String.Join(vbLf, _Seen) & vbLf & String.Join(vbLf, _Errors))
+        Assert.True(ErrorLog() = String.Empty, ErrorLog())
+        Assert.Equal({"F_PasteOption"}, _Seen.ToArray())
+        Assert.Equal({"T010001|係の仕事をした"}, Rows(_DBFile, "SELECT JidoId, Hyoka7 FROM D_SIDO_TOKUGAKU WHERE Hyoka7 <> ''").ToArray())
+    End Sub
+
 End Class
