@@ -418,6 +418,7 @@ Public Class F_HojoboSheet2
         Dim arrZenki() = New Integer() {11, 12, 13}
         If chkGakiSogo.Checked Then
             For Each intKanten As Integer In arrZenki
+                If G_SY.L_SY_KANTEN.FindData(G_SubjectCd, clsUtil.GetKanten(intKanten, 0)).KantenCd = -1 Then Continue For
                 Me.FpSpread1_Sheet1.Columns.Add(intColNow, 1)
                 ' 項目名：単元コード
                 FpSpread1.CustomCellSetText(Row_Tangen, intColNow, Row_Kanten, intColNow,
@@ -461,13 +462,13 @@ Public Class F_HojoboSheet2
             ' 学期総合ヘッダー
             If Me.cmbGakiSogo.SelectedIndex = 0 Then
                 ' Column 2 is the first term-total column because FIXED_COLS is 2. The title spans
-                ' all three columns and rows 0-1.
+                ' all term-total columns and rows 0-1.
                 Me.FpSpread1_Sheet1.Cells(0, 2).Text = "学期総合" & vbCrLf & "（補助簿）"
             Else
                 Me.FpSpread1_Sheet1.Cells(0, 2).Text = "学期総合" & vbCrLf & "（テスト＋補助簿）"
             End If
             Me.FpSpread1_Sheet1.Cells(0, 2).RowSpan = 2
-            Me.FpSpread1_Sheet1.Cells(0, 2).ColumnSpan = arrZenki.Length
+            Me.FpSpread1_Sheet1.Cells(0, 2).ColumnSpan = intColNow - FIXED_COLS
 
             ' A right border is drawn after the last term-total column, down all data and footer
             ' rows.
