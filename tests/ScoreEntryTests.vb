@@ -510,6 +510,38 @@ Public Class ScoreEntryTests
     End Sub
 
     ''' <summary>
+    ''' Excel読込：持ち出したものでないブック（A1 がカンマ区切りのただの文）を選ぶと、止まらずに読まずに戻る
+    ''' </summary>
+    <Fact>
+    Public Sub Excel読込は持ち出したものでないブックを読まずに戻る()
+        ログイン(3, "0301", 0, ComShare.clsUtil.GetKanten(11, 11), 50, ComShare.clsUtil.GetKanten(12, 12), 50)
+        Dim file As String = Path.Combine(_Dir, "メモ.xlsx")
+        SetCell(file, 1, 1, "メモ,あした")
+        _Files.Enqueue(file)
+        Dim failure As String = String.Empty
+        _Dialogs.Enqueue(Sub(f)
+                             Try
+                                 Find(Of RadioButton)(f, "rdbRead").Checked = True
+                                 ClickButton(f, "btnOK")
+                             Catch ex As Exception
+                                 failure = ex.ToString()
+                             Finally
+                                 ' 読まなければ選択の画面は開いたままなので閉じる
+                                 f.Close()
+                             End Try
+                         End Sub)
+
+        Using frm As New PRJ_TokutenS.F_TokutenS()
+            frm.Show()
+            Application.DoEvents()
+            ClickButton(frm, "btnExcelRW")
+            Assert.True(ErrorLog() = String.Empty, ErrorLog())
+            ClickButton(frm, "btnClose")
+        End Using
+        Assert.True(failure = String.Empty, failure)
+    End Sub
+
+    ''' <summary>
     ''' 国語の教科書の単元で「漢字と言葉に分けて入力する」をチェックすると、チェックは残り、知識・技能の列の代わりに漢字と言葉の
     ''' 列が出る。漢字と言葉の得点を入れて閉じると、知識・技能の得点として和が保存される
     ''' </summary>
