@@ -614,6 +614,40 @@ Public Class SetteiTests
     End Sub
 
     ''' <summary>
+    ''' 補助簿の設定の読み込みで評価基準だけを選ぶと、読み込みを終えた時に読んだ基準（A・B の率）が採用観点に保存されている
+    ''' </summary>
+    <Fact>
+    Public Sub 補助簿の設定の評価基準だけを読み込むと基準が保存される()
+        テストの設定を済ませる()
+        Execute(_DBFile, "DELETE FROM M_SAIYO_KANTEN WHERE TeacherId = 'T01' AND SubjectCd = 3 AND Gaki = 1 AND TestKbn = 2 AND KantenCd = 11")
+        Execute(_DBFile, "INSERT INTO M_SAIYO_KANTEN (TeacherId, Nendo, Nen, Gaki, SubjectCd, KantenCd, TestKbn, RitsuA, RitsuB, TestOmomi, HojoOmomi) VALUES ('T01', 2024, 3, 1, 3, 11, 2, 85, 45, 1, 0.5)")
+        ログイン()
+        Dim file As String = Path.Combine(_Dir, "hojobo.db")
+        _Files.Enqueue(file)
+        補助簿の設定の書き出し読み込み(Sub(f)
+                                 Find(Of RadioButton)(f, "rdbWrite").Checked = True
+                                 ClickButton(f, "btnOK")
+                             End Sub)
+
+        ログイン("T02")
+        Using frm As PRJ_Setteikyo.F_Setteikyo = テストの設定を開いて教科書を選ぶ()
+            ClickButton(frm, "btnClose")
+        End Using
+        ログイン("T02")
+        _Files.Enqueue(file)
+        Dim saved As String() = Nothing
+        補助簿の設定の書き出し読み込み(Sub(f)
+                                 Find(Of RadioButton)(f, "rdbRead").Checked = True
+                                 For Each chk As String In {"chkHyokakomoku", "chkOmomi", "chkSoten"}
+                                     Find(Of CheckBox)(f, chk).Checked = False
+                                 Next
+                                 ClickButton(f, "btnOK")
+                                 saved = Rows(_DBFile, "SELECT RitsuA, RitsuB FROM M_SAIYO_KANTEN WHERE TeacherId = 'T02' AND SubjectCd = 3 AND Gaki = 1 AND TestKbn = 2 AND KantenCd = 11").ToArray()
+                             End Sub)
+        Assert.Equal({"85|45"}, saved)
+    End Sub
+
+    ''' <summary>
     ''' 補助簿の A・B・C：単元の「補助簿」の列は項目の記号を素点にした合計を基準（素点 A × 率）で判定し、設定で B・C の素点を上げると判定が上がる
     ''' </summary>
     <Fact>
