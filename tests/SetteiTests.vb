@@ -648,6 +648,35 @@ Public Class SetteiTests
     End Sub
 
     ''' <summary>
+    ''' 補助簿の観点別一覧：入力が記号の教科では、前に数値の表示を選んでいても記号で出し、単元の補助簿の「合計」の列の下に A・B・C の人数を出す
+    ''' </summary>
+    <Fact>
+    Public Sub 補助簿の観点別一覧は記号の教科なら数値の表示を選んでいても合計のABCの人数を出す()
+        補助簿の記録を置く()
+        Execute(_DBFile, "INSERT INTO M_PRINT_DEFAULT (TeacherId, Nendo, Title, S12) VALUES ('T01', 2024, 'F_HojoboSheet13', '2')")
+        ログイン()
+        Dim shown As String() = Nothing
+        Dim footer As String() = Nothing
+        Using frm As New PRJ_HojoboInput.F_HOJOBO
+            frm.MenuNo = ComShare.CS.clsCst.メニューNO._3_補助簿
+            frm.Show()
+            Application.DoEvents()
+            _Dialogs.Enqueue(Sub(f)
+                                 Dim sheet As FarPoint.Win.Spread.SheetView = Find(Of ComSpread.ComSpread)(f, "FpSpread1").ActiveSheet
+                                 ' 観点（知識・技能）の単元の補助簿の「合計」の列
+                                 Dim col As Integer = Enumerable.Range(0, sheet.ColumnCount).First(Function(c) sheet.Cells(1, c).Text = "合計" AndAlso sheet.Cells(2, c).Text = "補助簿")
+                                 shown = Enumerable.Range(4, 2).Select(Function(r) sheet.Cells(r, 1).Text & ":" & sheet.Cells(r, col).Text).ToArray()
+                                 footer = Enumerable.Range(sheet.RowCount - 3, 3).Select(Function(r) sheet.Cells(r, col).Text).ToArray()
+                                 ClickButton(f, "btnClose")
+                             End Sub)
+            ClickButton(frm, "btnSheet1")
+            Assert.True(ErrorLog() = String.Empty, ErrorLog())
+        End Using
+        Assert.Equal({"小野 さくら:A", "佐藤 はると:A"}, shown)
+        Assert.Equal({"2", "0", "0"}, footer)
+    End Sub
+
+    ''' <summary>
     ''' 補助簿の A・B・C：単元の「補助簿」の列は項目の記号を素点にした合計を基準（素点 A × 率）で判定し、設定で B・C の素点を上げると判定が上がる
     ''' </summary>
     <Fact>
