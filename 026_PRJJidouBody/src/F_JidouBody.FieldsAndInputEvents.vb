@@ -329,7 +329,7 @@ Partial Public Class F_JidouBody
                 ' gets the same period and digit checks.
                 Dim disp As String = CType(sender, ComControl.ComEdit).Text
 
-                disp = disp.Replace(CType(sender, ComControl.ComEdit).SelectedText, e.KeyChar)
+                disp = disp.Remove(CType(sender, ComControl.ComEdit).SelectionStart, CType(sender, ComControl.ComEdit).SelectionLength).Insert(CType(sender, ComControl.ComEdit).SelectionStart, e.KeyChar)
 
                 Dim wStr() As String = disp.Split(".")
 
