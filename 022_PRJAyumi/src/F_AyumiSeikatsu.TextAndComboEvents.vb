@@ -576,7 +576,7 @@ Partial Public Class F_AyumiSeikatsu
                     txtVal = .Text
                 End With
                 ' 貼付け文字列を適用
-                txtVal = txtVal.Replace(CType(sender, ComControl.ComEdit).SelectedText, strDato)
+                txtVal = txtVal.Remove(CType(sender, ComControl.ComEdit).SelectionStart, CType(sender, ComControl.ComEdit).SelectionLength).Insert(CType(sender, ComControl.ComEdit).SelectionStart, If(strDato, String.Empty))
 
                 tmp = txtVal.Split(CChar("."))
                 cnt = 0
@@ -682,7 +682,7 @@ Partial Public Class F_AyumiSeikatsu
                     txtVal = .Text
                 End With
                 ' 入力した文字列を適用
-                txtVal = txtVal.Replace(CType(sender, ComControl.ComEdit).SelectedText, CType(e.KeyChar, String))
+                txtVal = txtVal.Remove(CType(sender, ComControl.ComEdit).SelectionStart, CType(sender, ComControl.ComEdit).SelectionLength).Insert(CType(sender, ComControl.ComEdit).SelectionStart, CType(e.KeyChar, String))
 
                 tmp = txtVal.Split(CChar("."))
                 cnt = 0
