@@ -373,13 +373,16 @@ Partial Class F_Ikkatsu
         Else
             TabColor = Color_Tab2
         End If
-        e.Graphics.FillRectangle(New SolidBrush(TabColor), e.Bounds)
+        Using br As New SolidBrush(TabColor)
+            e.Graphics.FillRectangle(br, e.Bounds)
+        End Using
 
-        Dim sf As New StringFormat
-        sf.Alignment = StringAlignment.Center
-        sf.LineAlignment = StringAlignment.Center
-        Dim rc As New Rectangle(e.Bounds.Left, e.Bounds.Top + 2, e.Bounds.Width, e.Bounds.Height)
-        e.Graphics.DrawString(TabControl1.TabPages.Item(e.Index).Text, e.Font, New SolidBrush(Color.Black), rc, sf)
+        Using sf As New StringFormat
+            sf.Alignment = StringAlignment.Center
+            sf.LineAlignment = StringAlignment.Center
+            Dim rc As New Rectangle(e.Bounds.Left, e.Bounds.Top + 2, e.Bounds.Width, e.Bounds.Height)
+            e.Graphics.DrawString(TabControl1.TabPages.Item(e.Index).Text, e.Font, Brushes.Black, rc, sf)
+        End Using
     End Sub
 
 #End Region
