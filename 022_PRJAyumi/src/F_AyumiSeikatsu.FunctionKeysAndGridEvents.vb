@@ -207,6 +207,10 @@ Partial Public Class F_AyumiSeikatsu
         Dim tabName As String = tbc.TabPages(e.Index).Text
         ' The tab name is centred both ways inside the tab bounds.
         e.Graphics.DrawString(tabName, e.Font, txtBrsh, rct, strFmt)
+        strFmt.Dispose()
+        If tabBrsh IsNot System.Drawing.Brushes.Gainsboro Then
+            tabBrsh.Dispose()
+        End If
     End Sub
 
     ''' <summary>
