@@ -583,6 +583,30 @@ Public Class AnalysisTests
     End Sub
 
     ''' <summary>
+    ''' 成績診断シート（観点別単元別）の印刷データ：学期の最後の単元に観点がない（行にならない）ときは、その前の単元
+    ''' （わり算）の行が最終学期の最終単元の印を持つ（年間の Excel はこの行の後に年間のまとめを書く）
+    ''' </summary>
+    <Fact>
+    Public Sub 観点別単元別診断シートの印刷データは観点のない単元の前の行に最後の印を付ける()
+        ComDB.DBGlobal.G_DB.Connect()
+        ComDB.DBGlobal.G_DB.ExecuteParams("INSERT INTO M_TANGEN (TeacherId, Nendo, Nen, Gaki, SubjectCd, TangenCd, TangenNm, TangenKbn, Status, Gengo, Omomiritsu, HoryuFlg, JisakuFlg, TaidoFlg, Sort) VALUES ('1001', 2024, 3, 1, 3, '0303', 'たし算', 0, 0, 0, 100, 0, 0, 0, 3)")
+        ComDB.DBGlobal.G_DB.DisConnect(True)
+        Using frm As New PRJ_SINDAN.F_SINDAN()
+            Show(frm)
+            Using joken As New PRJ_SINDAN.F_WHERESIN()
+                joken.C_TCN = frm.C_TCN
+                joken.C_CL = frm.C_CL
+                joken.JidoId = "T010001"
+                joken.Gaki = 1
+                Show(joken)
+                Dim dt As DataTable = CType(Invoke(frm, "GetPrintData", joken), DataTable)
+                Assert.Equal({"かけ算|0|0", "わり算|1|1"}, dt.Rows.Cast(Of DataRow)().Where(Function(r) r("strJidoId").ToString() = "T010001") _
+                                                           .Select(Function(r) r("strTangenNm").ToString() & "|" & r("strLastData").ToString() & "|" & r("strLastGaki").ToString()).ToArray())
+            End Using
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' 成績診断シート（観点別）：学期の欄に年間と選択単元があり、選択単元を選ぶと単元の選択が開き、
     ''' 選んだ単元（算数のかけ算）だけで観点の評価・到達率を出す
     ''' </summary>
