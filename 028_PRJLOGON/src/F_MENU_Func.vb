@@ -304,6 +304,10 @@ Partial Public Class F_Menu
 
             Call ShowGyojiYotei()
         End Using
+        If GL.clsGlobal.G_TeacherKbn.ToString = CS.InputCharTypeExtend.ToID(CS.clsCst.先生区分.学年主任) Then
+            '週案作成中は他のPCで起動している週案と年間を業務選択できないように問い合わせない。
+            ComClass.M_SYUUAN_LOCK.Unlock()
+        End If
 
     End Sub
 #End Region

@@ -275,6 +275,7 @@ Partial Public Class F_Menu
                     Using f As PRJ_Syuuan.F_SetteiOpen = New PRJ_Syuuan.F_SetteiOpen
                         f.ShowDialog(Me)
                     End Using
+                    M_SYUUAN_LOCK.Unlock()
                 End If
             Case メニューNO._83_全校週案の設定の書出読込.ToID
                 全校週案の設定の書出読込()
