@@ -55,7 +55,7 @@ Public Class F_DBAdmin
             Dim di As New DirectoryInfo(txtPath.Text)
 
             ''パスがC:\の場合、エラーメッセージを呼ぶ
-            If di.FullName = "C:\" Then
+            If di.FullName.ToUpper() = "C:\" Then
                 ComShare.MS.clsMsg.ShowMessage(Me, ComShare.MS.clsMsg.メッセージID.PRJ_LOGON_Cドライブを指定したときのエラーメッセージ)
                 txtPath.Focus()
                 Return False
