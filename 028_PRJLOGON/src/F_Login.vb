@@ -923,8 +923,9 @@ Public Class F_Login
         Dim i As Integer = 0
         Dim bytes As Byte() = New Byte(3) {}
 
-        Dim rng As New System.Security.Cryptography.RNGCryptoServiceProvider()
-        rng.GetBytes(bytes)
+        Using rng As New System.Security.Cryptography.RNGCryptoServiceProvider()
+            rng.GetBytes(bytes)
+        End Using
 
         Dim r As Int32 = BitConverter.ToInt32(bytes, 0)
 
