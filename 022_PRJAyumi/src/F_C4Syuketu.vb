@@ -232,7 +232,7 @@ Public Class F_C4Syuketu
             Exit Sub
         End If
         'ファイルオープンダイアログ表示
-        Dim ofDialog As New OpenFileDialog
+        Using ofDialog As New OpenFileDialog
         With ofDialog
             .InitialDirectory = Environment.GetFolderPath(Environment.SpecialFolder.DesktopDirectory)
             .Filter = "すべてのExcelファイル(*.xlsx)|*.xlsx"
@@ -543,6 +543,7 @@ Public Class F_C4Syuketu
             P_Read = True
             clsMsg.ShowMessage(Me, clsMsg.メッセージID.読み込み完了)
         End If
+        End Using
     End Sub
 
     ''' <summary>

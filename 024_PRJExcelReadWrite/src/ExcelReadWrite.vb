@@ -2706,7 +2706,7 @@ Public Class ExcelReadWrite
     ''' </summary>
     Public Shared Function SelectExcelFile(f As Form, prmMode As F_ReadWriteSelect.Enumデータ区分, CL As CL, prmGaki As Integer) As String
 
-        Dim ofd As New OpenFileDialog
+        Using ofd As New OpenFileDialog
         ofd.InitialDirectory = Environment.GetFolderPath(Environment.SpecialFolder.DesktopDirectory)
         ofd.Filter = "すべてのExcelファイル(*.xlsx)|*.xlsx"
         ofd.FilterIndex = 1
@@ -2739,6 +2739,7 @@ Public Class ExcelReadWrite
         xls.CloseBook(False)
 
         Return ofd.FileName
+        End Using
 
     End Function
 
