@@ -606,7 +606,7 @@ Public Class ComHimaPanel
             ' height, so the client size must be non-zero.
             _BaseImage = New Bitmap(Me.ClientSize.Width, Me.ClientSize.Height)
             Using objGrap As Graphics = Graphics.FromImage(_BaseImage)
-                objGrap.FillRectangle(New SolidBrush(Color.Black), Me.ClientRectangle)
+                objGrap.FillRectangle(Brushes.Black, Me.ClientRectangle)
             End Using
             _BaseImage.MakeTransparent(Color.Black)
         End If

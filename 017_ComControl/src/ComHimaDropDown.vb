@@ -302,16 +302,18 @@ Public Class ComHimaDropDown
         '
         '*************************************************************************************
         Using Grs As Graphics = Graphics.FromImage(_Image)
+            Using BackBrush As New SolidBrush(BackColor), BorderBrush As New SolidBrush(BorderColor), BackPen As New Pen(BackColor)
             If BorderWidth = 0 Then
-                Grs.FillRectangle(New SolidBrush(BackColor), New Rectangle(0, 0, Size.Width, Size.Height))
+                Grs.FillRectangle(BackBrush, New Rectangle(0, 0, Size.Width, Size.Height))
             Else
                 ' The whole bitmap is filled with BorderColor, and the inset path is then filled
                 ' with BackColor. The band left between them is the border.
-                Grs.FillRectangle(New SolidBrush(BorderColor), New Rectangle(0, 0, Size.Width, Size.Height))
+                Grs.FillRectangle(BorderBrush, New Rectangle(0, 0, Size.Width, Size.Height))
                 Dim GraphicsPath = GetPathEx()
-                Grs.FillPath(New SolidBrush(BackColor), GraphicsPath)
-                Grs.DrawPath(New Pen(BackColor), GraphicsPath)
+                Grs.FillPath(BackBrush, GraphicsPath)
+                Grs.DrawPath(BackPen, GraphicsPath)
             End If
+            End Using
 
             Dim Height As Integer = CInt(Math.Ceiling(Font.GetHeight))
             Dim TmpY As Integer = 0
@@ -325,7 +327,9 @@ Public Class ComHimaDropDown
                 Else
                     BackColor = ItemBackColor
                 End If
-                Grs.FillRectangle(New SolidBrush(BackColor), Rect)
+                Using ItemBrush As New SolidBrush(BackColor)
+                    Grs.FillRectangle(ItemBrush, Rect)
+                End Using
                 _PosY.Add(TmpY)
                 Dim GraphicsPath As New Drawing2D.GraphicsPath
                 GraphicsPath.StartFigure()
@@ -334,7 +338,9 @@ Public Class ComHimaDropDown
                 ' The text is clipped to the DrawX..DrawX + DrawWidth column so long items do not
                 ' spill into the row padding.
                 Grs.SetClip(GraphicsPath)
-                Grs.DrawString(Items(i).ToString, Font, New SolidBrush(ForeColor), DrawX, TmpY + C_FrameSize)
+                Using TextBrush As New SolidBrush(ForeColor)
+                    Grs.DrawString(Items(i).ToString, Font, TextBrush, DrawX, TmpY + C_FrameSize)
+                End Using
                 Grs.ResetClip()
                 TmpY += Height + (C_FrameSize * 2) + C_Interval
             Next
