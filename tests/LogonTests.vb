@@ -394,4 +394,79 @@ Public Class LogonTests
         Assert.Equal("000000", restriction)
     End Sub
 
+    ''' <summary>
+    ''' データの移動（F_DBAdmin）で、コピーの途中（ここでは AUTH フォルダが無い）で止まっても、元の年度データベースは
+    ''' 消えず、保存先もそのまま
+    ''' </summary>
+    <Fact>
+    Public Sub データの移動がコピーの途中で止まっても元のデータベースは残る()
+        Dim oldDir As String = データの置き場所()
+        Dim newDir As String = Path.Combine(_Dir, "new")
+        Directory.CreateDirectory(newDir)
+        Using frm As New PRJ_LOGON.F_DBAdmin
+            Ctl(frm, "txtPath").Text = newDir
+            Assert.Throws(Of TargetInvocationException)(Sub() OkButton(frm))
+        End Using
+        Assert.True(File.Exists(Path.Combine(oldDir, "2024data.db")))
+        Assert.Equal(Path.Combine(oldDir, "2024data.db"), ComShare.GL.Path.P_DBPass)
+    End Sub
+
+    ''' <summary>データの移動（F_DBAdmin）で、移動先に今の保存先を末尾の区切り付きで入れると、同じ保存先として断る</summary>
+    <Fact>
+    Public Sub データの移動は末尾に区切りのある今の保存先を断る()
+        Dim oldDir As String = データの置き場所()
+        Directory.CreateDirectory(Path.Combine(oldDir, "AUTH"))
+        Using frm As New PRJ_LOGON.F_DBAdmin
+            Ctl(frm, "txtPath").Text = oldDir & Path.DirectorySeparatorChar
+            Assert.False(CBool(OkButton(frm)))
+        End Using
+        Assert.True(File.Exists(Path.Combine(oldDir, "2024data.db")))
+    End Sub
+
+    ''' <summary>年度データベース（画像・XML のフォルダ付き）を置いたフォルダ。パスをそこに向ける</summary>
+    Private Function データの置き場所() As String
+        Dim oldDir As String = Path.Combine(_Dir, "old")
+        Directory.CreateDirectory(Path.Combine(oldDir, "Image"))
+        Directory.CreateDirectory(Path.Combine(oldDir, "Xml"))
+        MakeDB(Path.Combine(oldDir, "2024data.db"), "main.sql")
+        ComShare.GL.Path.P_DBPass = Path.Combine(oldDir, "2024data.db")
+        ComShare.GL.Path.P_ORIGINALDB = ComShare.GL.Path.P_DBPass
+        ComShare.GL.Path.P_ImagePass = Path.Combine(oldDir, "Image")
+        ComShare.GL.Path.P_XmlPass = Path.Combine(oldDir, "Xml")
+        Return oldDir
+    End Function
+
+    ''' <summary>画面の［OK］の処理（OnOkButton）の結果</summary>
+    Private Shared Function OkButton(ByVal frm As Form) As Object
+        Return frm.GetType().GetMethod("OnOkButton", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(frm, Nothing)
+    End Function
+
+    ''' <summary>
+    ''' 全校週案の設定の書出読込（83）と授業予定表作成不可設定（84）は、開く前に取った週案のロックを、閉じると外す
+    ''' （残ると、ほかの先生は週案を開けない）
+    ''' </summary>
+    <Fact>
+    Public Sub 週案の設定の画面は閉じると週案のロックを外す()
+        MakeDB(_DBFile, "main.sql", "T01", "山田", 0, "", -1, "")
+        Dim locks As New List(Of Object)
+        Using w As New 見張り(
+            "F_Login", New Action(Of Form)(Sub(f) ログインする(f, "T01", "")),
+            "F_Menu", New Action(Of Form)(Sub(f)
+                                              For Each menuNo As String In {"83", "84"}
+                                                  f.GetType().GetMethod("MenuExecute", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, New Object() {menuNo})
+                                                  locks.Add(Scalar("SELECT COUNT(*) FROM M_SYUUAN_LOCK"))
+                                              Next
+                                              ログアウトして閉じる(f)
+                                          End Sub),
+            "F_ZenkoReadWrite", New Action(Of Form)(Sub(f) f.Close()),
+            "F_SetteiOpen", New Action(Of Form)(Sub(f) f.Close()))
+            Using login As New PRJ_LOGON.F_Login
+                login.ShowDialog()
+            End Using
+            Assert.Empty(w.Errors)
+            Assert.Equal({"F_Login", "F_Menu", "F_ZenkoReadWrite", "F_SetteiOpen"}, w.Seen.ToArray())
+        End Using
+        Assert.Equal(New Object() {0L, 0L}, locks.ToArray())
+    End Sub
+
 End Class
