@@ -165,6 +165,7 @@ Partial Public Class F_TangenHyoka
         End If
 
         ' マウスドラッグ開始
+        _DragOverRow = -1
         Spr.DoDragDrop("", DragDropEffects.Move Or DragDropEffects.Copy)
     End Sub
 
