@@ -964,6 +964,7 @@ Public Class F_CLASS_JIDOU_CHOICE
         If Hit = False Then Exit Sub
 
         'DragDropイベントの開始
+        _DragOverRow = -1
         spr.DoDragDrop("", DragDropEffects.Copy Or DragDropEffects.Move)
 
     End Sub

@@ -348,6 +348,7 @@ Public Class F_CLASS_JIDOU_MANAGEMENT
                 If dmpFlg = False Then Exit Sub
 
                 '指定したセルから始まる文字列をD&Dする(データはなんでもよい)
+                _DragOverRow = -1
                 txt.DoDragDrop("", DragDropEffects.Copy Or DragDropEffects.Move)
 
             End If
