@@ -367,6 +367,70 @@ Public Class AnalysisTests
     End Sub
 
     ''' <summary>
+    ''' 単元別：まとめた列の観点の得点は、単元合計と同じく単元の重み（わり算は 50%）を掛けた得点を出す
+    ''' </summary>
+    <Fact>
+    Public Sub 単元別集計表はまとめた列の観点の得点に単元の重みを掛ける()
+        Dim db As New clsDB
+        db.Connect(_DBFile, False)
+        db.ExecuteParams("UPDATE M_TANGEN SET Omomiritsu = 50 WHERE TangenCd = ?", "0302")
+        db.ExecuteParams("INSERT INTO M_FUKUNAME (TeacherId, Nendo, Nen, Gaki, SubjectCd, SyukeiCd, SyukeiNm) VALUES ('1001', 2024, 3, 1, 3, 1, ?)", "かけ算とわり算")
+        For Each t As String In {"0301", "0302"}
+            db.ExecuteParams("INSERT INTO M_TANGEN_FUKU (TeacherId, Nendo, Nen, Gaki, SubjectCd, TangenCd, SyukeiCd) VALUES ('1001', 2024, 3, 1, 3, ?, 1)", t)
+        Next
+        db.DisConnect(True)
+
+        Using frm As New PRJ_SYUKEITAN.F_SYUKEITAN()
+            frm.MenuNo = ComShare.CS.clsCst.メニューNO._8_集計_単元別
+            Show(frm)
+            Find(Of CheckBox)(frm, "chkGroup").Checked = True
+            Dim sheet As FarPoint.Win.Spread.SheetView = Find(Of ComSpread.ComSpread)(frm, "FpSpread1").ActiveSheet
+            ' 小野：知識・技能 40+30×50%、思考・判断・表現 35+50×50%、合計 115
+            Assert.Equal({"55", "60", "115"}, Cells(sheet, 7, 7, 9))
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' 単元別：観点の無い単元だけのまとまりも、まとめた名前の見出しと配点の欄を持つ（単元ごとの表示と同じ）
+    ''' </summary>
+    <Fact>
+    Public Sub 単元別集計表は観点の無いまとまりにも見出しを出す()
+        Dim db As New clsDB
+        db.Connect(_DBFile, False)
+        db.ExecuteParams("INSERT INTO M_TANGEN (TeacherId, Nendo, Nen, Gaki, SubjectCd, TangenCd, TangenNm, TangenKbn, Status, Gengo, Omomiritsu, HoryuFlg, JisakuFlg, TaidoFlg, Sort) VALUES ('1001', 2024, 3, 1, 3, '0303', 'たし算', 0, 0, 0, 100, 0, 0, 0, 3)")
+        db.ExecuteParams("INSERT INTO M_FUKUNAME (TeacherId, Nendo, Nen, Gaki, SubjectCd, SyukeiCd, SyukeiNm) VALUES ('1001', 2024, 3, 1, 3, 1, ?)", "まとめ")
+        db.ExecuteParams("INSERT INTO M_TANGEN_FUKU (TeacherId, Nendo, Nen, Gaki, SubjectCd, TangenCd, SyukeiCd) VALUES ('1001', 2024, 3, 1, 3, '0303', 1)")
+        db.DisConnect(True)
+
+        Using frm As New PRJ_SYUKEITAN.F_SYUKEITAN()
+            frm.MenuNo = ComShare.CS.clsCst.メニューNO._8_集計_単元別
+            Show(frm)
+            Find(Of CheckBox)(frm, "chkGroup").Checked = True
+            Dim sheet As FarPoint.Win.Spread.SheetView = Find(Of ComSpread.ComSpread)(frm, "FpSpread1").ActiveSheet
+            Assert.Equal({"まとめ", "0"}, {sheet.Cells(0, 7).Text, sheet.Cells(1, 7).Text})
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' 単元別：全国平均の行は、全国のデータが無い単元を「-」で出すが、総合の単元は 0 を出す（単元合計も 0）
+    ''' </summary>
+    <Fact>
+    Public Sub 単元別集計表の全国平均は総合の単元にデータが無くても0を出す()
+        Dim db As New clsDB
+        db.Connect(_DBFile, False)
+        db.ExecuteParams("UPDATE M_TANGEN SET TangenKbn = ? WHERE TangenCd = ?", CInt(ComShare.CS.clsCst.単元区分.総合), "0302")
+        db.DisConnect(True)
+
+        Using frm As New PRJ_SYUKEITAN.F_SYUKEITAN()
+            frm.MenuNo = ComShare.CS.clsCst.メニューNO._8_集計_単元別
+            Show(frm)
+            Dim sheet As FarPoint.Win.Spread.SheetView = Find(Of ComSpread.ComSpread)(frm, "FpSpread1").ActiveSheet
+            Assert.Equal({"-", "-", ""}, Cells(sheet, 4, 7, 9))
+            Assert.Equal({"0", "0", "0"}, Cells(sheet, 4, 12, 14))
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' 評価一覧表：教科・観点ごとに児童の評価（A/B/C）を並べ、印刷（上指定）のページと Excel にも出る
     ''' </summary>
     <Fact>
