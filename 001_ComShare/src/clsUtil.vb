@@ -348,18 +348,18 @@ Public Module clsUtil
 
     ''' <summary>切り捨て。prmDigits は小数の桁数（0 なら整数）。例: (2.58, 1) → 2.5</summary>
     Public Function ToRoundDown(ByVal prmValue As Double, ByVal prmDigits As Integer) As Double
-        Dim dblScale As Decimal = CDec(10 ^ prmDigits)
-        Return CDbl(Decimal.Truncate(CDec(prmValue) * dblScale) / dblScale)
+        Dim decScale As Decimal = CDec(10 ^ prmDigits)
+        Return CDbl(Decimal.Truncate(CDec(prmValue) * decScale) / decScale)
     End Function
 
     ''' <summary>切り上げ。例: (2.01, 0) → 3</summary>
     Public Function ToRoundUp(ByVal prmValue As Double, ByVal prmDigits As Integer) As Double
-        Dim dblScale As Decimal = CDec(10 ^ prmDigits)
-        Dim decValue As Decimal = CDec(prmValue) * dblScale
+        Dim decScale As Decimal = CDec(10 ^ prmDigits)
+        Dim decValue As Decimal = CDec(prmValue) * decScale
         If decValue >= 0 Then
-            Return CDbl(Decimal.Ceiling(decValue) / dblScale)
+            Return CDbl(Decimal.Ceiling(decValue) / decScale)
         Else
-            Return CDbl(Decimal.Floor(decValue) / dblScale)
+            Return CDbl(Decimal.Floor(decValue) / decScale)
         End If
     End Function
 
