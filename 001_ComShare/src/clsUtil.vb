@@ -597,7 +597,7 @@ Public Module clsUtil
         Return sb.ToString
     End Function
 
-    ''' <summary>性別の表示名からコード（"0" 男、"1" 女）。該当なしは空。</summary>
+    ''' <summary>性別の表示名からコード（"1" 男、"2" 女）。該当なしは空。</summary>
     Public Function GetSex(ByVal prmName As String) As String
         Select Case prmName
             Case GetSexName(clsCst.性別.男.ToID) : Return clsCst.性別.男.ToID
@@ -606,7 +606,7 @@ Public Module clsUtil
         End Select
     End Function
 
-    ''' <summary>性別コード（"0"/"1"）の表示名</summary>
+    ''' <summary>性別コード（"1"/"2"）の表示名</summary>
     Public Function GetSexName(ByVal prmSex As String) As String
         Select Case prmSex
             Case clsCst.性別.男.ToID : Return "男"
