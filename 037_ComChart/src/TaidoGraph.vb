@@ -42,9 +42,9 @@ Public Class TaidoGraph
 
         '単元ごとに補助簿の評価記号を数える（選択単元は年間の単元のうち選択したもの）
         Dim gaki As Integer = prmGaki
-        If prmGaki = 0 Then gaki = 9
+        If prmGaki = ComShare.CS.clsCst.C_GakiSel Then gaki = ComShare.CS.clsCst.C_GakiNen
         For Each tang As ComTeacher.TC_TANGEN In prmTCN.L_TC_TANGEN.PickupTangen(prmTCN, gaki, prmSubjectCd)
-            If prmGaki = 0 AndAlso prmTCN.L_TC_SENTAKU_TANGEN.FindData(prmSubjectCd, tang.TangenCd).SelectFlg <> 1 Then Continue For
+            If prmGaki = ComShare.CS.clsCst.C_GakiSel AndAlso prmTCN.L_TC_SENTAKU_TANGEN.FindData(prmSubjectCd, tang.TangenCd).SelectFlg <> 1 Then Continue For
 
             For Each hojo As ComClass.JD_TOKUTEN_HOJO In prmCL.L_JD_TOKUTEN_HOJO.FindListEx(tang.Gaki, prmJidoId, prmSubjectCd, tang.TangenCd, kantenCd)
                 Dim index As Integer = Array.IndexOf(HYOKA_MARK, hojo.Hyoka)
