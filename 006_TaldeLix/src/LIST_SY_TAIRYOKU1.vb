@@ -217,7 +217,7 @@ Public Class LIST_SY_TAIRYOKU1
             stb.AppendLine("      " & ComShare.clsUtil.gfncNullCnvInt(prmDAT.Sex.ToString))
             stb.AppendLine("     ," & ComShare.clsUtil.gfncNullCnvInt(prmDAT.Item.ToString))
             stb.AppendLine("     ," & ComShare.clsUtil.gfncNullCnvStr(prmDAT.Rank))
-            stb.AppendLine("     ," & CDec(prmDAT.Upper).ToString(System.Globalization.CultureInfo.InvariantCulture))
+            stb.AppendLine("     ," & prmDAT.Upper.ToString(System.Globalization.CultureInfo.InvariantCulture))
             stb.AppendLine(" ) ")
             _DB.Execute(stb.ToString, False)
         Catch ex As Exception
@@ -231,7 +231,7 @@ Public Class LIST_SY_TAIRYOKU1
             stb.AppendLine(" UPDATE M_TAIRYOKU1 ")
             stb.AppendLine(" SET ")
             ' Only Upper changes. Sex, Item and Rank identify the row and are never updated.
-            stb.AppendLine("      Upper = " & CDec(prmDAT.Upper).ToString(System.Globalization.CultureInfo.InvariantCulture))
+            stb.AppendLine("      Upper = " & prmDAT.Upper.ToString(System.Globalization.CultureInfo.InvariantCulture))
             stb.AppendLine(" WHERE ")
             stb.AppendLine("     0 = 0 ")
             stb.AppendLine(" AND ")
