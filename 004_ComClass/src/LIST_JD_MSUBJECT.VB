@@ -152,7 +152,7 @@ Public Class LIST_JD_MSUBJECT
             SQL.AppendLine("     ,PrintSubNm ")
             SQL.AppendLine("     ,CASE ChangeFlg WHEN 1 THEN 1 WHEN 0 THEN 0 ELSE 0 END AS ChangeFlg ")
             SQL.AppendLine("     ,Sort ")
-            SQL.AppendLine("     ,BaseFlg ")        ' NO.13670 マスタ上、新規追加された科目が必ず基本の上に表示されてしまう為取得条件に戻す
+            SQL.AppendLine("     ,BaseFlg ")        ' マスタ上、新規追加された科目が必ず基本の上に表示されてしまう為取得条件に戻す
 
             If prmType <> Enum週案種別.年間指導計画 Then
 
