@@ -724,8 +724,8 @@ Public Class LIST_CL_AVERAGE_TANGEN
 
         ' Walks backwards so that RemoveAt does not shift items not yet visited.
         For i As Integer = prmL_CL_AVERAGE.Count - 1 To 0 Step -1
-            Dim race As CL_AVERAGE_TANGEN = prmL_CL_AVERAGE.Item(i)
-            If ((race.KantenCd = 5) OrElse (race.KantenCd = 6)) Then
+            Dim dto As CL_AVERAGE_TANGEN = prmL_CL_AVERAGE.Item(i)
+            If ((dto.KantenCd = 5) OrElse (dto.KantenCd = 6)) Then
                 prmL_CL_AVERAGE.RemoveAt(i)
             End If
         Next
