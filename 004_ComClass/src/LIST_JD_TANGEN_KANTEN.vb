@@ -2372,7 +2372,7 @@ Public Class LIST_JD_TANGEN_KANTEN
     End Function
 
     ''' <summary>
-    ''' Sums per-unit totals and class averages, and Kokyaku counts the units that had data.
+    ''' Sums per-unit totals and class averages, and TangenCount counts the units that had data.
     ''' BaseTotatuRitu uses raw totals and TotatuRitu weighted ones. For example, TokutenSumEx 150
     ''' of HyokaKantenEx 200 gives 75.
     ''' </summary>
@@ -2388,7 +2388,7 @@ Public Class LIST_JD_TANGEN_KANTEN
         Dim TokutenAvgEx As Integer = 0
         Dim HyokaKanten As Integer = 0
         Dim HyokaKantenEx As Integer = 0
-        Dim Kokyaku As Integer = 0
+        Dim TangenCount As Integer = 0
 
         For Each REC_TC_TANGEN As ComTeacher.TC_TANGEN In prmL_TC_TANGEN
 
@@ -2408,13 +2408,13 @@ Public Class LIST_JD_TANGEN_KANTEN
             TokutenAvgEx += ComShare.clsUtil.ToHalfAdjust(CDbl(rec.TokutenEx / JidoCount), 0)
             HyokaKanten += rec.Haiten
             HyokaKantenEx += rec.HaitenEx
-            Kokyaku += 1
+            TangenCount += 1
 
         Next
 
         Dim REC_DATA As New JD_RESULT
 
-        If Kokyaku <> 0 Then
+        If TangenCount <> 0 Then
 
             If HyokaKanten = 0 Then
                 REC_DATA.TotatuRitu = 0
