@@ -210,7 +210,7 @@ Public Class LIST_JD_KANTEN
             Dim dat As JD_KANTEN = Nothing
             Dim lTokutenGoukei As Integer = 0
             Dim lTokutenTotalEx As Decimal = 0
-            Dim lTax As Double = 0
+            Dim lTokuten As Double = 0
             Dim lSet As Boolean = False
             For Each rowGaki In prmCL.SY.L_SY_GAKI.FindList(prmCL.TC.D_TC_INFO.Gakisei)
                 ' Gaki 9 sums every term of the current Gakisei. Any other value sums only the
@@ -238,8 +238,8 @@ Public Class LIST_JD_KANTEN
                             ' A score counts only when its Syosetsu equals the unit's Status.
                             If row.Syosetsu = tangen.Status Then
                                 lTokutenGoukei += row.Tokuten
-                                lTax = ComShare.clsUtil.ToRoundDown((CDec(row.Tokuten) * tangen.OmomiRitsu / 100), 0)
-                                lTokutenTotalEx += CDec(lTax)
+                                lTokuten = ComShare.clsUtil.ToRoundDown((CDec(row.Tokuten) * tangen.OmomiRitsu / 100), 0)
+                                lTokutenTotalEx += CDec(lTokuten)
                                 lSet = True
                             End If
                         End If
@@ -274,7 +274,7 @@ Public Class LIST_JD_KANTEN
             Dim lTokutenGoukei As Integer = 0
             Dim lTokutenTotalEx As Decimal = 0
             Dim lTokutenEx As Decimal = 0
-            Dim lTax As Double = 0
+            Dim lTokuten As Double = 0
             Dim lSet As Boolean = False
             Dim lHyoka As Boolean = False
             Dim lTotalHaiten As Decimal = 0
@@ -316,9 +316,9 @@ Public Class LIST_JD_KANTEN
                                 ' Each score is weighted by OmomiRitsu percent and rounded down
                                 ' before it is summed. Example: 37 points at 60 gives 22.2, which
                                 ' becomes 22.
-                                lTax = ComShare.clsUtil.ToRoundDown((CDec(row.Tokuten) * tangen.OmomiRitsu / 100), 0)
-                                lTokutenTotalEx += CDec(lTax)
-                                lTokutenEx += CDec(lTax)
+                                lTokuten = ComShare.clsUtil.ToRoundDown((CDec(row.Tokuten) * tangen.OmomiRitsu / 100), 0)
+                                lTokutenTotalEx += CDec(lTokuten)
+                                lTokutenEx += CDec(lTokuten)
                                 lHyoka = True
 
                                 Dim kanten As TC_KANTEN = prmCL.TCN.L_TC_KANTEN.FindData(rowGaki.Gaki, prmSubjectCd, row.TangenCd, row.Nyujun)
