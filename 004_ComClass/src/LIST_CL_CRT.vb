@@ -273,30 +273,30 @@ Public Class LIST_CL_CRT
     ''' <param name="prmSubjectCd"></param>
     Public Function GetTotalTokuten(ByVal prmJidoId As String, ByVal prmSubjectCd As Integer) As Integer
         Dim Tokuten As Integer = 0
-        Dim WkTokuten As Integer = 0
+        Dim CNT As Integer = 0
 
         Dim u As List(Of JD_CRT) = FindList(prmJidoId, prmSubjectCd)
         Dim isDisp As Boolean = False
 
-        Dim Lesson As JD_CRT
-        For Each Lesson In u
+        Dim CRT As JD_CRT
+        For Each CRT In u
 
             ' Absent rows, unscored rows (-1) and viewpoint 99 are left out of the average. If
             ' nothing remains, -1 is returned. Example: 70, 85 and 90 give 245 / 3 = 81.67,
             ' which rounds to 82.
-            If (Lesson.Ketsu = 1) OrElse (Lesson.Tokuten = -1) OrElse (Lesson.KantenCd = 99) Then
+            If (CRT.Ketsu = 1) OrElse (CRT.Tokuten = -1) OrElse (CRT.KantenCd = 99) Then
                 Continue For
             End If
 
-            Tokuten += Lesson.Tokuten
-            WkTokuten += 1
+            Tokuten += CRT.Tokuten
+            CNT += 1
 
-        Next Lesson
+        Next CRT
 
-        If WkTokuten = 0 Then
+        If CNT = 0 Then
             Return -1
         Else
-            Return CInt(ComShare.clsUtil.ToHalfAdjust((Tokuten / WkTokuten), 0))
+            Return CInt(ComShare.clsUtil.ToHalfAdjust((Tokuten / CNT), 0))
         End If
 
     End Function
