@@ -49,7 +49,6 @@ Partial Public Class F_AyumiL
         Dim lstAftExcelpProcessIDs As ArrayList = Nothing
         Try
             lstBefExcelpProcessIDs = ComShare.clsExcel.GetProcessIdList
-            Dim xlApplicationGuid As System.Guid = New System.Guid("00024500-0000-0000-C000-000000000046")
             xlsApp = New Excel.Application
 
             '後処理用のエクセルプロセスID取得

@@ -38,12 +38,8 @@ Partial Public Class F_SyokenExcel
             Try
 
                 ' Process IDs are listed before and after Excel is started so that EndProcess can
-                ' pick out the process started here. Both snapshots must bracket CreateInstance.
+                ' pick out the process started here. Both snapshots must bracket the start of Excel.
                 inKaihiProcessId = GetProcessIdList()
-
-                ' The object created from this class ID is cast to Excel.Application, and the cast
-                ' throws if the class is anything else.
-                Dim test As Guid = New Guid("00024500-0000-0000-C000-000000000046")
 
                 appExcel = New Excel.Application
 

@@ -183,7 +183,6 @@ Partial Public Class F_SyokenIchiran
                         '起動前のプロセスID一覧を保持
                         beforeExcelProcesses = clsExcel.GetProcessIdList()
 
-                        Dim _t As Type = Type.GetTypeFromCLSID(New Guid("00024500-0000-0000-C000-000000000046"))
                         xlApp = New Microsoft.Office.Interop.Excel.Application
 
                         '起動後のプロセスID一覧を保持
