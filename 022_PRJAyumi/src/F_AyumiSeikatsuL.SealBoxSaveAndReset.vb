@@ -50,8 +50,7 @@ Partial Public Class F_AyumiSeikatsuL
             oOldPro = (clsExcel.GetProcessIdList)
             ' The process-id list is taken before and after this line so that EndProcess in the
             ' Finally block can compare the two. Keep both snapshots around the creation call.
-            Dim objApp As Object = New Excel.Application
-            oExcelApp = CType(objApp, Excel.Application)
+            oExcelApp = New Excel.Application
 
             oNewPro = (clsExcel.GetProcessIdList)
 
