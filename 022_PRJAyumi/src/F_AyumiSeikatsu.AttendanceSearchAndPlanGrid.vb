@@ -345,8 +345,8 @@ Partial Public Class F_AyumiSeikatsu
     ''' <remarks></remarks>
     Private Sub KouSearch()
         Dim intLoop As Integer
-        Dim strSyoshikiGaki As Integer
-        strSyoshikiGaki = GetSyoshikiGaki(PRJ_TsutiSakusei.mdlDefine.EnumPage.Mokuhyou)
+        Dim intSyoshikiGaki As Integer
+        intSyoshikiGaki = GetSyoshikiGaki(PRJ_TsutiSakusei.mdlDefine.EnumPage.Mokuhyou)
 
 
         'Spreadの初期化
@@ -404,7 +404,7 @@ Partial Public Class F_AyumiSeikatsu
 
         ' This uses the same term key as DetailCellSetInfoKou, so there is exactly one row per
         ' template item.
-        For Each TC_TOKUGAKU_YOSU_SAVE In Me.C_TCN.L_TC_TOKUGAKU_YOSU_SAVE.FindList(strSyoshikiGaki)
+        For Each TC_TOKUGAKU_YOSU_SAVE In Me.C_TCN.L_TC_TOKUGAKU_YOSU_SAVE.FindList(intSyoshikiGaki)
 
             '科目
             Me.FpSpreadKou.ActiveSheet.Cells(intLoop, Me.COL_KOU_SubjectNm).Value = TC_TOKUGAKU_YOSU_SAVE.SubjectNm2
