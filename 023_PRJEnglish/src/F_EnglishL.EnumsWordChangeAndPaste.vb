@@ -275,12 +275,12 @@ Partial Public Class F_EnglishL
                 C_CL.L_JD_BASE.FindList(G_ClassId)
 
                 '歩み（クラス全員）
-                Dim intCurJidoRow As String = sprBody_Sheet1.Cells(sprBody_Sheet1.ActiveRowIndex, SpreadCol.JIDO_ID).Value
+                Dim strCurJidoId As String = sprBody_Sheet1.Cells(sprBody_Sheet1.ActiveRowIndex, SpreadCol.JIDO_ID).Value
 
                 ' Unless the dialog chose the whole class, only the pupil on the grid's active row
                 ' is rewritten. That pupil's ID is read again on every pass, so the active row
                 ' must not move during the loop.
-                If frmSettei.Jido <> PRJ_Sido.F_PasteOption.児童.クラス AndAlso bDto.JidoId <> intCurJidoRow Then
+                If frmSettei.Jido <> PRJ_Sido.F_PasteOption.児童.クラス AndAlso bDto.JidoId <> strCurJidoId Then
                     Continue For
                 End If
 
@@ -399,7 +399,7 @@ Partial Public Class F_EnglishL
 
         ' Read once before the loop. Only this pupil is pasted unless the dialog chose the whole
         ' class.
-        Dim intCurJidoRow As String = sprBody_Sheet1.Cells( _
+        Dim strCurJidoId As String = sprBody_Sheet1.Cells( _
                             sprBody_Sheet1.ActiveRowIndex, SpreadCol.JIDO_ID).Value
         Dim tcPrintDefaultDao As ComTeacher.TC_PRINT_DEFAULT = ComDB.DBGlobal.G_TC.L_TC_PRINT_DEFAULT.外国語活動形式()
 
@@ -408,7 +408,7 @@ Partial Public Class F_EnglishL
 
             '歩み（クラス全員）
             If intKubun <> PRJ_Sido.F_PasteOption.児童.クラス AndAlso _
-               bDto.JidoId <> intCurJidoRow Then
+               bDto.JidoId <> strCurJidoId Then
                 Continue For
             End If
 
