@@ -328,7 +328,7 @@ Partial Public Class F_AyumiHyotei
 
                         If G_TeacherKbn = ComShare.CS.InputCharTypeExtend.ToID(先生区分.専科) Then
 
-                            ' For a class teacher, 道徳 below grade 5 is always locked. Otherwise
+                            ' For a subject teacher, 道徳 below grade 5 is always locked. Otherwise
                             ' the SENKA check replaces the CheckUseSubject result rather than
                             ' adding to it, so a subject with an assigned teacher becomes editable
                             ' even if CheckUseSubject returned False.

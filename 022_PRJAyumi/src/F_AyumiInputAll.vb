@@ -174,8 +174,8 @@ Public Class F_AyumiInputAll
         '対象テストの教科取得
         For Each testItem As SY_SUBJECT In DBGlobal.G_SY.L_SY_SUBJECT.GetTestSubject(False, clsGlobal.G_Nen)
 
-            ' For a homeroom teacher, subjects that fail CheckSenkaSubject are left out of the
-            ' list.
+            ' For a subject teacher (専科), subjects that fail CheckSenkaSubject are left out of
+            ' the list.
             If clsGlobal.G_TeacherKbn.ToString() = CS.clsCst.先生区分.専科.ToID() Then
                 If Not DBGlobal.G_TC.CheckSenkaSubject(clsGlobal.G_Nen, testItem.SubjectCd) Then
                     Continue For

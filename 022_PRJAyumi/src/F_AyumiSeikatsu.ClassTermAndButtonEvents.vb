@@ -104,8 +104,8 @@ Partial Public Class F_AyumiSeikatsu
 
         '所見のないシートはExcel作成できない
         If G_TeacherKbn = 先生区分.担任.ToID Then
-            ' The Excel button can be enabled only for a head-office user (kyomu), and then only
-            ' if a sheet exists for this format, grade and term.
+            ' The Excel button can be enabled only for a class teacher (担任), and then only if a
+            ' sheet exists for this format, grade and term.
             Me.EXCELボタン = PRJ_TsutiSakusei.mdlInterface.CheckExcelExist(_SyoshikiMei, G_Nen, G_Gaki)
         Else
             Me.EXCELボタン = False
@@ -401,9 +401,9 @@ Partial Public Class F_AyumiSeikatsu
                         '先生区分教務のときは必ず挿入。
                         '先生区分が先生の場合は担当の教科しかセットしない
                         If G_TeacherKbn = 先生区分.専科.ToID Then
-                            ' For a teacher, a subject is included when any TeacherId is set for
-                            ' it in this grade. For a head-office user (kyomu), every subject is
-                            ' included. IIf returns Object, which is narrowed back to Boolean.
+                            ' For a subject teacher (専科), a subject is included when any
+                            ' TeacherId is set for it in this grade. For other teacher kinds, every
+                            ' subject is included. IIf returns Object, which is narrowed back to Boolean.
                             boIns = IIf(G_TC.L_TC_SENKA.FindData(G_Nen, sy.SubjectCd).TeacherId = String.Empty, False, True)
                         End If
 

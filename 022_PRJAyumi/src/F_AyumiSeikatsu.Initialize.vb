@@ -32,8 +32,8 @@ Partial Public Class F_AyumiSeikatsu
 
         ' Tab headers are drawn by the form's own code rather than by the control.
         TabControl1.DrawMode = TabDrawMode.OwnerDrawFixed
-        ' The label matching the teacher's grade band is raised above the tab strip. Other teacher
-        ' types raise neither label.
+        ' lblTab1 is raised above the tab strip for the 6年以上 kind and lblTab2 for a class
+        ' teacher (担任). Other teacher types raise neither label.
         If G_TeacherKbn = InputCharTypeExtend.ToID(先生区分._6年以上) Then
             Me.lblTab1.BringToFront()
         End If
@@ -76,7 +76,7 @@ Partial Public Class F_AyumiSeikatsu
         'EXCELボタン
         If G_TeacherKbn = InputCharTypeExtend.ToID(先生区分.担任) Then
             ' The Excel button depends on a workbook existing for this layout, grade and term, and
-            ' only lower-grade teachers get it.
+            ' only a class teacher (担任) gets it.
             Me.EXCELボタン = CheckExcelExist(_SyoshikiMei, G_Nen, G_Gaki)
         Else
             Me.EXCELボタン = False
