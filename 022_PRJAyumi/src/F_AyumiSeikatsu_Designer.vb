@@ -1,4 +1,0 @@
-Partial Class F_AyumiSeikatsu
-    Inherits ComControl.ComHimaFormC
-
-End Class
