@@ -162,8 +162,8 @@ Namespace Global.ComTeacher
 
             For TestKbn As Integer = 1 To 2
                 For Each Gaki As Integer In lstGaki
-                    Dim lstKanten As New List(Of Integer) From {11, 12}
-                    If TestKbn = 2 Then lstKanten.Add(13)
+                    Dim lstKanten As New List(Of Integer) From {ComShare.CS.clsCst.C_知技, ComShare.CS.clsCst.C_思判表}
+                    If TestKbn = 2 Then lstKanten.Add(ComShare.CS.clsCst.C_態度)
                     For Each KantenCd As Integer In lstKanten
                         Dim DAT As TC_SAIYOKANTEN = FindData(Gaki, prmSubjectCd, TestKbn, KantenCd)
                         If Not String.IsNullOrEmpty(DAT.TeacherId) AndAlso DAT.DelFlg <> 1 Then Continue For
