@@ -45,14 +45,14 @@ Public Module TsutiSyoshiki
             '学習の記録の要素（学年で使う教科の観点）
             If prmTCN.L_TC_GAKUSYU_YOSU_SAVE.FindList(Gaki).Count = 0 Then
                 For Each SubjectCd As Integer In ComShare.clsUtil.GetKoumuSubject(prmNen)
-                    Dim sub1 As TaldeLix.SY_SUBJECT = prmSY.L_SY_SUBJECT.FindData(SubjectCd)
+                    Dim subject As TaldeLix.SY_SUBJECT = prmSY.L_SY_SUBJECT.FindData(SubjectCd)
                     Dim hy As New TC_GAKUSYU_HYOTEI
                     hy.SyoshikiMei = C_標準書式名
                     hy.TeacherId = prmTC.D_TC_INFO.TeacherId
                     hy.Nen = prmNen
                     hy.Gaki = Gaki
                     hy.SubjectCd = SubjectCd
-                    hy.SubjectNm = sub1.SubjectNm
+                    hy.SubjectNm = subject.SubjectNm
                     hy.HyojiFlg = SHIYO_FLG.使用
                     hy.HyouteiFlg = If(prmNen >= 3, CInt(SHIYO_FLG.使用), 0)
                     prmTCN.L_TC_GAKUSYU_HYOTEI.LIST.Add(hy)
@@ -64,7 +64,7 @@ Public Module TsutiSyoshiki
                         ys.Nen = prmNen
                         ys.Gaki = Gaki
                         ys.SubjectCd = SubjectCd
-                        ys.SubjectNm = sub1.SubjectNm
+                        ys.SubjectNm = subject.SubjectNm
                         ys.KantenCd = kan.KantenCd
                         ys.KantenNm = kan.KantenNm
                         ys.Komoku = kan.KantenSeiNm
