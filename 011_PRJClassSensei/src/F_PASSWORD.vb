@@ -26,7 +26,7 @@ Public Class F_PASSWORD
 
 #Region "イベントプロシージャ"
     '** イベントプロシージャ **
-    Private Sub F_SENSEI_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub F_PASSWORD_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             _LoadFlg = True
 
