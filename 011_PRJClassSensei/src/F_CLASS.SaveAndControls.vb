@@ -114,16 +114,16 @@ Partial Public Class F_CLASS
                         '学期が選択された科目が開講する学年の値に等しいとき
                         If objTangen.Nen = cmbNen.SelectedValue Then
                             blnExist = False
-                            Dim objSyosetsu_Gakutobe As TC_SYOSETSU_GAKUTORE
+                            Dim objSyosetsu_Gakutore As TC_SYOSETSU_GAKUTORE
                             ' The existence check matches teacher and grade among the unit's
                             ' records, so saving again does not create duplicate unit records.
-                            For Each objSyosetsu_Gakutobe In C_TC.L_TC_SYOSETSU_GAKUTORE.FindList(objTangen.SubjectCd, objTangen.TangenCd)
-                                If objSyosetsu_Gakutobe.TeacherId = D_TC_INFO.TeacherId _
-                                    AndAlso objSyosetsu_Gakutobe.Nen = cmbNen.SelectedValue Then
+                            For Each objSyosetsu_Gakutore In C_TC.L_TC_SYOSETSU_GAKUTORE.FindList(objTangen.SubjectCd, objTangen.TangenCd)
+                                If objSyosetsu_Gakutore.TeacherId = D_TC_INFO.TeacherId _
+                                    AndAlso objSyosetsu_Gakutore.Nen = cmbNen.SelectedValue Then
                                     blnExist = True
                                     Exit For
                                 End If
-                            Next objSyosetsu_Gakutobe
+                            Next objSyosetsu_Gakutore
                             If blnExist = False Then
                                 '文節学力(単元)の作成
                                 Dim objSYO_G As TC_SYOSETSU_GAKUTORE _
@@ -309,14 +309,14 @@ Partial Public Class F_CLASS
                                             If objTangen.Nen = intNen Then
                                                 '既存チェック
                                                 Dim blnExistData As Boolean = False
-                                                Dim objSyosetsu_Gakutobe As TC_SYOSETSU_GAKUTORE
-                                                For Each objSyosetsu_Gakutobe In C_TC.L_TC_SYOSETSU_GAKUTORE.FindList(objTangen.SubjectCd, objTangen.TangenCd)
-                                                    If objSyosetsu_Gakutobe.TeacherId = D_TC_INFO.TeacherId _
-                                                        AndAlso objSyosetsu_Gakutobe.Nen = intNen Then
+                                                Dim objSyosetsu_Gakutore As TC_SYOSETSU_GAKUTORE
+                                                For Each objSyosetsu_Gakutore In C_TC.L_TC_SYOSETSU_GAKUTORE.FindList(objTangen.SubjectCd, objTangen.TangenCd)
+                                                    If objSyosetsu_Gakutore.TeacherId = D_TC_INFO.TeacherId _
+                                                        AndAlso objSyosetsu_Gakutore.Nen = intNen Then
                                                         blnExistData = True
                                                         Exit For
                                                     End If
-                                                Next objSyosetsu_Gakutobe
+                                                Next objSyosetsu_Gakutore
                                                 If blnExistData = False Then
                                                     '文節学力(単元)の作成
                                                     Dim objSYO_G As TC_SYOSETSU_GAKUTORE _
