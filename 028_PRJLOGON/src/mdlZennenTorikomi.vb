@@ -788,17 +788,17 @@ Module mdlZennenTorikomi
         For Each Dr As DataRow In Dt.Rows
 
             Dim Kamokus() As Integer
-            Dim vwPonits() As Integer
+            Dim vwPoints() As Integer
             Kamokus = New Integer() {CInt(ComShare.CS.InputCharTypeExtend.ToID(ComShare.CS.clsCst.教科コード.国語)), CInt(ComShare.CS.InputCharTypeExtend.ToID(ComShare.CS.clsCst.教科コード.社会)), CInt(ComShare.CS.InputCharTypeExtend.ToID(ComShare.CS.clsCst.教科コード.算数)), CInt(ComShare.CS.InputCharTypeExtend.ToID(ComShare.CS.clsCst.教科コード.理科))}
             For Each Kamoku As Integer In Kamokus
                 If Kamoku.ToString = ComShare.CS.InputCharTypeExtend.ToID(ComShare.CS.clsCst.教科コード.国語) Then
                     '国語
-                    vwPonits = New Integer() {1, 2, 3, 4, 5, 6}
+                    vwPoints = New Integer() {1, 2, 3, 4, 5, 6}
                 Else
                     '社会　算数　理科
-                    vwPonits = New Integer() {1, 2, 3}
+                    vwPoints = New Integer() {1, 2, 3}
                 End If
-                For Each vw As Integer In vwPonits
+                For Each vw As Integer In vwPoints
                     Select Case Kamoku.ToString
                         Case ComShare.CS.InputCharTypeExtend.ToID(ComShare.CS.clsCst.教科コード.国語)
                             Totatsu = ComShare.clsUtil.gfncNullDefInt(Dr("intJapView" + vw.ToString).ToString)
