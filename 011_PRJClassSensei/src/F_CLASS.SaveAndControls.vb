@@ -54,11 +54,11 @@ Partial Public Class F_CLASS
             For i As Integer = 1 To 6
                 For j As Integer = ROW_CLASS_1 To ROW_CLASS_8
                     Dim Chk_Col As Integer = GetChkCol(i)
-                    Dim Nm_Obj As Integer = GetClassIdCol(i)
+                    Dim ClassId_Col As Integer = GetClassIdCol(i)
 
                     ' A class row counts if it is ticked now or already has a saved class id in
                     ' the hidden id column.
-                    If FpSpread1_Sheet1.Cells(j, Chk_Col).Value = True OrElse Not String.IsNullOrEmpty(FpSpread1_Sheet1.Cells(j, Nm_Obj).Text) Then
+                    If FpSpread1_Sheet1.Cells(j, Chk_Col).Value = True OrElse Not String.IsNullOrEmpty(FpSpread1_Sheet1.Cells(j, ClassId_Col).Text) Then
                         ' Such a row is being dropped when it is unticked or its grade column is
                         ' hidden; any one dropped row triggers the confirmation, and answering No
                         ' cancels the whole save.
@@ -251,9 +251,9 @@ Partial Public Class F_CLASS
                 For intPos As Integer = ROW_CLASS_1 To ROW_CLASS_8
                     Dim Chk_Col As Integer = GetChkCol(intNen)
                     Dim Kumi_Col As Integer = GetKumiCol(intNen)
-                    Dim Nm_Obj As Integer = GetClassIdCol(intNen)
+                    Dim ClassId_Col As Integer = GetClassIdCol(intNen)
 
-                    If FpSpread1_Sheet1.Cells(intPos, Chk_Col).Value = True OrElse Not String.IsNullOrEmpty(FpSpread1_Sheet1.Cells(intPos, Nm_Obj).Text) Then
+                    If FpSpread1_Sheet1.Cells(intPos, Chk_Col).Value = True OrElse Not String.IsNullOrEmpty(FpSpread1_Sheet1.Cells(intPos, ClassId_Col).Text) Then
 
                         ' Grade-level records (TC_FNC, units, comment phrases, viewpoints) are
                         ' built once per grade, on the first class row that counts; bolFncProcFlg
@@ -294,7 +294,7 @@ Partial Public Class F_CLASS
                                         For i As Integer = ROW_KKG To ROW_ENG
                                             Dim intSubjectCd As Integer = GetSubjectCd(i)
                                             If intSubjectCd = objSubject.SubjectCd Then
-                                                If FpSpread1_Sheet1.Cells(i, Chk_Col).Value = True OrElse Not String.IsNullOrEmpty(FpSpread1_Sheet1.Cells(i, Nm_Obj).Text) Then
+                                                If FpSpread1_Sheet1.Cells(i, Chk_Col).Value = True OrElse Not String.IsNullOrEmpty(FpSpread1_Sheet1.Cells(i, ClassId_Col).Text) Then
                                                     blnSubjectExist = True
                                                     Exit For
                                                 End If
@@ -367,8 +367,8 @@ Partial Public Class F_CLASS
 
                         ' New rows have an empty id cell, so FindData is given an empty key and
                         ' the filled object is saved as a new class.
-                        Dim objClass As CL_INFO = L_CL_INFO.FindData(FpSpread1_Sheet1.Cells(intPos, Nm_Obj).Text)
-                        objClass.ClassId = FpSpread1_Sheet1.Cells(intPos, Nm_Obj).Text
+                        Dim objClass As CL_INFO = L_CL_INFO.FindData(FpSpread1_Sheet1.Cells(intPos, ClassId_Col).Text)
+                        objClass.ClassId = FpSpread1_Sheet1.Cells(intPos, ClassId_Col).Text
                         objClass.TeacherId = D_TC_INFO.TeacherId
                         Select Case D_TC_INFO.TeacherKbn.ToString
                             Case InputCharTypeExtend.ToID(先生区分.一クラス担当)
@@ -397,7 +397,7 @@ Partial Public Class F_CLASS
                             For intPos2 As Integer = ROW_KKG To ROW_ENG
                                 Dim intSubjectCd As Integer = GetSubjectCd(intPos2)
                                 If FpSpread1_Sheet1.Cells(intPos2, Chk_Col).Value = True _
-                                    OrElse Not String.IsNullOrEmpty(FpSpread1_Sheet1.Cells(intPos2, Nm_Obj).Text) Then
+                                    OrElse Not String.IsNullOrEmpty(FpSpread1_Sheet1.Cells(intPos2, ClassId_Col).Text) Then
                                     ' TC_SENKA is looked up by grade and subject, then stamped
                                     ' with this teacher's id.
                                     Dim objS As TC_SENKA = C_TC.L_TC_SENKA.FindData(intNen, intSubjectCd)
