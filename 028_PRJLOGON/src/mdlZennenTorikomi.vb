@@ -1484,7 +1484,7 @@ Module mdlZennenTorikomi
             Dim Haiten As Integer
             Dim Tokuten_Total As Integer = 0       '学期総合用
             Dim Haiten_Total As Integer = 0        '学期総合用
-            Dim Touround As Boolean = False        '４観点までに観点があったかどうか
+            Dim HasKanten As Boolean = False        '４観点までに観点があったかどうか
 
             For i As Integer = 1 To 6
                 Dim Totatsu As Integer
@@ -1503,13 +1503,13 @@ Module mdlZennenTorikomi
                     If i <= 4 Then  '６観点のうち４観点
                         Tokuten_Total = Tokuten_Total + Totatsu
                         Haiten_Total = Haiten_Total + Haiten
-                        Touround = True
+                        HasKanten = True
                     End If
                 End If
 
             Next
             '観点が１つでもあった場合書き込む
-            If Touround Then
+            If HasKanten Then
                 ZN_ClassKanten = New ComZenkou.ZN_CLASS_KANTEN
                 ZN_ClassKanten.Nendo = CInt(Dr("intNendo").ToString)
                 ZN_ClassKanten.Nen = CInt(Dr("bytNen").ToString)
@@ -1578,7 +1578,7 @@ Module mdlZennenTorikomi
             Dim Haiten As Integer
             Dim Tokuten_Total As Integer = 0       '学期総合用
             Dim Haiten_Total As Integer = 0        '学期総合用
-            Dim Touround As Boolean = False        '４観点までに観点があったかどうか
+            Dim HasKanten As Boolean = False        '４観点までに観点があったかどうか
             For i As Integer = 1 To 6
                 Dim Totatsu As Integer
                 Totatsu = ComShare.clsUtil.gfncNullDefInt(Dr("Tokuten" + i.ToString).ToString)
@@ -1596,11 +1596,11 @@ Module mdlZennenTorikomi
                     If i <= 4 Then  '６観点のうち４観点
                         Tokuten_Total = Tokuten_Total + Totatsu
                         Haiten_Total = Haiten_Total + Haiten
-                        Touround = True
+                        HasKanten = True
                     End If
                 End If
             Next
-            If Touround Then
+            If HasKanten Then
                 ZN_ClassKanten = New ComZenkou.ZN_CLASS_KANTEN
                 ZN_ClassKanten.Nendo = CInt(Dr("intNendo").ToString)
                 ZN_ClassKanten.Nen = CInt(Dr("bytNen").ToString)
