@@ -84,7 +84,7 @@ Public Class F_Sentaku
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub FpSpread1_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles FpSpread2.MouseDown
+    Private Sub FpSpread2_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles FpSpread2.MouseDown
         Dim [of] As FarPoint.Win.Spread.Model.CellRange = FpSpread2.GetCellFromPixel(0, 0, e.X, e.Y)
         ' This relies on SpreadSet having raised FrozenRowCount to FIXED_ROWS, so clicks on header
         ' rows are ignored.
