@@ -271,7 +271,7 @@ Partial Public Class F_SetteiHojobo
 
 #Region "評価方法選択"
 
-    Private Sub chkGengo_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkUseTest.CheckedChanged
+    Private Sub chkUseTest_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkUseTest.CheckedChanged
 
         If _LoadFlag Then Exit Sub
 
@@ -399,7 +399,7 @@ Partial Public Class F_SetteiHojobo
         InitializeSpread()
         SpreadClear()
 
-        ' While this flag is set, chkGengo_CheckedChanged returns at once. Without it, setting
+        ' While this flag is set, chkUseTest_CheckedChanged returns at once. Without it, setting
         ' chkUseTest here would save and call ProcSearch again from inside ProcSearch.
         _LoadFlag = True
         chkUseTest.Enabled = False
@@ -462,7 +462,7 @@ Partial Public Class F_SetteiHojobo
 
         Dim rowIndex As Integer = FIXED_ROWS
         ' Deleted items are skipped and take no row. The RenNo 1 item lands in row FIXED_ROWS only
-        ' when it is the first item not deleted, and chkGengo_CheckedChanged reads its object from
+        ' when it is the first item not deleted, and chkUseTest_CheckedChanged reads its object from
         ' that row's tag. The sheet has room for 30 items after the fixed rows.
         For Each objTcTangenHojo As ComTeacher.TC_TANGEN_HOJO In C_TCN.L_TC_TANGEN_HOJO.FindList(G_SubjectCd, Me.P_TANGEN.TangenCd)
 
