@@ -10,6 +10,7 @@ Partial Public Class F_SetteiHojobo
 #Region "変数宣言"
 
     Public Property P_FX_KANTEN_HOJO As ComTangen.LIST_FX_KANTEN_HOJO = Nothing
+    ''' <summary>単元情報データ</summary>
     Public Property P_TANGEN As ComTeacher.TC_TANGEN = Nothing
 
 #End Region

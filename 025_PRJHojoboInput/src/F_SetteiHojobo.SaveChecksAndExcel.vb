@@ -19,7 +19,6 @@ Partial Public Class F_SetteiHojobo
     ''Excelカラム位置
 
 #Region "Public Property"
-    ''' <summary>単元情報データ</summary>
 #End Region
 
     ''' <summary>
