@@ -1,5 +1,5 @@
 ''' <summary>
-''' Layout settings of the annual-plan reports, written from their callers with plain values: the UI
+''' Layout settings of the annual-plan reports: the UI
 ''' font, a light grey for headings, and widths and heights in inches that put the month or subject
 ''' columns side by side on an A3 landscape page (see NenkanSidoConst for the page). The three cell
 ''' widths P_DotokuWidth, P_TangenWidth and P_JisuuWidth are worked out again by CalculateColWidth
