@@ -359,7 +359,7 @@ Public Class ExcelUtility
 		Dim intCol As Integer
 		Dim strArow As String
 		Dim intLenB As Integer
-		Dim strWordMax As Integer
+		Dim intWordMax As Integer
 		Dim i As Integer
 		Dim intRows As Integer = 0
 		Dim strWord As String
@@ -417,11 +417,11 @@ Public Class ExcelUtility
 			End If
 			lastRow = DicDotoku(i)
 
-			strWordMax = 0
+			intWordMax = 0
 
 			For Each strWord In lastRow
 				intLenB = clsUtil.LenB(strWord)
-				If intLenB > strWordMax Then strWordMax = intLenB
+				If intLenB > intWordMax Then intWordMax = intLenB
 			Next
 
 			For intJ = 0 To lastRow.Count - 1
@@ -429,10 +429,10 @@ Public Class ExcelUtility
 				strWord = lastRow(intJ)
 
 				intWordLen = clsUtil.LenB(strWord)
-				If intWordLen < strWordMax Then
+				If intWordLen < intWordMax Then
 					' Pads with spaces up to the widest entry of the same column, measured with
 					' clsUtil.LenB, so the next column starts at the same position on each line.
-					For intW = intWordLen + 1 To strWordMax
+					For intW = intWordLen + 1 To intWordMax
 						strWord &= " "
 					Next
 					lastRow(intJ) = strWord
