@@ -205,16 +205,16 @@ Public Class 通知表持出Excel
                      ' A "-" level gets no formula, so that count cell stays blank.
                      If hyoka(inti - 1) <> "-" Then
                         ' Counts cover every student row, JidoRow to LastRow, of the same column.
-                        Dim intData As String = clsUtil.ExlR1C1ToA1(header.JidoRow, gakusyu.ColIndex, header.LastRow, gakusyu.ColIndex)
-                        Dim strData As String = StringBuilderEx.Format("=COUNTIF({V0},""={V1}"")", intData, hyoka(inti - 1))
+                        Dim strRange As String = clsUtil.ExlR1C1ToA1(header.JidoRow, gakusyu.ColIndex, header.LastRow, gakusyu.ColIndex)
+                        Dim strData As String = StringBuilderEx.Format("=COUNTIF({V0},""={V1}"")", strRange, hyoka(inti - 1))
                         .SetValue(intRow, gakusyu.ColIndex, strData)
                         .HorizontalAlignment(intRow, gakusyu.ColIndex) = CType(22, HorizontalAlignment)
                         .VerticalAlignment(intRow, gakusyu.ColIndex) = CType(2, VerticalAlignment)
                      End If
                   Case GaksyuInfo.Enum学習のようす.評定
                      If hyotei(inti - 1) <> "-" Then
-                        Dim intData As String = clsUtil.ExlR1C1ToA1(header.JidoRow, gakusyu.ColIndex, header.LastRow, gakusyu.ColIndex)
-                        Dim strData As String = StringBuilderEx.Format("=COUNTIF({V0},""={V1}"")", intData, hyotei(inti - 1))
+                        Dim strRange As String = clsUtil.ExlR1C1ToA1(header.JidoRow, gakusyu.ColIndex, header.LastRow, gakusyu.ColIndex)
+                        Dim strData As String = StringBuilderEx.Format("=COUNTIF({V0},""={V1}"")", strRange, hyotei(inti - 1))
                         .SetValue(intRow, gakusyu.ColIndex, strData)
                         .HorizontalAlignment(intRow, gakusyu.ColIndex) = CType(22, HorizontalAlignment)
                         .VerticalAlignment(intRow, gakusyu.ColIndex) = CType(2, VerticalAlignment)
@@ -351,8 +351,8 @@ Public Class 通知表持出Excel
                For Each seikatu As SeikatuInfo In col
                   Select Case seikatu.ColType
                      Case SeikatuInfo.Enum生活のようす.評価
-                        Dim intData As String = clsUtil.ExlR1C1ToA1(header.JidoRow, seikatu.ColIndex, header.LastRow, seikatu.ColIndex)
-                        Dim strData As String = StringBuilderEx.Format("=COUNTIF({V0},""={V1}"")", intData, kigo(inti - 1))
+                        Dim strRange As String = clsUtil.ExlR1C1ToA1(header.JidoRow, seikatu.ColIndex, header.LastRow, seikatu.ColIndex)
+                        Dim strData As String = StringBuilderEx.Format("=COUNTIF({V0},""={V1}"")", strRange, kigo(inti - 1))
                         .SetValue(intRow, seikatu.ColIndex, strData)
                         .HorizontalAlignment(intRow, seikatu.ColIndex) = CType(22, HorizontalAlignment)
                         .VerticalAlignment(intRow, seikatu.ColIndex) = CType(2, VerticalAlignment)
