@@ -144,7 +144,7 @@ Public Class R_GraphGakki
         Dim pic As Picture = DirectCast(Me.Detail.Controls("picGraph"), Picture)
         pic.Height = Height
         Dim bar As New ComChart.BarGraph
-        bar.Size = New Size(160, CInt(30 * Math.Max(KantenSu, 1)))
+        bar.Size = New Size(160, 30 * Math.Max(KantenSu, 1))
         bar.ReportMode = True
         bar.ShowAverage = PrintAverage
         pic.Image = bar.CreateImageEx(C_SY, CInt(Val(Fields("strSubjectCd").Value.ToString)), L_KantenCd, L_Totatsu, L_Heikin,
