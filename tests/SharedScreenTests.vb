@@ -2,10 +2,10 @@ Imports System.Windows.Forms
 Imports Xunit
 
 ''' <summary>
-''' 画面どうしに共通の穴: 画面が使う移動方向の名前（下など）がグリッドの動きになること、
+''' 画面どうしに共通のこと: 画面が使う移動方向の名前（下など）がグリッドの動きになること、
 ''' 画面の背景とタイトルバーの画像が ComControl のリソースから読めて画面が開くこと。
 ''' </summary>
-Public Class SharedGapsTests
+Public Class SharedScreenTests
 
     <Fact>
     Public Sub Enterの方向を下にした得点グリッドではテンキーのEnterで下の行へ進む()
