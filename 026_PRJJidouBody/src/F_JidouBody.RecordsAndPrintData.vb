@@ -246,7 +246,7 @@ Partial Public Class F_JidouBody
             dr("Seinen") = clsUtil.gfncEmptyCnvInt(jd.Seinen)
             dr("Seituki") = clsUtil.gfncEmptyCnvInt(jd.Seituki)
             dr("Seihi") = clsUtil.gfncEmptyCnvInt(jd.Seihi)
-            dr("Sex") = If(jd.Sex = "1", "男", If(jd.Sex = "2", "女", String.Empty))
+            dr("Sex") = clsUtil.GetSexName(jd.Sex)
             dr("Age1") = GetAge(jd.Seinen, jd.Seituki, jd.Seihi, Date.Today)
             dr("Age2") = GetAge(jd.Seinen, jd.Seituki, jd.Seihi, New Date(GL.clsGlobal.G_Nendo, 4, 1))
 
