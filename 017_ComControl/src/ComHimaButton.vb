@@ -45,15 +45,15 @@ Public Class ComHimaButton
     Private _CaptionOffsetY As Integer = 0
 
     ''' <summary>
-    ''' タブ遷移タイプ
-    ''' </summary>
-    ''' <summary>
     ''' CaptionPosition の値：Right はアイコン幅（画像の高さ）のすぐ右から書く
     ''' </summary>
     Public Enum CaptionPositions As Integer
         Right = 1
     End Enum
 
+    ''' <summary>
+    ''' タブ遷移タイプ
+    ''' </summary>
     Public Enum 遷移タイプ As Integer
         なし = 0
         次のコントロール = 1
