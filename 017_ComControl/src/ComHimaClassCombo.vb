@@ -16,11 +16,11 @@ Public Class ComHimaClassCombo
         Get
             ' Every item must be a TC_CLASS, or this CType throws. With no selection the result is
             ' an empty string.
-            Dim class_Renamed As Global.ComTeacher.TC_CLASS = CType(Me.SelectedItem, Global.ComTeacher.TC_CLASS)
-            If class_Renamed Is Nothing Then
+            Dim clsTC As Global.ComTeacher.TC_CLASS = CType(Me.SelectedItem, Global.ComTeacher.TC_CLASS)
+            If clsTC Is Nothing Then
                 Return String.Empty
             Else
-                Return class_Renamed.ClassId
+                Return clsTC.ClassId
             End If
         End Get
         Set(ByVal Value As String)
@@ -28,8 +28,8 @@ Public Class ComHimaClassCombo
             ' their class's ClassId after it, so this picks the plain class entry. If nothing
             ' matches, the selection and G_ClassId stay as they were.
             For i As Integer = 0 To Me.Items.Count - 1
-                Dim class_Renamed As Global.ComTeacher.TC_CLASS = CType(Me.Items(i), Global.ComTeacher.TC_CLASS)
-                If class_Renamed.ClassId = Value Then
+                Dim clsTC As Global.ComTeacher.TC_CLASS = CType(Me.Items(i), Global.ComTeacher.TC_CLASS)
+                If clsTC.ClassId = Value Then
                     Me.SelectedIndex = i
                     Global.ComShare.GL.clsGlobal.G_ClassId = Value
                     Exit For
