@@ -1,7 +1,7 @@
 Option Explicit On
 Imports System.Runtime.InteropServices
 ''' <summary>
-''' MS Office Excel 2007 with Compatibility Pack for the 2007 OtherOffice File Format 
+''' MS Office Excel 2007 with Compatibility Pack for the 2007 Office File Format 
 ''' Reference : http://www.microsoft.com/en-us/download/details.aspx?id=3
 ''' Microsoft.Office.Interop.Excel Ver.14
 ''' </summary>
