@@ -52,8 +52,8 @@ Public Class ComHimaSensei
         Get
             Return _ShowClass
         End Get
-        Set(ByVal intValue As Boolean)
-            _ShowClass = intValue
+        Set(ByVal value As Boolean)
+            _ShowClass = value
             CreateImage()
         End Set
     End Property
