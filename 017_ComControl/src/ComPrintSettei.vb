@@ -670,21 +670,21 @@ Public Class ComPrintSettei
     ''' </summary>
     Public Function GetScale(ByVal printDoc As PrintDocument) As Integer
 
-        Dim intScaleHorizontal As Double
-        Dim intScaleVertical As Double
+        Dim dblScaleHorizontal As Double
+        Dim dblScaleVertical As Double
 
         ' 横向き
         If Orientation = FarPoint.Win.Spread.PrintOrientation.Landscape Then
-            intScaleHorizontal = ((PaperHeight - PRINT_LEFT_MARGIN - printDoc.DefaultPageSettings.HardMarginX) * 96 / (TotalWidth * 100))
-            intScaleVertical = ((PaperWidth - TopMargin - printDoc.DefaultPageSettings.HardMarginY) * 96 / (TotalHeight * 100))
+            dblScaleHorizontal = ((PaperHeight - PRINT_LEFT_MARGIN - printDoc.DefaultPageSettings.HardMarginX) * 96 / (TotalWidth * 100))
+            dblScaleVertical = ((PaperWidth - TopMargin - printDoc.DefaultPageSettings.HardMarginY) * 96 / (TotalHeight * 100))
         Else
-            intScaleHorizontal = ((PaperWidth - PRINT_LEFT_MARGIN - printDoc.DefaultPageSettings.HardMarginX) * 96 / (TotalWidth * 100))
-            intScaleVertical = ((PaperHeight - TopMargin - printDoc.DefaultPageSettings.HardMarginY) * 96 / (TotalHeight * 100))
+            dblScaleHorizontal = ((PaperWidth - PRINT_LEFT_MARGIN - printDoc.DefaultPageSettings.HardMarginX) * 96 / (TotalWidth * 100))
+            dblScaleVertical = ((PaperHeight - TopMargin - printDoc.DefaultPageSettings.HardMarginY) * 96 / (TotalHeight * 100))
         End If
-        If intScaleHorizontal < intScaleVertical Then
-            Return clsUtil.ToRoundDown(intScaleHorizontal * 100, 0)
+        If dblScaleHorizontal < dblScaleVertical Then
+            Return clsUtil.ToRoundDown(dblScaleHorizontal * 100, 0)
         Else
-            Return clsUtil.ToRoundDown(intScaleVertical * 100, 0)
+            Return clsUtil.ToRoundDown(dblScaleVertical * 100, 0)
         End If
 
     End Function
