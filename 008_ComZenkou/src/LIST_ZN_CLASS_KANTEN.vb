@@ -390,8 +390,8 @@ Public Class LIST_ZN_CLASS_KANTEN
 				PList = ComDB.DBGlobal.G_SY.L_SY_KANTEN.GetKantenList(prmSubjectCd, True, True, False)
 			End If
 
-			Dim tmpSync As Integer = 0
-			Dim tmpAsync As Integer = 0
+			Dim tmpRitsuA As Integer = 0
+			Dim tmpRitsuB As Integer = 0
 			Dim tmptotal As Integer = 0
 			Dim tmpExist As Boolean = False
 
@@ -429,8 +429,8 @@ Public Class LIST_ZN_CLASS_KANTEN
 					DAT_MASTER.RitsuA = 80
 					DAT_MASTER.RitsuB = 60
 				End If
-				tmpSync += DAT_MASTER.RitsuA
-				tmpAsync += DAT_MASTER.RitsuB
+				tmpRitsuA += DAT_MASTER.RitsuA
+				tmpRitsuB += DAT_MASTER.RitsuB
 				tmptotal += CInt(clsUtil.ToRoundDown(DAT_NEN.Totatsu, 0))
 				tmpExist = True
 			Next
@@ -448,9 +448,9 @@ Public Class LIST_ZN_CLASS_KANTEN
 				' Summed truncated rates are compared with summed thresholds. Example: viewpoints
 				' at 85.7 and 55.2 with the default thresholds give 85+55=140 against A 160 and B
 				' 120, so the rating is B.
-				If tmptotal >= tmpSync Then
+				If tmptotal >= tmpRitsuA Then
 					DAT.Hyoka = "A"
-				ElseIf tmptotal >= tmpAsync Then
+				ElseIf tmptotal >= tmpRitsuB Then
 					DAT.Hyoka = "B"
 				Else
 					DAT.Hyoka = "C"
