@@ -71,14 +71,14 @@ Partial Public Class ComSpread
             Dim blnCancel As Boolean
             blnCancel = False
             If TypeOf Me.ActiveSheet.ActiveCell.CellType Is CustomTokutenCellType Then
-                Dim cka As CustomTokutenCellType
-                cka = CType(Me.ActiveSheet.ActiveCell.CellType, CustomTokutenCellType)
+                Dim tokutenType As CustomTokutenCellType
+                tokutenType = CType(Me.ActiveSheet.ActiveCell.CellType, CustomTokutenCellType)
                 If e.KeyCode = Keys.Space Then
                     ' A Haiten of -1 turns off the space shortcut; the key then goes on to the
                     ' remaining checks and the public event.
-                    If Not cka.Haiten = -1 Then
+                    If Not tokutenType.Haiten = -1 Then
 
-                        Me.ActiveSheet.ActiveCell.Value = cka.Haiten
+                        Me.ActiveSheet.ActiveCell.Value = tokutenType.Haiten
                         ' The row and column are captured before the move, so CustomMantenSet
                         ' reports the cell that received the full mark, not the new active cell.
                         Dim ea As New CustomCellEventArgs(Me.ActiveSheet.ActiveRowIndex, Me.ActiveSheet.ActiveColumnIndex)
@@ -117,8 +117,8 @@ Partial Public Class ComSpread
                 If e.Control Then Exit Sub
 
                 If TypeOf Me.ActiveSheet.ActiveCell.CellType Is CustomHyokaCellType Then
-                    Dim df As CustomHyokaCellType
-                    df = CType(Me.ActiveSheet.ActiveCell.CellType, CustomHyokaCellType)
+                    Dim hyokaType As CustomHyokaCellType
+                    hyokaType = CType(Me.ActiveSheet.ActiveCell.CellType, CustomHyokaCellType)
                     ' The digits run in reverse of the letters: 1 gives C, 2 gives B and 3 gives
                     ' A.
                     If e.KeyCode = Keys.C OrElse e.KeyCode = Keys.D1 OrElse e.KeyCode = Keys.NumPad1 OrElse _
@@ -136,7 +136,7 @@ Partial Public Class ComSpread
                                 Me.ActiveSheet.Cells(Me.ActiveSheet.ActiveRowIndex, Me.ActiveSheet.ActiveColumnIndex).Value = "C"
 
                             Case Keys.Space
-                                If df.SpaceKeyIsHyokaA Then
+                                If hyokaType.SpaceKeyIsHyokaA Then
                                     Me.ActiveSheet.Cells(Me.ActiveSheet.ActiveRowIndex, Me.ActiveSheet.ActiveColumnIndex).Value = "A"
                                 Else
                                     ' When Space is not mapped to A, it clears the cell but still
@@ -151,7 +151,7 @@ Partial Public Class ComSpread
 
                         ' Space always advances; letter and digit keys advance only when NextCell
                         ' is set.
-                        If e.KeyCode = Keys.Space OrElse df.NextCell Then
+                        If e.KeyCode = Keys.Space OrElse hyokaType.NextCell Then
                             Me.CustomSetNextCell(_EnterKeyAction, Me.ActiveSheet.ActiveRowIndex, Me.ActiveSheet.ActiveColumnIndex, False, True)
                         End If
                         e.SuppressKeyPress = True
