@@ -259,34 +259,34 @@ Public Class ComHimaSubForm
             Dim Max_Width As Integer = 0
             Dim Top_Pos As Integer = Me.TitleHeight
 
-            Dim proxy As New List(Of Control)
+            Dim lstVisible As New List(Of Control)
             For i As Integer = 0 To Me.Controls.Count - 1
                 If Me.Controls(i).Visible = True Then
-                    proxy.Add(Me.Controls(i))
+                    lstVisible.Add(Me.Controls(i))
                 End If
             Next
 
             ' Orders from highest child index to lowest, so the last entry in Controls ends up at
             ' the top.
-            For i As Integer = 0 To proxy.Count - 1
-                For j As Integer = i + 1 To proxy.Count - 1
-                    Dim t = proxy(i)
-                    Dim b = proxy(j)
+            For i As Integer = 0 To lstVisible.Count - 1
+                For j As Integer = i + 1 To lstVisible.Count - 1
+                    Dim t = lstVisible(i)
+                    Dim b = lstVisible(j)
                     Dim x = Me.Controls.GetChildIndex(t)
                     Dim y = Me.Controls.GetChildIndex(b)
                     If x < y Then
-                        proxy(i) = b
-                        proxy(j) = t
+                        lstVisible(i) = b
+                        lstVisible(j) = t
                     End If
                 Next
             Next
 
-            For i As Integer = 0 To proxy.Count - 1
-                If proxy(i).Width > Max_Width Then
-                    Max_Width = proxy(i).Width
+            For i As Integer = 0 To lstVisible.Count - 1
+                If lstVisible(i).Width > Max_Width Then
+                    Max_Width = lstVisible(i).Width
                 End If
-                proxy(i).Location = New Point(Me.BorderWidth, Top_Pos)
-                Top_Pos += value + proxy(i).Height
+                lstVisible(i).Location = New Point(Me.BorderWidth, Top_Pos)
+                Top_Pos += value + lstVisible(i).Height
             Next
 
             ' The last gap is removed. For example, title 38, heights 100 and 50, gap 6 and border
