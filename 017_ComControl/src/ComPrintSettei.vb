@@ -307,7 +307,7 @@ Public Class ComPrintSettei
         End If
     End Sub
 
-    Private Sub numScale_xxx(ByVal sender As Object, ByVal e As System.Windows.Forms.PreviewKeyDownEventArgs) Handles numScale.PreviewKeyDown
+    Private Sub numScale_PreviewKeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.PreviewKeyDownEventArgs) Handles numScale.PreviewKeyDown
 
         If e.KeyCode = Windows.Forms.Keys.Enter AndAlso Not e.Control AndAlso Not e.Shift Then
 
