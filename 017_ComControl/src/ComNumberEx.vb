@@ -121,7 +121,7 @@ Public Class ComNumberEx
         End If
     End Sub
 
-    Private Sub txtText_Enter() Handles numEdit.Enter
+    Private Sub numEdit_Enter() Handles numEdit.Enter
         ' Color.Empty marks "not captured yet", so the colour is taken on first entry only and
         ' every later leave restores that first colour.
         If _DefaultBackColor.Equals(Color.Empty) Then
@@ -134,7 +134,7 @@ Public Class ComNumberEx
         numEdit.Select(0, numEdit.Value.ToString.Length)
     End Sub
 
-    Private Sub txtText_Leave() Handles numEdit.Leave
+    Private Sub numEdit_Leave() Handles numEdit.Leave
         MyBase.BackColor = _DefaultBackColor
     End Sub
 
