@@ -122,7 +122,7 @@ Public Class ComClassicComboBox2
 
     Public Event CustomSelectedIndexChanged As ComClassicComboBox2.CustomSelectedIndexChangedEventHandler
 
-    Private Sub ComClassicComboBox_SelectedIndexChanged(sender As Object, e As EventArgs) Handles Me.SelectedIndexChanged
+    Private Sub ComClassicComboBox2_SelectedIndexChanged(sender As Object, e As EventArgs) Handles Me.SelectedIndexChanged
         Dim cursorForm As Form = Me.FindForm
         Try
             ' The Finally block restores the cursor even if a handler throws.
