@@ -412,7 +412,7 @@ Partial Public Class F_CLASS_JIDO
                         If Not String.IsNullOrEmpty(tfpLine(intCol)) Then
 
                             '数字で保持する1桁、2桁、3桁が0埋めで結合するため弾く
-                            If intCol = 7 OrElse intCol = 8 OrElse intCol = 9 OrElse intCol = intMaxLen10 OrElse intCol = 11 OrElse intCol = 12 OrElse (intCol = 33 AndAlso Integer.TryParse(tfpLine(intCol), Nothing)) Then
+                            If intCol = 7 OrElse intCol = 8 OrElse intCol = 9 OrElse intCol = 10 OrElse intCol = 11 OrElse intCol = 12 OrElse (intCol = 33 AndAlso Integer.TryParse(tfpLine(intCol), Nothing)) Then
                                 tfpLine(intCol) = CInt(tfpLine(intCol)).ToString
                             End If
 

@@ -22,7 +22,7 @@ Partial Public Class F_CLASS_JIDO
 #Region " 定数宣言 "
 
     ''' <summary>
-    ''' intMaxLen20 and intMaxLen40 are passed to ShowMessage below as message numbers.
+    ''' intMaxLen40 is passed to ShowMessage below as a message number.
     ''' </summary>
     Private Const intMaxLen10 As Integer = 10
     Private Const intMaxLen16 As Integer = 16
@@ -507,9 +507,8 @@ Partial Public Class F_CLASS_JIDO
     '   備考：
     '--------------------------------------------------------------------------------
     Private Sub btnClear_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClear.Click
-        ' The value of intMaxLen20 is passed here as a ShowMessage message number; the grid is
-        ' touched only if the user does not answer No.
-        If ShowMessage(Me, intMaxLen20, "入力した児童") = Windows.Forms.DialogResult.No Then Exit Sub
+        ' The grid is touched only if the user does not answer No.
+        If ShowMessage(Me, 20, "入力した児童") = Windows.Forms.DialogResult.No Then Exit Sub
         ' UNDO・REDO領域のクリア
         Me.ClearUndoRedo()
 
