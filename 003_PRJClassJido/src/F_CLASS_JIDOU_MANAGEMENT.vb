@@ -748,25 +748,25 @@ Public Class F_CLASS_JIDOU_MANAGEMENT
         ' Leaves before the range calls below, which would get row -1 on an empty list.
         If L_JD_MANAGEMENT.Count = 0 Then Exit Sub
 
-        Dim I As Object = 0
+        Dim I As Integer = 0
 
         For Each JidoManagement As ComClass.JD_MANAGEMENT In L_JD_MANAGEMENT
 
-            FpSpread1_Sheet1.Cells(CType(I, Integer), L_COL_Kumi).Value = JidoManagement.Kumi
-            FpSpread1_Sheet1.Cells(CType(I, Integer), L_COL_MeiboNo).Value = JidoManagement.SyusekiNo
-            FpSpread1_Sheet1.Cells(CType(I, Integer), L_COL_Name).Value = JidoManagement.Name
+            FpSpread1_Sheet1.Cells(I, L_COL_Kumi).Value = JidoManagement.Kumi
+            FpSpread1_Sheet1.Cells(I, L_COL_MeiboNo).Value = JidoManagement.SyusekiNo
+            FpSpread1_Sheet1.Cells(I, L_COL_Name).Value = JidoManagement.Name
 
             Select Case JidoManagement.Sex
                 Case "1"
-                    FpSpread1_Sheet1.Cells(CType(I, Integer), L_COL_Sex).Value = "男"
+                    FpSpread1_Sheet1.Cells(I, L_COL_Sex).Value = "男"
                 Case "2"
-                    FpSpread1_Sheet1.Cells(CType(I, Integer), L_COL_Sex).Value = "女"
+                    FpSpread1_Sheet1.Cells(I, L_COL_Sex).Value = "女"
                 Case Else
-                    FpSpread1_Sheet1.Cells(CType(I, Integer), L_COL_Sex).Value = String.Empty
+                    FpSpread1_Sheet1.Cells(I, L_COL_Sex).Value = String.Empty
             End Select
 
-            FpSpread1_Sheet1.Cells(CType(I, Integer), L_COL_ManagementNo).Value = JidoManagement.ManagementNo
-            FpSpread1_Sheet1.Cells(CType(I, Integer), L_COL_ManagementNo).Tag = JidoManagement
+            FpSpread1_Sheet1.Cells(I, L_COL_ManagementNo).Value = JidoManagement.ManagementNo
+            FpSpread1_Sheet1.Cells(I, L_COL_ManagementNo).Tag = JidoManagement
 
             I += 1
 

@@ -110,7 +110,7 @@ Public Class F_ClassSeiseki
         ' Each shown viewpoint takes four adjacent columns, one for each of the term codes 1, 2, 3
         ' and 9, starting at column 2. For example, the third shown viewpoint starts at 2 + 2×4 =
         ' 10. With 22 sheet columns, at most five viewpoints fit.
-        Dim intColNum As Object = 2
+        Dim intColNum As Integer = 2
         For i As Integer = 2 To FpSpread1_Sheet1.ColumnCount - 1
             FpSpread1_Sheet1.Columns(i).Visible = False
         Next
@@ -622,7 +622,7 @@ Public Class F_ClassSeiseki
             ' grade-average row, then one blank row. For example, starting at row 3 with four
             ' classes, the headers are rows 3 to 5, the classes rows 6 to 13, the average row 14,
             ' and the next block starts at 16.
-            Dim intRow As Object = 3
+            Dim intRow As Integer = 3
 
             For Each intCnt As Integer In aryKyoukaCd
 
@@ -663,7 +663,7 @@ Public Class F_ClassSeiseki
                     _kantenList = G_SY.L_SY_KANTEN.FindOldKanten(intCnt)
                 End If
 
-                Dim intXcnt As Object = 3
+                Dim intXcnt As Integer = 3
                 '観点名・列追加
                 For Each objKanten As TaldeLix.SY_KANTEN In _kantenList
 
