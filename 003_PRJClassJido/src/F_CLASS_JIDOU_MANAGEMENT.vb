@@ -381,7 +381,7 @@ Public Class F_CLASS_JIDOU_MANAGEMENT
     ' [　戻り値　]
     ' [　備　考　]
     '--------------------------------------------------------------------------
-    Private Sub FpSpreadR_DragOver(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles FpSpread2.DragOver
+    Private Sub FpSpread2_DragOver(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles FpSpread2.DragOver
 
         Dim ptClient As Point = FpSpread2.PointToClient(New Point(e.X, e.Y))
 
@@ -582,7 +582,7 @@ Public Class F_CLASS_JIDOU_MANAGEMENT
     '-------------------------------------------------------------------------------
     '戻す(選択)ボタン押下
     '-------------------------------------------------------------------------------
-    Private Sub btnMisetteiSek_Click(sender As Object, e As EventArgs) Handles btnMisetteiSel.Click
+    Private Sub btnMisetteiSel_Click(sender As Object, e As EventArgs) Handles btnMisetteiSel.Click
 
         ' An active row of -1 is ignored by UnsetHimozukeJido.
         UnsetHimozukeJido(FpSpread2_Sheet1.ActiveRowIndex)
