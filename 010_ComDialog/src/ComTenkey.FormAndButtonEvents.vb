@@ -140,7 +140,7 @@ Partial Public Class ComTenkey
     ''' <summary>
     ''' 初期表示
     ''' </summary>
-    Private Sub ComTenkeyTest_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub ComTenkey_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             ' _LoadFlg suppresses the combo's SelectedIndexChanged while the form is being set up.
             ' Finally clears it even if ProcInit throws.
@@ -160,7 +160,7 @@ Partial Public Class ComTenkey
     ''' <param name="sender">呼び出し元オブジェクト</param>
     ''' <param name="e">イベント</param>
     ''' <remarks></remarks>
-    Private Sub ComTenkeyTest_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub ComTenkey_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
 
         'アクティブセル変更通知の登録解除
         RemoveHandler Me._OyaFpSpread1.CustomActiveCellChanged, AddressOf FpSpread_ActiveCellChanged

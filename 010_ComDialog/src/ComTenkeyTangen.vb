@@ -160,7 +160,7 @@ Public Class ComTenkeyTangen
     ''' <summary>
     ''' _LoadFlg keeps combo events raised during setup from moving the sheet.
     ''' </summary>
-    Private Sub ComTenkeyTest_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub ComTenkeyTangen_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         Try
             _LoadFlg = True
             Call ProcInit()
@@ -173,7 +173,7 @@ Public Class ComTenkeyTangen
     ''' Handlers are removed so the parent spread stops calling into the closed keypad, and focus
     ''' goes back to the sheet.
     ''' </summary>
-    Private Sub ComTenkeyTest_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub ComTenkeyTangen_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles Me.FormClosing
         RemoveHandler _OyaFpSpread1.CustomActiveCellChanged, AddressOf FpSpread_ActiveCellChanged
         If _OyaFpSpread2 IsNot Nothing Then
             RemoveHandler _OyaFpSpread2.CustomActiveCellChanged, AddressOf FpSpread_ActiveCellChanged
