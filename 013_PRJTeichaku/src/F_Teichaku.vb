@@ -54,7 +54,7 @@ Public Class F_Teichaku
         If Not _ComTenkey Is Nothing Then _ComTenkey.Close()
 
     End Sub
-    Private Sub ComTenkeyTest_FormClosed(sender As Object, e As FormClosedEventArgs) Handles _ComTenkey.FormClosed
+    Private Sub _ComTenkey_FormClosed(sender As Object, e As FormClosedEventArgs) Handles _ComTenkey.FormClosed
         ' The keypad is released and set to Nothing here, so the next keypad button press creates
         ' a new one.
         _ComTenkey.Dispose()
