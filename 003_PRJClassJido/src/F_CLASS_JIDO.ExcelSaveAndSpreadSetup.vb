@@ -3,7 +3,7 @@ Option Explicit On
 Imports ComClass
 Imports ComShare
 Imports ComShare.clsUtil
-Imports ComControl.ComMelvoraFormB
+Imports ComControl.ComHimaFormB
 Imports ComShare.DSP
 Imports ComShare.MS
 Imports ComControl.ComControl
