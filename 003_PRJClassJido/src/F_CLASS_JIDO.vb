@@ -176,8 +176,8 @@ Partial Public Class F_CLASS_JIDO
 
                         ' The current grade and class values are captured before SetNenCombo
                         ' refills the combo, so the selection can be restored afterwards.
-                        Dim intSelectedNen As String = CStr(cmbNenEx.SelectedValue)
-                        Dim intSelectedKumi As String = CStr(cmbKumiEx.SelectedValue)
+                        Dim strSelectedNen As String = CStr(cmbNenEx.SelectedValue)
+                        Dim strSelectedKumi As String = CStr(cmbKumiEx.SelectedValue)
 
                         Dim blnNenFlag As Boolean = False
 
@@ -235,7 +235,7 @@ Partial Public Class F_CLASS_JIDO
                             If Not DIC_C_CL.ContainsKey(myData.ClassId) Then
 
                                 'クラス名称変更のための仮追加
-                                If myData.Nen = intSelectedNen Then
+                                If myData.Nen = strSelectedNen Then
                                     blnNenFlag = True
                                 End If
                                 DIC_C_CL.Add(myData.ClassId,
@@ -251,7 +251,7 @@ Partial Public Class F_CLASS_JIDO
                         If DIC_C_CL.ContainsKey(_ClassId) Then
                             If DIC_C_CL.Item(_ClassId).DelFlg <> 1 Then
 
-                                cmbNenEx.SelectedValue = intSelectedNen
+                                cmbNenEx.SelectedValue = strSelectedNen
 
                                 Select Case G_TeacherKbn
                                     Case InputCharTypeExtend.ToID(clsCst.先生区分.担任)
@@ -262,7 +262,7 @@ Partial Public Class F_CLASS_JIDO
 
                                 End Select
 
-                                cmbKumiEx.SelectedValue = intSelectedKumi
+                                cmbKumiEx.SelectedValue = strSelectedKumi
 
                                 'フォーカスを移す
                                 FpSpread1.Focus()
@@ -275,7 +275,7 @@ Partial Public Class F_CLASS_JIDO
                         ' of the chosen grade becomes _ClassId and the grid is reloaded as an
                         ' initial display.
                         If blnNenFlag Then
-                            cmbNenEx.SelectedValue = intSelectedNen
+                            cmbNenEx.SelectedValue = strSelectedNen
                         Else
                             cmbNenEx.SelectedIndex = 0
                         End If
