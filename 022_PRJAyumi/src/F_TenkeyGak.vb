@@ -116,7 +116,7 @@ Public Class F_TenkeyGak
 
     End Sub
 
-    Private Sub ComTenkeyTest_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub F_TenkeyGak_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         ' _LoadFlg is True only while ProcInit runs. Finally clears it even if ProcInit throws.
         Try

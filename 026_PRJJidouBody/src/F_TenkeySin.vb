@@ -104,7 +104,7 @@ Public Class F_TenkeySin
     '******************************************************************************
     '*                            メソッド定義                                    *
     '******************************************************************************
-    Private Sub ComTenkeyTest_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub F_TenkeySin_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             _LoadFlg = True
             ProcInit()
