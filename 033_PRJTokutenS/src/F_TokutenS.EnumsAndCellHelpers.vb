@@ -488,8 +488,8 @@ Partial Public Class F_TokutenS
     End Sub
 
     Protected Overrides Function GetTenkey() As System.Windows.Forms.Form
-        ' Unit layout uses _ComTenkey and viewpoint layout uses _ComTenkeyTangen. With neither
-        ' checked, _ComTenkey is returned.
+        ' Both the unit and the viewpoint layout open _ComTenkey (_ComTenkeyTangen is never
+        ' created), so _ComTenkey is returned in every case.
         If rdbTangen.Checked = True Then
             Return _ComTenkey
         ElseIf rdbKanten.Checked = True Then
