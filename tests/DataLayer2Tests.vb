@@ -161,4 +161,24 @@ Public Class DataLayer2Tests
         End Try
     End Sub
 
+    ''' <summary>出席簿備考：クラスの行を保存しても、ほかのクラスの児童の行と前年度の行は消えない</summary>
+    <Fact>
+    Public Sub 出席簿備考を保存してもほかのクラスと前年度の行は残る()
+        Dim db As clsDB = NewDB(_Dir, "data.db", "main.sql")
+        Try
+            AddPupil(db, "T010001", 1, "小野 さくら")
+            Dim sql As String = "INSERT INTO D_SYUSSEKI_BO (JidoId, Month, Day, TenNyuSyu, Nendo) VALUES (?, 4, 1, 1, ?)"
+            db.ExecuteParams(sql, "T010001", 2024)
+            db.ExecuteParams(sql, "T010001", 2023)
+            db.ExecuteParams(sql, "T020001", 2024)
+
+            Dim list As New ComClass.LIST_JD_SYUSSEKI_BO(db, "T01C01")
+            list.Update()
+        Finally
+            db.DisConnect(True)
+        End Try
+        Assert.Equal({"T010001|2023", "T010001|2024", "T020001|2024"},
+                     Rows(Path.Combine(_Dir, "data.db"), "SELECT JidoId, Nendo FROM D_SYUSSEKI_BO ORDER BY JidoId, Nendo").ToArray())
+    End Sub
+
 End Class

@@ -458,13 +458,16 @@ Public Class LIST_JD_SYUSSEKI_BO
     ''' <remarks></remarks>
     Public Sub Update()
         Dim sbSql As New StringBuilderEx
+        Dim prms As New List(Of Object) From {G_Nendo}
+        prms.AddRange(Me.LIST.Select(Function(x) x.JidoId).Distinct())
         With sbSql
             .AppendLine("DELETE FROM")
             .AppendLine("    D_SYUSSEKI_BO")
+            .AppendLine("WHERE Nendo = ? AND JidoId IN (" & String.Join(",", Enumerable.Repeat("?", prms.Count - 1)) & ")")
         End With
-        ' The DELETE has no condition, so every row of D_SYUSSEKI_BO is removed. After Update
-        ' the table holds exactly the entries of this LIST whose TenNyuSyu is 1.
-        _DB.Execute(sbSql.ToString(), False)
+        ' Only this year's rows of the pupils in LIST are removed; other classes' and years' rows
+        ' stay. After Update those pupils hold exactly the entries of this LIST whose TenNyuSyu is 1.
+        _DB.ExecuteParams(sbSql.ToString(), prms.ToArray())
 
         For Each data As JD_SYUSSEKI_BO In Me.LIST
             ' Any value other than 1, including 0 set by 参照済, is not written back.
