@@ -181,4 +181,28 @@ Public Class DataLayer2Tests
                      Rows(Path.Combine(_Dir, "data.db"), "SELECT JidoId, Nendo FROM D_SYUSSEKI_BO ORDER BY JidoId, Nendo").ToArray())
     End Sub
 
+    ''' <summary>出欠の集計（月集計）：まだ学期の情報の行がない児童にも、その児童の月の出席が入る</summary>
+    <Fact>
+    Public Sub 情報の行がない児童の出欠はその児童の月の行から集計する()
+        Dim db As clsDB = NewDB(_Dir, "data.db", "main.sql")
+        Try
+            ComShare.GL.clsGlobal.G_TeacherId = "T01"
+            ComShare.GL.clsGlobal.G_Nen = 3
+            db.ExecuteParams("INSERT INTO M_SENSEI_FNC (TeacherId, Nendo, Nen, Syuseki) VALUES (?, ?, ?, ?)", "T01", 2024, 3, 1)
+            db.ExecuteParams("INSERT INTO M_CLASS (Nendo, Nen, Kumi, ClassKbn, ClassId, TeacherId, ClassNo) VALUES (?, ?, ?, ?, ?, ?, ?)", 2024, 3, "1", 0, "T01C01", "T01", 1)
+            AddPupil(db, "T010001", 1, "小野 さくら")
+            AddPupil(db, "T010002", 2, "佐藤 はると")
+            Dim sql As String = "INSERT INTO D_SYUSSEKI_M (JidoId, Nendo, Gaki, Month, Jnichi, Teishi, Kibiki, Byouki, Jiko) VALUES (?, 2024, 1, 4, ?, 0, 0, ?, 0)"
+            db.ExecuteParams(sql, "T010001", 20, 0)
+            db.ExecuteParams(sql, "T010002", 18, 2)
+
+            Dim info As New ComClass.LIST_JD_INFO(db, "T01C01")
+            info.CalcSyusekiVal(New ComTeacher.TC(db, Nothing, "T01"), 1, "", "T01C01", New ComClass.LIST_JD_BASE(db, Nothing, "T01C01"),
+                                Nothing, New ComClass.LIST_JD_SYUSSEKI_M(db, "T01C01"), Nothing)
+            Assert.Equal({20, 16}, {info.FindData(1, "T010001").Syuseki, info.FindData(1, "T010002").Syuseki})
+        Finally
+            db.DisConnect(True)
+        End Try
+    End Sub
+
 End Class

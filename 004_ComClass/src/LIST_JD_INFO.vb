@@ -1226,7 +1226,7 @@ Public Class LIST_JD_INFO
 
                     ' 日記録 stores one summary per student per term, so its values are taken as they
                     ' are and the month range is not used.
-                    Dim rets As JD_SYUSSEKI_S = prmL_JD_SYUSSEKI_S.FindData(info.JidoId, prmGaki)
+                    Dim rets As JD_SYUSSEKI_S = prmL_JD_SYUSSEKI_S.FindData(jydb.JidoId, prmGaki)
 
                     ' A lookup with an empty JidoId is skipped, which leaves that source's totals
                     ' at 0.
@@ -1246,7 +1246,7 @@ Public Class LIST_JD_INFO
                     ' adds months 5, 6, 7, 8 and 9.
                     For K As Integer = FROM_ To TO_
 
-                        Dim rets As JD_SYUSSEKI_M = prmL_JD_SYUSSEKI_M.FindData(info.JidoId, prmGaki, K)
+                        Dim rets As JD_SYUSSEKI_M = prmL_JD_SYUSSEKI_M.FindData(jydb.JidoId, prmGaki, K)
 
                         If Not String.IsNullOrEmpty(rets.JidoId) Then
                             Jnichi_Gokei += rets.Jnichi                          'Jnichi[int]        
@@ -1265,7 +1265,7 @@ Public Class LIST_JD_INFO
 
                     For K As Integer = FROM_ To TO_
 
-                        For Each M As JD_SYUSSEKI_D In prmL_JD_SYUSSEKI_D.FindList(info.JidoId, prmGaki, K)
+                        For Each M As JD_SYUSSEKI_D In prmL_JD_SYUSSEKI_D.FindList(jydb.JidoId, prmGaki, K)
 
                             If Not String.IsNullOrEmpty(M.JidoId) Then
                                 Jnichi_Gokei += M.Jnichi                        'Jnichi[int]        
