@@ -205,4 +205,30 @@ Public Class DataLayer2Tests
         End Try
     End Sub
 
+    ''' <summary>観点の到達率：観点の設定が見つからない設問の得点は、配点に入らないので到達率にも入れない</summary>
+    <Fact>
+    Public Sub 観点の設定がない設問の得点は観点の到達率に入らない()
+        Dim db As clsDB = NewDB(_Dir, "data.db", "main.sql")
+        Try
+            db.ExecuteParams("INSERT INTO M_SENSEI (TeacherId, Nendo, TeacherNm, TeacherKbn, Gakisei) VALUES ('T01', 2024, '山田', 0, 0)")
+            db.ExecuteParams("INSERT INTO M_CLASS (Nendo, Nen, Kumi, ClassKbn, ClassId, TeacherId, ClassNo) VALUES (2024, 3, '1', 0, 'T01C01', 'T01', 1)")
+            AddPupil(db, "T010001", 1, "小野 さくら")
+            db.ExecuteParams("INSERT INTO M_TANGEN (TeacherId, Nendo, Nen, Gaki, SubjectCd, TangenCd, TangenNm, TangenKbn, Status, Gengo, Omomiritsu, HoryuFlg, JisakuFlg, TaidoFlg, Sort) VALUES ('T01', 2024, 3, 1, 3, '0301', 'かけ算', 0, 0, 0, 100, 0, 0, 0, 1)")
+            db.ExecuteParams("INSERT INTO M_KANTEN (TeacherId, Nendo, Nen, Gaki, SubjectCd, TangenCd, TangenKbn, Nyujun, KantenCd, RyoikiCd, Haiten, HyokaA, HyokaB, HoryuFlg) VALUES ('T01', 2024, 3, 1, 3, '0301', 0, 1, 11, 11, 50, 40, 25, 0)")
+            Dim sy As New TaldeLix.SY(db)
+            Dim tc As New ComTeacher.TC(db, sy, "T01")
+            Dim cl As New ComClass.CL With {.SY = sy, .TC = tc, .TCN = New ComTeacher.TCN(ComShare.CS.clsCst.メニューNO.判定_単元別, db, sy, tc, "T01", 3, False, False),
+                                            .L_JD_BASE = New ComClass.LIST_JD_BASE(db, Nothing, "T01C01"), .L_JD_TEST = New ComClass.LIST_JD_TEST() With {.LIST = New List(Of ComClass.JD_TEST)}}
+            ' 導入順 1 は 50 点中 30 点、導入順 2 には観点の設定（M_KANTEN）がない
+            For Each t As Integer() In {New Integer() {1, 30}, New Integer() {2, 50}}
+                cl.L_JD_TEST.LIST.Add(New ComClass.JD_TEST With {.JidoId = "T010001", .Gaki = 1, .SubjectCd = 3, .TangenCd = "0301", .Syosetsu = 0, .Nyujun = t(0), .KantenCd = ComShare.clsUtil.GetKanten(11, 11), .Tokuten = t(1), .Ketsu = 0})
+            Next
+
+            Dim kanten As ComClass.JD_KANTEN = New ComClass.LIST_JD_KANTEN(db, cl).FindList(1, "T010001", 3).First(Function(x) x.KantenRitu <> -1)
+            Assert.Equal({"60", "B"}, {kanten.KantenRitu.ToString(), kanten.KantenHyoka})
+        Finally
+            db.DisConnect(True)
+        End Try
+    End Sub
+
 End Class

@@ -318,13 +318,13 @@ Public Class LIST_JD_KANTEN
                                 ' becomes 22.
                                 lTokuten = ComShare.clsUtil.ToRoundDown((CDec(row.Tokuten) * tangen.OmomiRitsu / 100), 0)
                                 lTokutenTotalEx += CDec(lTokuten)
-                                lTokutenEx += CDec(lTokuten)
                                 lHyoka = True
 
                                 Dim kanten As TC_KANTEN = prmCL.TCN.L_TC_KANTEN.FindData(rowGaki.Gaki, prmSubjectCd, row.TangenCd, row.Nyujun)
                                 ' Only items with a TeacherId add to the maximum and threshold
-                                ' totals. Their score still counts toward lTokutenEx either way.
+                                ' totals, and only their scores count toward lTokutenEx.
                                 If Not String.IsNullOrEmpty(kanten.TeacherId) Then
+                                    lTokutenEx += CDec(lTokuten)
                                     Dim lHaiten As Integer = 0
                                     Dim lHyokaEx1 As Decimal = 0
                                     Dim lHyokaEx2 As Decimal = 0
@@ -368,8 +368,8 @@ Public Class LIST_JD_KANTEN
             ' are true; otherwise the rate is -1 and the grade is empty.
             If lHyoka AndAlso lSet Then
                 If lTotalHaiten <> 0 Then
-                    ' The rate uses every counted weighted score but only the maximums of items
-                    ' with a TeacherId. Example: a weighted total of 43 against a weighted maximum
+                    ' The rate uses the weighted scores and maximums of items with a TeacherId.
+                    ' Example: a weighted total of 43 against a weighted maximum
                     ' of 50 gives 86, and 86.0 to one decimal. A zero maximum gives -1 instead of
                     ' dividing by zero.
                     lKantenRitu = CInt(ComShare.clsUtil.ToRoundDown(lTokutenEx / lTotalHaiten * 100, 0))

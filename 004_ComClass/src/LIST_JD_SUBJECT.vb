@@ -374,18 +374,16 @@ Public Class LIST_JD_SUBJECT
                                 SubjectGokoeiTu += y.Tokuten
                                 SubjectRituEx_ = clsUtil.ToRoundDown((CDec(y.Tokuten) * CDec(tangenData.OmomiRitsu)) / 100, 0)
                                 SubjectGokeiEx += CDec(SubjectRituEx_)
-                                ' SubjectCntTu collects the same weighted scores as
-                                ' SubjectGokeiEx. The ratio and grade are based on the weighted
-                                ' score, not the raw one.
-                                SubjectCntTu += CDec(SubjectRituEx_)
                                 isCalicCompleted = isCalicCompleted OrElse True
 
                                 Dim TC_Kanten As ComTeacher.TC_KANTEN
                                 TC_Kanten = prmCL.TCN.L_TC_KANTEN.FindData(x.Gaki, prmSubjectCd, y.TangenCd, y.Nyujun)
 
                                 ' A test with no viewpoint row still counts in the totals, but
-                                ' adds nothing to the maximum or the A/B thresholds.
+                                ' adds nothing to the maximum, the A/B thresholds or the weighted
+                                ' score (SubjectCntTu) that the ratio and grade are based on.
                                 If Not String.IsNullOrEmpty(TC_Kanten.TeacherId) Then
+                                    SubjectCntTu += CDec(SubjectRituEx_)
                                     Dim HaitenEx_ As Int32 = 0
                                     Dim HyokaAEx_ As Decimal = 0
                                     Dim HyokaBEx_ As Decimal = 0
