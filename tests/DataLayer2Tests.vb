@@ -231,4 +231,31 @@ Public Class DataLayer2Tests
         End Try
     End Sub
 
+    ''' <summary>診断文：単元を消すと、その単元の診断文だけに削除の印が付き、ほかの学期・教科の単元の診断文は残る</summary>
+    <Fact>
+    Public Sub 単元を消してもほかの学期と教科の単元の診断文は消さない()
+        Dim db As clsDB = NewDB(_Dir, "data.db", "main.sql")
+        Try
+            db.ExecuteParams("INSERT INTO M_SENSEI (TeacherId, Nendo, TeacherNm, TeacherKbn, Gakisei) VALUES ('T01', 2024, '山田', 0, 0)")
+            db.ExecuteParams("INSERT INTO M_CLASS (Nendo, Nen, Kumi, ClassKbn, ClassId, TeacherId, ClassNo) VALUES (2024, 3, '1', 0, 'T01C01', 'T01', 1)")
+            AddPupil(db, "T010001", 1, "小野 さくら")
+            ' 1学期の算数の単元 0301 は消してあり、2学期の算数の 0302 と1学期の理科の 0401 は残っている
+            db.ExecuteParams("INSERT INTO M_TANGEN (TeacherId, Nendo, Nen, Gaki, SubjectCd, TangenCd) VALUES ('T01', 2024, 3, 2, 3, '0302')")
+            db.ExecuteParams("INSERT INTO M_TANGEN (TeacherId, Nendo, Nen, Gaki, SubjectCd, TangenCd) VALUES ('T01', 2024, 3, 1, 6, '0401')")
+            For Each t As Object() In {New Object() {3, "0301"}, New Object() {3, "0302"}, New Object() {6, "0401"}}
+                db.ExecuteParams("INSERT INTO D_SINDAN_TAN (JidoId, Nendo, SubjectCd, TangenCd, Sindanbun) VALUES ('T010001', 2024, ?, ?, 'よくできました')", t(0), t(1))
+            Next
+            Dim sy As New TaldeLix.SY(db)
+            Dim tc As New ComTeacher.TC(db, sy, "T01")
+            Dim tcn As New ComTeacher.TCN(ComShare.CS.clsCst.メニューNO.判定_単元別, db, sy, tc, "T01", 3, False, False)
+            Dim cl As New ComClass.CL With {.L_JD_BASE = New ComClass.LIST_JD_BASE(db, Nothing, "T01C01")}
+
+            Dim sindan As New ComClass.LIST_JD_SINDAN_TAN(db, "T01C01")
+            sindan.Delete(tc, tcn, cl, 1, 3)
+            Assert.Equal({"0301"}, sindan.LIST.Where(Function(x) x.DelFlg = 1).Select(Function(x) x.TangenCd).ToArray())
+        Finally
+            db.DisConnect(True)
+        End Try
+    End Sub
+
 End Class

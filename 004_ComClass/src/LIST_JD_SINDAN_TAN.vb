@@ -391,9 +391,9 @@ Public Class LIST_JD_SINDAN_TAN
             For Each objJD_BASE As JD_BASE In prmCL.L_JD_BASE.FindList(objTC_CLASS.ClassId)
                 ' All of the student's comments are checked, across every unit.
                 For Each objJD_SINDAN_TAN As JD_SINDAN_TAN In FindList(objJD_BASE.JidoId)
-                    ' The unit is looked up by the removed unit's term and subject together with
-                    ' the comment's own TangenCd.
-                    Dim objTC_TANGEN As ComTeacher.TC_TANGEN = prmTCN.L_TC_TANGEN.FindData(prmGaki, prmSubjectCd, objJD_SINDAN_TAN.TangenCd)
+                    ' The unit is looked up by the comment's own subject and TangenCd, in any
+                    ' term.
+                    Dim objTC_TANGEN As ComTeacher.TC_TANGEN = prmTCN.L_TC_TANGEN.FindData(-1, objJD_SINDAN_TAN.SubjectCd, objJD_SINDAN_TAN.TangenCd)
 
                     ' Comments are only flagged here. Rows are removed when updateD_SINDAN_TAN
                     ' runs next.
