@@ -258,4 +258,18 @@ Public Class DataLayer2Tests
         End Try
     End Sub
 
+    ''' <summary>週案：斜線の入った月曜日で確認の印を付けると、斜線なしで保存してある週の行が変わる</summary>
+    <Fact>
+    Public Sub 斜線の入った月曜日で週案の確認の印が保存される()
+        Dim db As clsDB = NewDB(_Dir, "data.db", "main.sql")
+        Try
+            db.ExecuteParams("INSERT INTO M_SYUUAN_SAVE (TeacherId, Nendo, ClassId, Monday, KakuninFlg) VALUES ('T01', 2024, 'T01C01', '20240513', 0)")
+            Dim list As New ComClass.LIST_JD_SYUUAN_SAVE(db, "T01", ComClass.LIST_JD_SYUUAN_SAVE.Enum週案種別.クラス単位, "T01C01")
+            list.UpdateKakuninFlag(New ComClass.JD_SYUUAN_SAVE With {.TeacherId = "T01", .ClassId = "T01C01", .Monday = "2024/05/13", .KakuninFlg = 1})
+        Finally
+            db.DisConnect(True)
+        End Try
+        Assert.Equal({"20240513|1"}, Rows(Path.Combine(_Dir, "data.db"), "SELECT Monday, KakuninFlg FROM M_SYUUAN_SAVE").ToArray())
+    End Sub
+
 End Class

@@ -496,8 +496,8 @@ Public Class LIST_JD_SYUUAN_SAVE
                 .AppendLine("WHERE")
                 .AppendLine("    TeacherId = {0}", prmDAT.TeacherId)
                 .AppendLine("AND Nendo = {0}", G_Nendo)
-                ' prmDAT.Monday is used as given here, with no slashes removed on either database.
-                .AppendLine("AND Monday = {0}", prmDAT.Monday)
+                ' As in ExistData, slashes are removed from Monday outside CE.
+                .AppendLine("AND Monday = {0}", If(_DB.IsCE, prmDAT.Monday, prmDAT.Monday.Replace("/", "")))
                 Select Case _SyuuanType
                     Case Enum週案種別.クラス単位, Enum週案種別.先生単位
                         .AppendLine("AND ClassId = {0}", _Option)
