@@ -272,4 +272,17 @@ Public Class DataLayer2Tests
         Assert.Equal({"20240513|1"}, Rows(Path.Combine(_Dir, "data.db"), "SELECT Monday, KakuninFlg FROM M_SYUUAN_SAVE").ToArray())
     End Sub
 
+    ''' <summary>単元観点の結果：欠席だった記録に出席の得点を合わせると、欠席でなくなり到達率と評価が付く</summary>
+    <Fact>
+    Public Sub 欠席の記録に出席の得点を合わせると到達率と評価が付く()
+        Dim list As New ComClass.LIST_JD_TANGEN_KANTEN() With {.KEY = New List(Of ComClass.JD_TANGEN_KANTEN_KEY)}
+        list.FindList(1)
+        For Each ketsu As Integer In {1, 0}
+            list.SetData(New ComClass.JD_TANGEN_KANTEN With {.JidoId = "T010001", .Gaki = 1, .SubjectCd = 3, .TangenCd = "0301", .KantenCd = 11000, .Ketsu = ketsu,
+                                                             .KantenGoukei = 40, .Haiten = 50, .HyokaA = 40, .HyokaB = 25, .KantenGokeiEx = 40, .HaitenEx = 50, .HyokaAEx = 40, .HyokaBEx = 25})
+        Next
+        Dim rec As ComClass.JD_TANGEN_KANTEN = Assert.Single(list.FindList(1))
+        Assert.Equal({"0", "80", "A"}, {rec.Ketsu.ToString(), rec.KantenRitu.ToString(), rec.KantenHyoka})
+    End Sub
+
 End Class

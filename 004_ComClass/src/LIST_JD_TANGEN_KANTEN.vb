@@ -776,9 +776,8 @@ Public Class LIST_JD_TANGEN_KANTEN
             Else
 
                 ' Merge rules by Ketsu: if both are 0 the values add up. If the stored record has
-                ' 1 and the new one has 0, the stored values are replaced. A new record with Ketsu
-                ' 1 leaves the stored one unchanged. Ketsu on the stored record is not changed
-                ' here.
+                ' 1 and the new one has 0, the stored values and Ketsu are replaced. A new record
+                ' with Ketsu 1 leaves the stored one unchanged.
                 If LIST(0).Ketsu = 0 AndAlso prmDAT.Ketsu = 0 Then
 
                     LIST(0).KantenGoukei = LIST(0).KantenGoukei + prmDAT.KantenGoukei
@@ -800,6 +799,7 @@ Public Class LIST_JD_TANGEN_KANTEN
                     LIST(0).HaitenEx = prmDAT.HaitenEx
                     LIST(0).HyokaAEx = prmDAT.HyokaAEx
                     LIST(0).HyokaBEx = prmDAT.HyokaBEx
+                    LIST(0).Ketsu = prmDAT.Ketsu
 
                 End If
 
