@@ -285,4 +285,21 @@ Public Class DataLayer2Tests
         Assert.Equal({"0", "80", "A"}, {rec.Ketsu.ToString(), rec.KantenRitu.ToString(), rec.KantenHyoka})
     End Sub
 
+    ''' <summary>ミニテスト：親観点で探したあとでも、SetData は観点コードそのままで記録を探して書き換える</summary>
+    <Fact>
+    Public Sub 親観点で探したあとのミニテストの得点は同じ観点の記録に入る()
+        Dim db As clsDB = NewDB(_Dir, "data.db", "main.sql")
+        Try
+            Dim mini As New ComClass.LIST_JD_TOKUTEN_MINI(db, Nothing, "T01C01")
+            For Each kanten As Integer In {11001, 11002}
+                mini.SetData(New ComClass.JD_TOKUTEN_MINI With {.JidoId = "T010001", .Gaki = 1, .MiniKbn = 1, .SubjectCd = 3, .TangenCd = "0301", .KantenCd = kanten, .Tokuten = 5})
+            Next
+            Assert.Equal(2, mini.FindList(1, 1, 3, "0301", 11000).Count)
+            mini.SetData(New ComClass.JD_TOKUTEN_MINI With {.JidoId = "T010001", .Gaki = 1, .MiniKbn = 1, .SubjectCd = 3, .TangenCd = "0301", .KantenCd = 11002, .Tokuten = 9})
+            Assert.Equal({"11001:5", "11002:9"}, mini.LIST.Select(Function(x) x.KantenCd & ":" & x.Tokuten).ToArray())
+        Finally
+            db.DisConnect(True)
+        End Try
+    End Sub
+
 End Class

@@ -471,6 +471,8 @@ RET:
             .SubjectCd = prmDAT.SubjectCd
             .TangenCd = prmDAT.TangenCd
             .KantenCd = prmDAT.KantenCd
+            .PKanten = False
+            .CKanten = False
         End With
 
         With LIST.FindAll(AddressOf Find)
