@@ -6,10 +6,7 @@ Public Class FX_DOTOKU_TANGEN
 #Region "変数"
     Private _DotokuCd As String
     Private _KyozaiCd As String
-    ''' <summary>
-    ''' KyozaiNm is an Integer and starts at -1, unlike the String fields around it.
-    ''' </summary>
-    Private _KyozaiNm As Integer
+    Private _KyozaiNm As String
     Private _ShitenCd As Integer
     ''' <summary>
     ''' NaiyoCd is a String here while FX_DOTOKU_NAIYO.NaiyoCd is an Integer. Convert one side
@@ -27,7 +24,7 @@ Public Class FX_DOTOKU_TANGEN
     Public Sub New()
         Me.DotokuCd = String.Empty
         Me.KyozaiCd = String.Empty
-        Me.KyozaiNm = -1
+        Me.KyozaiNm = String.Empty
         Me.ShitenCd = -1
         Me.NaiyoCd = String.Empty
         Me.Nerai = String.Empty
@@ -62,11 +59,11 @@ Public Class FX_DOTOKU_TANGEN
     ''' <summary>KyozaiNm</summary>
     ''' <value>KyozaiNm</value>
     ''' <returns>KyozaiNm</returns>
-    Public Property KyozaiNm() As Integer
+    Public Property KyozaiNm() As String
         Get
             Return _KyozaiNm
         End Get
-        Set(ByVal Value As Integer)
+        Set(ByVal Value As String)
             _KyozaiNm = Value
         End Set
     End Property
