@@ -83,6 +83,17 @@ Public Class ComControlTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' ComHimaButton.GetButtonImages: 通常・マウスオーバー・押下の画像（_1, _2, _3）を順に返す。
+    ''' </summary>
+    <Fact>
+    Public Sub ボタン画像は状態ごとの画像を返す()
+        Dim imgs As Bitmap() = ComControl.ComHimaButton.GetButtonImages("表エリア背景_国語")
+        Assert.Equal(33, imgs(0).Width)
+        Assert.Equal(836, imgs(1).Width)
+        Assert.Equal(33, imgs(2).Width)
+    End Sub
+
     Private Shared Sub マウス(ByVal target As Control, ByVal method As String, ByVal x As Integer, ByVal y As Integer)
         target.GetType().GetMethod(method, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(target, New Object() {New MouseEventArgs(MouseButtons.Left, 1, x, y, 0)})
     End Sub

@@ -833,8 +833,8 @@ Public Class ComHimaButton
         ' Shared and independent of any instance. An element is Nothing when its resource is
         ' missing.
         Dim bmp1 As System.Drawing.Bitmap = My.Resources.ResourceManager.GetObject(strImageName & "_1", My.Resources.Culture)
-        Dim bmp2 As System.Drawing.Bitmap = My.Resources.ResourceManager.GetObject(strImageName & "_1", My.Resources.Culture)
-        Dim bmp3 As System.Drawing.Bitmap = My.Resources.ResourceManager.GetObject(strImageName & "_1", My.Resources.Culture)
+        Dim bmp2 As System.Drawing.Bitmap = My.Resources.ResourceManager.GetObject(strImageName & "_2", My.Resources.Culture)
+        Dim bmp3 As System.Drawing.Bitmap = My.Resources.ResourceManager.GetObject(strImageName & "_3", My.Resources.Culture)
 
         Dim rtn(2) As System.Drawing.Bitmap
 
