@@ -161,6 +161,40 @@ Public Class ComDialogTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub 補助簿のテンキーはEnterの方向が右なら点を入れて右のセルへ進む()
+        ログイン()
+        Dim tcn As ComTeacher.TCN = Nothing
+        Dim cl As ComClass.CL = 学級(tcn)
+        Using parent As New Form()
+            Dim spread As New ComSpread.ComSpread()
+            parent.Controls.Add(spread)
+            spread.ActiveSheet.RowCount = 2
+            spread.ActiveSheet.ColumnCount = 4
+            spread.CustomCellSetTokuten(0, 1, 1, 3, "ＭＳ ゴシック", 11.0!, Drawing.FontStyle.Regular, False, True, 50)
+            spread.ActiveSheet.Cells(0, 0).Tag = cl.L_JD_BASE.LIST(0)
+            spread.ActiveSheet.Cells(1, 0).Tag = cl.L_JD_BASE.LIST(1)
+            spread.EnterKeyAction = ComSpread.ComSpread.移動方向.右
+            parent.Show()
+            spread.ActiveSheet.SetActiveCell(0, 1)
+            Using tk As New ComDialog.ComTenkey()
+                tk.P_CL = cl
+                tk.OyaFpSpread1 = spread
+                tk.JidoIdCol = 0
+                tk.Hojobo = True
+                For i As Integer = 0 To 5
+                    tk.KantenInfo.Add(Nothing)
+                Next
+                tk.Show(parent)
+                Application.DoEvents()
+                CType(tk.Controls.Find("btn40", True)(0), Button).PerformClick()
+                Application.DoEvents()
+                Assert.Equal("40", spread.ActiveSheet.Cells(0, 1).Text)
+                Assert.Equal({0, 2}, {spread.ActiveSheet.ActiveRowIndex, spread.ActiveSheet.ActiveColumnIndex})
+            End Using
+        End Using
+    End Sub
+
     ''' <summary>データベースの算数・1学期・テストの観点の到達率 A</summary>
     Private Function 保存したA(ByVal prmKantenCd As Integer) As Integer
         Dim db As New clsDB

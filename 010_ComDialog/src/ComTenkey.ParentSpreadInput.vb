@@ -314,7 +314,7 @@ Partial Public Class ComTenkey
         If intRow < Me._OyaFpSpread1.ActiveSheet.FrozenRowCount Then
             intRow = Me._OyaFpSpread1.ActiveSheet.FrozenRowCount
         Else
-            If Me._OyaFpSpread1.EnterKeyAction = ComSpread.ComSpread.移動方向.右 Then
+            If Me._OyaFpSpread1.EnterKeyAction = ComSpread.ComSpread.移動方向.下 Then
                 ' The cell type is read from the active cell, not from intRow and intCol. Cells
                 ' that are neither score nor evaluation jump to the first unfrozen column of the
                 ' next row.

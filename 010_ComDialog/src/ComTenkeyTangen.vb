@@ -1051,7 +1051,7 @@ Public Class ComTenkeyTangen
 
         If intRow < _OyaFpSpread1.ActiveSheet.FrozenRowCount Then
             intRow = _OyaFpSpread1.ActiveSheet.FrozenRowCount
-        ElseIf _OyaFpSpread1.EnterKeyAction = ComSpread.ComSpread.移動方向.右下 Then
+        ElseIf _OyaFpSpread1.EnterKeyAction = ComSpread.ComSpread.移動方向.下 Then
 
             Dim EditableCellFind As Boolean = False
             ' On a cell that is neither score nor rating, this goes to the first non-frozen column
