@@ -27,18 +27,19 @@ Public Class F_Help
     Private Sub btnSupport_Click(sender As Object, e As System.EventArgs) Handles btnSupport.Click
         '*** 20160424 CD・ROMを検索するように対応 START ***
         Dim DriveId As IO.DriveInfo = Nothing
-        ' Repeats until the first CD drive is ready and carries the G_ROM label, or the user
+        ' Repeats until a CD drive is ready and carries the G_ROM label, or the user
         ' cancels a prompt.
         While True
             ' DriveInfoのインスタンス作成はループ内で行う
             Dim FindFlg As Boolean = False
-            ' Codes 65 to 90 are the drive letters A to Z. Only the first CD-ROM drive found is
-            ' checked.
+            ' Codes 65 to 90 are the drive letters A to Z. The first CD-ROM drive that is ready and
+            ' carries the G_ROM label is taken; when none does, the first CD-ROM drive is checked.
             For iKey As Integer = 65 To 90
-                DriveId = New System.IO.DriveInfo(Chr(iKey))
-                If DriveId.DriveType = System.IO.DriveType.CDRom Then
+                Dim d As New System.IO.DriveInfo(Chr(iKey))
+                If d.DriveType = System.IO.DriveType.CDRom Then
+                    If FindFlg = False OrElse (d.IsReady AndAlso d.VolumeLabel = G_ROM) Then DriveId = d
                     FindFlg = True
-                    Exit For
+                    If DriveId.IsReady AndAlso DriveId.VolumeLabel = G_ROM Then Exit For
                     ' CDドライブの検索終了
                 End If
             Next

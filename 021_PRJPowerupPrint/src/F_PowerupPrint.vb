@@ -924,19 +924,21 @@ Public Class F_PowerupPrint
         'USBメモリが差し込まれるのを待つ
         Do While Not Directory.Exists(root)
             Dim flg As Boolean = False
-            ' The scan stops at the first CD-ROM drive from A to Z; later CD-ROM drives are not
-            ' examined.
+            ' The scan stops at the first CD-ROM drive from A to Z that is ready and carries the
+            ' G_ROM label; when none does, the first CD-ROM drive is the one checked below.
             For c As Integer = Asc("A") To Asc("Z")
+                Dim d As DriveInfo
                 Try
-                    cd = New DriveInfo(Chr(c))
+                    d = New DriveInfo(Chr(c))
                 Catch ex As ArgumentException
                     'ドライブ名の無い環境（Windows 以外）ではドライブなし
                     Continue For
                 End Try
 
-                If cd.DriveType = DriveType.CDRom Then
+                If d.DriveType = DriveType.CDRom Then
+                    If Not flg OrElse (d.IsReady AndAlso d.VolumeLabel = G_ROM) Then cd = d
                     flg = True
-                    Exit For
+                    If cd.IsReady AndAlso cd.VolumeLabel = G_ROM Then Exit For
                 End If
             Next c
 
