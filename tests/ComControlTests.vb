@@ -98,4 +98,23 @@ Public Class ComControlTests
         target.GetType().GetMethod(method, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(target, New Object() {New MouseEventArgs(MouseButtons.Left, 1, x, y, 0)})
     End Sub
 
+    ''' <summary>
+    ''' ComHimaEdit.ValidCharacter: 並べた文字だけが入力でき、それ以外の文字は打っても入らない（Backspace は効く）。
+    ''' </summary>
+    <Fact>
+    Public Sub 入力可能文字に並べた文字だけが入力できる()
+        Using edit As New ComControl.ComHimaEdit With {.ValidCharacter = "0123456789"}
+            Dim keyPress As MethodInfo = GetType(ComControl.ComHimaEdit).GetMethod("TextBox_KeyPress", BindingFlags.NonPublic Or BindingFlags.Instance)
+            Dim digit As New KeyPressEventArgs("5"c)
+            Dim letter As New KeyPressEventArgs("a"c)
+            Dim backspace As New KeyPressEventArgs(ControlChars.Back)
+            keyPress.Invoke(edit, New Object() {edit, digit})
+            keyPress.Invoke(edit, New Object() {edit, letter})
+            keyPress.Invoke(edit, New Object() {edit, backspace})
+            Assert.False(digit.Handled)
+            Assert.True(letter.Handled)
+            Assert.False(backspace.Handled)
+        End Using
+    End Sub
+
 End Class

@@ -333,9 +333,9 @@ Public Class ComHimaEdit
     Private Sub TextBox_KeyPress(sender As System.Object, e As System.Windows.Forms.KeyPressEventArgs)
 
         If Not String.IsNullOrEmpty(_ValidCharacter) Then
-            ' Characters listed in ValidCharacter are blocked; setting Handled discards the
-            ' keystroke.
-            If _ValidCharacter.IndexOf(e.KeyChar) <> -1 Then
+            ' Characters not listed in ValidCharacter are blocked; setting Handled discards the
+            ' keystroke. Control keys such as Backspace still pass.
+            If _ValidCharacter.IndexOf(e.KeyChar) = -1 AndAlso Not Char.IsControl(e.KeyChar) Then
                 e.Handled = True
             Else
             End If
