@@ -302,4 +302,28 @@ Public Class DataLayer2Tests
         End Try
     End Sub
 
+    ''' <summary>単元観点の合計：同じ観点の設問が二つあると、二つの得点の合計を配点の合計と比べて到達率と評価を出す</summary>
+    <Fact>
+    Public Sub 同じ観点の設問が二つある単元の到達率と評価は得点の合計で出す()
+        Dim db As clsDB = NewDB(_Dir, "data.db", "main.sql")
+        Try
+            db.ExecuteParams("INSERT INTO M_TANGEN (TeacherId, Nendo, Nen, Gaki, SubjectCd, TangenCd, TangenNm, TangenKbn, Status, Gengo, Omomiritsu, HoryuFlg, JisakuFlg, TaidoFlg, Sort) VALUES ('T01', 2024, 3, 1, 3, '0301', 'かけ算', 0, 0, 0, 100, 0, 0, 0, 1)")
+            Dim kanten As Integer = ComShare.clsUtil.GetKanten(11, 11)
+            Dim test As New ComClass.LIST_JD_TEST() With {.LIST = New List(Of ComClass.JD_TEST)}
+            For Each nyujun As Integer In {1, 2}
+                db.ExecuteParams("INSERT INTO M_KANTEN (TeacherId, Nendo, Nen, Gaki, SubjectCd, TangenCd, TangenKbn, Nyujun, KantenCd, RyoikiCd, Haiten, HyokaA, HyokaB, HoryuFlg) VALUES ('T01', 2024, 3, 1, 3, '0301', 0, ?, 11, 11, 50, 40, 25, 0)", nyujun)
+                test.LIST.Add(New ComClass.JD_TEST With {.JidoId = "T010001", .Gaki = 1, .SubjectCd = 3, .TangenCd = "0301", .Syosetsu = 0, .Nyujun = nyujun, .KantenCd = kanten, .Tokuten = 45, .TokutenEx = 45, .Ketsu = 0})
+            Next
+            Dim key As New ComClass.JD_TANGEN_KANTEN_KEY With {.JidoId = "T010001", .SubjectCd = 3, .L_JD_TANGEN_KANTEN = New List(Of ComClass.JD_TANGEN_KANTEN)}
+            Dim list As New ComClass.LIST_JD_TANGEN_KANTEN() With {.KEY = New List(Of ComClass.JD_TANGEN_KANTEN_KEY) From {key}, .P_JD_TEST = test,
+                                                                   .P_TC_TANGEN = New ComTeacher.LIST_TC_TANGEN(db, "T01", 3), .P_TC_KANTEN = New ComTeacher.LIST_TC_KANTEN(db, "T01", 3)}
+            list.SetTangenGoukei(1, New ComClass.JD_BASE With {.TeacherId = "T01", .Nen = 3, .ClassId = "T01C01", .JidoId = "T010001"}, 3, "0301", key.L_JD_TANGEN_KANTEN)
+            ' 100 点中 90 点で 90％、A の境 80 以上なので A
+            Dim rec As ComClass.JD_TANGEN_KANTEN = list.FindData(1, "T010001", 3, "0301", kanten)
+            Assert.Equal({"90", "A"}, {rec.KantenRitu.ToString(), rec.KantenHyoka})
+        Finally
+            db.DisConnect(True)
+        End Try
+    End Sub
+
 End Class

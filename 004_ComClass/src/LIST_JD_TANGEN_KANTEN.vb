@@ -674,17 +674,17 @@ Public Class LIST_JD_TANGEN_KANTEN
 
                 ' With HaitenEx 0 the rate is set to -1 instead of dividing.
                 If rec_JD_TANGEN_KANTEN.HaitenEx <> 0 Then
-                    rec_JD_TANGEN_KANTEN.KantenRitu = ComShare.clsUtil.ToRoundDown(CDbl((TOKUTEN_EX / rec_JD_TANGEN_KANTEN.HaitenEx) * 100), 0)
+                    rec_JD_TANGEN_KANTEN.KantenRitu = ComShare.clsUtil.ToRoundDown(CDbl((rec_JD_TANGEN_KANTEN.KantenGokeiEx / rec_JD_TANGEN_KANTEN.HaitenEx) * 100), 0)
                 Else
                     rec_JD_TANGEN_KANTEN.KantenRitu = -1
                 End If
 
-                ' The weighted score is compared with the weighted thresholds: at or above
+                ' The weighted total is compared with the weighted thresholds: at or above
                 ' HyokaAEx gives A, at or above HyokaBEx gives B, and anything else gives C. For
-                ' example, with thresholds 24 and 15, a score of 24 is A, 23 is B and 14 is C.
-                If TOKUTEN_EX >= rec_JD_TANGEN_KANTEN.HyokaAEx Then
+                ' example, with thresholds 24 and 15, a total of 24 is A, 23 is B and 14 is C.
+                If rec_JD_TANGEN_KANTEN.KantenGokeiEx >= rec_JD_TANGEN_KANTEN.HyokaAEx Then
                     rec_JD_TANGEN_KANTEN.KantenHyoka = "A"
-                ElseIf TOKUTEN_EX >= rec_JD_TANGEN_KANTEN.HyokaBEx Then
+                ElseIf rec_JD_TANGEN_KANTEN.KantenGokeiEx >= rec_JD_TANGEN_KANTEN.HyokaBEx Then
                     rec_JD_TANGEN_KANTEN.KantenHyoka = "B"
                 Else
                     rec_JD_TANGEN_KANTEN.KantenHyoka = "C"
