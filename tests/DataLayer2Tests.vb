@@ -326,4 +326,28 @@ Public Class DataLayer2Tests
         End Try
     End Sub
 
+    ''' <summary>座席の単元の一覧：道徳は道徳の教材、図工は図工の単元を並べる</summary>
+    <Fact>
+    Public Sub 座席の単元の一覧は道徳に教材を図工に単元を並べる()
+        Dim db As clsDB = NewDB(_Dir, "data.db", "main.sql")
+        Try
+            db.ExecuteParams("INSERT INTO M_SENSEI (TeacherId, Nendo, TeacherNm, TeacherKbn, Gakisei) VALUES ('T01', 2024, '山田', 0, 0)")
+            db.ExecuteParams("INSERT INTO M_DOTOKU_TANGEN (TeacherId, Nendo, Nen, Gaki, SortNo, KyozaiCd, KyozaiNm, JisakuFlg, HoryuFlg) VALUES ('T01', 2024, 3, 1, 1, 'K01', 'あいさつ', 0, 0)")
+            db.ExecuteParams("INSERT INTO M_TANGEN (TeacherId, Nendo, Nen, Gaki, SubjectCd, TangenCd, TangenNm, TangenKbn, Status, Gengo, Omomiritsu, HoryuFlg, JisakuFlg, TaidoFlg, Sort) VALUES ('T01', 2024, 3, 1, 7, '0701', '絵の具', 0, 0, 0, 100, 0, 0, 0, 1)")
+            Dim sy As New TaldeLix.SY(db)
+            Dim tc As New ComTeacher.TC(db, sy, "T01")
+            Dim cl As New ComClass.CL With {.SY = sy, .TC = tc, .TCN = New ComTeacher.TCN(ComShare.CS.clsCst.メニューNO.判定_単元別, db, sy, tc, "T01", 3, False, False),
+                                            .L_JD_TEST = New ComClass.LIST_JD_TEST() With {.LIST = New List(Of ComClass.JD_TEST)}}
+            Dim names As New List(Of String)
+            For Each subject As Integer In {11, 7}
+                Dim cmb As New ComControl.ComClassicComboBox
+                cl.SetZasekiTangenCombo(cmb, subject)
+                names.AddRange(CType(cmb.DataSource, DataTable).Rows.Cast(Of DataRow)().Select(Function(r) r("TangenNm").ToString()))
+            Next
+            Assert.Equal({"あいさつ", "絵の具"}, names.ToArray())
+        Finally
+            db.DisConnect(True)
+        End Try
+    End Sub
+
 End Class

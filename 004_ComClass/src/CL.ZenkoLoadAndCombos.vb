@@ -369,7 +369,7 @@ Partial Public Class CL
 
             ' For this subject the list comes from L_TC_DOTOKU_TANGEN, with KyozaiCd used as the
             ' value. Entries with HoryuFlg 1 are left out.
-            If prmSubjectCd.ToString = ComShare.CS.InputCharTypeExtend.ToID(ComShare.CS.clsCst.教科コード.図工) Then
+            If prmSubjectCd.ToString = ComShare.CS.InputCharTypeExtend.ToID(ComShare.CS.clsCst.教科コード.道徳) Then
 
                 For Each Dotoku As ComTeacher.TC_DOTOKU_TANGEN In Me.TCN.L_TC_DOTOKU_TANGEN.LIST
 
