@@ -350,4 +350,28 @@ Public Class DataLayer2Tests
         End Try
     End Sub
 
+    ''' <summary>チャートの観点の学級平均（全学期）：学期ごとの得点と配点を足して到達率を出す</summary>
+    <Fact>
+    Public Sub 全学期の観点の学級平均は学期の得点と配点から出す()
+        Dim db As clsDB = NewDB(_Dir, "data.db", "main.sql")
+        Try
+            db.ExecuteParams("INSERT INTO M_SENSEI (TeacherId, Nendo, TeacherNm, TeacherKbn, Gakisei) VALUES ('T01', 2024, '山田', 0, 0)")
+            db.ExecuteParams("INSERT INTO M_TANGEN (TeacherId, Nendo, Nen, Gaki, SubjectCd, TangenCd, TangenNm, TangenKbn, Status, Gengo, Omomiritsu, HoryuFlg, JisakuFlg, TaidoFlg, Sort) VALUES ('T01', 2024, 3, 1, 3, '0301', 'かけ算', 0, 0, 0, 100, 0, 0, 0, 1)")
+            Dim sy As New TaldeLix.SY(db)
+            Dim tc As New ComTeacher.TC(db, sy, "T01")
+            Dim tcn As New ComTeacher.TCN(ComShare.CS.clsCst.メニューNO.判定_単元別, db, sy, tc, "T01", 3, False, False)
+            Dim cl As New ComClass.CL With {.SY = sy, .TC = tc, .TCN = tcn}
+            Dim kanten As Integer = ComShare.clsUtil.GetKanten(11, 11)
+            Dim list As New ComClass.LIST_JD_TANGEN_KANTEN() With {.KEY = New List(Of ComClass.JD_TANGEN_KANTEN_KEY), .P_TC_SAIYO = tcn.L_TC_SAIYO, .P_TC_SAIYOKANTEN = tcn.L_TC_SAIYOKANTEN,
+                                                                   .P_TC_SAIYO_MINI = tcn.L_TC_SAIYO_MINI, .P_TC_TANGEN = tcn.L_TC_TANGEN}
+            list.FindList(1)
+            list.SetData(New ComClass.JD_TANGEN_KANTEN With {.TeacherId = "T01", .Nen = 3, .JidoId = "T010001", .Gaki = 1, .SubjectCd = 3, .TangenCd = "0301", .KantenCd = kanten, .Ketsu = 0,
+                                                             .KantenGoukei = 40, .Haiten = 50, .HyokaA = 40, .HyokaB = 25, .KantenGokeiEx = 40, .HaitenEx = 50, .HyokaAEx = 40, .HyokaBEx = 25})
+            ' 1学期だけに 50 点中 40 点
+            Assert.Equal(80, list.KantenClassAverage(cl, 3, kanten).TotatuRitu)
+        Finally
+            db.DisConnect(True)
+        End Try
+    End Sub
+
 End Class

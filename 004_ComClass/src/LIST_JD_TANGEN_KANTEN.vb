@@ -2428,6 +2428,8 @@ Public Class LIST_JD_TANGEN_KANTEN
             REC_DATA.TotatsuAvg = REC_DATA.TotatuRitu
             REC_DATA.TokutenAvg = TokutenAvg
             REC_DATA.TokutenAvgEx = TokutenAvgEx
+            REC_DATA.Tokuten = TokutenSum
+            REC_DATA.Haiten = HyokaKanten
             REC_DATA.TokutenEx = TokutenSumEx
             REC_DATA.HaitenEx = HyokaKantenEx
 
@@ -2509,7 +2511,11 @@ Public Class LIST_JD_TANGEN_KANTEN
             rec2.TokutenEx = TokutenSumEx
             rec2.TokutenAvg = TokutenAvg
             rec2.TokutenAvgEx = TokutenAvgEx
-            rec2.TotatuRitu = ComShare.clsUtil.ToRoundDown(CDbl((TokutenSum * 100) / HyokaKantenEx), 0)
+            If HyokaKantenEx = 0 Then
+                rec2.TotatuRitu = 0
+            Else
+                rec2.TotatuRitu = ComShare.clsUtil.ToRoundDown(CDbl((TokutenSum * 100) / HyokaKantenEx), 0)
+            End If
 
             If TokutenRituEx = 0 Then
                 rec2.TotatuRituEx = 0
