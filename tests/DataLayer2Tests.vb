@@ -374,4 +374,26 @@ Public Class DataLayer2Tests
         End Try
     End Sub
 
+    ''' <summary>ミニテスト：得点が入っていない（-1）行は、読み込んでも評価を付けない</summary>
+    <Fact>
+    Public Sub 得点が入っていないミニテストの行は読み込んでも評価がない()
+        Dim db As clsDB = NewDB(_Dir, "data.db", "main.sql")
+        Try
+            db.ExecuteParams("INSERT INTO M_SENSEI (TeacherId, Nendo, TeacherNm, TeacherKbn, Gakisei) VALUES ('T01', 2024, '山田', 0, 0)")
+            db.ExecuteParams("INSERT INTO M_CLASS (Nendo, Nen, Kumi, ClassKbn, ClassId, TeacherId, ClassNo) VALUES (2024, 3, '1', 0, 'T01C01', 'T01', 1)")
+            AddPupil(db, "T010001", 1, "小野 さくら")
+            db.ExecuteParams("INSERT INTO M_TANGEN_MINI (TeacherId, Nendo, Nen, Gaki, SubjectCd, MiniKbn, TangenCd, Gengo, OmomiRitu) VALUES ('T01', 2024, 3, 1, 3, 1, '0301', 0, 100)")
+            db.ExecuteParams("INSERT INTO M_KANTEN_MINI (TeacherId, Nendo, Nen, Gaki, SubjectCd, MiniKbn, TangenCd, Nyujun, KantenCd, RyoikiCd, Haiten) VALUES ('T01', 2024, 3, 1, 3, 1, '0301', 1, 11, 1, 10)")
+            db.ExecuteParams("INSERT INTO M_SAIYO_MINI (TeacherId, Nendo, Nen, Gaki, SubjectCd, MiniKbn, OmomiRitu, HaneiFlg, PerA, PerB) VALUES ('T01', 2024, 3, 1, 3, 1, 100, 1, 80, 50)")
+            db.ExecuteParams("INSERT INTO D_TOKUTEN_MINI (JidoId, Nendo, SubjectCd, MiniKbn, TangenCd, KantenCd, RyoikiCd, Tokuten, Ketsu) VALUES ('T010001', 2024, 3, 1, '0301', 11, 1, -1, 0)")
+            Dim sy As New TaldeLix.SY(db)
+            Dim tc As New ComTeacher.TC(db, sy, "T01")
+            Dim cl As New ComClass.CL With {.SY = sy, .TC = tc, .TCN = New ComTeacher.TCN(ComShare.CS.clsCst.メニューNO.判定_単元別, db, sy, tc, "T01", 3, False, False)}
+            Dim mini As New ComClass.LIST_JD_TOKUTEN_MINI(db, cl, "T01C01")
+            Assert.Equal({"T010001:-1:"}, mini.LIST.Select(Function(x) x.JidoId & ":" & x.Tokuten & ":" & x.Hyoka).ToArray())
+        Finally
+            db.DisConnect(True)
+        End Try
+    End Sub
+
 End Class

@@ -86,9 +86,11 @@ Public Class LIST_JD_TOKUTEN_MINI
 
                     ' The score becomes a percentage of the kanten's full marks, rounded up. For
                     ' example, 7 of 9 is 77.8 and becomes 78. It is an A at or above PerA, a B at
-                    ' or above PerB, and otherwise a C.
+                    ' or above PerB, and otherwise a C. A Tokuten of -1 (not entered) gets no grade.
                     Result = ToRoundUp((DAT.Tokuten * 100) / TC_TANGEN_MINI.Haiten, 0)
-                    If Result >= TC_SAIYO_MINI.PerA Then
+                    If DAT.Tokuten = -1 Then
+                        DAT.Hyoka = String.Empty
+                    ElseIf Result >= TC_SAIYO_MINI.PerA Then
                         DAT.Hyoka = "A"
                     ElseIf Result >= TC_SAIYO_MINI.PerB Then
                         DAT.Hyoka = "B"
