@@ -313,7 +313,7 @@ Partial Public Class F_SYUKEIKAN
                         Else
                             If Kanten.TC_TANGEN.TangenKbn.ToString = InputCharTypeExtend.ToID(ComShare.CS.clsCst.単元区分.国算) Then
                                 dat2 = Kanten_L.FindAll(Function(x As CL_AVERAGE_TANGEN) x.SubjectCd = Kanten.TC_TANGEN.SubjectCd AndAlso
-                                        x.Gaki = Kanten.TC_TANGEN.TangenKbn AndAlso
+                                        x.Gaki = Kanten.TC_TANGEN.Gaki AndAlso
                                         x.TangenCd = Kanten.TC_TANGEN.TangenId AndAlso
                                         x.KantenCd = Kanten.KantenCd)
                             Else
