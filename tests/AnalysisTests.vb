@@ -843,15 +843,12 @@ Public Class AnalysisTests
 
     ''' <summary>
     ''' 観点別：学年平均の行は、国算の単元の観点の列にも学年の平均（かけ算の知識・技能 40・20・50 で 37）を出す
-    ''' （観点の列は親の観点なので、かけ算の観点を親の観点のコードで持たせる）
     ''' </summary>
     <Fact>
     Public Sub 観点別集計表の学年平均は国算の単元の列にも平均を出す()
         Dim db As New clsDB
         db.Connect(_DBFile, False)
         db.ExecuteParams("UPDATE M_TANGEN SET TangenKbn = ? WHERE TangenCd = ?", CInt(ComShare.CS.clsCst.単元区分.国算), "0301")
-        db.ExecuteParams("UPDATE M_KANTEN SET RyoikiCd = 0 WHERE TangenCd = ?", "0301")
-        db.ExecuteParams("UPDATE D_TOKUTEN SET RyoikiCd = 0 WHERE TangenCd = ?", "0301")
         ComDB.DBGlobal.G_TC = New ComTeacher.TC(db, ComDB.DBGlobal.G_SY, "1001")
         db.DisConnect(True)
         ' ログインと同じく学級担任のクラス区分（学年平均は通常のクラスから集める）
@@ -863,6 +860,24 @@ Public Class AnalysisTests
             Dim sheet As FarPoint.Win.Spread.SheetView = Find(Of ComSpread.ComSpread)(frm, "FpSpread1").ActiveSheet
             Assert.Equal("かけ算", sheet.Cells(1, 7).Text)
             Assert.Equal("37", sheet.Cells(4, 7).Text)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' 観点別：学年平均の行は、子観点のコードを持つ得点（知識・技能 11・11）を親の観点の列に集める
+    ''' （かけ算 37・わり算 35、観点合計 72、到達率 180/230 で 78）
+    ''' </summary>
+    <Fact>
+    Public Sub 観点別集計表の学年平均は親の観点の列に子観点の得点の平均を出す()
+        ' ログインと同じく学級担任のクラス区分（学年平均は通常のクラスから集める）
+        ComShare.GL.clsGlobal.G_ClassKbn = 0
+
+        Using frm As New PRJ_SYUKEIKAN.F_SYUKEIKAN()
+            frm.MenuNo = ComShare.CS.clsCst.メニューNO._7_集計_観点別
+            Show(frm)
+            Dim sheet As FarPoint.Win.Spread.SheetView = Find(Of ComSpread.ComSpread)(frm, "FpSpread1").ActiveSheet
+            Assert.Equal({"かけ算", "わり算", "観点合計", "到達率"}, Cells(sheet, 1, 7, 10))
+            Assert.Equal({"37", "35", "72", "78"}, Cells(sheet, 4, 7, 10))
         End Using
     End Sub
 

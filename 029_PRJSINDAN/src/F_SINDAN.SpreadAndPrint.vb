@@ -72,7 +72,7 @@ Partial Public Class F_SINDAN
                     ' because the list was already fetched for this unit.
                     prmList = LIST_AVE_TANGEN.FindAll(Function(aveTangen As ComClass.CL_AVERAGE_TANGEN) aveTangen.TangenCd = info.TC_TANGEN.TangenCd)
                 Else
-                    prmList = LIST_AVE_TANGEN.FindAll(Function(aveTangen As ComClass.CL_AVERAGE_TANGEN) aveTangen.KantenCd = intKantenCd)
+                    prmList = LIST_AVE_TANGEN.FindAll(Function(aveTangen As ComClass.CL_AVERAGE_TANGEN) ComShare.clsUtil.MatchKanten(intKantenCd, aveTangen.KantenCd))
                 End If
 
                 ' No matching entry yields -1, meaning no average, rather than a zero rate.

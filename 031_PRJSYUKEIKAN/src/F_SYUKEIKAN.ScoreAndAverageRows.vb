@@ -297,7 +297,7 @@ Partial Public Class F_SYUKEIKAN
                             SetCellValue(4, row, "", False)
                         End If
                     Case データ種別.観点到達率    '観点得点
-                        Dim dat2 As List(Of CL_AVERAGE_TANGEN) = Kanten_L.FindAll(Function(x As CL_AVERAGE_TANGEN) x.KantenCd = Kanten.KantenCd)
+                        Dim dat2 As List(Of CL_AVERAGE_TANGEN) = Kanten_L.FindAll(Function(x As CL_AVERAGE_TANGEN) ComShare.clsUtil.MatchKanten(Kanten.KantenCd, x.KantenCd))
                         Dim dat4 As CL_AVERAGE_TANGEN = C_CL.L_CL_AVERAGE_TANGEN.getTotalData(dat2)
                         If dat2.Count > 0 Then
                             SetCellValue(4, row, dat4.Totatsu, False)
@@ -309,19 +309,19 @@ Partial Public Class F_SYUKEIKAN
                         ' The year (9) has a column per term, the terms a column per unit.
                         If G_Gaki = 9 Then
                             dat2 = Kanten_L.FindAll(Function(x As CL_AVERAGE_TANGEN) x.Gaki = Kanten.SY_GAKI.Gaki AndAlso
-                                        x.KantenCd = Kanten.KantenCd)
+                                        ComShare.clsUtil.MatchKanten(Kanten.KantenCd, x.KantenCd))
                         Else
                             If Kanten.TC_TANGEN.TangenKbn.ToString = InputCharTypeExtend.ToID(ComShare.CS.clsCst.単元区分.国算) Then
                                 dat2 = Kanten_L.FindAll(Function(x As CL_AVERAGE_TANGEN) x.SubjectCd = Kanten.TC_TANGEN.SubjectCd AndAlso
                                         x.Gaki = Kanten.TC_TANGEN.Gaki AndAlso
                                         x.TangenCd = Kanten.TC_TANGEN.TangenId AndAlso
-                                        x.KantenCd = Kanten.KantenCd)
+                                        ComShare.clsUtil.MatchKanten(Kanten.KantenCd, x.KantenCd))
                             Else
 
                                 dat2 = Kanten_L.FindAll(Function(x As CL_AVERAGE_TANGEN) x.SubjectCd = Kanten.TC_TANGEN.SubjectCd AndAlso
                                         x.Gaki = Kanten.TC_TANGEN.Gaki AndAlso
                                         x.TangenCd = Kanten.TC_TANGEN.TangenCd AndAlso
-                                        x.KantenCd = Kanten.KantenCd)
+                                        ComShare.clsUtil.MatchKanten(Kanten.KantenCd, x.KantenCd))
                             End If
 
                         End If
@@ -348,7 +348,7 @@ Partial Public Class F_SYUKEIKAN
 
                     Case データ種別.観点合計
                         Dim dat2 As List(Of CL_AVERAGE_TANGEN)
-                        dat2 = Kanten_L.FindAll(Function(x As CL_AVERAGE_TANGEN) x.KantenCd = Kanten.KantenCd)
+                        dat2 = Kanten_L.FindAll(Function(x As CL_AVERAGE_TANGEN) ComShare.clsUtil.MatchKanten(Kanten.KantenCd, x.KantenCd))
 
                         ' Each entry's unit is looked up so that C_知技知技 is excluded from Gengo 1
                         ' units.
