@@ -79,6 +79,26 @@ Public Class DataLayer2Tests
         End Try
     End Sub
 
+    ''' <summary>全校管理：5年の学級の全教科の評価は、理科の観点の到達率も足して再判定する</summary>
+    <Fact>
+    Public Sub 五年の学級の全教科の評価は理科の観点も入れて判定する()
+        Dim db As clsDB = NewDB(_Dir, "2023Management.db", "mgmt.sql")
+        Try
+            For Each subj As Integer In {3, 4}
+                db.ExecuteParams("INSERT INTO M_SAIYO_KANTEN (Nendo, Nen, Gaki, SubjectCd, KantenCd, RitsuA, RitsuB) VALUES (?, ?, ?, ?, ?, ?, ?)", 2023, 5, 1, subj, 11, 80, 60)
+            Next
+            Dim sql As String = "INSERT INTO D_CLASS_SEISEKI (Nendo, Nen, Kumi, Gaki, SubjectCd, KantenCd, RyoikiCd, Totatsu) VALUES (2023, 5, '1', 1, ?, ?, ?, ?)"
+            db.ExecuteParams(sql, 0, 0, 99, 70.0)
+            db.ExecuteParams(sql, 3, 11, 0, 90.0)
+            db.ExecuteParams(sql, 4, 11, 0, 50.0)
+
+            Dim zn As New ComZenkou.ZN(db, ComShare.CS.clsCst.メニューNO.観点別評価一覧表)
+            Assert.Equal("B", zn.L_ZN_CLASS_SEISEKI.GetHyoka(2023, 5, "1", 1, 0, 99).Hyoka)
+        Finally
+            db.DisConnect(True)
+        End Try
+    End Sub
+
     ''' <summary>生活の記録：前の年度の行があっても、読むのは今年度（G_Nendo）の評価だけ</summary>
     <Fact>
     Public Sub 生活の記録は今年度の評価だけを読む()
