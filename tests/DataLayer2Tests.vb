@@ -163,6 +163,25 @@ Public Class DataLayer2Tests
         End Try
     End Sub
 
+    ''' <summary>時間割：全校（ZENKO）の行と同じコマに先生の行がある時間割を保存して読み直しても、コマの科目は増えない</summary>
+    <Fact>
+    Public Sub 全校の行がある時間割を保存して読み直しても科目は増えない()
+        ComShare.GL.clsGlobal.G_Nen = 3
+        Dim db As clsDB = NewDB(_Dir, "data.db", "main.sql")
+        Try
+            Dim sql As String = "INSERT INTO M_JIKANWARI (TeacherId, ClassId, Nendo, RenNo, Weekday, Time, SubRenNo, SubjectCd, SubjectSeqNo, Minutes, Nen) VALUES (?, '', 2024, 1, 1, 1, 1, ?, ?, 45, 3)"
+            db.ExecuteParams(sql, "T01", 1, 1)
+            db.ExecuteParams(sql, "ZENKO", 3, 3)
+
+            Dim list As New ComClass.LIST_JD_JIKANWARI(db, "T01", ComClass.LIST_JD_JIKANWARI.Enum週案種別.先生単位, "")
+            list.Save("T01")
+            list = New ComClass.LIST_JD_JIKANWARI(db, "T01", ComClass.LIST_JD_JIKANWARI.Enum週案種別.先生単位, "")
+            Assert.Equal({1, 3}, list.FindData(0, 1, 1, 1).Modules.Select(Function(m) m.SubjectCd).OrderBy(Function(c) c).ToArray())
+        Finally
+            db.DisConnect(True)
+        End Try
+    End Sub
+
     ''' <summary>月別の出席：前年度の行もある児童のクラスを読み込むと、今年度の行だけが入る</summary>
     <Fact>
     Public Sub 月別の出席は今年度の行だけを読み込む()

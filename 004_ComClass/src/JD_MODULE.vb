@@ -52,6 +52,9 @@ Public Class JD_MODULE
     ''' <summary>BunkatuNo</summary>
     ''' <remarks></remarks>
     Public Property BunkatuNo() As Integer
+    ''' <summary>True for a module read from a shared "ZENKO" row. LIST_JD_JIKANWARI.Save leaves it out.</summary>
+    ''' <remarks></remarks>
+    Public Property ZenkoFlg() As Boolean
 
 #End Region
 

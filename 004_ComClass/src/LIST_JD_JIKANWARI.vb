@@ -90,6 +90,7 @@ Public Class LIST_JD_JIKANWARI
                     mdat.SubjectCd = gfncNullDefInt(r("SubjectCd").ToString)
                     mdat.SubjectSeqNo = gfncNullDefInt(r("SubjectSeqNo").ToString)
                     mdat.Minutes = gfncNullDefDec(r("Minutes").ToString)
+                    mdat.ZenkoFlg = (r("TeacherId").ToString = ComShare.CS.clsCst.C_全校週案先生ID)
 
                     dat.Modules.Add(mdat)
                 Next
@@ -636,6 +637,8 @@ Public Class LIST_JD_JIKANWARI
                 Dim intSubDBNo As Integer = 1
 
                 For Each mdat As JD_MODULE In dat.Modules
+                    ' Shared modules stay stored under "ZENKO" and are read again with the list.
+                    If mdat.ZenkoFlg Then Continue For
 
                     Dim sm As New SqlSupporter
 
@@ -851,11 +854,12 @@ Public Class LIST_JD_JIKANWARI
     Public Sub SetDefaultJidoSyuuan(ByVal prmClassId As String, ByVal prmJidoId As String)
         While Me.LIST.Count <= 0
             ' The class load also brings in the "ZENKO" rows for G_Nen, so those are copied to the
-            ' pupil as well.
+            ' pupil as well, and saved as the pupil's own modules.
             Dim L_JD_Jikanwari As New LIST_JD_JIKANWARI(_DB, G_TeacherId, Enum週案種別.クラス単位, prmClassId)
 
             For Each JD_JIKANWARI As JD_JIKANWARI In L_JD_Jikanwari.LIST
                 JD_JIKANWARI.JidoId = prmJidoId
+                JD_JIKANWARI.Modules.ForEach(Sub(m) m.ZenkoFlg = False)
             Next
 
             Me.LIST.AddRange(L_JD_Jikanwari.LIST)
