@@ -442,19 +442,13 @@ Public Class LIST_ZN_CLASS_SEISEKI
         If prmSubjectCd = 0 OrElse prmKantenCd = 99 Then
             '// 教科=0 または 観点=99 の場合、観点別の到達率合計で評価を再判定する
             Dim nSubjectList() As Integer
-            If prmSubjectCd = 0 AndAlso prmNen >= 5 Then
-                nSubjectList = {ComShare.CS.clsCst.教科コード.こくご.ToID, _
-                                ComShare.CS.clsCst.教科コード.さんすう.ToID, _
-                                ComShare.CS.clsCst.教科コード.せいかつ.ToID, _
-                                ComShare.CS.clsCst.教科コード.総合.ToID, _
-                                ComShare.CS.clsCst.教科コード.理科.ToID _
-                              }
-            ElseIf prmSubjectCd = 0 Then
+            If prmSubjectCd = 0 Then
                 nSubjectList = {ComShare.CS.clsCst.教科コード.こくご.ToID, _
                                 ComShare.CS.clsCst.教科コード.さんすう.ToID, _
                                 ComShare.CS.clsCst.教科コード.せいかつ.ToID, _
                                 ComShare.CS.clsCst.教科コード.総合.ToID _
                                }
+                If prmNen >= 5 Then nSubjectList = nSubjectList.Concat({CInt(ComShare.CS.clsCst.教科コード.理科)}).ToArray()
             Else
                 nSubjectList = {prmSubjectCd}
             End If
